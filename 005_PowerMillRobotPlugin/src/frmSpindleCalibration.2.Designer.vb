@@ -1,0 +1,65 @@
+Partial Class frmSpindleCalibration
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BoxShortProbe As System.Windows.Forms.GroupBox
+    Friend WithEvents LabSPX As System.Windows.Forms.Label
+    Friend WithEvents LabSPMeas1 As System.Windows.Forms.Label
+    Friend WithEvents LabSPZ As System.Windows.Forms.Label
+    Friend WithEvents LabSPY As System.Windows.Forms.Label
+    Friend WithEvents LabSPAverage As System.Windows.Forms.Label
+    Friend WithEvents BoxLongProbe As System.Windows.Forms.GroupBox
+    Friend WithEvents LabSpindleAxisZ As System.Windows.Forms.Label
+    Friend WithEvents LabSpindleCoord As System.Windows.Forms.Label
+    Friend WithEvents BoxSpindleInfo As System.Windows.Forms.GroupBox
+    Friend WithEvents BoxToolParam As System.Windows.Forms.GroupBox
+    Friend WithEvents ButCancel As System.Windows.Forms.Button
+    Friend WithEvents LabLPX As System.Windows.Forms.Label
+    Friend WithEvents LabLPY As System.Windows.Forms.Label
+    Friend WithEvents LabLPZ As System.Windows.Forms.Label
+    Friend WithEvents LabLPAverage As System.Windows.Forms.Label
+    Friend WithEvents LabLPMeas1 As System.Windows.Forms.Label
+    Friend WithEvents LabSPLength As System.Windows.Forms.Label
+    Friend WithEvents LabSpindleZ As System.Windows.Forms.Label
+    Friend WithEvents LabSpindleY As System.Windows.Forms.Label
+    Friend WithEvents LabSpindleK As System.Windows.Forms.Label
+    Friend WithEvents LabSpindleX As System.Windows.Forms.Label
+    Friend WithEvents LabSpindleJ As System.Windows.Forms.Label
+    Friend WithEvents LabSpindleI As System.Windows.Forms.Label
+    Friend WithEvents RadOther As System.Windows.Forms.RadioButton
+    Friend WithEvents RadZX As System.Windows.Forms.RadioButton
+    Friend WithEvents RadYZ As System.Windows.Forms.RadioButton
+    Friend WithEvents RadXY As System.Windows.Forms.RadioButton
+    Friend WithEvents LabXYDirection As System.Windows.Forms.Label
+    Friend WithEvents ButExportToolCalibration As System.Windows.Forms.Button
+    Friend WithEvents ButImportToolCalibration As System.Windows.Forms.Button
+    Friend WithEvents LabComments As System.Windows.Forms.Label
+    Friend WithEvents PicShortProbe As System.Windows.Forms.PictureBox
+    Friend WithEvents PicLongProbe As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents ChkSPMeas3 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkSPMeas2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkLPMeas3 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkLPMeas2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkLPLength As System.Windows.Forms.CheckBox
+    Friend WithEvents LabErrorSpindlePosition As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents ChkReverse As System.Windows.Forms.CheckBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents LabAverageErrorSP As System.Windows.Forms.Label
+    Friend WithEvents LabAverageErrorLP As System.Windows.Forms.Label
+    Friend WithEvents PnlDefineAxis As System.Windows.Forms.Panel
+    Friend WithEvents RadDefineY As System.Windows.Forms.RadioButton
+
+    Friend WithEvents RadDefineX As System.Windows.Forms.RadioButton
+    Friend WithEvents ButDelete As System.Windows.Forms.Button
+    Friend WithEvents ButSave As System.Windows.Forms.Button
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents LabName As System.Windows.Forms.Label
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents LabSpindleAxisX As System.Windows.Forms.Label
+    Friend WithEvents ChkUseByDefault As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents TxtSPMeas1X As PowerMillRobotPlugin.TextBoxEx
+End Class

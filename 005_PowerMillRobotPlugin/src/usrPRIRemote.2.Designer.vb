@@ -1,0 +1,60 @@
+Partial Class usrPRIRemote
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents RobotAxisA1 As RobotAxisControl
+    Friend WithEvents RobotAxisA2 As RobotAxisControl
+    Friend WithEvents RobotAxisA4 As RobotAxisControl
+    Friend WithEvents RobotAxisA6 As RobotAxisControl
+    Friend WithEvents RobotAxisA3 As RobotAxisControl
+    Friend WithEvents RobotAxisA5 As RobotAxisControl
+    Friend WithEvents RobotAxisE1 As RobotAxisControl
+    Friend WithEvents RobotAxisE2 As RobotAxisControl
+    Friend WithEvents RobotAxisE3 As RobotAxisControl
+    Friend WithEvents RobotAxisE4 As RobotAxisControl
+    Friend WithEvents RobotAxisE5 As RobotAxisControl
+    Friend WithEvents RobotAxisE6 As RobotAxisControl
+    Friend WithEvents RobotAxisE7 As RobotAxisControl
+    Friend WithEvents RobotAxisE8 As RobotAxisControl
+    Friend WithEvents RobotAxisE9 As RobotAxisControl
+    Friend WithEvents RobotAxisE10 As RobotAxisControl
+    Friend WithEvents RobotAxisE11 As RobotAxisControl
+    Friend WithEvents RobotAxisE12 As RobotAxisControl
+    Friend WithEvents ButGoToHomeRobot As System.Windows.Forms.Button
+    Friend WithEvents ButTraceLimitsReset As System.Windows.Forms.Button
+    Friend WithEvents ButSaveCurrentPosition As System.Windows.Forms.Button
+    Friend WithEvents ButPlay As System.Windows.Forms.Button
+    Friend WithEvents ButOpenExistingPosition As System.Windows.Forms.Button
+    Friend WithEvents ButSimulationAttach As System.Windows.Forms.Button
+    Friend WithEvents TabPageTools As System.Windows.Forms.TabPage
+    Friend WithEvents ButEditToolpathNumPoints As System.Windows.Forms.Button
+    Friend WithEvents ButEditOrientationVectors As System.Windows.Forms.Button
+    Friend WithEvents ImageList16 As System.Windows.Forms.ImageList
+    Friend WithEvents TxtRobotCurrentConfig As PowerMillRobotPlugin.TextBoxEx
+    Friend WithEvents PnlSimulation As System.Windows.Forms.Panel
+    Friend WithEvents TabControlOptions As System.Windows.Forms.TabControl
+    Friend WithEvents TabPageToolControl As System.Windows.Forms.TabPage
+    Friend WithEvents LabCtrlToolWpVect As System.Windows.Forms.Label
+    Friend WithEvents LabToolWpAngle As System.Windows.Forms.Label
+    Friend WithEvents LabToolWpAxisI As System.Windows.Forms.Label
+    Friend WithEvents LabToolWpAxisJ As System.Windows.Forms.Label
+    Friend WithEvents LabToolWpAxisK As System.Windows.Forms.Label
+    Friend WithEvents ButToolWpFollow As System.Windows.Forms.Button
+    Friend WithEvents ButToolWpVector As System.Windows.Forms.Button
+    Friend WithEvents MenuToolControl As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents TSMGetVectorInformationFromCurrentRobotPosition As System.Windows.Forms.ToolStripMenuItem
+
+    Friend WithEvents ButToolWpFree As System.Windows.Forms.Button
+    Friend WithEvents ButUnitConverter As System.Windows.Forms.Button
+    Friend WithEvents ButTeachLearn As System.Windows.Forms.Button
+    Friend WithEvents ButShowRemote As System.Windows.Forms.Button
+    Friend WithEvents OnOffTraceAxisLimits As PowerMillRobotPlugin.OnOffButton
+    Friend WithEvents LabTraceAxisLimits As System.Windows.Forms.Label
+    Friend WithEvents OnOffGraphicsLock As PowerMillRobotPlugin.OnOffButton
+    Friend WithEvents LabGraphicsLock As System.Windows.Forms.Label
+    Friend WithEvents ButToolWpOrientationVector As System.Windows.Forms.Button
+    Friend WithEvents PnlToolControl As System.Windows.Forms.Panel
+    Friend WithEvents CboToolpathMachineSpace As System.Windows.Forms.ComboBox
+    Public WithEvents ImageListConstraint As System.Windows.Forms.ImageList
+    Friend WithEvents ButRecordPreviousMoves As System.Windows.Forms.Button
+    Friend WithEvents TxtToolWpYawAngle As PowerMillRobotPlugin.TextBoxEx
+End Class
