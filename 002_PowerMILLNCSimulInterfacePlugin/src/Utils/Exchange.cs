@@ -17,8 +17,8 @@ namespace PowerMILLNCSimulInterfacePlugin.Utils
         /// </summary>
         public static void TranslateFile(String InputPath, String OutputPath, String Translation)
         {
-            Type exch = Type.GetTypeFromProgID("sdx.PSExchange");
-            dynamic ext = Activator.CreateInstance(exch);
+            dynamic ext = Microsoft.VisualBasic.Interaction.CreateObject("sdx.PSExchange");
+            Type exch = ((object)ext).GetType();
 
             // Detach is called on every path that leaves after this point, including the early
             // return when Execute throws.
