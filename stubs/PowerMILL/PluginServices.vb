@@ -1,0 +1,354 @@
+' Stand-in for the host CAM system's plug-in services (not the real host): what the host hands a
+' plug-in in Initialise. Every command call is logged (stdout and the log file the host names) and
+' run by a small macro interpreter on the in-memory Project; queries are answered from the project
+' file. Other agents add members in their own partial files (Partial Public Class PluginServices).
+Imports System.Runtime.InteropServices
+Imports System.Text
+Imports System.Text.RegularExpressions
+
+Namespace Global.PowerMILL
+
+''' <summary>The services seen from C# parts (017 and 008 cast to it).</summary>
+<ComImport(), Guid("743B8AD0-D9A3-4940-97EA-EE9BA78B0C3A"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)>
+Partial Public Interface IPluginServices
+    ReadOnly Property Project As <MarshalAs(UnmanagedType.Interface)> Project
+    Function RequestInformation(ByVal Info As String) As String
+    Function Translate(ByVal Text As String) As String
+    Sub StartProgressBreak(ByVal Token As String, ByVal Message As String)
+    Sub UpdateProgressBreak(ByVal Token As String, ByVal Percentage As Integer)
+    Sub EndProgressBreak(ByVal Token As String)
+End Interface
+
+Partial Public Class PluginServices
+    Implements IPluginServices
+
+    Private ReadOnly oProject As Project
+    Private ReadOnly oLogFile As String
+    Private ReadOnly oSubscriptions As New Dictionary(Of Integer, String)
+    Private oNextSubscription As Integer = 1
+    Private oProgress As Integer = -1
+
+    ''' <summary>Plug-ins by their GUID (upper case, no braces), for PLUGIN commands.</summary>
+    Public ReadOnly Property Plugins As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+
+    ''' <summary>Where events go: the host delivers the XML to the plug-in's ProcessEvent.</summary>
+    Public Property EventSink As Action(Of String)
+
+    ''' <summary>Raised by AdjustPaneHeight / AdjustTabHeight (kind "pane" or "tab", index, height).</summary>
+    Public Event HeightAdjusted(ByVal Kind As String, ByVal Index As Integer, ByVal Height As Integer)
+
+    Public Sub New(ByVal Project As Project, Optional ByVal LogFile As String = Nothing)
+        oProject = If(Project, New Project)
+        oLogFile = LogFile
+    End Sub
+
+    Public ReadOnly Property Project As Project Implements IPluginServices.Project
+        Get
+            Return oProject
+        End Get
+    End Property
+
+    ''' <summary>Every command the plug-ins sent, in order.</summary>
+    Public ReadOnly Property CommandLog As New List(Of String)
+
+    Public Sub Log(ByVal Text As String)
+        Console.WriteLine(Text)
+        If Not String.IsNullOrEmpty(oLogFile) Then
+            File.AppendAllText(oLogFile, Text & Environment.NewLine)
+        End If
+    End Sub
+
+#Region "Information"
+
+    Public Function RequestInformation(ByVal Info As String) As String Implements IPluginServices.RequestInformation
+        Dim v As String = Nothing
+        If Not oProject.Information.TryGetValue(Info, v) Then v = ""
+        Log("RequestInformation(" & Info & ") = " & v)
+        Return v
+    End Function
+
+    ''' <summary>The stand-in has no translation catalogue: the text comes back as given.</summary>
+    Public Function Translate(ByVal Text As String) As String Implements IPluginServices.Translate
+        Return Text
+    End Function
+
+    Public Function GetParameterValueTerse(ByVal Token As String, ByVal Parameter As String) As String
+        Dim v As String = oProject.Evaluate(Parameter)
+        Log("GetParameterValueTerse(" & Parameter & ") = " & If(v, "(unknown)"))
+        Return If(v, "")
+    End Function
+
+    Public Function GetParameterValue(ByVal Token As String, ByVal Parameter As String) As String
+        Dim v As String = oProject.Evaluate(Parameter)
+        Log("GetParameterValue(" & Parameter & ") = " & If(v, "(unknown)"))
+        Return If(v, "")
+    End Function
+
+    ''' <summary>The names of the events that SubscribeToEvent accepts, one a line.</summary>
+    Public ReadOnly Property EventList As String
+        Get
+            Return String.Join(Environment.NewLine, HostEvents)
+        End Get
+    End Property
+
+    Public Shared ReadOnly HostEvents As String() = {"EntityActivated", "EntityDeactivated", "EntityCreated",
+        "EntityDeleted", "EntityRenamed", "ProjectOpened", "ProjectSaved", "ProjectSavedAs", "ProjectClosed"}
+
+    Public ReadOnly Property Busy As Boolean
+        Get
+            Return False
+        End Get
+    End Property
+
+    ''' <summary>Licence check: the stand-in has no licences, so every product is refused (status
+    ''' -1, not valid; no days left).</summary>
+    Public Sub CheckPAF(ByVal ProductName As String, ByRef Status As Integer, ByRef NumberOfDays As Integer)
+        Status = -1
+        NumberOfDays = 0
+        Log("CheckPAF(" & ProductName & ") = not valid")
+    End Sub
+
+#End Region
+
+#Region "Commands"
+
+    Public Sub QueueCommand(ByVal Token As String, ByVal Command As String)
+        Log("QueueCommand: " & Command)
+        Execute(Command)
+    End Sub
+
+    Public Sub InsertCommand(ByVal Token As String, ByVal Command As String)
+        Log("InsertCommand: " & Command)
+        Execute(Command)
+    End Sub
+
+    Public Sub DoCommand(ByVal Token As String, ByVal Command As String)
+        Log("DoCommand: " & Command)
+        Execute(Command)
+    End Sub
+
+    ''' <summary>Runs the command and hands back what it prints.</summary>
+    Public Sub DoCommandEx(ByVal Token As String, ByVal Command As String, ByRef Output As Object)
+        Log("DoCommandEx: " & Command)
+        Output = Execute(Command)
+    End Sub
+
+    Public Sub Break()
+        Log("Break")
+    End Sub
+
+    ''' <summary>
+    ''' The stand-in's macro interpreter. It keeps every line; it acts on: MACRO 'file' (runs its
+    ''' lines), PRINT PAR [TERSE] "expr" / PRINT VALUE expr (prints the value), ACTIVATE TYPE "name"
+    ''' (raises EntityDeactivated/EntityActivated), DEACTIVATE TYPE, DELETE TYPE "name",
+    ''' CREATE TYPE "name", RENAME TYPE "old" "new", PROJECT SAVE [AS "path"], PROJECT CLOSE,
+    ''' PROJECT OPEN "path", PLUGIN {guid} text (the plug-in's ProcessCommand gets " text").
+    ''' Anything else is only recorded. Returns what the command prints.
+    ''' </summary>
+    Public Function Execute(ByVal Command As String) As String
+        Dim output As New StringBuilder
+        For Each line As String In Command.Split(New String() {vbCrLf, vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries)
+            ExecuteLine(line.Trim(), output)
+        Next
+        Return output.ToString()
+    End Function
+
+    Private Sub ExecuteLine(ByVal Line As String, ByVal Output As StringBuilder)
+        If Line = "" Then Return
+        CommandLog.Add(Line)
+        Dim m As Match
+
+        m = Regex.Match(Line, "^MACRO\s+(?:'([^']*)'|""([^""]*)""|(\S+))", RegexOptions.IgnoreCase)
+        If m.Success Then
+            Dim f As String = m.Groups(1).Value & m.Groups(2).Value & m.Groups(3).Value
+            If Not File.Exists(f) Then
+                Log("macro not found: " & f)
+                Return
+            End If
+            For Each l As String In File.ReadAllLines(f)
+                ExecuteLine(l.Trim(), Output)
+            Next
+            Return
+        End If
+
+        m = Regex.Match(Line, "^PLUGIN\s+\{?([0-9A-F-]{36})\}?(.*)$", RegexOptions.IgnoreCase)
+        If m.Success Then
+            Dim target As Object = Nothing
+            If Plugins.TryGetValue(m.Groups(1).Value, target) Then
+                CallByName(target, "ProcessCommand", CallType.Method, m.Groups(2).Value)
+            Else
+                Log("no plug-in " & m.Groups(1).Value)
+            End If
+            Return
+        End If
+
+        m = Regex.Match(Line, "^PRINT\s+(?:PAR(?:AMETER)?\s+(?:TERSE\s+)?|VALUE\s+)(.+)$", RegexOptions.IgnoreCase)
+        If m.Success Then
+            Dim v As String = oProject.Evaluate(m.Groups(1).Value)
+            If v Is Nothing Then
+                Log("unknown parameter: " & m.Groups(1).Value)
+            Else
+                Output.AppendLine(v)
+            End If
+            Return
+        End If
+
+        m = Regex.Match(Line, "^(ACTIVATE|DEACTIVATE|DELETE|CREATE|RENAME)\s+(\w+)\s*(""[^""]*""|'[^']*'|\S+)?\s*(""[^""]*""|'[^']*'|\S+)?", RegexOptions.IgnoreCase)
+        If m.Success AndAlso oProject.Collection(m.Groups(2).Value) IsNot Nothing Then
+            Dim c As EntityCollection = oProject.Collection(m.Groups(2).Value)
+            Dim name As String = Project.Unquote(m.Groups(3).Value)
+            Select Case m.Groups(1).Value.ToUpperInvariant()
+                Case "ACTIVATE"
+                    Dim e As Entity = c(CObj(name))
+                    If e Is Nothing Then
+                        Log("no " & c.EntityType & " " & name)
+                        Return
+                    End If
+                    If c.Active IsNot Nothing AndAlso c.Active IsNot e Then Deactivate(c)
+                    c.Active = e
+                    RaiseHostEvent("EntityActivated", "EntityType", c.EntityType, "Name", e.Name)
+                Case "DEACTIVATE"
+                    Deactivate(c)
+                Case "CREATE"
+                    If c(CObj(name)) Is Nothing Then
+                        c.Add(name)
+                        RaiseHostEvent("EntityCreated", "EntityType", c.EntityType, "Name", name)
+                    End If
+                Case "DELETE"
+                    If c.Remove(name) Then RaiseHostEvent("EntityDeleted", "EntityType", c.EntityType, "Name", name)
+                Case "RENAME"
+                    Dim e As Entity = c(CObj(name))
+                    If e IsNot Nothing AndAlso m.Groups(4).Success Then
+                        e.Name = Project.Unquote(m.Groups(4).Value)
+                        RaiseHostEvent("EntityRenamed", "EntityType", c.EntityType, "Name", e.Name, "PreviousName", name)
+                    End If
+            End Select
+            Return
+        End If
+
+        m = Regex.Match(Line, "^PROJECT\s+(SAVE|CLOSE|OPEN)(?:\s+AS)?\s*(""[^""]*""|'[^']*'|\S+)?", RegexOptions.IgnoreCase)
+        If m.Success Then
+            Dim path As String = Project.Unquote(m.Groups(2).Value)
+            Select Case m.Groups(1).Value.ToUpperInvariant()
+                Case "SAVE"
+                    If path = "" Then
+                        RaiseHostEvent("ProjectSaved", "Path", oProject.Path)
+                    Else
+                        Dim previous As String = oProject.Path
+                        oProject.Path = path
+                        RaiseHostEvent("ProjectSavedAs", "Path", path, "PreviousPath", previous)
+                    End If
+                Case "CLOSE"
+                    oProject.Path = ""
+                    RaiseHostEvent("ProjectClosed")
+                Case "OPEN"
+                    oProject.Path = path
+                    RaiseHostEvent("ProjectOpened", "Path", path)
+            End Select
+        End If
+    End Sub
+
+    Private Sub Deactivate(ByVal c As EntityCollection)
+        If c.Active Is Nothing Then Return
+        Dim name As String = c.Active.Name
+        c.Active = Nothing
+        RaiseHostEvent("EntityDeactivated", "EntityType", c.EntityType, "Name", name)
+    End Sub
+
+#End Region
+
+#Region "Events"
+
+    Public Function SubscribeToEvent(ByVal Token As String, ByVal EventName As String) As Integer
+        Dim id As Integer = oNextSubscription
+        oNextSubscription += 1
+        oSubscriptions(id) = EventName
+        Log("SubscribeToEvent(" & EventName & ") = " & id)
+        Return id
+    End Function
+
+    Public Sub UnsubscribeFromEvent(ByVal Token As String, ByVal SubscriptionId As Integer)
+        oSubscriptions.Remove(SubscriptionId)
+        Log("UnsubscribeFromEvent(" & SubscriptionId & ")")
+    End Sub
+
+    Public Function IsSubscribed(ByVal EventName As String) As Boolean
+        Return oSubscriptions.ContainsValue(EventName)
+    End Function
+
+    ''' <summary>
+    ''' Sends an event to each subscription for it, as the XML ProcessEvent reads:
+    ''' &lt;EventName subscription_id="N"&gt;&lt;Field&gt;value&lt;/Field&gt;...&lt;/EventName&gt;.
+    ''' Fields come as name, value pairs.
+    ''' </summary>
+    Public Sub RaiseHostEvent(ByVal EventName As String, ByVal ParamArray Fields As String())
+        For Each s As KeyValuePair(Of Integer, String) In oSubscriptions.ToList()
+            If s.Value <> EventName Then Continue For
+            Dim xml As New StringBuilder
+            xml.AppendFormat("<{0} subscription_id=""{1}"">", EventName, s.Key)
+            For i As Integer = 0 To Fields.Length - 2 Step 2
+                xml.AppendFormat("<{0}>{1}</{0}>", Fields(i), Security.SecurityElement.Escape(Fields(i + 1)))
+            Next
+            xml.AppendFormat("</{0}>", EventName)
+            Log("Event: " & xml.ToString())
+            If EventSink IsNot Nothing Then EventSink.Invoke(xml.ToString())
+        Next
+    End Sub
+
+#End Region
+
+#Region "Window and progress"
+
+    Public Sub ScaleWithDPI(ByVal Token As String, ByVal Scale As Boolean)
+        Log("ScaleWithDPI(" & Scale & ")")
+    End Sub
+
+    Public Sub AdjustPaneHeight(ByVal Token As String, ByVal Pane As Integer, ByVal Height As Integer)
+        Log("AdjustPaneHeight(" & Pane & ", " & Height & ")")
+        RaiseEvent HeightAdjusted("pane", Pane, Height)
+    End Sub
+
+    Public Sub AdjustTabHeight(ByVal Token As String, ByVal Tab As Integer, ByVal Height As Integer)
+        Log("AdjustTabHeight(" & Tab & ", " & Height & ")")
+        RaiseEvent HeightAdjusted("tab", Tab, Height)
+    End Sub
+
+    Public Sub StartProgressBreak(ByVal Token As String, ByVal Message As String) Implements IPluginServices.StartProgressBreak
+        oProgress = 0
+        Log("StartProgressBreak: " & Message)
+    End Sub
+
+    Public Sub UpdateProgressBreak(ByVal Token As String, ByVal Percentage As Integer) Implements IPluginServices.UpdateProgressBreak
+        oProgress = Percentage
+        Log("UpdateProgressBreak: " & Percentage)
+    End Sub
+
+    Public Sub EndProgressBreak(ByVal Token As String) Implements IPluginServices.EndProgressBreak
+        oProgress = -1
+        Log("EndProgressBreak")
+    End Sub
+
+    ''' <summary>The last progress percentage, -1 when no progress break runs.</summary>
+    Public ReadOnly Property Progress As Integer
+        Get
+            Return oProgress
+        End Get
+    End Property
+
+    Public Sub StartRibbonEntry(ByVal PluginGuid As String, ByVal EntryType As String, ByVal Label As String)
+        Log("StartRibbonEntry(" & EntryType & ", " & Label & ")")
+    End Sub
+
+    Public Sub SetRibbonEntryResource(ByVal PluginGuid As String, ByVal Key As String, ByVal Value As String)
+        Log("SetRibbonEntryResource(" & Key & ", " & Value & ")")
+    End Sub
+
+    Public Sub EndRibbonEntry()
+        Log("EndRibbonEntry")
+    End Sub
+
+#End Region
+
+End Class
+
+End Namespace
