@@ -2,6 +2,7 @@
 ' plug-in in Initialise. Every command call is logged (stdout and the log file the host names) and
 ' run by a small macro interpreter on the in-memory Project; queries are answered from the project
 ' file. Other agents add members in their own partial files (Partial Public Class PluginServices).
+Imports System.Reflection
 Imports System.Runtime.InteropServices
 Imports System.Text
 Imports System.Text.RegularExpressions
@@ -24,15 +25,19 @@ Partial Public Class PluginServices
 
     Private ReadOnly oProject As Project
     Private ReadOnly oLogFile As String
-    Private ReadOnly oSubscriptions As New Dictionary(Of Integer, String)
+    Private ReadOnly oSubscriptions As New Dictionary(Of Integer, KeyValuePair(Of String, String))
     Private oNextSubscription As Integer = 1
     Private oProgress As Integer = -1
 
     ''' <summary>Plug-ins by their GUID (upper case, no braces), for PLUGIN commands.</summary>
     Public ReadOnly Property Plugins As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
 
-    ''' <summary>Where events go: the host delivers the XML to the plug-in's ProcessEvent.</summary>
-    Public Property EventSink As Action(Of String)
+    ''' <summary>Where events go: (token of the subscriber, XML); the host hands the XML to the
+    ''' ProcessEvent of the plug-in it gave that token.</summary>
+    Public Property EventSink As Action(Of String, String)
+
+    ''' <summary>Raised for each line logged.</summary>
+    Public Event Logged(ByVal Text As String)
 
     ''' <summary>Raised by AdjustPaneHeight / AdjustTabHeight (kind "pane" or "tab", index, height).</summary>
     Public Event HeightAdjusted(ByVal Kind As String, ByVal Index As Integer, ByVal Height As Integer)
@@ -53,6 +58,7 @@ Partial Public Class PluginServices
 
     Public Sub Log(ByVal Text As String)
         Console.WriteLine(Text)
+        RaiseEvent Logged(Text)
         If Not String.IsNullOrEmpty(oLogFile) Then
             File.AppendAllText(oLogFile, Text & Environment.NewLine)
         End If
@@ -142,7 +148,7 @@ Partial Public Class PluginServices
     ''' lines), PRINT PAR [TERSE] "expr" / PRINT VALUE expr (prints the value), ACTIVATE TYPE "name"
     ''' (raises EntityDeactivated/EntityActivated), DEACTIVATE TYPE, DELETE TYPE "name",
     ''' CREATE TYPE "name", RENAME TYPE "old" "new", PROJECT SAVE [AS "path"], PROJECT CLOSE,
-    ''' PROJECT OPEN "path", PLUGIN {guid} text (the plug-in's ProcessCommand gets " text").
+    ''' PROJECT OPEN "path", PLUGIN {guid} text (the plug-in's ProcessCommand gets " text"; "*": the first plug-in).
     ''' Anything else is only recorded. Returns what the command prints.
     ''' </summary>
     Public Function Execute(ByVal Command As String) As String
@@ -171,11 +177,12 @@ Partial Public Class PluginServices
             Return
         End If
 
-        m = Regex.Match(Line, "^PLUGIN\s+\{?([0-9A-F-]{36})\}?(.*)$", RegexOptions.IgnoreCase)
+        m = Regex.Match(Line, "^PLUGIN\s+\{?([0-9A-F-]{36}|\*)\}?(.*)$", RegexOptions.IgnoreCase)
         If m.Success Then
             Dim target As Object = Nothing
-            If Plugins.TryGetValue(m.Groups(1).Value, target) Then
-                CallByName(target, "ProcessCommand", CallType.Method, m.Groups(2).Value)
+            If m.Groups(1).Value = "*" Then target = Plugins.Values.FirstOrDefault()
+            If target IsNot Nothing OrElse Plugins.TryGetValue(m.Groups(1).Value, target) Then
+                CallMember(target, "ProcessCommand", m.Groups(2).Value)
             Else
                 Log("no plug-in " & m.Groups(1).Value)
             End If
@@ -257,12 +264,37 @@ Partial Public Class PluginServices
 
 #End Region
 
+#Region "Plug-in calls"
+
+    Public Shared Function FindMember(ByVal t As Type, ByVal Member As String) As MethodInfo
+        For Each i As Type In t.GetInterfaces()
+            Dim m As MethodInfo = If(i.GetMethod(Member), i.GetMethod("get_" & Member))
+            If m IsNot Nothing Then Return m
+        Next
+        Dim flags As BindingFlags = BindingFlags.Public Or BindingFlags.Instance
+        Return If(t.GetMethod(Member, flags), t.GetMethod("get_" & Member, flags))
+    End Function
+
+    ''' <summary>Calls a plug-in member by name, as the host does: the member of an interface the
+    ''' plug-in implements first, else its public one. ByRef arguments come back in Args.</summary>
+    Public Shared Function CallMember(ByVal Plugin As Object, ByVal Member As String, ByVal ParamArray Args As Object()) As Object
+        Dim m As MethodInfo = FindMember(Plugin.GetType(), Member)
+        If m Is Nothing Then Throw New MissingMethodException(Plugin.GetType().FullName, Member)
+        Try
+            Return m.Invoke(Plugin, Args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+#End Region
+
 #Region "Events"
 
     Public Function SubscribeToEvent(ByVal Token As String, ByVal EventName As String) As Integer
         Dim id As Integer = oNextSubscription
         oNextSubscription += 1
-        oSubscriptions(id) = EventName
+        oSubscriptions(id) = New KeyValuePair(Of String, String)(Token, EventName)
         Log("SubscribeToEvent(" & EventName & ") = " & id)
         Return id
     End Function
@@ -273,7 +305,7 @@ Partial Public Class PluginServices
     End Sub
 
     Public Function IsSubscribed(ByVal EventName As String) As Boolean
-        Return oSubscriptions.ContainsValue(EventName)
+        Return oSubscriptions.Values.Any(Function(s) s.Value = EventName)
     End Function
 
     ''' <summary>
@@ -282,8 +314,8 @@ Partial Public Class PluginServices
     ''' Fields come as name, value pairs.
     ''' </summary>
     Public Sub RaiseHostEvent(ByVal EventName As String, ByVal ParamArray Fields As String())
-        For Each s As KeyValuePair(Of Integer, String) In oSubscriptions.ToList()
-            If s.Value <> EventName Then Continue For
+        For Each s As KeyValuePair(Of Integer, KeyValuePair(Of String, String)) In oSubscriptions.ToList()
+            If s.Value.Value <> EventName Then Continue For
             Dim xml As New StringBuilder
             xml.AppendFormat("<{0} subscription_id=""{1}"">", EventName, s.Key)
             For i As Integer = 0 To Fields.Length - 2 Step 2
@@ -291,7 +323,7 @@ Partial Public Class PluginServices
             Next
             xml.AppendFormat("</{0}>", EventName)
             Log("Event: " & xml.ToString())
-            If EventSink IsNot Nothing Then EventSink.Invoke(xml.ToString())
+            If EventSink IsNot Nothing Then EventSink.Invoke(s.Value.Key, xml.ToString())
         Next
     End Sub
 
