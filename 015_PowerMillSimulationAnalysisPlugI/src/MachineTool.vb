@@ -464,6 +464,12 @@ Public Class MachineToolDefinition
                 Return oAxesList
             End Get
         End Property
+
+        Default Public ReadOnly Property Item(ByVal Index As Integer) As MachineAxis
+            Get
+                Return oAxesList(Index)
+            End Get
+        End Property
     End Class
 
     Public Class MachineAxis

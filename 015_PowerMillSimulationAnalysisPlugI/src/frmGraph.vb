@@ -27,6 +27,42 @@ Public Class frmGraph
         AddHandler ChkA7.CheckedChanged, AddressOf ChkA7_CheckedChanged
     End Sub
 
+    Private Sub ChkA1_CheckedChanged(sender As Object, e As EventArgs)
+        GraphPane.ChartWithZoom(0) = ChkA1.Checked
+    End Sub
+
+    Private Sub ChkA2_CheckedChanged(sender As Object, e As EventArgs)
+        GraphPane.ChartWithZoom(1) = ChkA2.Checked
+    End Sub
+
+    Private Sub ChkA3_CheckedChanged(sender As Object, e As EventArgs)
+        GraphPane.ChartWithZoom(2) = ChkA3.Checked
+    End Sub
+
+    Private Sub ChkA4_CheckedChanged(sender As Object, e As EventArgs)
+        GraphPane.ChartWithZoom(3) = ChkA4.Checked
+    End Sub
+
+    Private Sub ChkA5_CheckedChanged(sender As Object, e As EventArgs)
+        GraphPane.ChartWithZoom(4) = ChkA5.Checked
+    End Sub
+
+    Private Sub ChkA6_CheckedChanged(sender As Object, e As EventArgs)
+        GraphPane.ChartWithZoom(5) = ChkA6.Checked
+    End Sub
+
+    Private Sub ChkA7_CheckedChanged(sender As Object, e As EventArgs)
+        GraphPane.ChartWithZoom(6) = ChkA7.Checked
+    End Sub
+
+    Private Sub ChkA8_CheckedChanged(sender As Object, e As EventArgs)
+        GraphPane.ChartWithZoom(7) = ChkA8.Checked
+    End Sub
+
+    Private Sub ChkA9_CheckedChanged(sender As Object, e As EventArgs)
+        GraphPane.ChartWithZoom(8) = ChkA9.Checked
+    End Sub
+
     Private Sub GraphPane_Load(sender As Object, e As EventArgs) Handles GraphPane.Load
 
         Me.Text = Translations.Translate("Simulation Analysis")

@@ -939,7 +939,7 @@ Public Class usrChartWithZoom
         CboExtraPointData.Items.Clear()
 
         CboExtraPointData.Items.Add("")
-        For Each item As String In VarPublic.oMemory(True, True)
+        For Each item As String In VarPublic.oMemory.PointParametersNameHashSet(True, True)
             CboExtraPointData.Items.Add(item)
         Next
 
@@ -1256,6 +1256,62 @@ Public Class usrChartWithZoom
         ' RecalculateAxesScaleForMainGraphs.
         Display0DegLine = ChkDisplayY0Line.Checked
 
+        RecalculateAxesScaleForMainGraphs()
+
+    End Sub
+
+    ''' <summary>
+    ''' Shows the point series (A, ZA, P0) or the time series (T, ZT, T0) of the displayed axes,
+    ''' over the whole range: the points from oStartIndex, or the seconds from 0. Both radio
+    ''' buttons raise it when the choice changes; only the checked one acts. LoadExtraGraph calls
+    ''' it with no sender. Nothing is drawn before LoadChart has filled the series.
+    ''' </summary>
+    Private Sub RadTimePointBasedMainGraph_CheckedChanged(sender As Object, e As EventArgs) Handles RadPointBasedMainGraph.CheckedChanged, RadTimeBasedMainGraph.CheckedChanged
+
+        If sender IsNot Nothing AndAlso Not CType(sender, RadioButton).Checked Then Exit Sub
+
+        IsPointBased = RadPointBasedMainGraph.Checked
+
+        If VarPublic.oMachine Is Nothing OrElse GraphMaxPoints = 0 Then Exit Sub
+
+        Dim MaxAxes As Integer = VarPublic.oMachine.Machine.Axis.Count - 1
+        If MaxAxes > VarPublic.MaxNumberOfAxes Then MaxAxes = VarPublic.MaxNumberOfAxes
+
+        For i = 0 To MaxAxes
+            Graph.Series("A" & i).Enabled = DisplayAxis(i) AndAlso IsPointBased
+            Graph.Series("T" & i).Enabled = DisplayAxis(i) AndAlso Not IsPointBased
+            If i < 6 Then
+                ZoomGraph.Series("ZA" & i).Enabled = DisplayAxis(i) AndAlso IsPointBased
+                ZoomGraph.Series("ZT" & i).Enabled = DisplayAxis(i) AndAlso Not IsPointBased
+            End If
+        Next
+        GraphExtra.Series("P0").Enabled = IsPointBased
+        GraphExtra.Series("T0").Enabled = Not IsPointBased
+
+        Dim XMin As Double = oStartIndex
+        Dim XMax As Double = GraphMaxPoints
+        If Not IsPointBased Then
+            XMin = 0
+            XMax = GraphMaxTime
+        End If
+
+        ChartAreaZoom.AxisX.Minimum = XMin
+        ChartAreaZoom.AxisX.Maximum = XMax
+        ChartAreaGraph.AxisX.Minimum = XMin
+        ChartAreaGraph.AxisX.Maximum = XMax
+        GraphExtra.ChartAreas(0).AxisX.Minimum = XMin
+        GraphExtra.ChartAreas(0).AxisX.Maximum = XMax
+
+        ChartAreaZoom.CursorX.SelectionStart = XMin
+        ChartAreaZoom.CursorX.SelectionEnd = XMax
+        AreaZoomWidth = XMax - XMin
+
+        UpdateZoomScale()
+
+        ' Re-applies the marker at the current point, in points or in seconds.
+        CurrentPointPosition = CurrentPointPosition
+
+        UpdateAxisLimitsDisplay(ChkDisplayLimits.Checked)
         RecalculateAxesScaleForMainGraphs()
 
     End Sub

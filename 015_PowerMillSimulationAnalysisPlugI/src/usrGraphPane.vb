@@ -70,6 +70,7 @@ Public Class usrGraphPane
         TrackSimulation.Maximum = ListOfPowerMILLPoints.Points.Count - 1
         TrackSimulation.TickFrequency = TrackSimulation.Maximum / 10
 
+        ChartWithZoom.IsTimeBasedCompatible = ListOfPowerMILLPoints.IsTimeBasedCompatible
         ChartWithZoom.LoadChart(ListOfPowerMILLPoints)
 
         'Calculate And display the minimum time between two points
@@ -90,6 +91,24 @@ Public Class usrGraphPane
 #End Region
 
 #Region " Private Function "
+
+    ''' <summary>
+    ''' Marks a stretch of points where an axis is at its limit: a bar over the slider from
+    ''' StartPoint to EndPoint, styled after the hidden PicAxisLimitReachedModel, whose tooltip
+    ''' names the axis. DeleteAxislimits disposes it on the next load.
+    ''' </summary>
+    Private Sub DisplayNewAxisLimitReach(ByVal StartPoint As Double, ByVal EndPoint As Double, ByVal Axis As String)
+        Dim oPic As New usrSimulationToolBarPictureBox(Me, TrackSimulation)
+        oPic.BackColor = PicAxisLimitReachedModel.BackColor
+        oPic.Top = PicAxisLimitReachedModel.Top
+        oPic.Height = PicAxisLimitReachedModel.Height
+        oPic(usrSimulationToolBarPictureBox.enumType.AxisLimitReached) = Axis
+        SplitContainerMain.Panel2.Controls.Add(oPic)
+        oPic.BringToFront()
+        oPic.StartPoint = StartPoint
+        oPic.EndPoint = EndPoint
+        ListOfPicsToDelete.Add(oPic)
+    End Sub
 
     Private Sub DeleteAxislimits()
         For Each oPic As usrSimulationToolBarPictureBox In ListOfPicsToDelete
