@@ -148,7 +148,7 @@ Partial Public Class PluginServices
     ''' lines), PRINT PAR [TERSE] "expr" / PRINT VALUE expr (prints the value), ACTIVATE TYPE "name"
     ''' (raises EntityDeactivated/EntityActivated), DEACTIVATE TYPE, DELETE TYPE "name",
     ''' CREATE TYPE "name", RENAME TYPE "old" "new", PROJECT SAVE [AS "path"], PROJECT CLOSE,
-    ''' PROJECT OPEN "path", PLUGIN {guid} text (the plug-in's ProcessCommand gets " text"; "*": the first plug-in).
+    ''' PROJECT OPEN "path", SIMULATE TOOLPATH name|; / RECORD ON "file" / RECORD OFF / PLAY, PLUGIN {guid} text (the plug-in's ProcessCommand gets " text"; "*": the first plug-in).
     ''' Anything else is only recorded. Returns what the command prints.
     ''' </summary>
     Public Function Execute(ByVal Command As String) As String
@@ -213,21 +213,21 @@ Partial Public Class PluginServices
                     End If
                     If c.Active IsNot Nothing AndAlso c.Active IsNot e Then Deactivate(c)
                     c.Active = e
-                    RaiseHostEvent("EntityActivated", "EntityType", c.EntityType, "Name", e.Name)
+                    RaiseHostEvent("EntityActivated", "EntityType", EventTypeName(c), "Name", e.Name)
                 Case "DEACTIVATE"
                     Deactivate(c)
                 Case "CREATE"
                     If c(CObj(name)) Is Nothing Then
                         c.Add(name)
-                        RaiseHostEvent("EntityCreated", "EntityType", c.EntityType, "Name", name)
+                        RaiseHostEvent("EntityCreated", "EntityType", EventTypeName(c), "Name", name)
                     End If
                 Case "DELETE"
-                    If c.Remove(name) Then RaiseHostEvent("EntityDeleted", "EntityType", c.EntityType, "Name", name)
+                    If c.Remove(name) Then RaiseHostEvent("EntityDeleted", "EntityType", EventTypeName(c), "Name", name)
                 Case "RENAME"
                     Dim e As Entity = c(CObj(name))
                     If e IsNot Nothing AndAlso m.Groups(4).Success Then
                         e.Name = Project.Unquote(m.Groups(4).Value)
-                        RaiseHostEvent("EntityRenamed", "EntityType", c.EntityType, "Name", e.Name, "PreviousName", name)
+                        RaiseHostEvent("EntityRenamed", "EntityType", EventTypeName(c), "Name", e.Name, "PreviousName", name)
                     End If
             End Select
             Return
@@ -252,14 +252,56 @@ Partial Public Class PluginServices
                     oProject.Path = path
                     RaiseHostEvent("ProjectOpened", "Path", path)
             End Select
+            Return
+        End If
+
+        m = Regex.Match(Line, "^SIMULATE\s+(RECORD\s+ON|RECORD\s+OFF|TOOLPATH|PLAY)\s*(.*)$", RegexOptions.IgnoreCase)
+        If m.Success Then
+            Select Case Regex.Replace(m.Groups(1).Value.ToUpperInvariant(), "\s+", " ")
+                Case "RECORD ON"
+                    oRecordFile = Project.Unquote(m.Groups(2).Value)
+                Case "RECORD OFF"
+                    oRecordFile = Nothing
+                Case "TOOLPATH"
+                    Dim name As String = Project.Unquote(m.Groups(2).Value.Trim().TrimEnd(";"c).Trim())
+                    oSimulatedToolpath = If(name = "", oProject.Toolpaths.Active, oProject.Toolpaths(CObj(name)))
+                Case "PLAY"
+                    Play()
+            End Select
         End If
     End Sub
+
+    Private oRecordFile As String
+    Private oSimulatedToolpath As Entity
+
+    ''' <summary>
+    ''' Plays the toolpath attached by SIMULATE TOOLPATH (else the active one). The stand-in has no
+    ''' machine simulation: the positions are the lines of the file that the toolpath's
+    ''' "simulation" attribute names in the project file; while recording they are appended to
+    ''' the record file.
+    ''' </summary>
+    Private Sub Play()
+        Dim tp As Entity = If(oSimulatedToolpath, oProject.Toolpaths.Active)
+        Dim source As String = Nothing
+        If tp Is Nothing OrElse Not tp.Attributes.TryGetValue("simulation", source) OrElse Not File.Exists(source) Then
+            Log("nothing to simulate")
+            Return
+        End If
+        Dim lines As String() = File.ReadAllLines(source)
+        If oRecordFile IsNot Nothing Then File.AppendAllLines(oRecordFile, lines)
+        Log("simulated " & tp.Name & ": " & lines.Length & " lines" & If(oRecordFile Is Nothing, "", " recorded to " & oRecordFile))
+    End Sub
+
+    ''' <summary>An entity type as events name it: "Toolpath", "Machinetool", "Ncprogram".</summary>
+    Private Shared Function EventTypeName(ByVal c As EntityCollection) As String
+        Return Char.ToUpperInvariant(c.EntityType(0)) & c.EntityType.Substring(1)
+    End Function
 
     Private Sub Deactivate(ByVal c As EntityCollection)
         If c.Active Is Nothing Then Return
         Dim name As String = c.Active.Name
         c.Active = Nothing
-        RaiseHostEvent("EntityDeactivated", "EntityType", c.EntityType, "Name", name)
+        RaiseHostEvent("EntityDeactivated", "EntityType", EventTypeName(c), "Name", name)
     End Sub
 
 #End Region

@@ -290,8 +290,8 @@ Public Class Project
 
     ''' <summary>
     ''' Answers a parameter expression: entity('type','name').Attribute (an empty name is the
-    ''' active entity; Name is the entity's name), entity_exists('type','name'), active('type'), a
-    ''' project_pathname, else the project file's parameter lines. Nothing when none answers.
+    ''' active entity; Name is the entity's name), entity_exists('type','name') (or of an
+    ''' entity(...)), active('type'), projectpath, project_pathname, else the project file's parameter lines. Nothing when none answers.
     ''' </summary>
     Public Function Evaluate(ByVal Expression As String) As String
         Dim ex As String = Unquote(Expression.Trim())
@@ -307,7 +307,7 @@ Public Class Project
             If e.Attributes.TryGetValue(attr, v) Then Return v
             Return Nothing
         End If
-        m = Regex.Match(ex, "^entity_exists\(\s*'(\w+)'\s*,\s*'([^']*)'\s*\)$", RegexOptions.IgnoreCase)
+        m = Regex.Match(ex, "^entity_exists\(\s*(?:entity\(\s*)?'(\w+)'\s*,\s*'([^']*)'\s*\)?\s*\)$", RegexOptions.IgnoreCase)
         If m.Success Then Return If(FindEntity(m.Groups(1).Value, m.Groups(2).Value) Is Nothing, "0", "1")
         m = Regex.Match(ex, "^active\(\s*'?(\w+)'?\s*\)$", RegexOptions.IgnoreCase)
         If m.Success Then
@@ -315,6 +315,7 @@ Public Class Project
             If c Is Nothing Then Return Nothing
             Return If(c.Active Is Nothing, "", c.Active.Name)
         End If
+        If ex.Equals("projectpath", StringComparison.OrdinalIgnoreCase) Then Return Path
         If Regex.IsMatch(ex, "^project_pathname\(\s*\d\s*\)$", RegexOptions.IgnoreCase) Then
             Return If(ex.Replace(" ", "").ToLowerInvariant().EndsWith("(1)"), Name, Path)
         End If

@@ -36,6 +36,7 @@ Public Module HostProgram
         End If
 
         Application.EnableVisualStyles()
+        AddHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf ResolveFromPluginFolders
         Dim project As Project = If(projectFile Is Nothing, New Project, Project.Load(projectFile))
         Dim services As New PluginServices(project, logFile)
         Dim form As New HostForm(services, locale)
@@ -46,6 +47,21 @@ Public Module HostProgram
         If scriptFile IsNot Nothing Then form.RunScript(File.ReadAllLines(scriptFile))
         Application.Run(form)
     End Sub
+
+    Public ReadOnly PluginFolders As New List(Of String)
+
+    ''' <summary>
+    ''' An assembly a plug-in needs and the runtime does not find by its exact version (there is
+    ''' no binding redirect for a plug-in): the file of that name in a plug-in's folder.
+    ''' </summary>
+    Private Function ResolveFromPluginFolders(ByVal sender As Object, ByVal e As ResolveEventArgs) As Assembly
+        Dim name As String = New AssemblyName(e.Name).Name
+        For Each folder As String In PluginFolders
+            Dim f As String = Path.Combine(folder, name & ".dll")
+            If File.Exists(f) Then Return Assembly.LoadFrom(f)
+        Next
+        Return Nothing
+    End Function
 
 End Module
 
@@ -105,6 +121,7 @@ Public Class HostForm
 
     ''' <summary>Creates the plug-in class by name and calls it in the host's order.</summary>
     Public Sub LoadPlugin(ByVal AssemblyPath As String, ByVal ClassName As String)
+        HostProgram.PluginFolders.Add(Path.GetDirectoryName(AssemblyPath))
         Dim asm As Assembly = Assembly.LoadFrom(AssemblyPath)
         Dim t As Type = asm.GetType(ClassName, True, True)
         Dim p As New LoadedPlugin With {.Instance = Activator.CreateInstance(t), .Token = System.Guid.NewGuid().ToString("B").ToUpperInvariant(), .Guid = t.GUID.ToString().ToUpperInvariant()}
