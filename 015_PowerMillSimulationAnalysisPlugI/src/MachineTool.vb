@@ -33,7 +33,7 @@ Public Class MachineToolDefinition
             ' A missing POST attribute makes Item return Nothing. The resulting exception is
             ' caught and gives Unknown. SIMPOST is tested first, so a value that contains both
             ' names gives Simpost.
-            Dim SolverType As String = oXML.DocumentElement.Attributes.Item("POST").InnerText.ToUpper
+            Dim SolverType As String = oXML.DocumentElement.Attributes("POST").InnerText.ToUpper
 
             If SolverType.Contains("SIMPOST") Then
                 Return enumSolver.Simpost
@@ -147,7 +147,7 @@ Public Class MachineToolDefinition
                     Try
                         ' A missing PART attribute throws a NullReferenceException on Value, and
                         ' the catch turns it into "Unknown".
-                        Machine.HeadAttachPoint.PART = CStr(node.Attributes.Item("PART").Value)
+                        Machine.HeadAttachPoint.PART = CStr(node.Attributes("PART").Value)
                     Catch ex As Exception
                         Machine.HeadAttachPoint.PART = "Unknown"
                     End Try
@@ -156,70 +156,70 @@ Public Class MachineToolDefinition
                         ' The comma is replaced so that "12,5" and "12.5" both reach the parser as
                         ' "12.5". If the attribute is missing or does not parse, the exception is
                         ' swallowed and the field keeps its default.
-                        Machine.HeadAttachPoint.X = Convert.ToDouble(node.Attributes.Item("X").Value.ToString.Replace(",", "."), VarPublic._nfi)
+                        Machine.HeadAttachPoint.X = Convert.ToDouble(node.Attributes("X").Value.ToString.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        Machine.HeadAttachPoint.Y = Convert.ToDouble(node.Attributes.Item("Y").Value.ToString.Replace(",", "."), VarPublic._nfi)
+                        Machine.HeadAttachPoint.Y = Convert.ToDouble(node.Attributes("Y").Value.ToString.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        Machine.HeadAttachPoint.Z = Convert.ToDouble(node.Attributes.Item("Z").Value.ToString.Replace(",", "."), VarPublic._nfi)
+                        Machine.HeadAttachPoint.Z = Convert.ToDouble(node.Attributes("Z").Value.ToString.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        Machine.HeadAttachPoint.I = Convert.ToDouble(node.Attributes.Item("I").Value.ToString.Replace(",", "."), VarPublic._nfi)
+                        Machine.HeadAttachPoint.I = Convert.ToDouble(node.Attributes("I").Value.ToString.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        Machine.HeadAttachPoint.J = Convert.ToDouble(node.Attributes.Item("J").Value.ToString.Replace(",", "."), VarPublic._nfi)
+                        Machine.HeadAttachPoint.J = Convert.ToDouble(node.Attributes("J").Value.ToString.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        Machine.HeadAttachPoint.K = Convert.ToDouble(node.Attributes.Item("K").Value.ToString.Replace(",", "."), VarPublic._nfi)
+                        Machine.HeadAttachPoint.K = Convert.ToDouble(node.Attributes("K").Value.ToString.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        Machine.HeadAttachPoint.U = Convert.ToDouble(node.Attributes.Item("U").Value.ToString.Replace(",", "."), VarPublic._nfi)
+                        Machine.HeadAttachPoint.U = Convert.ToDouble(node.Attributes("U").Value.ToString.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        Machine.HeadAttachPoint.V = Convert.ToDouble(node.Attributes.Item("V").Value.ToString.Replace(",", "."), VarPublic._nfi)
+                        Machine.HeadAttachPoint.V = Convert.ToDouble(node.Attributes("V").Value.ToString.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        Machine.HeadAttachPoint.W = Convert.ToDouble(node.Attributes.Item("W").Value.ToString.Replace(",", "."), VarPublic._nfi)
+                        Machine.HeadAttachPoint.W = Convert.ToDouble(node.Attributes("W").Value.ToString.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                 End If
 
                 If node.Name = "table_attach_point" Then
                     Try
-                        Machine.TableAttachPoint.PART = CStr(node.Attributes.Item("PART").Value)
+                        Machine.TableAttachPoint.PART = CStr(node.Attributes("PART").Value)
                     Catch ex As Exception
                         Machine.TableAttachPoint.PART = "Unknown"
                     End Try
 
                     Try
-                        Machine.TableAttachPoint.X = Convert.ToDouble(node.Attributes.Item("X").Value.ToString.Replace(",", "."), VarPublic._nfi)
+                        Machine.TableAttachPoint.X = Convert.ToDouble(node.Attributes("X").Value.ToString.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        Machine.TableAttachPoint.Y = Convert.ToDouble(node.Attributes.Item("Y").Value.ToString.Replace(",", "."), VarPublic._nfi)
+                        Machine.TableAttachPoint.Y = Convert.ToDouble(node.Attributes("Y").Value.ToString.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        Machine.TableAttachPoint.Z = Convert.ToDouble(node.Attributes.Item("Z").Value.ToString.Replace(",", "."), VarPublic._nfi)
+                        Machine.TableAttachPoint.Z = Convert.ToDouble(node.Attributes("Z").Value.ToString.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
@@ -298,7 +298,7 @@ Public Class MachineToolDefinition
                     Try
                         ' A missing ADDRESS leaves the address as "", so Exists is False and
                         ' Axis(String) never matches this axis.
-                        oAxis.Address = CStr(node.Attributes.Item("ADDRESS").Value)
+                        oAxis.Address = CStr(node.Attributes("ADDRESS").Value)
                     Catch ex As Exception
                         oAxis.Address = ""
                     End Try
@@ -307,7 +307,7 @@ Public Class MachineToolDefinition
                     ' Nothing sets it back to True, so one missing limit also drops the other
                     ' limit for a rotary axis. Both then read as ±360.
                     Try
-                        Dim CheckEmpty As String = CStr(node.Attributes.Item("MIN").Value.ToString.Replace(",", "."))
+                        Dim CheckEmpty As String = CStr(node.Attributes("MIN").Value.ToString.Replace(",", "."))
                         If CheckEmpty.Trim = "" Then
                             oAxis.IsAxisLimitSet = False
                         Else
@@ -322,7 +322,7 @@ Public Class MachineToolDefinition
                     End Try
 
                     Try
-                        Dim CheckEmpty As String = CStr(node.Attributes.Item("MAX").Value.ToString.Replace(",", "."))
+                        Dim CheckEmpty As String = CStr(node.Attributes("MAX").Value.ToString.Replace(",", "."))
                         If CheckEmpty.Trim = "" Then
                             oAxis.IsAxisLimitSet = False
                         Else
@@ -337,7 +337,7 @@ Public Class MachineToolDefinition
                     ' unrecognised value such as "NONE" gives NotDefine instead. The comparison is
                     ' case-insensitive.
                     Try
-                        Dim AxisWarnType As String = CStr(node.Attributes.Item("PRIORITY").Value.ToString)
+                        Dim AxisWarnType As String = CStr(node.Attributes("PRIORITY").Value.ToString)
                         If AxisWarnType.ToUpper = "AUTO" Then
                             oAxis.Priority = enumRobotAxisPriority.IsAUTO
                         ElseIf AxisWarnType.ToUpper = "LOW" Then
@@ -355,12 +355,12 @@ Public Class MachineToolDefinition
                     End Try
 
                     Try
-                        oAxis.Home = Convert.ToDouble(CStr(node.Attributes.Item("HOME").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.Home = Convert.ToDouble(CStr(node.Attributes("HOME").Value.ToString.Replace(",", ".")), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        oAxis.Value = Convert.ToDouble(CStr(node.Attributes.Item("VALUE").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.Value = Convert.ToDouble(CStr(node.Attributes("VALUE").Value.ToString.Replace(",", ".")), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
@@ -371,28 +371,28 @@ Public Class MachineToolDefinition
                 If node.Name = "simple_rotary" Then
                     oAxis.AxisType = enumAxisType.Rotary
                     Try
-                        oAxis.AxisOrigin.X = Convert.ToDouble(CStr(node.Attributes.Item("X").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisOrigin.X = Convert.ToDouble(CStr(node.Attributes("X").Value.ToString.Replace(",", ".")), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                     Try
-                        oAxis.AxisOrigin.Y = Convert.ToDouble(CStr(node.Attributes.Item("Y").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisOrigin.Y = Convert.ToDouble(CStr(node.Attributes("Y").Value.ToString.Replace(",", ".")), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                     Try
-                        oAxis.AxisOrigin.Z = Convert.ToDouble(CStr(node.Attributes.Item("Z").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisOrigin.Z = Convert.ToDouble(CStr(node.Attributes("Z").Value.ToString.Replace(",", ".")), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        oAxis.AxisVector.X = Convert.ToDouble(CStr(node.Attributes.Item("I").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisVector.X = Convert.ToDouble(CStr(node.Attributes("I").Value.ToString.Replace(",", ".")), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                     Try
-                        oAxis.AxisVector.Y = Convert.ToDouble(CStr(node.Attributes.Item("J").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisVector.Y = Convert.ToDouble(CStr(node.Attributes("J").Value.ToString.Replace(",", ".")), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                     Try
-                        oAxis.AxisVector.Z = Convert.ToDouble(CStr(node.Attributes.Item("K").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisVector.Z = Convert.ToDouble(CStr(node.Attributes("K").Value.ToString.Replace(",", ".")), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                 End If
@@ -401,28 +401,28 @@ Public Class MachineToolDefinition
                 If node.Name = "simple_linear" Then
                     oAxis.AxisType = enumAxisType.Linear
                     Try
-                        oAxis.AxisVector.X = Convert.ToDouble(CStr(node.Attributes.Item("I").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisVector.X = Convert.ToDouble(CStr(node.Attributes("I").Value.ToString.Replace(",", ".")), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                     Try
-                        oAxis.AxisVector.Y = Convert.ToDouble(CStr(node.Attributes.Item("J").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisVector.Y = Convert.ToDouble(CStr(node.Attributes("J").Value.ToString.Replace(",", ".")), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                     Try
-                        oAxis.AxisVector.Z = Convert.ToDouble(CStr(node.Attributes.Item("K").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisVector.Z = Convert.ToDouble(CStr(node.Attributes("K").Value.ToString.Replace(",", ".")), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                 End If
 
                 If node.Name = "additional_control" Then
                     Try
-                        oAxis.AdditionalControlAddress = CStr(node.Attributes.Item("ADDRESS").Value)
+                        oAxis.AdditionalControlAddress = CStr(node.Attributes("ADDRESS").Value)
                     Catch ex As Exception
                         oAxis.AdditionalControlAddress = ""
                     End Try
                     Try
                         ' If MULTIPLIER is missing or does not parse, the multiplier stays 1.
-                        oAxis.AdditionalControlMultiplier = Convert.ToDouble(CStr(node.Attributes.Item("MULTIPLIER").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AdditionalControlMultiplier = Convert.ToDouble(CStr(node.Attributes("MULTIPLIER").Value.ToString.Replace(",", ".")), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                 End If

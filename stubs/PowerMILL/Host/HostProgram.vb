@@ -36,7 +36,6 @@ Public Module HostProgram
         End If
 
         Application.EnableVisualStyles()
-        AddHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf ResolveFromPluginFolders
         Dim project As Project = If(projectFile Is Nothing, New Project, Project.Load(projectFile))
         Dim services As New PluginServices(project, logFile)
         Dim form As New HostForm(services, locale)
@@ -54,7 +53,7 @@ Public Module HostProgram
     ''' An assembly a plug-in needs and the runtime does not find by its exact version (there is
     ''' no binding redirect for a plug-in): the file of that name in a plug-in's folder.
     ''' </summary>
-    Private Function ResolveFromPluginFolders(ByVal sender As Object, ByVal e As ResolveEventArgs) As Assembly
+    Friend Function ResolveFromPluginFolders(ByVal sender As Object, ByVal e As ResolveEventArgs) As Assembly
         Dim name As String = New AssemblyName(e.Name).Name
         For Each folder As String In PluginFolders
             Dim f As String = Path.Combine(folder, name & ".dll")
@@ -121,6 +120,7 @@ Public Class HostForm
 
     ''' <summary>Creates the plug-in class by name and calls it in the host's order.</summary>
     Public Sub LoadPlugin(ByVal AssemblyPath As String, ByVal ClassName As String)
+        If HostProgram.PluginFolders.Count = 0 Then AddHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf HostProgram.ResolveFromPluginFolders
         HostProgram.PluginFolders.Add(Path.GetDirectoryName(AssemblyPath))
         Dim asm As Assembly = Assembly.LoadFrom(AssemblyPath)
         Dim t As Type = asm.GetType(ClassName, True, True)

@@ -1,0 +1,118 @@
+Imports System.Threading
+Imports System.Windows.Forms.DataVisualization.Charting
+Imports PowerMILL
+Imports PowerMILLHost
+
+''' <summary>
+''' Starts the host stand-in with the plug-in, on its own UI thread, on a project made in a temp
+''' folder: a six-axis robot (.mtd) and a toolpath whose simulation has the given point lines.
+''' </summary>
+Public Class HostRun
+    Public Property Folder As String
+    Public Property Services As PluginServices
+    Public Property Host As HostForm
+    Public Property Messages As New List(Of String)
+
+    Public Shared ReadOnly PluginPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerMillSimulationAnalysisPlugIn.dll")
+
+    ''' <summary>Axis values of point k: A..F.</summary>
+    Public Shared Function AxisValues(ByVal k As Integer) As Double()
+        Return {k * 0.5, 40 + k * 0.1, -100 + k * 0.2, 0, 10, 20}
+    End Function
+
+    Public Shared Function PointLine(ByVal k As Integer) As String
+        Dim v As Double() = AxisValues(k)
+        Return String.Format(Globalization.CultureInfo.InvariantCulture, "A{0} B{1} C{2} D{3} E{4} F{5} ({6},0,0,0,0,1,1,0,0) TIME={7} FEED=1000 MOVETYPE=1 SPINDLE={8}",
+                             v(0), v(1), v(2), v(3), v(4), v(5), k, k * 0.1, 1000 + k)
+    End Function
+
+    Public Shared Sub Run(ByVal Points As Integer, ByVal Action As Action(Of HostRun))
+        Dim failure As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Dim r As New HostRun
+                                Try
+                                    r.Start(Points)
+                                    Action(r)
+                                Catch ex As Exception
+                                    failure = ex
+                                Finally
+                                    r.Stop()
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        t.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Private Sub Start(ByVal Points As Integer)
+        Folder = Path.Combine(Path.GetTempPath(), "sa-test-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(Folder, "project"))
+        Dim axes As String() = {"A", "B", "C", "D", "E", "F"}
+        Dim mtd As String = ""
+        For i As Integer = axes.Length - 1 To 0 Step -1
+            mtd = "<machine_part><axis><control_info ADDRESS=""" & axes(i) & """ MIN=""-100"" MAX=""100"" PRIORITY=""AUTO"" HOME=""0"" VALUE=""0""/><simple_rotary X=""0"" Y=""0"" Z=""0"" I=""0"" J=""0"" K=""1""/></axis>" & mtd & "</machine_part>"
+        Next
+        File.WriteAllText(Path.Combine(Folder, "robot.mtd"), "<?xml version=""1.0""?><machine POST=""SIMPOST"">" & mtd & "</machine>")
+        File.WriteAllLines(Path.Combine(Folder, "tp1.sim"), Enumerable.Range(0, Points).Select(AddressOf PointLine))
+        File.WriteAllText(Path.Combine(Folder, "project.txt"),
+            "project " & Path.Combine(Folder, "project") & vbLf &
+            "parameter version = 2027.0.0" & vbLf &
+            "parameter codebase = 12000" & vbLf &
+            "machinetool robot active" & vbLf &
+            "  PathName = " & Path.Combine(Folder, "robot.mtd") & vbLf &
+            "toolpath tp1 active" & vbLf &
+            "  simulation = " & Path.Combine(Folder, "tp1.sim") & vbLf)
+        Services = New PluginServices(Project.Load(Path.Combine(Folder, "project.txt")))
+        Host = New HostForm(Services, "en")
+        Host.Show()
+        ' Message boxes are answered: their text is kept.
+        Dim closer As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If f IsNot Host AndAlso f.Modal Then
+                                            Messages.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                                            f.Close()
+                                        End If
+                                    Next
+                                End Sub
+        closer.Start()
+        Host.LoadPlugin(PluginPath, "PowerMillSimulationAnalysisPlugIn.PowerMILLPlugIn")
+        Pump()
+    End Sub
+
+    Private Sub [Stop]()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Close()
+        Next
+        Try
+            Directory.Delete(Folder, True)
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>Lets queued window messages and host events run.</summary>
+    Public Sub Pump(Optional ByVal Milliseconds As Integer = 300)
+        Dim until As DateTime = DateTime.Now.AddMilliseconds(Milliseconds)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop While DateTime.Now < until
+    End Sub
+
+    ''' <summary>A line typed into the host's command box for the plug-in.</summary>
+    Public Sub Command(ByVal Line As String)
+        Services.Execute("PLUGIN * " & Line)
+        Pump()
+    End Sub
+
+    Public Function Find(Of T As Control)(ByVal Name As String, Optional ByVal Root As Control = Nothing) As T
+        Dim found As Control() = If(Root, CType(Host, Control)).Controls.Find(Name, True)
+        Assert.True(found.Length > 0, Name & " not found")
+        Return CType(found(0), T)
+    End Function
+
+    Public Function GraphForm() As Form
+        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "frmGraph")
+    End Function
+End Class
