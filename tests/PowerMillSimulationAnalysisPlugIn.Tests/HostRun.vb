@@ -71,7 +71,7 @@ Public Class HostRun
         AddHandler closer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                         If f IsNot Host AndAlso f.Modal Then
-                                            Messages.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                                            Messages.Add(f.Text)
                                             f.Close()
                                         End If
                                     Next
@@ -114,5 +114,20 @@ Public Class HostRun
 
     Public Function GraphForm() As Form
         Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "frmGraph")
+    End Function
+
+    ''' <summary>Raises a control's event the way a user's action does (Click, MouseDown, ...).</summary>
+    Public Sub Raise(ByVal Target As Control, ByVal EventName As String, ByVal Args As EventArgs)
+        Target.GetType().GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
+        Pump()
+    End Sub
+
+    ''' <summary>Loads the toolpath's points with ROBSIM= and opens the analysis window from the preview.</summary>
+    Public Function OpenGraph() As Form
+        Command("ROBSIM=" & Path.Combine(Folder, "tp1.sim"))
+        Raise(Find(Of Control)("GraphPreview"), "Click", EventArgs.Empty)
+        Dim f As Form = GraphForm()
+        Assert.NotNull(f)
+        Return f
     End Function
 End Class
