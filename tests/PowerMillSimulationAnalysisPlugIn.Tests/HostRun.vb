@@ -12,6 +12,8 @@ Public Class HostRun
     Public Property Services As PluginServices
     Public Property Host As HostForm
     Public Property Messages As New List(Of String)
+    ''' <summary>The file name the next file dialog is answered with.</summary>
+    Public Property FileAnswer As String
 
     Public Shared ReadOnly PluginPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerMillSimulationAnalysisPlugIn.dll")
 
@@ -72,7 +74,16 @@ Public Class HostRun
                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                         If f IsNot Host AndAlso f.Modal Then
                                             Messages.Add(f.Text)
-                                            f.Close()
+                                            Dim nameBox As ComboBox = f.Controls.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle <> ComboBoxStyle.DropDownList)
+                                            Dim ok As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Save" OrElse b.Text = "Open")
+                                            If FileAnswer IsNot Nothing AndAlso nameBox IsNot Nothing AndAlso ok IsNot Nothing Then
+                                                ' A file dialog: the user types the file name and confirms.
+                                                nameBox.Text = FileAnswer
+                                                FileAnswer = Nothing
+                                                ok.PerformClick()
+                                            Else
+                                                f.Close()
+                                            End If
                                         End If
                                     Next
                                 End Sub

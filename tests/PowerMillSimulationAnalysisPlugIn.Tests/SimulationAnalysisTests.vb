@@ -53,6 +53,27 @@ Public Class SimulationAnalysisJobTests
 
                             r.Find(Of Button)("ButSimulateRewind").PerformClick()
                             Assert.Equal("SIMULATE TOOLPATH ;", r.Services.CommandLog.Last())
+
+                            ' Save: the recording, with its header, as a .pmsim, loaded into the preview.
+                            Dim saved As String = Path.Combine(r.Folder, "saved.pmsim")
+                            r.FileAnswer = saved
+                            r.Find(Of Button)("ButSaveToFile").PerformClick()
+                            r.Pump()
+                            Assert.True(File.Exists(saved))
+                            Dim lines As String() = File.ReadAllLines(saved)
+                            Assert.StartsWith("(", lines(0))
+                            Assert.Equal(HostRun.PointLine(29), lines.Last())
+                            Assert.Equal(30, r.Find(Of Chart)("GraphPreview").Series("A0").Points.Count)
+                        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenButtonLoadsAChosenFile()
+        HostRun.Run(40, Sub(r)
+                            r.FileAnswer = Path.Combine(r.Folder, "tp1.sim")
+                            r.Find(Of Button)("ButOpenExistingRobSim").PerformClick()
+                            r.Pump()
+                            Assert.Equal(40, r.Find(Of Chart)("GraphPreview").Series("A1").Points.Count)
                         End Sub)
     End Sub
 
