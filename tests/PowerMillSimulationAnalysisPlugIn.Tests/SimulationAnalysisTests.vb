@@ -14,6 +14,9 @@ Public Class SimulationAnalysisTests
                             Assert.Equal("usrMainPane", pane.Parent.GetType().Name)
                             Assert.True(r.Services.IsSubscribed("EntityActivated"))
                             ' PING answers with a PONG command to the host.
+                            ' PING.GRAPH answers only while the analysis window is open.
+                            r.Command("PING.GRAPH")
+                            Assert.Empty(r.Services.CommandLog.Where(Function(l) l.Contains("PONG")))
                             r.Command("PING")
                             Assert.Contains("PLUGIN {80F45F46-D932-4431-8424-F972B1B4E61B} PONG=6F69BD81-0AB0-4F66-AB2D-6291CC0BCCE0", r.Services.CommandLog)
                         End Sub)
@@ -144,6 +147,8 @@ Public Class SimulationAnalysisJobTests
         HostRun.Run(50, Sub(r)
                             Dim f As Form = r.OpenGraph()
                             Dim track As TrackBar = r.Find(Of TrackBar)("TrackSimulation", f)
+                            r.Command("PING.GRAPH")
+                            Assert.Contains("PONG=6F69BD81", r.Services.CommandLog.Last())
                             r.Command("JOGPOSITION=5")
                             Assert.Equal(5, track.Value)
                             Assert.StartsWith("SIMULATE JOG ABS A2.5 B40.5", r.Services.CommandLog.Last())

@@ -267,9 +267,6 @@ Public Class HostForm
         If line.StartsWith("WAIT ", StringComparison.OrdinalIgnoreCase) Then
             wait = CInt(line.Substring(5).Trim())
         ElseIf line.Equals("EXIT", StringComparison.OrdinalIgnoreCase) Then
-            For Each p As LoadedPlugin In oPlugins
-                CallPlugin(Sub() PluginServices.CallMember(p.Instance, "Uninitialise"))
-            Next
             Close()
             Return
         Else
@@ -281,6 +278,11 @@ Public Class HostForm
 
     Protected Overrides Sub OnFormClosing(e As FormClosingEventArgs)
         oScriptTimer.Stop()
+        ' The host unloads its plug-ins when it closes.
+        For Each p As LoadedPlugin In oPlugins
+            CallPlugin(Sub() PluginServices.CallMember(p.Instance, "Uninitialise"))
+        Next
+        oPlugins.Clear()
         MyBase.OnFormClosing(e)
     End Sub
 
