@@ -160,7 +160,7 @@ Public Class SimulationAnalysisJobTests
     End Sub
 
     <Fact>
-    Public Sub HostEventsEnableAndDisableTheRecording()
+    Public Sub HostEventsEnableAndDisableTheRecordingAndTrackTheProject()
         HostRun.Run(10, Sub(r)
                             Dim play As Button = r.Find(Of Button)("ButSimulatePlay")
                             r.Services.Execute("DEACTIVATE TOOLPATH")
@@ -172,6 +172,13 @@ Public Class SimulationAnalysisJobTests
                             r.Services.Execute("DEACTIVATE MACHINETOOL")
                             r.Pump()
                             Assert.False(r.Find(Of Control)("ButOpenExistingRobSim").Enabled)
+                            ' Project events keep the project's name and path.
+                            r.Services.Execute("PROJECT SAVE AS """ & Path.Combine(r.Folder, "newproj") & """")
+                            r.Pump()
+                            Assert.EndsWith("newproj", PowerMillSimulationAnalysisPlugIn.PowerMILLProject.Path)
+                            r.Services.Execute("PROJECT CLOSE")
+                            r.Pump()
+                            Assert.Equal("", PowerMillSimulationAnalysisPlugIn.PowerMILLProject.Path)
                         End Sub)
     End Sub
 
