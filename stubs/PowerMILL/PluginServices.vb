@@ -182,7 +182,12 @@ Partial Public Class PluginServices
             Dim target As Object = Nothing
             If m.Groups(1).Value = "*" Then target = Plugins.Values.FirstOrDefault()
             If target IsNot Nothing OrElse Plugins.TryGetValue(m.Groups(1).Value, target) Then
-                CallMember(target, "ProcessCommand", m.Groups(2).Value)
+                Try
+                    CallMember(target, "ProcessCommand", m.Groups(2).Value)
+                Catch ex As Exception
+                    ' As the host does, a plug-in's failure is reported, not passed to the sender.
+                    Log("plug-in error: " & ex.ToString())
+                End Try
             Else
                 Log("no plug-in " & m.Groups(1).Value)
             End If

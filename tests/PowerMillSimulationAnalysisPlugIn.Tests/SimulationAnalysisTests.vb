@@ -81,7 +81,7 @@ Public Class SimulationAnalysisJobTests
     End Sub
 
     <Fact>
-    Public Sub LoadErrors_MissingFileIsReported_BadLineFails()
+    Public Sub LoadErrors_MissingFileIsReported_BadLineFailsTheLoad()
         HostRun.Run(30, Sub(r)
                             r.Command("ROBSIM=" & Path.Combine(r.Folder, "missing.pmsim"))
                             Assert.Contains("PowerMill Simulation Analysis", r.Messages)
@@ -89,7 +89,10 @@ Public Class SimulationAnalysisJobTests
 
                             Dim bad As String = Path.Combine(r.Folder, "bad.pmsim")
                             File.WriteAllLines(bad, {HostRun.PointLine(0), "A1 B2 C3 (1,2)"})
-                            Assert.ThrowsAny(Of Exception)(Sub() r.Command("ROBSIM=" & bad))
+                            Dim errors As New List(Of String)
+                            AddHandler r.Services.Logged, Sub(l) If l.StartsWith("plug-in error") Then errors.Add(l)
+                            r.Command("ROBSIM=" & bad)
+                            Assert.Single(errors)
                         End Sub)
     End Sub
 

@@ -41,7 +41,11 @@ Public Module HostProgram
         Dim form As New HostForm(services, locale)
         form.Show()
         For Each p As String() In plugins
-            form.LoadPlugin(Path.GetFullPath(p(0)), p(1))
+            Try
+                form.LoadPlugin(Path.GetFullPath(p(0)), p(1))
+            Catch ex As Exception
+                services.Log("could not load " & p(1) & ": " & ex.ToString())
+            End Try
         Next
         If scriptFile IsNot Nothing Then form.RunScript(File.ReadAllLines(scriptFile))
         Application.Run(form)
@@ -55,6 +59,8 @@ Public Module HostProgram
     ''' </summary>
     Friend Function ResolveFromPluginFolders(ByVal sender As Object, ByVal e As ResolveEventArgs) As Assembly
         Dim name As String = New AssemblyName(e.Name).Name
+        Dim loaded As Assembly = AppDomain.CurrentDomain.GetAssemblies().FirstOrDefault(Function(x) x.GetName().Name = name)
+        If loaded IsNot Nothing Then Return loaded
         For Each folder As String In PluginFolders
             Dim f As String = Path.Combine(folder, name & ".dll")
             If File.Exists(f) Then Return Assembly.LoadFrom(f)
