@@ -9,10 +9,10 @@ Imports System.Drawing.Drawing2D
 Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
     Public Enum SeriesChartType
-        Point = 0
+        FastLine = 0
         FastPoint = 1
-        Line = 3
-        FastLine = 6
+        Line = 2
+        Point = 3
     End Enum
 
     <Flags()>
@@ -20,12 +20,9 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         None = 0
         IncreaseFont = 1
         DecreaseFont = 2
-        StaggeredLabels = 4
-        LabelsAngleStep30 = 8
-        LabelsAngleStep45 = 16
-        LabelsAngleStep90 = 32
-        WordWrap = 64
-        LabelsAngleStep = LabelsAngleStep30
+        LabelsAngleStep30 = 4
+        LabelsAngleStep45 = 8
+        LabelsAngleStep90 = 16
     End Enum
 
     Public Enum AxisEnabled
@@ -37,26 +34,18 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
     Public Enum GradientStyle
         None = 0
         LeftRight = 1
-        TopBottom = 2
-        Center = 3
-        DiagonalLeft = 4
-        DiagonalRight = 5
-        HorizontalCenter = 6
-        VerticalCenter = 7
+        VerticalCenter = 2
     End Enum
 
     Public Enum ChartDashStyle
         NotSet = 0
         Dash = 1
-        DashDot = 2
-        DashDotDot = 3
-        Dot = 4
-        Solid = 5
+        Solid = 2
     End Enum
 
     Public Enum ChartElementType
         [Nothing] = 0
-        DataPoint = 16
+        DataPoint = 1
     End Enum
 
     ''' <summary>Elements looked up by name in their collections.</summary>
@@ -102,11 +91,11 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             End Get
         End Property
 
-        Public Function FindByName(ByVal Name As String) As T
+        Private Function FindByName(ByVal Name As String) As T
             Return Items.FirstOrDefault(Function(i) i.Name = Name)
         End Function
 
-        Public Function IndexOf(ByVal Name As String) As Integer
+        Friend Function IndexOf(ByVal Name As String) As Integer
             Return Items.FindIndex(Function(i) i.Name = Name)
         End Function
 
@@ -159,7 +148,6 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
     Public Class LabelStyle
         Public Property Enabled As Boolean = True
-        Public Property Format As String = ""
     End Class
 
     Public Class AxisScaleBreakStyle
@@ -167,12 +155,10 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
     End Class
 
     Public Class StripLine
-        Public Property Name As String = ""
         Public Property Interval As Double
         Public Property IntervalOffset As Double
         Public Property StripWidth As Double
         Public Property BackColor As Color = Color.Empty
-        Public Property BorderColor As Color = Color.Empty
         Public Property Text As String = ""
         Public Property TextAlignment As StringAlignment = StringAlignment.Far
         Public Property TextLineAlignment As StringAlignment = StringAlignment.Near
@@ -189,7 +175,6 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Public Property SelectionStart As Double = Double.NaN
         Public Property SelectionEnd As Double = Double.NaN
         Public Property SelectionColor As Color = Color.LightGray
-        Public Property Position As Double = Double.NaN
     End Class
 
     Public Class Axis
@@ -209,7 +194,6 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Public Property Interval As Double
         Public Property Title As String = ""
         Public Property TitleAlignment As StringAlignment = StringAlignment.Center
-        Public Property TitleFont As Font = New Font("Microsoft Sans Serif", 8)
         Public Property Enabled As AxisEnabled = AxisEnabled.Auto
         Public Property LabelStyle As New LabelStyle
         Public Property MajorGrid As New Grid
@@ -218,7 +202,6 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Public Property MinorTickMark As New TickMark With {.Enabled = False}
         Public Property LineColor As Color = Color.Black
         Public Property InterlacedColor As Color = Color.Empty
-        Public Property IsInterlaced As Boolean
         Public Property LabelAutoFitStyle As LabelAutoFitStyles = LabelAutoFitStyles.IncreaseFont Or LabelAutoFitStyles.DecreaseFont
         Public Property ScaleBreakStyle As New AxisScaleBreakStyle
         Public ReadOnly Property StripLines As New StripLinesCollection
@@ -304,11 +287,6 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             AxisY2 = New Axis(Me, False) With {.Enabled = AxisEnabled.False}
         End Sub
 
-        Public Sub New(ByVal Name As String)
-            Me.New()
-            Me.Name = Name
-        End Sub
-
         Public ReadOnly Property AxisX As Axis
         Public ReadOnly Property AxisY As Axis
         ''' <summary>The secondary axes: kept, not drawn.</summary>
@@ -316,10 +294,8 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Public ReadOnly Property AxisY2 As Axis
         Public Property CursorX As New Cursor
         Public Property CursorY As New Cursor
-        Public Property Position As New ElementPosition
         Public Property InnerPlotPosition As New ElementPosition
         Public Property BackColor As Color = Color.Empty
-        Public Property BackSecondaryColor As Color = Color.Empty
         Public Property BackGradientStyle As GradientStyle = GradientStyle.None
         Public Property BorderColor As Color = Color.Empty
         Public Property BorderDashStyle As ChartDashStyle = ChartDashStyle.NotSet
@@ -334,14 +310,11 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             Return Owner.Series.Where(Function(s) s.Enabled AndAlso (s.ChartArea = Name OrElse (s.ChartArea = "" AndAlso first)))
         End Function
 
-        ''' <summary>This area's rectangle in the chart: its Position, else a share of a column of the visible areas.</summary>
+        ''' <summary>This area's rectangle in the chart: a share of a column of the visible areas.</summary>
         Friend Function AreaRectangle() As RectangleF
             If Owner Is Nothing Then Return RectangleF.Empty
             Dim size As Size = Owner.ClientSize
-            If Not Position.Auto Then
-                Return New RectangleF(Position.X * size.Width / 100.0F, Position.Y * size.Height / 100.0F, Position.Width * size.Width / 100.0F, Position.Height * size.Height / 100.0F)
-            End If
-            Dim visible As List(Of ChartArea) = Owner.ChartAreas.Where(Function(a) a.Visible AndAlso a.Position.Auto).ToList()
+            Dim visible As List(Of ChartArea) = Owner.ChartAreas.Where(Function(a) a.Visible).ToList()
             Dim index As Integer = visible.IndexOf(Me)
             If index < 0 Then Return RectangleF.Empty
             Dim h As Single = CSng(size.Height) / visible.Count
@@ -366,17 +339,12 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Inherits ChartNamedElement
         Public Property Text As String = ""
         Public Property Font As Font = New Font("Microsoft Sans Serif", 8)
-        Public Property ForeColor As Color = Color.Black
         Public Property DockedToChartArea As String = ""
         Public Property DockingOffset As Integer
         Public Property Alignment As ContentAlignment = ContentAlignment.MiddleCenter
-        Public Property IsDockedInsideChartArea As Boolean = True
     End Class
 
     Public Class DataPoint
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal X As Double, ByVal Y As Double)
             XValue = X
             YValues = New Double() {Y}
@@ -433,11 +401,6 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             Points.Owner = Me
         End Sub
 
-        Public Sub New(ByVal Name As String)
-            Me.New()
-            Me.Name = Name
-        End Sub
-
         Public ReadOnly Property Points As New DataPointCollection
         Public Property ChartArea As String = ""
         Public Property ChartType As SeriesChartType = SeriesChartType.FastLine
@@ -445,7 +408,6 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Public Property BorderWidth As Integer = 1
         Public Property Enabled As Boolean = True
         Public Property IsVisibleInLegend As Boolean = True
-        Public Property MarkerSize As Integer = 3
 
         Friend Sub Changed()
             Owner?.Invalidate()
@@ -463,9 +425,8 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Inherits Control
         Implements ISupportInitialize
 
-        Private Shared ReadOnly DefaultPalette As Color() = {Color.FromArgb(65, 140, 240), Color.FromArgb(252, 180, 65), Color.FromArgb(224, 64, 10),
-            Color.FromArgb(5, 100, 146), Color.FromArgb(191, 191, 191), Color.FromArgb(26, 59, 105), Color.FromArgb(255, 227, 130),
-            Color.FromArgb(18, 156, 221), Color.FromArgb(202, 107, 75), Color.FromArgb(0, 92, 219)}
+        Private Shared ReadOnly DefaultPalette As Color() = {Color.RoyalBlue, Color.Orange, Color.Firebrick, Color.SeaGreen,
+            Color.MediumPurple, Color.SaddleBrown, Color.DeepPink, Color.Gray, Color.Olive, Color.Teal}
 
         Public Sub New()
             ChartAreas = New ChartAreaCollection(Me)
@@ -554,7 +515,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             Dim ty As Single = ar.Top + 2
             For Each t As Title In Titles
                 If t.DockedToChartArea <> a.Name OrElse t.Text = "" Then Continue For
-                Using b As New SolidBrush(t.ForeColor)
+                Using b As New SolidBrush(Color.Black)
                     g.DrawString(t.Text, t.Font, b, r.Left, ty)
                 End Using
                 ty += 14
@@ -650,7 +611,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                 Dim c As Color = SeriesColor(s)
                 If s.ChartType = SeriesChartType.FastPoint OrElse s.ChartType = SeriesChartType.Point Then
                     Using b As New SolidBrush(c)
-                        Dim m As Single = Math.Max(2, s.MarkerSize)
+                        Dim m As Single = 3
                         For Each p As DataPoint In s.Points
                             If p.XValue < xMin OrElse p.XValue > xMax Then Continue For
                             g.FillRectangle(b, toX(p.XValue) - m / 2, toY(p.YValues(0)) - m / 2, m, m)
@@ -690,13 +651,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         End Sub
 
         Private Shared Function ToDash(ByVal Style As ChartDashStyle) As DashStyle
-            Select Case Style
-                Case ChartDashStyle.Dash : Return DashStyle.Dash
-                Case ChartDashStyle.DashDot : Return DashStyle.DashDot
-                Case ChartDashStyle.DashDotDot : Return DashStyle.DashDotDot
-                Case ChartDashStyle.Dot : Return DashStyle.Dot
-                Case Else : Return DashStyle.Solid
-            End Select
+            Return If(Style = ChartDashStyle.Dash, DashStyle.Dash, DashStyle.Solid)
         End Function
     End Class
 
