@@ -27,7 +27,6 @@ Partial Public Class PluginServices
     Private ReadOnly oLogFile As String
     Private ReadOnly oSubscriptions As New Dictionary(Of Integer, KeyValuePair(Of String, String))
     Private oNextSubscription As Integer = 1
-    Private oProgress As Integer = -1
 
     ''' <summary>Plug-ins by their GUID (upper case, no braces), for PLUGIN commands.</summary>
     Public ReadOnly Property Plugins As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
@@ -393,26 +392,16 @@ Partial Public Class PluginServices
     End Sub
 
     Public Sub StartProgressBreak(ByVal Token As String, ByVal Message As String) Implements IPluginServices.StartProgressBreak
-        oProgress = 0
         Log("StartProgressBreak: " & Message)
     End Sub
 
     Public Sub UpdateProgressBreak(ByVal Token As String, ByVal Percentage As Integer) Implements IPluginServices.UpdateProgressBreak
-        oProgress = Percentage
         Log("UpdateProgressBreak: " & Percentage)
     End Sub
 
     Public Sub EndProgressBreak(ByVal Token As String) Implements IPluginServices.EndProgressBreak
-        oProgress = -1
         Log("EndProgressBreak")
     End Sub
-
-    ''' <summary>The last progress percentage, -1 when no progress break runs.</summary>
-    Public ReadOnly Property Progress As Integer
-        Get
-            Return oProgress
-        End Get
-    End Property
 
     Public Sub StartRibbonEntry(ByVal PluginGuid As String, ByVal EntryType As String, ByVal Label As String)
         Log("StartRibbonEntry(" & EntryType & ", " & Label & ")")
