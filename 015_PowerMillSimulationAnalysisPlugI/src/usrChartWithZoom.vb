@@ -1264,11 +1264,18 @@ Public Class usrChartWithZoom
     ''' Shows the point series (A, ZA, P0) or the time series (T, ZT, T0) of the displayed axes,
     ''' over the whole range: the points from oStartIndex, or the seconds from 0. Both radio
     ''' buttons raise it when the choice changes; only the checked one acts. LoadExtraGraph calls
-    ''' it with no sender. Nothing is drawn before LoadChart has filled the series.
+    ''' it with no sender. Nothing is drawn before LoadChart has filled the series. Without
+    ''' times (IsTimeBasedCompatible False) it keeps to the point base.
     ''' </summary>
     Private Sub RadTimePointBasedMainGraph_CheckedChanged(sender As Object, e As EventArgs) Handles RadPointBasedMainGraph.CheckedChanged, RadTimeBasedMainGraph.CheckedChanged
 
         If sender IsNot Nothing AndAlso Not CType(sender, RadioButton).Checked Then Exit Sub
+
+        ' Points without times have no time series: the point base is shown (this runs again).
+        If Not oIsTimeBasedCompatible AndAlso RadTimeBasedMainGraph.Checked Then
+            RadPointBasedMainGraph.Checked = True
+            Exit Sub
+        End If
 
         IsPointBased = RadPointBasedMainGraph.Checked
 

@@ -133,9 +133,9 @@ Public Class HostRun
         Pump()
     End Sub
 
-    ''' <summary>Loads the toolpath's points with ROBSIM= and opens the analysis window from the preview.</summary>
-    Public Function OpenGraph() As Form
-        Command("ROBSIM=" & Path.Combine(Folder, "tp1.sim"))
+    ''' <summary>Loads a file of the folder (the toolpath's points) with ROBSIM= and opens the analysis window from the preview.</summary>
+    Public Function OpenGraph(Optional ByVal File As String = "tp1.sim") As Form
+        Command("ROBSIM=" & Path.Combine(Folder, File))
         Raise(Find(Of Control)("GraphPreview"), "Click", EventArgs.Empty)
         Dim f As Form = GraphForm()
         Assert.NotNull(f)

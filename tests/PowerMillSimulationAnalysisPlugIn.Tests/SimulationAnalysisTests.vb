@@ -146,6 +146,17 @@ Public Class SimulationAnalysisJobTests
     End Sub
 
     <Fact>
+    Public Sub PointsWithoutTimeShowOnlyThePointBase()
+        HostRun.Run(20, Sub(r)
+                            File.WriteAllLines(Path.Combine(r.Folder, "notime.pmsim"), Enumerable.Range(0, 20).Select(Function(k) HostRun.PointLine(k).Replace("TIME=", "T=")))
+                            Dim f As Form = r.OpenGraph("notime.pmsim")
+                            Dim zoomPane As Control = r.Find(Of Control)("ChartWithZoom", f)
+                            Assert.False(r.Find(Of RadioButton)("RadTimeBasedMainGraph", zoomPane).Visible)
+                            Assert.True(r.Find(Of Chart)("Graph", zoomPane).Series("A0").Enabled)
+                        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub JogAndGotoPositionCommandsMoveTheSlider()
         HostRun.Run(50, Sub(r)
                             Dim f As Form = r.OpenGraph()
