@@ -3,9 +3,7 @@ using System.Reflection;
 using System.Runtime.InteropServices;
 using System.Windows;
 using Veltelio.Plugins.Framework;
-using OutlineFonts.Client;
 using OutlineFonts.Properties;
-using PluginFramework;
 using Veltelio.Plugins.Localisation;
 
 namespace OutlineFonts {
