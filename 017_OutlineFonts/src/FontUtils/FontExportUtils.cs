@@ -56,18 +56,26 @@ namespace OutlineFonts.FontUtils
             }
         }
 
+        /// <summary>
+        /// The host commands: a new pattern, named after the file, reads the file; for a toolpath the
+        /// tool is made active and a pattern-following toolpath of the same name is made and
+        /// calculated, its tolerance and its axial offset (the depth, downwards) set.
+        /// </summary>
         private static List<string> host_commands(string pic_file, bool toolpath, string tool_name, double depth, double tolerance)
         {
+            string name = "Text_" + Path.GetFileNameWithoutExtension(pic_file);
             List<string> commands = new List<string>();
-            commands.Add("CREATE PATTERN ;");
-            commands.Add("EDIT PATTERN ; INSERT FILE \"" + pic_file + "\"");
+            commands.Add("CREATE PATTERN \"" + name + "\"");
+            commands.Add("ACTIVATE PATTERN \"" + name + "\"");
+            commands.Add("EDIT PATTERN \"" + name + "\" INSERT FILE \"" + pic_file + "\"");
             if (toolpath)
             {
                 commands.Add("ACTIVATE TOOL \"" + tool_name + "\"");
-                commands.Add("CREATE TOOLPATH ; PATTERN");
+                commands.Add("CREATE TOOLPATH \"" + name + "\" PATTERN");
+                commands.Add("ACTIVATE TOOLPATH \"" + name + "\"");
                 commands.Add("EDIT PAR 'Tolerance' \"" + tolerance.ToString(CultureInfo.InvariantCulture) + "\"");
                 commands.Add("EDIT PAR 'AxialOffset' \"" + (-depth).ToString(CultureInfo.InvariantCulture) + "\"");
-                commands.Add("EDIT TOOLPATH ; CALCULATE");
+                commands.Add("EDIT TOOLPATH \"" + name + "\" CALCULATE");
             }
             return commands;
         }
