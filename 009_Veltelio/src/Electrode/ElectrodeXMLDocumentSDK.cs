@@ -150,12 +150,12 @@ namespace Veltelio.Electrode
 				}
 			}
 
-         public static implicit operator Veltelio.ElectrodeWizardPlugin.Undersizes(UndersizeInfo info)
+         public static implicit operator Veltelio.Electrode.Undersizes(UndersizeInfo info)
          {
             if (info == null)
                return null;
 
-            Veltelio.ElectrodeWizardPlugin.Undersizes undersizes = new Veltelio.ElectrodeWizardPlugin.Undersizes();
+            Veltelio.Electrode.Undersizes undersizes = new Veltelio.Electrode.Undersizes();
 
             // A stage is copied only when its count is positive, so stages with a zero, empty or
             // missing count keep the default of Undersizes.
@@ -849,15 +849,7 @@ namespace Veltelio.Electrode
 		}
 	}
 
-	class InvalidTrodeFileException : System.Exception
-	{
-		public InvalidTrodeFileException(string message)
-			: base(message)
-		{
-		}
-	}
-
-	class TrodeFile
+	public class TrodeFile
 	{
 		private string m_filepath;
 		private Ionic.Zip.ZipFile m_zip;
@@ -985,6 +977,16 @@ namespace Veltelio.Electrode
 				string name = electrodes()[index];
 				return new TrodeFileElectrode(this, name);
 			}
+		}
+
+		/// <summary>
+		/// The EDM script stored in the archive under this name, or null when there is none.
+		/// </summary>
+		public Stream EDMScript(string name)
+		{
+			if (!m_zip.ContainsEntry(name))
+				return null;
+			return open(name);
 		}
 
 		private Stream open(string zip_entry)
