@@ -66,7 +66,7 @@ namespace PathGeneration.BRAVIRIXPathGeneration
                 load_return = _bravirixBuildstyleProcessorDLL.bdsp_load_buildstyle(_buildstyle_file, key, license_key_length, out m_handle);
                 // Both a success code and a non-zero handle are required. Only then are Name and
                 // the parameter list filled.
-                if ((load_return == BravirixBuildstyleProcessorDLL.BsReturnCode.BS_SUCCESS) && (m_handle != 0))
+                if ((load_return == BravirixBuildstyleProcessorDLL.BsReturnCode.e_bsOk) && (m_handle != 0))
                 {
                     m_name = Path.GetFileNameWithoutExtension(_buildstyle_file);
                     ReadParameters();
@@ -137,7 +137,7 @@ namespace PathGeneration.BRAVIRIXPathGeneration
                 BravirixBuildstyleProcessorDLL.BsReturnCode bsret;
                 int group_count = 0;
                 bsret = _bravirixBuildstyleProcessorDLL.bdsp_get_param_group_count(m_handle, ref group_count);
-                if (bsret != BravirixBuildstyleProcessorDLL.BsReturnCode.BS_SUCCESS)
+                if (bsret != BravirixBuildstyleProcessorDLL.BsReturnCode.e_bsOk)
                 {
                     throw new System.ApplicationException(string.Format("BRAVIRIX_BuildStyle: bdsp_get_param_group_count() failed. Code = {0}", bsret));
                 }
@@ -151,7 +151,7 @@ namespace PathGeneration.BRAVIRIXPathGeneration
                     
                     bsret = _bravirixBuildstyleProcessorDLL.bdsp_get_param_item_count(group_handle, ref param_count);
 
-                    if (bsret != BravirixBuildstyleProcessorDLL.BsReturnCode.BS_SUCCESS)
+                    if (bsret != BravirixBuildstyleProcessorDLL.BsReturnCode.e_bsOk)
                     {
                         throw new System.ApplicationException(string.Format("BRAVIRIX_BuildStyle: bdsp_get_param_item_count() failed. Code = {0}", bsret));
                     }
