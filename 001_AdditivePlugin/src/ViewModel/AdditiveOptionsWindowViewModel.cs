@@ -1,6 +1,6 @@
 namespace AdditivePlugin.ViewModel
 {
-    using AdditivePlugin.ViewModel.Command;
+    using global::AdditivePlugin.ViewModel.Command;
     using Microsoft.Win32;
     using PowerMILLInterface.Utilities;
     using System;

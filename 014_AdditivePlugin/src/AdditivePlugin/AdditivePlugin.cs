@@ -8,8 +8,6 @@ using Veltelio.Plugins.Framework;
 using AdditivePlugin.View;
 using System.Windows.Forms;
 using AdditivePlugin.ViewModels;
-using AxesDocking;
-using AdditiveTypes.Types;
 
 namespace AdditivePlugin
 {

@@ -1,0 +1,9 @@
+using PowerMILLInterface;
+
+namespace AdditivePlugin.ViewModel
+{
+    public partial class AdditiveSimulationWindowViewModel
+    {
+        private readonly IPowerMILLServices _PowerMILLServices;
+    }
+}

@@ -1,0 +1,153 @@
+using AdditivePlugin.ViewModel.Command;
+using PowerMILLInterface;
+using PowerMILLInterface.PowerMILLTypes;
+using ProcessControl;
+using System;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Linq;
+using System.Runtime.CompilerServices;
+using System.Windows.Input;
+
+namespace AdditivePlugin.ViewModels
+{
+    /// <summary>
+    /// View model of the simulation export window: the selected toolpath is exported for the
+    /// additive simulation with a deposition process (one of the process templates) to an output
+    /// file. The commands RaiseExportWindow, SetOutputFilename, SetDepositionProcess,
+    /// ExportToNetfabbSim and CloseExportWindow reach it.
+    /// </summary>
+    public class SimulationExportViewModel : INotifyPropertyChanged
+    {
+        private readonly IPowerMILLEntities _PowerMILLEntities;
+        private readonly IPowerMILLServices _PowerMILLServices;
+        private readonly IProcessControlModel _ProcessControlModel;
+        private string _OutputFile = "";
+        private string _DepositionProcess;
+        private RelayCommand _ExportCommand;
+        private RelayCommand _CloseCommand;
+
+        public SimulationExportViewModel(IPowerMILLEntities powerMILLEntities, IPowerMILLServices powerMILLServices, IProcessControlModel processControlModel)
+        {
+            _PowerMILLEntities = powerMILLEntities;
+            _PowerMILLServices = powerMILLServices;
+            _ProcessControlModel = processControlModel;
+            _DepositionProcess = DepositionProcesses.FirstOrDefault();
+        }
+
+        public event EventHandler OnRequestClose;
+        public event PropertyChangedEventHandler PropertyChanged;
+
+        public IList<Toolpath> Toolpaths => _PowerMILLEntities.Toolpaths;
+
+        public Toolpath SelectedToolpath
+        {
+            get => _PowerMILLEntities.SelectedToolpath;
+            set
+            {
+                if (_PowerMILLEntities.SelectedToolpath != value)
+                {
+                    _PowerMILLEntities.SelectedToolpath = value;
+                    OnPropertyChanged();
+                }
+            }
+        }
+
+        public IList<string> DepositionProcesses => _ProcessControlModel.Processes.Select(process => process.Name).ToList();
+
+        public string DepositionProcess
+        {
+            get => _DepositionProcess;
+            set
+            {
+                if (_DepositionProcess != value)
+                {
+                    _DepositionProcess = value;
+                    OnPropertyChanged();
+                }
+            }
+        }
+
+        public string OutputFile
+        {
+            get => _OutputFile;
+            set
+            {
+                if (_OutputFile != value)
+                {
+                    _OutputFile = value;
+                    OnPropertyChanged();
+                }
+            }
+        }
+
+        public ICommand ExportCommand => _ExportCommand ?? (_ExportCommand = new RelayCommand(obj => QueueCommand("ExportToNetfabbSim")));
+
+        public ICommand CloseCommand => _CloseCommand ?? (_CloseCommand = new RelayCommand(obj => QueueCommand("CloseExportWindow")));
+
+        public string TitleString => Translate("Export for Netfabb Simulation");
+        public string ToolpathString => Translate("Toolpath");
+        public string DepositionProcessString => Translate("Deposition process");
+        public string OutputFileString => Translate("Output file");
+        public string ExportString => Translate("Export");
+        public string CloseString => Translate("Close");
+
+        /// <summary>
+        /// Takes the process by its name; false when no process has that name.
+        /// </summary>
+        public bool TrySetDepositionProcess(string processName)
+        {
+            string process = DepositionProcesses.FirstOrDefault(name => name == processName);
+            if (process == null)
+            {
+                return false;
+            }
+            DepositionProcess = process;
+            return true;
+        }
+
+        /// <summary>
+        /// Has the host export the selected toolpath with the deposition process's parameters.
+        /// </summary>
+        public void Export()
+        {
+            if (SelectedToolpath == null || string.IsNullOrWhiteSpace(OutputFile) || DepositionProcess == null)
+            {
+                System.Windows.Forms.MessageBox.Show(Translate("Select a toolpath, a deposition process and an output file to export"),
+                    Translate("Simulation export"), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Asterisk);
+                return;
+            }
+            DoCommand($"ACTIVATE TOOLPATH \"{SelectedToolpath.Name}\"");
+            foreach (AdditiveTypes.Parameter.IParameter parameter in _ProcessControlModel.Processes.First(process => process.Name == DepositionProcess).GeneralProcessParameters.Parameters)
+            {
+                DoCommand($"EDIT ADDITIVE SIMULATION PARAMETER \"{parameter.ID}\" \"{parameter.Value}\"");
+            }
+            DoCommand($"EXPORT ADDITIVE SIMULATION TOOLPATH \"{SelectedToolpath.Name}\" FILE \"{OutputFile}\"");
+        }
+
+        public void Close()
+        {
+            OnRequestClose?.Invoke(this, new EventArgs());
+        }
+
+        private void QueueCommand(string command)
+        {
+            _PowerMILLServices.PluginServices.InsertCommand(_PowerMILLServices.Token, $"PLUGIN {_PowerMILLServices.Token} {command}");
+        }
+
+        private void DoCommand(string command)
+        {
+            _PowerMILLServices.PluginServices.DoCommand(_PowerMILLServices.Token, command);
+        }
+
+        private string Translate(string text)
+        {
+            return _PowerMILLServices.PluginServices.Translate(text);
+        }
+
+        private void OnPropertyChanged([CallerMemberName] string propertyName = "")
+        {
+            PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(propertyName));
+        }
+    }
+}
