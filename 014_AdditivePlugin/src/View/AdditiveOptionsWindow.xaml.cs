@@ -16,9 +16,6 @@ namespace AdditivePlugin.View
             InitializeComponent();
             new WindowInteropHelper(this).Owner = parentWindow;
             Title = services.Translate(Title);
-            SurfaceCoatingLabel.Text = services.Translate(SurfaceCoatingLabel.Text);
-            FeatureConstructionLabel.Text = services.Translate(FeatureConstructionLabel.Text);
-            CloseButton.Content = services.Translate((string)CloseButton.Content);
             DataContext = viewModel;
             viewModel.OnRequestClose += (sender, e) => Close();
         }
