@@ -2,7 +2,7 @@
 ''' This holds only shared state, so every setting here is global to the add-in and is kept for as
 ''' long as it stays loaded.
 ''' </summary>
-Friend Class PowerMillRobot
+Partial Friend Class PowerMillRobot
     Private Shared oAutoRefreshNCProgram As Boolean = True
     Public Shared Property AutoRefreshNCProgram() As Boolean
         Get
