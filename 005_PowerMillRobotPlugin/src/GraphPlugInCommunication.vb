@@ -42,12 +42,12 @@ Class GraphPlugInCommunication
     End Function
 
     Public Shared Sub CheckIfGraphPlugInIsAvailable()
-        Dim PmillPluginInfo As List(Of PowerMillRobot.PluginInfoItem) = PowerMILLFun.GetPluginInformation
+        Dim PmillPluginInfo As List(Of PluginInfoItem) = PowerMILLFun.GetPluginInformation
         ' Cleared before the scan so a plugin disabled since the last check reads as inactive. The
         ' match ignores case, and the first enabled match wins.
         GraphPlugInGUID = ""
-        For Each p As PowerMillRobot.PluginInfoItem In PmillPluginInfo
-            If IO.Path.GetFileNameWithoutExtension(p.Path).ToUpper(GlobalVariables._InvariantCulture).Contains("POWERMILLSIMULATIONANALYSISPLUGIN") AndAlso p.Status = PowerMillRobot.PluginInfoItem.PluginStatus.Enabled Then
+        For Each p As PluginInfoItem In PmillPluginInfo
+            If IO.Path.GetFileNameWithoutExtension(p.Path).ToUpper(GlobalVariables._InvariantCulture).Contains("POWERMILLSIMULATIONANALYSISPLUGIN") AndAlso p.Status = PluginInfoItem.PluginStatus.Enabled Then
                 GraphPlugInGUID = p.Guid
                 GraphPlugInVersion = p.Version
                 Exit For

@@ -33,17 +33,17 @@ Public Class NCPoint
 
                 ' Axis letters are tested before "=", so "X=5" is read as an X value, not as a
                 ' parameter.
-                If ItemInCoordinateLine.ToUpper(_InvariantCulture).StartsWith("X") = True Then
+                If ItemInCoordinateLine.ToUpper(GlobalVariables._InvariantCulture).StartsWith("X") = True Then
 
-                    oX = Convert.ToDouble(ItemInCoordinateLine.ToUpper(_InvariantCulture).Replace("X", ""), _nfi)
+                    oX = Convert.ToDouble(ItemInCoordinateLine.ToUpper(GlobalVariables._InvariantCulture).Replace("X", ""), _nfi)
 
-                ElseIf ItemInCoordinateLine.ToUpper(_InvariantCulture).StartsWith("Y") = True Then
+                ElseIf ItemInCoordinateLine.ToUpper(GlobalVariables._InvariantCulture).StartsWith("Y") = True Then
 
-                    oY = Convert.ToDouble(ItemInCoordinateLine.ToUpper(_InvariantCulture).Replace("Y", ""), _nfi)
+                    oY = Convert.ToDouble(ItemInCoordinateLine.ToUpper(GlobalVariables._InvariantCulture).Replace("Y", ""), _nfi)
 
-                ElseIf ItemInCoordinateLine.ToUpper(_InvariantCulture).StartsWith("Z") = True Then
+                ElseIf ItemInCoordinateLine.ToUpper(GlobalVariables._InvariantCulture).StartsWith("Z") = True Then
 
-                    oZ = Convert.ToDouble(ItemInCoordinateLine.ToUpper(_InvariantCulture).Replace("Z", ""), _nfi)
+                    oZ = Convert.ToDouble(ItemInCoordinateLine.ToUpper(GlobalVariables._InvariantCulture).Replace("Z", ""), _nfi)
 
                 ElseIf ItemInCoordinateLine.Contains("=") = True Then
 

@@ -57,7 +57,7 @@ Class PluginInfoItem
     ''' </summary>
     Public Shared Function GetPluginStatusFromString(Status As String) As PluginStatus
 
-        Select Case Status.ToUpper(_InvariantCulture)
+        Select Case Status.ToUpper(GlobalVariables._InvariantCulture)
             Case Is = "ENABLED"
                 Return PluginInfoItem.PluginStatus.Enabled
             Case Is = "DISABLED"

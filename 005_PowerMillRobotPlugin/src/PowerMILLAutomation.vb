@@ -1,5 +1,4 @@
 Imports System.Collections.Generic
-Imports PowerMill = PowerMILL
 Imports System.Windows.Forms
 
 Friend Class PowerMILLAutomation
@@ -575,7 +574,7 @@ Friend Class PowerMILLAutomation
 
     Public Sub EditParameter(ByVal Parameter As String, ByVal Value As Double)
         ' Invariant formatting keeps '.' as the decimal separator. The number is sent unquoted.
-        Execute("EDIT PAR '" & Parameter & "' " & Value.ToString(_InvariantCulture))
+        Execute("EDIT PAR '" & Parameter & "' " & Value.ToString(GlobalVariables._InvariantCulture))
     End Sub
 
     ' EDIT PAR LoadToolpathSettings
@@ -773,7 +772,7 @@ Friend Class PowerMILLAutomation
     Public Function Units() As enumUnit
         ' Only "IMPERIAL", compared case-insensitively, maps to Imperial; every other reply gives
         ' Metric.
-        If Pmill.GetParameterValueTerse("Units").ToUpper(_InvariantCulture) = "IMPERIAL" Then
+        If Pmill.GetParameterValueTerse("Units").ToUpper(GlobalVariables._InvariantCulture) = "IMPERIAL" Then
             Units = enumUnit.Imperial
         Else
             Units = enumUnit.Metric

@@ -174,7 +174,7 @@ Partial Class PowerMILLFun
 
         If System.IO.File.Exists(FilePath) Then
             Dim sCoordinateType As String = ""
-            If AxisType = Enums.CoordinateType.Tool Then
+            If AxisType = Enums.CoordinateType.Cartesian Then
                 sCoordinateType = "TOOL_AXIS"
             Else
                 sCoordinateType = "MACHINE_AXIS"
@@ -414,7 +414,7 @@ Partial Class PowerMILLFun
 
     End Function
 
-    Public Shared Function GoToPowerMILLPoint(ByVal oPointToGo As RobotSimulationLibrary.PowerMILLSimuPoint, ByVal oFromPoint As RobotSimulationLibrary.PowerMILLSimuPoint, ByVal DataToSmooth As JogType, ByVal MaxJointDistance As Double, ByVal MaxJointAngle As Double, ByVal ModulateExternals As Boolean) As Boolean
+    Public Shared Function GoToPowerMILLPoint(ByVal oPointToGo As RobotSimulationLibrary.PowerMILLSimuPoint, ByVal oFromPoint As RobotSimulationLibrary.PowerMILLSimuPoint, ByVal DataToSmooth As JogType, ByVal MaxJointDistance As Double, ByVal MaxJointAngle As Double, Optional ByVal ModulateExternals As Boolean = False) As Boolean
 
         ' The flag is cleared first so that a stop left over from an earlier move does not abort
         ' this one at its first step.
@@ -552,9 +552,9 @@ Partial Class PowerMILLFun
         Dim sV As String = Round(oPoint.V, 12).ToString("0.############").Replace(",", ".")
         Dim sW As String = Round(oPoint.W, 12).ToString("0.############").Replace(",", ".")
 
-        ' Message:=True returns PowerMILL's reply. An empty trimmed reply counts as success, and
+        ' ExecuteEx returns PowerMILL's reply. An empty trimmed reply counts as success, and
         ' any text counts as failure.
-        Dim CmdReturn As String = GlobalVariables.Pmill.ExecuteEx("SIMULATE JOG TABLE X" & sX & " Y" & sY & " Z" & sZ & " I" & sI & " J" & sJ & " K" & sK & " U" & sU & " V" & sV & " W" & sW, Message:=True).Trim
+        Dim CmdReturn As String = GlobalVariables.Pmill.ExecuteEx("SIMULATE JOG TABLE X" & sX & " Y" & sY & " Z" & sZ & " I" & sI & " J" & sJ & " K" & sK & " U" & sU & " V" & sV & " W" & sW, EchoOff:=True).Trim
         If CmdReturn = "" Then
             Return True
         Else
@@ -589,7 +589,7 @@ Partial Class PowerMILLFun
         Dim sU As String = Round(oPoint.U, 12).ToString("0.############").Replace(",", ".")
         Dim sV As String = Round(oPoint.V, 12).ToString("0.############").Replace(",", ".")
         Dim sW As String = Round(oPoint.W, 12).ToString("0.############").Replace(",", ".")
-        Dim CmdReturn As String = GlobalVariables.Pmill.ExecuteEx("SIMULATE JOG HEAD X" & sX & " Y" & sY & " Z" & sZ & " I" & sI & " J" & sJ & " K" & sK & " U" & sU & " V" & sV & " W" & sW, Message:=True).Trim
+        Dim CmdReturn As String = GlobalVariables.Pmill.ExecuteEx("SIMULATE JOG HEAD X" & sX & " Y" & sY & " Z" & sZ & " I" & sI & " J" & sJ & " K" & sK & " U" & sU & " V" & sV & " W" & sW, EchoOff:=True).Trim
         If CmdReturn = "" Then
             Return True
         Else
@@ -783,7 +783,7 @@ Partial Class PowerMILLFun
             sExternals = sExternals & GlobalVariables.Robot.E12.Address & Round(vE12, 8).ToString("0.########").Replace(",", ".") & " "
         End If
 
-        Dim CmdReturn As String = GlobalVariables.Pmill.ExecuteEx("SIMULATE JOG ROBOT X" & sX & " Y" & sY & " Z" & sZ & " I" & sI & " J" & sJ & " K" & sK & " U" & sU & " V" & sV & " W" & sW & " EXTERNALABS " & sExternals.Trim, Message:=True).Trim
+        Dim CmdReturn As String = GlobalVariables.Pmill.ExecuteEx("SIMULATE JOG ROBOT X" & sX & " Y" & sY & " Z" & sZ & " I" & sI & " J" & sJ & " K" & sK & " U" & sU & " V" & sV & " W" & sW & " EXTERNALABS " & sExternals.Trim, EchoOff:=True).Trim
 
         If CmdReturn = "" Then
             Return True

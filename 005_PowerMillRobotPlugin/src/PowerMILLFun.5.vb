@@ -183,7 +183,7 @@ Partial Friend Class PowerMILLFun
                     Repeat = Robot.Configuration.XmlDOM.ReadAttribute("Workplanes", X.ToString)
                     ' A blank value or "AUTO" (case-insensitive, invariant culture) keeps the
                     ' axis where it currently is instead of moving it.
-                    If Repeat.Trim = "" Or Repeat.ToUpper(_InvariantCulture).Trim = "AUTO" Then
+                    If Repeat.Trim = "" Or Repeat.ToUpper(GlobalVariables._InvariantCulture).Trim = "AUTO" Then
                         Current = Robot.Axis(X).Value
                         NewCalibrationPosition.Axis(X) = Current
                     Else

@@ -17,7 +17,7 @@ Imports PMPS = PowerMILL.PluginServices
 ''' </summary>
 <ClassInterface(ClassInterfaceType.None)>
 <ComVisible(True)>
-<Guid(MyGUID)>
+<Guid(PowerMILLPlugIn.MyGUID)>
 Public Class PowerMILLPlugIn
     Implements PowerMILL.IPowerMILLPlugin,
         PowerMILL.IPowerMILLPluginPane,
@@ -223,13 +223,13 @@ Public Class PowerMILLPlugIn
 #End Region
 
 #Region "IPowerMILLPlugin (Object Interface used by Powermill)"
-    Friend ReadOnly Property Author() As String
+    Friend ReadOnly Property Author() As String Implements PowerMILL.IPowerMILLPlugin.Author
         Get
             Return "Autodesk"
         End Get
     End Property
 
-    Friend ReadOnly Property Description() As String
+    Friend ReadOnly Property Description() As String Implements PowerMILL.IPowerMILLPlugin.Description
         Get
             Dim VersionInfo = Reflection.Assembly.GetExecutingAssembly.GetName.Version
             Dim sVersion = VersionInfo.Major & "." & VersionInfo.Minor & "." & VersionInfo.Build & "." & VersionInfo.Revision
@@ -246,26 +246,26 @@ Public Class PowerMILLPlugIn
         PublicFunctions.DisplayOptionsForm(oPM)
     End Sub
 
-    Friend ReadOnly Property HasOptions() As Boolean
+    Friend ReadOnly Property HasOptions() As Boolean Implements PowerMILL.IPowerMILLPlugin.HasOptions
         Get
             Return True
         End Get
     End Property
 
-    Friend Sub MinPowerMILLVersion(ByRef pMajor As Integer, ByRef pMinor As Integer, ByRef pIssue As Integer)
+    Friend Sub MinPowerMILLVersion(ByRef pMajor As Integer, ByRef pMinor As Integer, ByRef pIssue As Integer) Implements PowerMILL.IPowerMILLPlugin.MinPowerMILLVersion
         '\/--- Alter these values to match the minimum PowerMill version (And Min_Major in PowerMillRobotPlugin) for the plugin to work correctly.
         pMajor = clsApplication._MinimumPlugInVersionMajor
         pMinor = clsApplication._MinimumPlugInVersionMinor
         pIssue = clsApplication._MinimumPlugInVersionRevision
     End Sub
 
-    Friend ReadOnly Property Name() As String
+    Friend ReadOnly Property Name() As String Implements PowerMILL.IPowerMILLPlugin.Name
         Get
             Return clsApplication._ApplicationPluginName
         End Get
     End Property
 
-    Friend Sub PluginIconBitmap(ByRef pFormat As PMPG, ByRef pPixelData() As Byte, ByRef pWidth As Integer, ByRef pHeight As Integer)
+    Friend Sub PluginIconBitmap(ByRef pFormat As PMPG, ByRef pPixelData() As Byte, ByRef pWidth As Integer, ByRef pHeight As Integer) Implements PowerMILL.IPowerMILLPlugin.PluginIconBitmap
         GetBitmap(My.Resources.resIcon.PRI32_1, pFormat, pPixelData, pWidth, pHeight)
     End Sub
 
@@ -466,7 +466,7 @@ Public Class PowerMILLPlugIn
         '\/------------------ ONLY CHANGE ABOVE HERE ----------------------------------------------------------------
     End Sub
 
-    Friend Sub Version(ByRef pMajor As Integer, ByRef pMinor As Integer, ByRef pIssue As Integer)
+    Friend Sub Version(ByRef pMajor As Integer, ByRef pMinor As Integer, ByRef pIssue As Integer) Implements PowerMILL.IPowerMILLPlugin.Version
         pMajor = clsApplication._ApplicationVersionMajor
         pMinor = clsApplication._ApplicationVersionMinor
         pIssue = clsApplication._ApplicationVersionRevision
@@ -625,7 +625,7 @@ Public Class PowerMILLPlugIn
         End Select
     End Function
 
-    Friend Sub PaneTitleBitmap(ByVal PaneIndex As Integer, ByRef pFormat As PMPG, ByRef pPixelData() As Byte, ByRef pWidth As Integer, ByRef pHeight As Integer)
+    Friend Sub PaneTitleBitmap(ByVal PaneIndex As Integer, ByRef pFormat As PMPG, ByRef pPixelData() As Byte, ByRef pWidth As Integer, ByRef pHeight As Integer) Implements PowerMILL.IPowerMILLPluginPane.PaneTitleBitmap
 
         Select Case PaneIndex
             Case enumPane.Remote
@@ -708,7 +708,7 @@ Public Class PowerMILLPlugIn
     End Function
 
 
-    Friend Sub TabTitleBitmap(ByVal TabIndex As Integer, ByRef pFormat As PMPG, ByRef pPixelData() As Byte, ByRef pWidth As Integer, ByRef pHeight As Integer)
+    Friend Sub TabTitleBitmap(ByVal TabIndex As Integer, ByRef pFormat As PMPG, ByRef pPixelData() As Byte, ByRef pWidth As Integer, ByRef pHeight As Integer) Implements PowerMILL.IPowerMILLPluginTab.TabTitleBitmap
         Select Case TabIndex
             Case enumTab.Replay  ' Add case statements for other plugin tabs
                 GetBitmap(My.Resources.resIcon.PRI24_1, pFormat, pPixelData, pWidth, pHeight)
@@ -761,7 +761,7 @@ Public Class PowerMILLPlugIn
     ''' 
     ''' Convert the PNG to byte data PixelData (in PMPG format) containing the bitmap image information.
     ''' </summary>
-    Friend Shared Sub GetBitmap(PngImage As Drawing.Image, ByRef pFormat As PMPG, ByRef pixels() As Byte, ByRef width As Integer, ByRef height As Integer)
+    Friend Shared Sub GetBitmap(PngImage As System.Drawing.Image, ByRef pFormat As PMPG, ByRef pixels() As Byte, ByRef width As Integer, ByRef height As Integer)
         ' Failure values are set first, so every early exit reports PMILL_BITMAP_FORMAT_FAIL
         ' with no pixels and zero size. That includes the unsupported-format branch.
         pFormat = PMPG.PMILL_BITMAP_FORMAT_FAIL

@@ -104,6 +104,28 @@ Class PowerMILLProject
     End Sub
 
     ''' <summary>
+    ''' Fills the Robot Cell pane's setup list from the robot configuration: "Default (as *.mtd)"
+    ''' first, then the setups, and selects the default setup when one is set.
+    ''' </summary>
+    Public Shared Sub LoadRobotCellConfigurationList()
+        Dim oCombo As ComboBox = GlobalVariables.oRobotCell.CboRobotSetup
+        oCombo.Items.Clear()
+        oCombo.Items.Add(Translate("Default (as *.mtd)"))
+        Dim SetupNode As Xml.XmlNode = Robot.Configuration.XmlDOM.Xml.DocumentElement.SelectSingleNode("/Config/Setups")
+        If SetupNode IsNot Nothing Then
+            For Each oSetup As Xml.XmlNode In SetupNode.ChildNodes
+                If oSetup.Name.ToUpper(GlobalVariables._InvariantCulture) <> "#COMMENT" Then oCombo.Items.Add(oSetup.Attributes("Name").InnerText)
+            Next
+        End If
+        Dim sDefault As String = Robot.Configuration.XmlDOM.ReadAttribute("Setups", "Default")
+        If sDefault <> "" AndAlso oCombo.Items.Contains(sDefault) Then
+            oCombo.SelectedItem = sDefault
+        Else
+            oCombo.SelectedIndex = 0
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Update the tool combobox
     ''' </summary>
     Public Shared Sub UpdateAllToolCombobox()

@@ -33,6 +33,37 @@ Partial Friend Class PowerMillRobot
         End Function
 
         ''' <summary>
+        ''' The label of a rotation (R1..R4) of a tool or base: Rz, Ry, Rx when the teach pendant
+        ''' shows Euler ZYX angles, else the robot maker's name for it (R4 only for quaternions).
+        ''' </summary>
+        Public Shared Function GetRobotRotationsUsingCurrentConvention(ByVal Rotation As Enumerators.Rotations, ByVal ToolOrBase As Enums.ToolBase) As String
+            If GlobalVariables.oAppConfig.TeachPendantRotaryConvention = Enums.RotaryConvention.EulerZYXr OrElse GlobalVariables.Robot Is Nothing Then
+                Select Case Rotation
+                    Case Enumerators.Rotations.R1
+                        Return "Rz"
+                    Case Enumerators.Rotations.R2
+                        Return "Ry"
+                    Case Enumerators.Rotations.R3
+                        Return "Rx"
+                    Case Else
+                        Return ""
+                End Select
+            End If
+            Return GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Rotation)
+        End Function
+
+        ''' <summary>
+        ''' Shows the axis names of the Robot Control pane in the style chosen in the options.
+        ''' </summary>
+        Public Shared Sub DisplayAxisNameUsingPreferences()
+            If GlobalVariables.Robot Is Nothing OrElse GlobalVariables.oRemote Is Nothing Then Exit Sub
+            For iLoop As Integer = 1 To GlobalVariables._TotalNumberOfAxis
+                Dim Joint As Enumerators.Joint = RobotSimulationLibrary.PublicFunctions.GetJointFromIndex(iLoop)
+                If GlobalVariables.Robot.Axis(Joint).Address <> "" Then GlobalVariables.oRemote(Joint).AxisName = GetRobotAxisNameUsingCurrentConvention(Joint)
+            Next
+        End Sub
+
+        ''' <summary>
         ''' Sets one priority on the six robot axes and hands back the ones they had, for
         ''' SetRobotAxesPriority to restore.
         ''' </summary>

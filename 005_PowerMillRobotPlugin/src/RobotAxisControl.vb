@@ -243,6 +243,16 @@ Friend Class RobotAxisControl
         End Set
     End Property
 
+    ''' <summary>
+    ''' The value of this joint in the host's current robot position, read again from the host when
+    ''' ForceReread is set (as saved in a positions file).
+    ''' </summary>
+    Public ReadOnly Property CurrentPowerMillValue(ByVal ForceReread As Boolean) As Double
+        Get
+            Return PowerMILLProject.CurrentRobotPosition(ForceReread).Axis(oJoint)
+        End Get
+    End Property
+
     Public Property Address() As String
         Get
             Return oAddress

@@ -228,7 +228,7 @@ Friend Class Translations
     Public Shared Function Translate(Key As String) As String
         Try
             ' Checks for support of Translate
-            If Not String.IsNullOrEmpty(opServices.RequestInformation("SupportsTranslation")) Then
+            If Not String.IsNullOrEmpty(PowerMILLPlugIn.opServices.RequestInformation("SupportsTranslation")) Then
                 ' Visual Basic string literals have no escape sequences, so a key written with the
                 ' two characters "\n" becomes a real line feed before the lookup. Key is
                 ' reassigned here, so if the lookup below fails, the text returned has line feeds
@@ -238,7 +238,7 @@ Friend Class Translations
                 ' A doubled "%%" in the host's text is reduced to a single "%". If the host
                 ' returns Nothing, Replace throws and the catch below returns the English key
                 ' instead.
-                Return opServices.Translate(Key).Replace("%%", "%")
+                Return PowerMILLPlugIn.opServices.Translate(Key).Replace("%%", "%")
             End If
         Catch ex As Exception
             'do nothing

@@ -62,6 +62,19 @@ Friend Class clsApplication
         oXml.WriteAttribute(Section, Attribute, Convert.ToString(Value, CultureInfo.InvariantCulture))
     End Sub
 
+    ''' <summary>
+    ''' Whether the simulation file of an activated toolpath is loaded in the replay toolbar: the
+    ''' option "Load toolpath simulation (if exists)", and, when set, "only if the simulation file
+    ''' is smaller than" LoadToolPathSimulationFileSize Kb.
+    ''' </summary>
+    Default Public ReadOnly Property AutoLoadSimulation(ByVal RobSimFilePath As String) As Boolean
+        Get
+            If Not TransformToolpathSimulation OrElse Not File.Exists(RobSimFilePath) Then Return False
+            If Not LoadToolPathSimulationMaxSize Then Return True
+            Return New FileInfo(RobSimFilePath).Length / 1024 <= LoadToolPathSimulationFileSize
+        End Get
+    End Property
+
 #Region "Folders"
     ''' <summary>
     ''' The library shipped beside the plug-in (Library\Robots, Library\PostProcessors).
@@ -235,7 +248,7 @@ Friend Class clsApplication
 
     Public Property LoadToolPathSimulationFileSize() As Double
         Get
-            Return ToDouble(ReadSetting("Simulation", "LoadToolPathSimulationFileSize", 50.0))
+            Return ToDouble(ReadSetting("Simulation", "LoadToolPathSimulationFileSize", 500.0))
         End Get
         Set(ByVal value As Double)
             WriteSetting("Simulation", "LoadToolPathSimulationFileSize", value)
@@ -532,7 +545,7 @@ Friend Class clsApplication
 
     Public Property TransformToolpathSimulation() As Boolean
         Get
-            Return CBool(ReadSetting("Simulation", "TransformToolpathSimulation", False))
+            Return CBool(ReadSetting("Simulation", "TransformToolpathSimulation", True))
         End Get
         Set(ByVal value As Boolean)
             WriteSetting("Simulation", "TransformToolpathSimulation", value)

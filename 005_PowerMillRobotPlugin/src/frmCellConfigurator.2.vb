@@ -148,7 +148,7 @@ Partial Friend Class frmCellConfigurator
                     ' Comment nodes under Setups are skipped. The invariant-culture upper-casing
                     ' keeps the "#COMMENT" test independent of the user's culture. Every other
                     ' child node is expected to carry a "Name" attribute.
-                    If oSetup.Name.ToUpper(_InvariantCulture) <> "#COMMENT" Then
+                    If oSetup.Name.ToUpper(GlobalVariables._InvariantCulture) <> "#COMMENT" Then
                         CboRobotSetup.Items.Add(oSetup.Attributes("Name").InnerText)
                     End If
                 Next

@@ -343,7 +343,7 @@ Partial Friend Class frmCellConfigurator
                                         ' A missing Type throws, which unchecks tool control and
                                         ' skips every later attribute. An unrecognised Type falls
                                         ' back to free.
-                                        Select Case oSetupNode.Attributes("Type").InnerText.ToUpper(_InvariantCulture)
+                                        Select Case oSetupNode.Attributes("Type").InnerText.ToUpper(GlobalVariables._InvariantCulture)
                                             Case "FREE"
                                                 SetToolWorkplaneFree()
                                             Case "GIVEN"
@@ -360,7 +360,7 @@ Partial Friend Class frmCellConfigurator
 
                                         ' Space is required. An unknown value selects index 1
                                         ' (toolpath), and only "MACHINETOOL" selects index 0.
-                                        Select Case oSetupNode.Attributes("Space").InnerText.ToUpper(_InvariantCulture)
+                                        Select Case oSetupNode.Attributes("Space").InnerText.ToUpper(GlobalVariables._InvariantCulture)
                                             Case "MACHINETOOL"
                                                 CboToolpathMachineSpace.SelectedIndex = 0
                                             Case "TOOLPATH"
@@ -413,7 +413,7 @@ Partial Friend Class frmCellConfigurator
                                 'Tool Axis
                                 If oSetupNode.Name.ToUpper = "TOOLAXISCONTROL" Then
                                     Try
-                                        Select Case oSetupNode.Attributes("Type").InnerText.ToUpper(_InvariantCulture)
+                                        Select Case oSetupNode.Attributes("Type").InnerText.ToUpper(GlobalVariables._InvariantCulture)
                                             Case "NONE"
                                                 SetToolAxisFree()
                                             Case "DIRECTION"
@@ -428,7 +428,7 @@ Partial Friend Class frmCellConfigurator
                                         ' Plane ends in the catch and resets to free. Any plane
                                         ' other than XY, YZ or ZX is treated as a custom direction
                                         ' and needs I, J and K.
-                                        Select Case oSetupNode.Attributes("Plane").InnerText.ToUpper(_InvariantCulture)
+                                        Select Case oSetupNode.Attributes("Plane").InnerText.ToUpper(GlobalVariables._InvariantCulture)
                                             Case "XY"
                                                 RadXY.Checked = True
                                             Case "YZ"
@@ -563,6 +563,13 @@ Partial Friend Class frmCellConfigurator
             MessageBox.Show("GetSetupNode -> Error in Robot Setups " & ex.Message, "PowerMill Robot", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' The name of the setup used by default (Setups/@Default), "" for the robot as in the MTD file.
+    ''' </summary>
+    Private Function GetDefaultCellConfiguration() As String
+        Return oSetup.ReadAttribute("Setups", "Default")
     End Function
 
     ''' <summary>

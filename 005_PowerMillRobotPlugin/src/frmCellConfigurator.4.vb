@@ -417,7 +417,7 @@ Partial Friend Class frmCellConfigurator
     Private Sub ButLoadCurrentCellConfig_Click(sender As Object, e As EventArgs) Handles ButLoadCurrentCellConfig.Click
         For Each Elem As ListViewItem In ListAxes.Items
             Dim oJointID As Enumerators.Joint
-            oJointID = PublicFunctions.GetJointFromAddress(Elem.SubItems(1).Text)
+            oJointID = RobotSimulationLibrary.PublicFunctions.GetJointFromAddress(Elem.SubItems(1).Text)
 
             'Priority
             If Elem.SubItems(4).Text <> GetStringFromPriority(Robot.Axis(oJointID).UserDefinedPriority) Then

@@ -1,7 +1,5 @@
-Imports Autodesk.Internal.PowerMILL
 Imports System.Math
 Imports PowerMILL
-Imports Utils = Autodesk.Internal.PowerMILL.Utils
 Imports RobotSimulationLibrary
 Partial Friend Class frmCellConfigurator
     Inherits System.Windows.Forms.Form

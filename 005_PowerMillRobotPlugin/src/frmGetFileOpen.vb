@@ -8,7 +8,7 @@ Friend Class frmGetFileOpen
     Dim sName As String = ""
 
 
-    Sub New(Directory As String, Extension As String, ByVal DisplayDeleteButton As Boolean, oListOfFilesToDisplay As List(Of String))
+    Sub New(Directory As String, Extension As String, ByVal DisplayDeleteButton As Boolean, Optional oListOfFilesToDisplay As List(Of String) = Nothing)
 
         ' Cet appel est requis par le concepteur.
         InitializeComponent()

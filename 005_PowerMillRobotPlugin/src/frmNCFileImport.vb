@@ -82,7 +82,7 @@ Public Class frmNCFileImport
             _FilePath = _Open.FileName 'Extract the selected file path
             ' APT files are converted before TxtTapeFile is set, because setting it raises
             ' TextChanged, which loads the preview and rechecks the import button.
-            If _FilePath.ToUpper(_InvariantCulture).EndsWith(".APT") Then 'Test if the selected file is an APT file taht needs to be converted to a standard text file
+            If _FilePath.ToUpper(GlobalVariables._InvariantCulture).EndsWith(".APT") Then 'Test if the selected file is an APT file taht needs to be converted to a standard text file
                 APTConverter.ConvertAPTFiletoStandardInputFile(_FilePath, _FilePath) 'Open the APT conversion window
             End If
             Me.TxtTapeFile.Text = _FilePath 'Display the selected file path

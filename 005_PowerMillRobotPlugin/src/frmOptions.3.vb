@@ -1,7 +1,5 @@
-Imports Crc32Checksum
 Imports System.IO
 Imports System.Windows.Markup
-Imports KaeUtility
 
 Partial Friend Class frmOptions
     Inherits System.Windows.Forms.Form

@@ -2,7 +2,6 @@ Imports System
 Imports System.Windows
 Imports System.Windows.Forms
 Imports System.Math
-Imports RobotSimulationLib
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Friend Class frmRobotConfiguration

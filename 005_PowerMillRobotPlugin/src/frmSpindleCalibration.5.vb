@@ -3,7 +3,6 @@ Imports RobotSimulationLibrary
 Partial Friend Class frmSpindleCalibration
     Inherits System.Windows.Forms.Form
 
-    Public Property EditMode As Boolean
 
     'If checked indicates that axis measure 3 is defined.
     Private Sub ChkLPMeas3_CheckedChanged(sender As Object, e As System.EventArgs) Handles ChkLPMeas3.CheckedChanged

@@ -1030,7 +1030,7 @@ Friend Class frmTableCalibration
             oToolMatrix3x3.Normalize()
             Dim invertMatrix As Matrix3x3 = RobotSimulationLibrary.MathTools.Matrix.GetInvertMatrix(oToolMatrix3x3)
 
-            CreateRobotWorkplane(Translations.Translate("Spindle calibration"), position, invertMatrix.VectorZ, invertMatrix.VectorX, flangeWp)
+            Functions.CreateRobotWorkplane(Translations.Translate("Spindle calibration"), position, invertMatrix.VectorZ, invertMatrix.VectorX, flangeWp)
         Else
             MessageBox.Show(Translations.Translate("Robot 6th axis workplane (flange) not found") & Environment.NewLine &
                             Translations.Translate("Ensure robot workplane information is correctly set in robot configuration form"),
@@ -1061,7 +1061,7 @@ Friend Class frmTableCalibration
             oToolMatrix3x3.Normalize()
             Dim invertMatrix As Matrix3x3 = RobotSimulationLibrary.MathTools.Matrix.GetInvertMatrix(oToolMatrix3x3)
 
-            CreateRobotWorkplane(Translations.Translate("Table calibration"), position, invertMatrix.VectorZ, invertMatrix.VectorX, flangeWp)
+            Functions.CreateRobotWorkplane(Translations.Translate("Table calibration"), position, invertMatrix.VectorZ, invertMatrix.VectorX, flangeWp)
 
         Else
             MessageBox.Show(Translations.Translate("Robot world workplane not found") & Environment.NewLine &

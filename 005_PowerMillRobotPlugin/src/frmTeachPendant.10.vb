@@ -31,7 +31,7 @@ Partial Class frmTeachPendant
             Dim R4 As Double = TxtCoordPositionR4.Value
 
             Dim oFinalRotationMatrix3x3 As RobotSimulationLibrary.MathObjects.Matrix3x3
-            If GlobalVariables.oAppConfig.TeachPendantRotaryConvention = RobotSimulationLibrary.Enumerators.OrientationConventionTypes.OrientationRotaryConvention Then
+            If GlobalVariables.oAppConfig.TeachPendantRotaryConvention = Enums.RotaryConvention.Robot Then
                 'We get the tool data convention obtained from the controller
                 If GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.EULER_ANGLES Then
                     ' Euler input follows the point definition convention of the robot, not the
@@ -150,11 +150,11 @@ Partial Class frmTeachPendant
             GlobalVariables.Pmill.DialogsAndMessagesOFF()
             Dim MovingIsOK As Boolean = True
             If JogCoordinateSystem = Jog.HEAD Then
-                MovingIsOK = PowerMILLFun.GoToPowerMILLPoint(oSimuPointClicked, oSimuHeadPoint, RobotSimulationLibrary.Enumerators.JogType.JOG_HEAD, Me(RobotSimulationLibrary.Enumerators.RobotMoveType.MoveLINAfterJogging), Me(RobotSimulationLibrary.Enumerators.RobotMoveType.MovePTPAfterJogging))
+                MovingIsOK = PowerMILLFun.GoToPowerMILLPoint(oSimuPointClicked, oSimuHeadPoint, RobotSimulationLibrary.Enumerators.JogType.JOG_HEAD, JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MoveLINAfterJogging), JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MovePTPAfterJogging))
             ElseIf JogCoordinateSystem = Jog.TABLE Then
-                MovingIsOK = PowerMILLFun.GoToPowerMILLPoint(oSimuPointClicked, oSimuHeadPoint, RobotSimulationLibrary.Enumerators.JogType.JOG_TABLE, Me(RobotSimulationLibrary.Enumerators.RobotMoveType.MoveLINAfterJogging), Me(RobotSimulationLibrary.Enumerators.RobotMoveType.MovePTPAfterJogging))
+                MovingIsOK = PowerMILLFun.GoToPowerMILLPoint(oSimuPointClicked, oSimuHeadPoint, RobotSimulationLibrary.Enumerators.JogType.JOG_TABLE, JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MoveLINAfterJogging), JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MovePTPAfterJogging))
             Else
-                MovingIsOK = PowerMILLFun.GoToPowerMILLPoint(oSimuPointClicked, oSimuHeadPoint, RobotSimulationLibrary.Enumerators.JogType.JOG_ROBOT, Me(RobotSimulationLibrary.Enumerators.RobotMoveType.MoveLINAfterJogging), Me(RobotSimulationLibrary.Enumerators.RobotMoveType.MovePTPAfterJogging))
+                MovingIsOK = PowerMILLFun.GoToPowerMILLPoint(oSimuPointClicked, oSimuHeadPoint, RobotSimulationLibrary.Enumerators.JogType.JOG_ROBOT, JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MoveLINAfterJogging), JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MovePTPAfterJogging))
             End If
             GlobalVariables.Pmill.DialogsAndMessagesON()
 
@@ -462,7 +462,7 @@ Partial Class frmTeachPendant
         GlobalVariables.Pmill.DialogsAndMessagesOFF()
 
         ' The current point is passed as the start of an axis-by-axis jog.
-        Dim MovingIsOK As Boolean = PowerMILLFun.GoToPowerMILLPoint(oPowerMillSimuPointToMove, oCurrentPowerMILLSimuPoint, RobotSimulationLibrary.Enumerators.JogType.JOG_AXIS_BY_AXIS, Me(RobotSimulationLibrary.Enumerators.RobotMoveType.MoveLINAfterJogging), Me(RobotSimulationLibrary.Enumerators.RobotMoveType.MovePTPAfterJogging))
+        Dim MovingIsOK As Boolean = PowerMILLFun.GoToPowerMILLPoint(oPowerMillSimuPointToMove, oCurrentPowerMILLSimuPoint, RobotSimulationLibrary.Enumerators.JogType.JOG_AXIS_BY_AXIS, JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MoveLINAfterJogging), JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MovePTPAfterJogging))
         GlobalVariables.Pmill.DialogsAndMessagesON()
         PowerMILLFun.ExecuteCommonActionAfterJog()
 

@@ -50,9 +50,9 @@ Partial Friend Class frmTeachPendant
 #Region " JOG "
 
     Public Sub JogRotateTABLE(Axis As XYZ, Direction As Direction, Value As Double)
-        ' RobotSpace.JogTool selects the table-frame rotation. Every other space falls through to
+        ' RobotSpace.Robot selects the table-frame rotation. Every other space falls through to
         ' machine-tool space.
-        If oCurrentRobotSpace = RobotSpace.JogTool Then
+        If oCurrentRobotSpace = RobotSpace.Robot Then
             JogRotateTABLEAroundTable(Axis, Direction, Value)
         Else
             JogRotateTABLEInMachineToolSpace(Axis, Direction, Value)
@@ -60,8 +60,8 @@ Partial Friend Class frmTeachPendant
     End Sub
 
     Public Sub JogMoveTABLE(Axis As XYZ, Direction As Direction, Value As Double)
-        ' Same dispatch as JogRotateTABLE: only RobotSpace.JogTool uses the table's own axes.
-        If oCurrentRobotSpace = RobotSpace.JogTool Then
+        ' Same dispatch as JogRotateTABLE: only RobotSpace.Robot uses the table's own axes.
+        If oCurrentRobotSpace = RobotSpace.Robot Then
             JogMoveTABLEAlongTable(Axis, Direction, Value)
         Else
             JogMoveTABLEInMachineToolSpace(Axis, Direction, Value)

@@ -262,7 +262,7 @@ Partial Friend Class frmTeachPendant
             '* Update results
 
             'based on PRIPost guess
-            If GlobalVariables.oAppConfig.TeachPendantRotaryConvention = ToolDefinitionConvention.EulerZYX Then
+            If GlobalVariables.oAppConfig.TeachPendantRotaryConvention = Enums.RotaryConvention.EulerZYXr Then
                 If Robot.ToolDataConventionType = RotaryConventionType.Quaternion Then
                     TxtCoordPositionR1.Text = Format(oNewPoint.Q1, "0.000000")
                     TxtCoordPositionR2.Text = Format(oNewPoint.Q2, "0.000000")
@@ -329,7 +329,7 @@ Partial Friend Class frmTeachPendant
             TxtA1.Text = Format(oPM_NewPoint.A1, "0.000")
             TxtA2.Text = Format(oPM_NewPoint.A2, "0.000")
             If Robot.Configuration.LinkedMotionA2A3 Then
-                Dim sens = GetRobotLinkedMotionDirection(Robot)
+                Dim sens = RobotSimulationLibrary.PublicFunctions.GetRobotLinkedMotionDirection(Robot)
                 ' The displayed A3 removes the A2 share of the linked motion. For example, with A3
                 ' = 10, A2 = 30 and sens = 1, the display is 10 + 30 * 1 * -1 = -20. The limit
                 ' colour for A3 is checked against the unadjusted oPM_NewPoint.A3.
@@ -544,7 +544,7 @@ Partial Friend Class frmTeachPendant
                 Case Jog.HEAD
                     ' HEAD in robot space jogs like the tool system. In machine-tool space the
                     ' tool moves along X instead.
-                    If oCurrentRobotSpace = RobotMoveSpace.RobotSpace Then
+                    If oCurrentRobotSpace = RobotSpace.Robot Then
                         If Robot.Configuration.PartPosition = PartPosition.Front Then
                             JogTCP(JogDirection.XPos, JogSpeed(AxisType.Linear))
                         Else

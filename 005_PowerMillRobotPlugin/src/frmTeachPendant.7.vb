@@ -32,7 +32,7 @@ Partial Friend Class frmTeachPendant
                 Case Jog.HEAD
                     ' In machine-tool space HEAD follows the button's own axis and sign (X
                     ' negative), not the swapped tool-frame mapping.
-                    If oCurrentRobotSpace = RobotSpace.cMachineTool Then
+                    If oCurrentRobotSpace = RobotSpace.MachineTool Then
                         JogMoveTOOLInMachineToolSpace(Enumerators.XYZ.X, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Linear))
                     Else
                         ' This repeats the TCPTool mapping above. If one branch changes, change
@@ -79,7 +79,7 @@ Partial Friend Class frmTeachPendant
                         JogTCP(Enumerators.JogDirection.PosX, JogSpeed(Enumerators.AxisType.Linear))
                     End If
                 Case Jog.HEAD
-                    If oCurrentRobotSpace = RobotSpace.cMachineTool Then
+                    If oCurrentRobotSpace = RobotSpace.MachineTool Then
                         JogMoveTOOLInMachineToolSpace(Enumerators.XYZ.Y, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Linear))
                     Else
                         If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
@@ -119,7 +119,7 @@ Partial Friend Class frmTeachPendant
                         JogTCP(Enumerators.JogDirection.NegX, JogSpeed(Enumerators.AxisType.Linear))
                     End If
                 Case Jog.HEAD
-                    If oCurrentRobotSpace = RobotSpace.cMachineTool Then
+                    If oCurrentRobotSpace = RobotSpace.MachineTool Then
                         JogMoveTOOLInMachineToolSpace(Enumerators.XYZ.Y, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Linear))
                     Else
                         If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
@@ -158,7 +158,7 @@ Partial Friend Class frmTeachPendant
                         JogTCP(Enumerators.JogDirection.NegZ, JogSpeed(Enumerators.AxisType.Linear))
                     End If
                 Case Jog.HEAD
-                    If oCurrentRobotSpace = RobotSpace.cMachineTool Then
+                    If oCurrentRobotSpace = RobotSpace.MachineTool Then
                         JogMoveTOOLInMachineToolSpace(Enumerators.XYZ.Z, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Linear))
                     Else
                         If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
@@ -197,7 +197,7 @@ Partial Friend Class frmTeachPendant
                         JogTCP(Enumerators.JogDirection.PosZ, JogSpeed(Enumerators.AxisType.Linear))
                     End If
                 Case Jog.HEAD
-                    If oCurrentRobotSpace = RobotSpace.cMachineTool Then
+                    If oCurrentRobotSpace = RobotSpace.MachineTool Then
                         JogMoveTOOLInMachineToolSpace(Enumerators.XYZ.Z, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Linear))
                     Else
                         If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
@@ -251,7 +251,7 @@ Partial Friend Class frmTeachPendant
             Case Jog.TCPTool
                 JogTCP(Enumerators.JogDirection.PosRX, JogSpeed(Enumerators.AxisType.Angular))
             Case Jog.HEAD
-                If oCurrentRobotSpace = RobotSpace.cMachineTool Then
+                If oCurrentRobotSpace = RobotSpace.MachineTool Then
                     ' In machine-tool space HEAD rotates about the machine X axis. In any other
                     ' space it rotates about the tool axis through JogTCP.
                     JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.X, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Angular))
@@ -278,7 +278,7 @@ Partial Friend Class frmTeachPendant
             Case Jog.TCPTool
                 JogTCP(Enumerators.JogDirection.NegRX, JogSpeed(Enumerators.AxisType.Angular))
             Case Jog.HEAD
-                If oCurrentRobotSpace = RobotSpace.cMachineTool Then
+                If oCurrentRobotSpace = RobotSpace.MachineTool Then
                     JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.X, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Angular))
                 Else
                     JogTCP(Enumerators.JogDirection.NegRX, JogSpeed(Enumerators.AxisType.Angular))
@@ -301,7 +301,7 @@ Partial Friend Class frmTeachPendant
             Case Jog.TCPTool
                 JogTCP(Enumerators.JogDirection.PosRY, JogSpeed(Enumerators.AxisType.Angular))
             Case Jog.HEAD
-                If oCurrentRobotSpace = RobotSpace.cMachineTool Then
+                If oCurrentRobotSpace = RobotSpace.MachineTool Then
                     JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.Y, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Angular))
                 Else
                     JogTCP(Enumerators.JogDirection.PosRY, JogSpeed(Enumerators.AxisType.Angular))
@@ -324,7 +324,7 @@ Partial Friend Class frmTeachPendant
             Case Jog.TCPTool
                 JogTCP(Enumerators.JogDirection.NegRY, JogSpeed(Enumerators.AxisType.Angular))
             Case Jog.HEAD
-                If oCurrentRobotSpace = RobotSpace.cMachineTool Then
+                If oCurrentRobotSpace = RobotSpace.MachineTool Then
                     JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.Y, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Angular))
                 Else
                     JogTCP(Enumerators.JogDirection.NegRY, JogSpeed(Enumerators.AxisType.Angular))
@@ -347,7 +347,7 @@ Partial Friend Class frmTeachPendant
             Case Jog.TCPTool
                 JogTCP(Enumerators.JogDirection.PosRZ, JogSpeed(Enumerators.AxisType.Angular))
             Case Jog.HEAD
-                If oCurrentRobotSpace = RobotSpace.cMachineTool Then
+                If oCurrentRobotSpace = RobotSpace.MachineTool Then
                     JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.Z, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Angular))
                 Else
                     JogTCP(Enumerators.JogDirection.PosRZ, JogSpeed(Enumerators.AxisType.Angular))
@@ -370,7 +370,7 @@ Partial Friend Class frmTeachPendant
             Case Jog.TCPTool
                 JogTCP(Enumerators.JogDirection.NegRZ, JogSpeed(Enumerators.AxisType.Angular))
             Case Jog.HEAD
-                If oCurrentRobotSpace = RobotSpace.cMachineTool Then
+                If oCurrentRobotSpace = RobotSpace.MachineTool Then
                     JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.Z, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Angular))
                 Else
                     JogTCP(Enumerators.JogDirection.NegRZ, JogSpeed(Enumerators.AxisType.Angular))

@@ -350,7 +350,7 @@ Partial Friend Class frmTeachPendant
     ''' Messages are suppressed while a program loads. Empty text clears only a red warning, so a
     ''' black status message stays until it is replaced.
     ''' </summary>
-    Friend Sub DisplayInformation(ByVal Text As String, ByVal IsWarning As Boolean)
+    Friend Sub DisplayInformation(ByVal Text As String, Optional ByVal IsWarning As Boolean = False)
         If IsLoadingProgram = True Then Exit Sub
 
         If Text = "" Then
@@ -549,13 +549,13 @@ Partial Friend Class frmTeachPendant
             ' Indexes 1 to 18 cover A1-A6 and E1-E12 (6 + 12 = 18). Each existing joint not
             ' controlled by the external axis configuration takes its current value. Those joints
             ' stay in place, and only the rest go to HomePosition.
-            Dim aJoint As Joint = PublicFunctions.GetJointFromIndex(iJoint)
+            Dim aJoint As Joint = RobotSimulationLibrary.PublicFunctions.GetJointFromIndex(iJoint)
             If GlobalVariables.Robot.Axis(aJoint).Exists AndAlso Not GlobalVariables.Robot.Configuration.IsExternalAxisControlled(aJoint) Then
                 oHomeAxisSet.Axis(aJoint) = PowerMILLProject.CurrentRobotPosition(False).Axis(aJoint)
             End If
         Next
 
-        PowerMILLFun.GoToPowerMILLPoint(New PowerMILLSimuPoint(oHomeAxisSet.ToString(), Nothing, Nothing, False), PowerMILLProject.CurrentRobotPosition(False), JogType.Simple, IsFullJointMoveOnly(RobotMoveType.JointMotion), IsFullJointMoveOnly(RobotMoveType.LinearInJoint), True)
+        PowerMILLFun.GoToPowerMILLPoint(New PowerMILLSimuPoint(oHomeAxisSet.ToString(), Nothing, Nothing, False), PowerMILLProject.CurrentRobotPosition(False), JogType.Simple, JogSpeedSmoothing(RobotMoveType.JointMotion), JogSpeedSmoothing(RobotMoveType.LinearInJoint), True)
         TSButHome.Enabled = True
     End Sub
 

@@ -37,12 +37,12 @@ Partial Friend Class frmTeachPendant
     Dim FilePath As String = FOpen.FileName
     Me.TeachMode = enumTeachMode.Play
 
-    RTCP = False
+    GlobalProperties.RTCP = False
     ' Collision checking is turned off while the file is replayed point by point and restored at
     ' the end of the load.
-    Dim CollisionCheckingState As Boolean = CollisionChecking
+    Dim CollisionCheckingState As Boolean = GlobalProperties.CollisionChecking
     If CollisionCheckingState Then
-      CollisionChecking = False
+      GlobalProperties.CollisionChecking = False
     End If
 
     Dim FileR As StreamReader = New StreamReader(FilePath)
@@ -87,7 +87,7 @@ Partial Friend Class frmTeachPendant
     Me.DisplayScreen(enumScreen.Program)
 
     If CollisionCheckingState Then
-      CollisionChecking = True
+      GlobalProperties.CollisionChecking = True
     End If
 
     Me.IsLoadingProgram = False
@@ -325,8 +325,8 @@ Partial Friend Class frmTeachPendant
       Me.ButTLPlay.Enabled = False
       Me.ToolStripMain.Enabled = False
       Me.ToolStripMain.Refresh()
-      If RTCP Then
-        RTCP = False
+      If GlobalProperties.RTCP Then
+        GlobalProperties.RTCP = False
       End If
 
       Dim CurrentIndex As Integer = Me.ListPoints.SelectedIndex
@@ -392,8 +392,8 @@ Partial Friend Class frmTeachPendant
 
     If Me.TeachMode <> enumTeachMode.Play Then
       Me.UpdateTLButtonStatus()
-      If RTCP Then
-        RTCP = False
+      If GlobalProperties.RTCP Then
+        GlobalProperties.RTCP = False
       End If
     End If
 

@@ -709,7 +709,7 @@ Friend Class frmWorkplaneCalculation
 
         For Each oWkp In GlobalVariables.Robot.Configuration.Workplanes
             If oWkp.Name = CboWorkplaneToCreate.Text Then
-                CreateRobotWorkplane(oWkp)
+                PowerMILLFun.CreateRobotWorkplane(oWkp)
                 Exit For
             End If
         Next

@@ -38,6 +38,11 @@ Friend Class ncToolpath
         End Set
     End Property
 
+    ''' <summary>
+    ''' Set when the NC program's tool change transition was moved onto this entry.
+    ''' </summary>
+    Public Property IsToolTransitionShifted As Boolean
+
     Public Property TransitionPosition() As enumTransitionPosition
         Get
             Return oTransitionPosition
@@ -250,7 +255,7 @@ Friend Class ncToolpath
     End Sub
 
     'Permet de recharger les informations du fichier RobSim
-    Public Function RefreshSimulationFile(ByVal UpdateNCInformations As Boolean, ByVal MoveToStartPoint As Boolean) As Boolean
+    Public Function RefreshSimulationFile(ByVal UpdateNCInformations As Boolean, Optional ByVal MoveToStartPoint As Boolean = False) As Boolean
         ' Home has no file, so it is rebuilt from the current home point.
         If ToolpathType = enumNcEntityType.Home Then
             'Transition

@@ -1,5 +1,4 @@
 Imports System.Windows.Forms
-Imports PowerMillRobotPlugin.usrPMConnector
 Imports RobotSimulationLibrary.MathTools.AxisAngles
 Imports RobotSimulationLibrary.MathTools
 Imports RobotSimulationLibrary.MathObjects

@@ -219,7 +219,7 @@ Partial Friend Class usrPRIPost
                 'Use the output workplane defined by the part coordinate system designed by the workplane selected by the user in PowerMILL
                 OutputWorkplaneMatrix = PowerMILLFun.GetPowerMILLWorkplaneMatrix(CboOrigin.Text)
             Else
-                If GlobalVariables.oPRIProject.FixtureOffsets.Type = Enums.FixtureOffsetType.NoFixtureOffset Then
+                If GlobalVariables.oPRIProject.FixtureOffsets.Type = Enums.FixtureOffsetType.PowerMILLWorkplane Then
                     'Use the output workplane defined by the part coordinate system designed by the workplane selected by the user in PowerMILL
                     OutputWorkplaneMatrix = PowerMILLFun.GetPowerMILLWorkplaneMatrix(CboOrigin.Text)
                 ElseIf GlobalVariables.oPRIProject.FixtureOffsets.Type = Enums.FixtureOffsetType.SingleFixtureOffset Then
@@ -288,7 +288,7 @@ Partial Friend Class usrPRIPost
                             Else
                                 ' Each toolpath receives its fixture offset using the same rules
                                 ' as the output workplane above.
-                                If GlobalVariables.oPRIProject.FixtureOffsets.Type = Enums.FixtureOffsetType.NoFixtureOffset Then
+                                If GlobalVariables.oPRIProject.FixtureOffsets.Type = Enums.FixtureOffsetType.PowerMILLWorkplane Then
                                     '  Add fixturenaffect = 1
                                     NcProgramToolpath.FixtureOffset = GetFixtureOffset(CboOrigin.Text, 1, ofixtureOffsetMatrix, OutputWorkplaneMatrix)
                                 ElseIf GlobalVariables.oPRIProject.FixtureOffsets.Type = Enums.FixtureOffsetType.SingleFixtureOffset Then
@@ -297,7 +297,7 @@ Partial Friend Class usrPRIPost
                                     ' A listed fixture offset whose own Type is NoFixtureOffset
                                     ' still gets an entry, built from its workplane and number
                                     ' through GetFixtureOffset.
-                                    If FO.Type = Enums.FixtureOffsetType.NoFixtureOffset Then
+                                    If FO.Type = Enums.FixtureOffsetType.PowerMILLWorkplane Then
                                         'Add a fixture offset with no values
                                         NcProgramToolpath.FixtureOffset = GetFixtureOffset(FO.Workplane, FO.Number, ofixtureOffsetMatrix, OutputWorkplaneMatrix)
                                     Else
@@ -574,7 +574,7 @@ Partial Friend Class usrPRIPost
             If GlobalVariables.oPRIProject Is Nothing Then
                 PowerMILLFun.ActivateWorkplane(CboOrigin.Text, False)
             Else
-                If GlobalVariables.oPRIProject.FixtureOffsets.Type = Enums.FixtureOffsetType.NoFixtureOffset Then
+                If GlobalVariables.oPRIProject.FixtureOffsets.Type = Enums.FixtureOffsetType.PowerMILLWorkplane Then
                     PowerMILLFun.ActivateWorkplane(CboOrigin.Text, False)
                 ElseIf GlobalVariables.oPRIProject.FixtureOffsets.Type = Enums.FixtureOffsetType.SingleFixtureOffset Then
                     ' Combo index 0 maps to fixture offset 1, index 1 to 2, and so on, matching

@@ -250,6 +250,24 @@ Partial Friend Class usrPRIPost
 	End Sub
 
 	''' <summary>
+	''' The menu of the Open button: the NC programs (.Robnc) of the library, then the file dialog.
+	''' </summary>
+	Private Function CreateNCProgramListMenu() As ContextMenuStrip
+		Dim oMenu As New ContextMenuStrip
+		For Each sFile As String In System.IO.Directory.GetFiles(GlobalVariables.oAppConfig.LibraryOfNCPrograms, "*.Robnc")
+			Dim sPath As String = sFile
+			Dim oItem As New ToolStripMenuItem(System.IO.Path.GetFileNameWithoutExtension(sFile))
+			AddHandler oItem.Click, Sub() LoadNCProgram(sPath)
+			oMenu.Items.Add(oItem)
+		Next
+		If oMenu.Items.Count > 0 Then oMenu.Items.Add(New ToolStripSeparator)
+		Dim oOpen As New ToolStripMenuItem(Translate("Open") & "...")
+		AddHandler oOpen.Click, Sub() LoadNCProgram()
+		oMenu.Items.Add(oOpen)
+		Return oMenu
+	End Function
+
+	''' <summary>
 	''' Lets the user pick a .Robnc file from the NC programs library, with graphics locked before
 	''' the dialog opens.
 	''' </summary>

@@ -1,11 +1,9 @@
 Imports PowerMillRobot
-Imports PowerMillRobot.Constants
 Imports PowerMillRobot.Functions
 Imports RobotSimulationLibrary.SingularityChecking
 Imports RobotSimulationLibrary
 Imports RobotSimulationLibrary.Enumerators
 Imports RobotSimulationLibrary.PublicFunctions
-Imports PowerMillRobotPlugin.Functions
 Imports RobotSimulationLibrary.MathObjects
 
 Partial Friend Class usrPRIRemote
@@ -129,7 +127,7 @@ Partial Friend Class usrPRIRemote
             Dim oCurrentMachinePosition As New AxisSet
             'update and goto the machine position with axis values from textboxes
             For iLoop As Integer = 1 To 18
-                Dim oJoint As Enumerators.Joint = PublicFunctions.GetJointFromIndex(iLoop)
+                Dim oJoint As Enumerators.Joint = RobotSimulationLibrary.PublicFunctions.GetJointFromIndex(iLoop)
                 If RobotAxis(oJoint).IsActiv Then
                     oCurrentMachinePosition.Axis(oJoint) = RobotAxis(oJoint).Value(True)
                 End If
@@ -492,7 +490,7 @@ Partial Friend Class usrPRIRemote
 
         'Currently we only set external axis for goto homeposition with smooth motion.
         For iLoop As Integer = 1 To 18
-            Dim oJoint As Enumerators.Joint = PublicFunctions.GetJointFromIndex(iLoop)
+            Dim oJoint As Enumerators.Joint = RobotSimulationLibrary.PublicFunctions.GetJointFromIndex(iLoop)
             If GlobalVariables.Robot.Axis(oJoint).Exists AndAlso GlobalVariables.Robot.Configuration.IsExternalAxisControlled(oJoint) = False Then
                 HomePosition.Axis(oJoint) = PowerMILLProject.CurrentRobotPosition(False).Axis(oJoint)
             End If
@@ -581,6 +579,20 @@ Partial Friend Class usrPRIRemote
         CboToolpathMachineSpace.SelectedIndex = 1
     End Sub
 
+
+    ''' <summary>
+    ''' Puts each active axis control on the robot's current position and collapses its range.
+    ''' </summary>
+    Private Sub InitializeAxesControl()
+        Dim oPoint As PowerMILLSimuPoint = PowerMILLProject.CurrentRobotPosition(True)
+        For iLoop As Integer = 1 To 18
+            Dim Joint As RobotSimulationLibrary.Enumerators.Joint = RobotSimulationLibrary.PublicFunctions.GetJointFromIndex(iLoop)
+            If GlobalVariables.Robot.Axis(Joint).Address <> "" Then
+                If oPoint IsNot Nothing Then RobotAxis(Joint).Value(False) = oPoint.Axis(Joint)
+                RobotAxis(Joint).ResetRange()
+            End If
+        Next
+    End Sub
 
     Public Sub LoadRemoteControlConfiguration()
         GlobalVariables.oAppConfig.IsTraceLimitOn = False

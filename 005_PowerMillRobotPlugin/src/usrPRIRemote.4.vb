@@ -351,10 +351,10 @@ Partial Friend Class usrPRIRemote
             ' A4 + 180 is tried first and A4 - 180 only above the maximum. For example, A4 =
             ' 120 with a maximum of 270 gives 300, which is too high, so -60 is used; -60 is
             ' then checked against the minimum only.
-            A4 = RobotAxisA4(True, False) + 180 'Reverse A4 rotation
+            A4 = RobotAxisA4.Value(True, False) + 180 'Reverse A4 rotation
             ' Contrôler que la limite n'est pas atteinte
             If A4 > GlobalVariables.Robot.A4.UserDefineMax Then
-                A4 = RobotAxisA4(True, False) - 180
+                A4 = RobotAxisA4.Value(True, False) - 180
                 ' Contrôler que la limite n'est pas atteinte
                 If A4 < GlobalVariables.Robot.A4.UserDefineMin Then
                     bCanEditA4 = False
@@ -362,7 +362,7 @@ Partial Friend Class usrPRIRemote
             End If
 
 
-            A5 = RobotAxisA5(True, False) * -1 'Reverse A5 rotation
+            A5 = RobotAxisA5.Value(True, False) * -1 'Reverse A5 rotation
             ' Contrôler que la limite n'est pas atteinte
             If A5 > GlobalVariables.Robot.A5.UserDefineMax Or
             A5 < GlobalVariables.Robot.A5.UserDefineMin Then
@@ -378,16 +378,16 @@ Partial Friend Class usrPRIRemote
                 ' 100 with A5 = -30 gives 280; if the maximum is 270, the value falls back to
                 ' -80. Both bounds are checked again afterwards.
                 If A5 >= 0.0 Then
-                    A6 = RobotAxisA6(True, False) - 180
+                    A6 = RobotAxisA6.Value(True, False) - 180
                 Else
-                    A6 = RobotAxisA6(True, False) + 180
+                    A6 = RobotAxisA6.Value(True, False) + 180
                 End If
 
                 ' Contrôler que la limite n'est pas atteinte
-                If A6 > GlobalVariables.Robot.A6.UserDefineMax Then A6 = RobotAxisA6(True, False) - 180
+                If A6 > GlobalVariables.Robot.A6.UserDefineMax Then A6 = RobotAxisA6.Value(True, False) - 180
 
                 ' Contrôler que la limite n'est pas atteinte
-                If A6 < GlobalVariables.Robot.A6.UserDefineMin Then A6 = RobotAxisA6(True, False) + 180
+                If A6 < GlobalVariables.Robot.A6.UserDefineMin Then A6 = RobotAxisA6.Value(True, False) + 180
 
                 ' Contrôler que la limite n'est pas atteinte
                 If A6 > GlobalVariables.Robot.A6.UserDefineMax Then
@@ -406,9 +406,9 @@ Partial Friend Class usrPRIRemote
             ' Si tous les axes peuvent être modifiés, sauvegarder les valeurs dans
             ' les TextBox.
             If bCanEditA5 AndAlso bCanEditA6 AndAlso bCanEditA4 Then
-                RobotAxisA4(True, False) = A4
-                RobotAxisA5(True, False) = A5
-                RobotAxisA6(True, False) = A6
+                RobotAxisA4.Value(True, False) = A4
+                RobotAxisA5.Value(True, False) = A5
+                RobotAxisA6.Value(True, False) = A6
                 GoToPositionFromTextBoxValues()
                 SetRewindButtonToWarningState()
                 Return True

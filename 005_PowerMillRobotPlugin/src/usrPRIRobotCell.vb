@@ -284,7 +284,7 @@ Friend Class usrPRIRobotCell
                                 '************************************************************
                                 ' Recupere les axes
                                 '************************************************************
-                                If oElementProp.Name.ToUpper(_InvariantCulture) = "AXIS" Then
+                                If oElementProp.Name.ToUpper(GlobalVariables._InvariantCulture) = "AXIS" Then
                                     ' If ADDRESS cannot be mapped to a joint, the whole AXIS
                                     ' element is skipped. Each of HOME, MIN, MAX and PRIORITY has
                                     ' its own Try, so a missing or unreadable value skips only
@@ -341,7 +341,7 @@ Friend Class usrPRIRobotCell
                                 '------------------------------------------------
                                 ' TableAttachPoint
                                 '------------------------------------------------
-                                If oElementProp.Name.ToUpper(_InvariantCulture) = "TABLE_ATTACH_POINT" Then
+                                If oElementProp.Name.ToUpper(GlobalVariables._InvariantCulture) = "TABLE_ATTACH_POINT" Then
                                     ' If X, Y or Z fails partway, the coordinates already parsed
                                     ' are kept and the rest keep their MTD values.
                                     Try
@@ -378,7 +378,7 @@ Friend Class usrPRIRobotCell
                                 '------------------------------------------------
                                 ' HeadAttachPoint
                                 '------------------------------------------------
-                                If oElementProp.Name.ToUpper(_InvariantCulture) = "HEAD_ATTACH_POINT" Then
+                                If oElementProp.Name.ToUpper(GlobalVariables._InvariantCulture) = "HEAD_ATTACH_POINT" Then
                                     ' Unlike the table point, I, J, K have no fallback here. A
                                     ' failure anywhere from X to K keeps the values parsed so far
                                     ' and the MTD values for the rest.
@@ -408,7 +408,7 @@ Friend Class usrPRIRobotCell
                                 '------------------------------------------------
                                 ' ToolControl
                                 '------------------------------------------------
-                                If oElementProp.Name.ToUpper(_InvariantCulture) = "TOOLCONTROL" Then
+                                If oElementProp.Name.ToUpper(GlobalVariables._InvariantCulture) = "TOOLCONTROL" Then
                                     Try
                                         ' A missing Type attribute jumps to the outer Catch, which
                                         ' selects Free. Space, the vector and the singularity
@@ -494,7 +494,7 @@ Friend Class usrPRIRobotCell
                                 '------------------------------------------------
                                 ' ToolAxisControl
                                 '------------------------------------------------
-                                If oElementProp.Name.ToUpper(_InvariantCulture) = "TOOLAXISCONTROL" Then
+                                If oElementProp.Name.ToUpper(GlobalVariables._InvariantCulture) = "TOOLAXISCONTROL" Then
                                     Try
                                         Select Case oElementProp.Attributes("Type").InnerText.ToUpper
                                             Case "NONE"
