@@ -1,7 +1,8 @@
 ' Stand-in for the host CAM program (not the real host). Started under Mono + Xvfb:
 '   PowerMILLHost.exe [--project FILE] [--log FILE] [--script FILE] [--locale xx] ASSEMBLY CLASS [ASSEMBLY CLASS ...]
 ' It creates each plug-in class by its full name (as the COM host does), calls it in the host's
-' order (PreInitialise, PowerMILLVersionSuitable where the plug-in has it, Initialise, panes, tabs)
+' order (PreInitialise, PowerMILLVersionSuitable where the plug-in has it, Initialise, its ribbon
+' (DefineTranslatedRibbon) where it has one, panes, tabs)
 ' by name through reflection (an interface member first, as the COM host calls by slot, then a
 ' public one), shows the panes and tabs in one window, sends the command box's lines to
 ' ProcessCommand, runs host macro lines (PluginServices.Execute) and delivers the events the
@@ -150,6 +151,8 @@ Public Class HostForm
         oPlugins.Add(p)
         PluginServices.CallMember(o, "Initialise", p.Token, oServices, Handle.ToInt32())
         p.Name = CStr(PluginServices.CallMember(o, "Name"))
+        ' A plug-in with its own ribbon entries defines them now.
+        If Has(t, "DefineTranslatedRibbon") Then PluginServices.CallMember(o, "DefineTranslatedRibbon")
         oPluginChoice.Items.Add(p.Name)
         oPluginChoice.SelectedIndex = 0
         oServices.Log("Initialised " & p.Name)
