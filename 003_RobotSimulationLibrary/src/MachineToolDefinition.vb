@@ -60,6 +60,15 @@ Public Class MachineToolDefinition
         Return True
       End Get
     End Property
+    ''' <summary>
+    ''' Unit text of the axis, from its type in the mtd: "deg" for a rotary axis, "mm" for a linear one.
+    ''' </summary>
+    Public ReadOnly Property Units As String
+      Get
+        If AxisType = Enumerators.AxisType.Linear Then Return "mm"
+        Return "deg"
+      End Get
+    End Property
     Public ReadOnly Property HasChildAxis As Boolean
       Get
         If ChildAxis Is Nothing Then Return False

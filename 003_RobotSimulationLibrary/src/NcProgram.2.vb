@@ -200,7 +200,7 @@ Partial Public Class NcProgram
         End If
 
         'Some robot are not supporting arcs, similar action need to be taken into account
-        If GlobalVariables.oRobot.PostProcessor.ArcsOutput Then
+        If Not GlobalVariables.oRobot.PostProcessor Is Nothing AndAlso GlobalVariables.oRobot.PostProcessor.ArcsOutput Then
             ' Arc reclassification runs only when the post-processor outputs arcs. Otherwise every
             ' point was already set to Point by SetPointGeometry.
             oPowerMILLSimuPointList = ClearPowerMILLPointListForUnsupportedArcs(oPowerMILLSimuPointList)
@@ -271,7 +271,7 @@ Partial Public Class NcProgram
                     ' since the arc start, including the start and end, is set back to Point. The
                     ' points are changed in place, so the returned list is the same object that
                     ' was passed in.
-                    If oArcInfo.Plane <> Enumerators.Plane.none Then
+                    If oArcInfo.Plane <> Enumerators.Plane.Other Then
 
                         For Each ArcPoint As PowerMILLSimuPoint In ListOfArceStartPoint
                             ArcPoint.PointGeometry = PowerMILLSimuPoint.enumPointGeometry.Point
@@ -287,7 +287,7 @@ Partial Public Class NcProgram
                     ' Unlike the plain ArcEnd case, an arc that closes on a shared start/end point
                     ' is also demoted when GetArcFromThreePoints reports it invalid. After
                     ' demotion this point is re-marked ArcStart so it still opens the next arc.
-                    If Not (oArcInfo.Valid) OrElse oArcInfo.Plane <> Enumerators.Plane.none Then
+                    If Not (oArcInfo.Valid) OrElse oArcInfo.Plane <> Enumerators.Plane.Other Then
                         For Each ArcPoint As PowerMILLSimuPoint In ListOfArceStartPoint
                             ArcPoint.PointGeometry = PowerMILLSimuPoint.enumPointGeometry.Point
                         Next

@@ -123,7 +123,7 @@ Partial Public Class NcProgram
                     sBeforeXYZ = GetPointParameters(oFile, PMPoint, PointParameter.enumPrintPosition.Before)
                     sAfterXYZ = GetPointParameters(oFile, PMPoint, PointParameter.enumPrintPosition.After)
                 End If
-                Dim oLine As File.CommandValue = oFile.Command(PPCommand, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
+                Dim oLine As File.CommandValue = oFile.GetCommand(PPCommand, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
 
                 Dim bPointDefLines As Boolean = False
                 Dim oLine_PD1 As New File.CommandValue("")
@@ -132,9 +132,9 @@ Partial Public Class NcProgram
                 ' Arc moves produce point definitions but never axis definitions. AxisMove
                 ' produces only axis definitions.
                 If PPCommand = File.enumCommand.LinearMove Or PPCommand = File.enumCommand.JointMove Or PPCommand = File.enumCommand.ArcMoveStart Or PPCommand = File.enumCommand.ArcMoveMid Or PPCommand = File.enumCommand.ArcMoveEnd Then
-                    oLine_PD1 = oFile.Command(File.enumCommand.PointDefinition1, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
-                    oLine_PD2 = oFile.Command(File.enumCommand.PointDefinition2, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
-                    oLine_PD3 = oFile.Command(File.enumCommand.PointDefinition3, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
+                    oLine_PD1 = oFile.GetCommand(File.enumCommand.PointDefinition1, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
+                    oLine_PD2 = oFile.GetCommand(File.enumCommand.PointDefinition2, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
+                    oLine_PD3 = oFile.GetCommand(File.enumCommand.PointDefinition3, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
                     bPointDefLines = True
                 End If
 
@@ -142,9 +142,9 @@ Partial Public Class NcProgram
                 Dim oLine_AD2 As New File.CommandValue("")
                 Dim oLine_AD3 As New File.CommandValue("")
                 If PPCommand = File.enumCommand.AxisMove Then
-                    oLine_AD1 = oFile.Command(File.enumCommand.AxisDefinition1, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
-                    oLine_AD2 = oFile.Command(File.enumCommand.AxisDefinition2, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
-                    oLine_AD3 = oFile.Command(File.enumCommand.AxisDefinition3, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
+                    oLine_AD1 = oFile.GetCommand(File.enumCommand.AxisDefinition1, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
+                    oLine_AD2 = oFile.GetCommand(File.enumCommand.AxisDefinition2, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
+                    oLine_AD3 = oFile.GetCommand(File.enumCommand.AxisDefinition3, PMPoint.MoveType(True), NcObjects.NCToolpath.enumFileType.Toolpath)
                     bPointDefLines = True
                 End If
 
@@ -192,7 +192,7 @@ Partial Public Class NcProgram
                     If bPointDefLines = True Then
                         If oFile.IsConfigurationSetIncluded(PPCommand) Or bPrint Then
                             If IsRobotConfigurationChanged(PMPoint) = True Then
-                                Dim oLine_Temp As File.CommandValue = oFile.Command(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
+                                Dim oLine_Temp As File.CommandValue = oFile.GetCommand(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
                                 Dim sText As String = ReplaceVariables(oLine_Temp, oFile, TPSettings.NCToolPath, Nothing, Nothing, PMPoint, Nothing)
                                 PrintToBuffer(oFile, sText)
                             End If
@@ -211,7 +211,7 @@ Partial Public Class NcProgram
                     If oFile.IsConfigurationSetIncluded(File.enumCommand.PointDefinition1) Then
                         If sPointDef1.Trim() <> "" Then
                             If IsRobotConfigurationChanged(PMPoint) = True Then
-                                Dim oLine_Temp As File.CommandValue = oFile.Command(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
+                                Dim oLine_Temp As File.CommandValue = oFile.GetCommand(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
                                 Dim sText As String = ReplaceVariables(oLine_Temp, oFile, TPSettings.NCToolPath, Nothing, Nothing, PMPoint, Nothing)
                                 PrintToBuffer(oFile, File.enumPointDefinitionType.PointDefinition1, sText)
                             End If
@@ -224,7 +224,7 @@ Partial Public Class NcProgram
                     If oFile.IsConfigurationSetIncluded(File.enumCommand.PointDefinition2) Then
                         If sPointDef2.Trim() <> "" Then
                             If IsRobotConfigurationChanged(PMPoint) = True Then
-                                Dim oLine_Temp As File.CommandValue = oFile.Command(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
+                                Dim oLine_Temp As File.CommandValue = oFile.GetCommand(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
                                 Dim sText As String = ReplaceVariables(oLine_Temp, oFile, TPSettings.NCToolPath, Nothing, Nothing, PMPoint, Nothing)
                                 PrintToBuffer(oFile, File.enumPointDefinitionType.PointDefinition2, sText)
                             End If
@@ -237,7 +237,7 @@ Partial Public Class NcProgram
                     If oFile.IsConfigurationSetIncluded(File.enumCommand.PointDefinition3) Then
                         If sPointDef3.Trim() <> "" Then
                             If IsRobotConfigurationChanged(PMPoint) = True Then
-                                Dim oLine_Temp As File.CommandValue = oFile.Command(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
+                                Dim oLine_Temp As File.CommandValue = oFile.GetCommand(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
                                 Dim sText As String = ReplaceVariables(oLine_Temp, oFile, TPSettings.NCToolPath, Nothing, Nothing, PMPoint, Nothing)
                                 PrintToBuffer(oFile, File.enumPointDefinitionType.PointDefinition3, sText)
                             End If
@@ -250,7 +250,7 @@ Partial Public Class NcProgram
                     If oFile.IsConfigurationSetIncluded(File.enumCommand.AxisDefinition1) Then
                         If sAxisDef1.Trim() <> "" Then
                             If IsRobotConfigurationChanged(PMPoint) = True Then
-                                Dim oLine_Temp As File.CommandValue = oFile.Command(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
+                                Dim oLine_Temp As File.CommandValue = oFile.GetCommand(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
                                 Dim sText As String = ReplaceVariables(oLine_Temp, oFile, TPSettings.NCToolPath, Nothing, Nothing, PMPoint, Nothing)
                                 PrintToBuffer(oFile, File.enumPointDefinitionType.AxisDefinition1, sText)
                             End If
@@ -263,7 +263,7 @@ Partial Public Class NcProgram
                     If oFile.IsConfigurationSetIncluded(File.enumCommand.AxisDefinition2) Then
                         If sAxisDef2.Trim() <> "" Then
                             If IsRobotConfigurationChanged(PMPoint) = True Then
-                                Dim oLine_Temp As File.CommandValue = oFile.Command(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
+                                Dim oLine_Temp As File.CommandValue = oFile.GetCommand(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
                                 Dim sText As String = ReplaceVariables(oLine_Temp, oFile, TPSettings.NCToolPath, Nothing, Nothing, PMPoint, Nothing)
                                 PrintToBuffer(oFile, File.enumPointDefinitionType.AxisDefinition2, sText)
                             End If
@@ -276,7 +276,7 @@ Partial Public Class NcProgram
                     If oFile.IsConfigurationSetIncluded(File.enumCommand.AxisDefinition3) Then
                         If sAxisDef3.Trim() <> "" Then
                             If IsRobotConfigurationChanged(PMPoint) = True Then
-                                Dim oLine_Temp As File.CommandValue = oFile.Command(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
+                                Dim oLine_Temp As File.CommandValue = oFile.GetCommand(File.enumCommand.ConfigurationSet, 0, NcObjects.NCToolpath.enumFileType.Toolpath)
                                 Dim sText As String = ReplaceVariables(oLine_Temp, oFile, TPSettings.NCToolPath, Nothing, Nothing, PMPoint, Nothing)
                                 PrintToBuffer(oFile, File.enumPointDefinitionType.AxisDefinition3, sText)
                             End If

@@ -69,63 +69,63 @@ Partial Public Class NcProgram
         If GlobalVariables.oRobot.E1.Exists = True Then
             sString = sString.Replace("!Home.E1!", GetFormatedVariable("Home.E1", GlobalVariables.oRobot.CurrentHome.E1))
         Else
-            sString = sString.Replace("!Home.E1!", GlobalVariables.oRobot.PostProcessor.Item(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E1).ToString)
+            sString = sString.Replace("!Home.E1!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E1).ToString)
         End If
         If GlobalVariables.oRobot.E2.Exists = True Then
             sString = sString.Replace("!Home.E2!", GetFormatedVariable("Home.E2", GlobalVariables.oRobot.CurrentHome.E2))
         Else
-            sString = sString.Replace("!Home.E2!", GlobalVariables.oRobot.PostProcessor.Item(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E2).ToString)
+            sString = sString.Replace("!Home.E2!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E2).ToString)
         End If
         If GlobalVariables.oRobot.E3.Exists = True Then
             sString = sString.Replace("!Home.E3!", GetFormatedVariable("Home.E3", GlobalVariables.oRobot.CurrentHome.E3))
         Else
-            sString = sString.Replace("!Home.E3!", GlobalVariables.oRobot.PostProcessor.Item(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E3).ToString)
+            sString = sString.Replace("!Home.E3!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E3).ToString)
         End If
         If GlobalVariables.oRobot.E4.Exists = True Then
             sString = sString.Replace("!Home.E4!", GetFormatedVariable("Home.E4", GlobalVariables.oRobot.CurrentHome.E4))
         Else
-            sString = sString.Replace("!Home.E4!", GlobalVariables.oRobot.PostProcessor.Item(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E4).ToString)
+            sString = sString.Replace("!Home.E4!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E4).ToString)
         End If
         If GlobalVariables.oRobot.E5.Exists = True Then
             sString = sString.Replace("!Home.E5!", GetFormatedVariable("Home.E5", GlobalVariables.oRobot.CurrentHome.E5))
         Else
-            sString = sString.Replace("!Home.E5!", GlobalVariables.oRobot.PostProcessor.Item(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E5).ToString)
+            sString = sString.Replace("!Home.E5!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E5).ToString)
         End If
         If GlobalVariables.oRobot.E6.Exists = True Then
             sString = sString.Replace("!Home.E6!", GetFormatedVariable("Home.E6", GlobalVariables.oRobot.CurrentHome.E6))
         Else
-            sString = sString.Replace("!Home.E6!", GlobalVariables.oRobot.PostProcessor.Item(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E6).ToString)
+            sString = sString.Replace("!Home.E6!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E6).ToString)
         End If
 
         If GlobalVariables.oRobot.E7.Exists = True Then
             sString = sString.Replace("!Home.E7!", GetFormatedVariable("Home.E7", GlobalVariables.oRobot.CurrentHome.E7))
         Else
-            sString = sString.Replace("!Home.E7!", GlobalVariables.oRobot.PostProcessor.Item(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E7).ToString)
+            sString = sString.Replace("!Home.E7!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E7).ToString)
         End If
         If GlobalVariables.oRobot.E8.Exists = True Then
             sString = sString.Replace("!Home.E8!", GetFormatedVariable("Home.E8", GlobalVariables.oRobot.CurrentHome.E8))
         Else
-            sString = sString.Replace("!Home.E8!", GlobalVariables.oRobot.PostProcessor.Item(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E8).ToString)
+            sString = sString.Replace("!Home.E8!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E8).ToString)
         End If
         If GlobalVariables.oRobot.E9.Exists = True Then
             sString = sString.Replace("!Home.E9!", GetFormatedVariable("Home.E9", GlobalVariables.oRobot.CurrentHome.E9))
         Else
-            sString = sString.Replace("!Home.E9!", GlobalVariables.oRobot.PostProcessor.Item(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E9).ToString)
+            sString = sString.Replace("!Home.E9!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E9).ToString)
         End If
         If GlobalVariables.oRobot.E10.Exists = True Then
             sString = sString.Replace("!Home.E10!", GetFormatedVariable("Home.E10", GlobalVariables.oRobot.CurrentHome.E10))
         Else
-            sString = sString.Replace("!Home.E10!", GlobalVariables.oRobot.PostProcessor.Item(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E10).ToString)
+            sString = sString.Replace("!Home.E10!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E10).ToString)
         End If
         If GlobalVariables.oRobot.E11.Exists = True Then
             sString = sString.Replace("!Home.E11!", GetFormatedVariable("Home.E11", GlobalVariables.oRobot.CurrentHome.E11))
         Else
-            sString = sString.Replace("!Home.E11!", GlobalVariables.oRobot.PostProcessor.Item(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E11).ToString)
+            sString = sString.Replace("!Home.E11!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E11).ToString)
         End If
         If GlobalVariables.oRobot.E12.Exists = True Then
             sString = sString.Replace("!Home.E12!", GetFormatedVariable("Home.E12", GlobalVariables.oRobot.CurrentHome.E12))
         Else
-            sString = sString.Replace("!Home.E12!", GlobalVariables.oRobot.PostProcessor.Item(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E12).ToString)
+            sString = sString.Replace("!Home.E12!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(RobotSimulationLibrary.PRIPostProcessor.enumExternalAxis.E12).ToString)
         End If
 
         ' If conversion gives Nothing, all point, orientation and configuration tokens below stay

@@ -85,73 +85,73 @@ Partial Public Class NcProgram
 		Else
 			' When the axis does not exist, the post-processor's value is written through ToString
 			' and not through GetFormatedVariable.
-			InputString = InputString.Replace("!" & VariableName & "E1!", GlobalVariables.oRobot.PostProcessor.item(PRIPostProcessor.enumExternalAxis.E1).ToString)
+			InputString = InputString.Replace("!" & VariableName & "E1!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(PRIPostProcessor.enumExternalAxis.E1).ToString)
 		End If
 
 		If GlobalVariables.oRobot.E2.Exists Then
 			InputString = InputString.Replace("!" & VariableName & "E2!", NcProgram.GetFormatedVariable(VariableName & "E2", PMPoint.E2))
 		Else
-			InputString = InputString.Replace("!" & VariableName & "E2!", GlobalVariables.oRobot.PostProcessor.item(PRIPostProcessor.enumExternalAxis.E2).ToString)
+			InputString = InputString.Replace("!" & VariableName & "E2!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(PRIPostProcessor.enumExternalAxis.E2).ToString)
 		End If
 
 		If GlobalVariables.oRobot.E3.Exists Then
 			InputString = InputString.Replace("!" & VariableName & "E3!", NcProgram.GetFormatedVariable(VariableName & "E3", PMPoint.E3))
 		Else
-			InputString = InputString.Replace("!" & VariableName & "E3!", GlobalVariables.oRobot.PostProcessor.item(PRIPostProcessor.enumExternalAxis.E3).ToString)
+			InputString = InputString.Replace("!" & VariableName & "E3!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(PRIPostProcessor.enumExternalAxis.E3).ToString)
 		End If
 
 		If GlobalVariables.oRobot.E4.Exists Then
 			InputString = InputString.Replace("!" & VariableName & "E4!", NcProgram.GetFormatedVariable(VariableName & "E4", PMPoint.E4))
 		Else
-			InputString = InputString.Replace("!" & VariableName & "E4!", GlobalVariables.oRobot.PostProcessor.item(PRIPostProcessor.enumExternalAxis.E4).ToString)
+			InputString = InputString.Replace("!" & VariableName & "E4!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(PRIPostProcessor.enumExternalAxis.E4).ToString)
 		End If
 
 		If GlobalVariables.oRobot.E5.Exists Then
 			InputString = InputString.Replace("!" & VariableName & "E5!", NcProgram.GetFormatedVariable(VariableName & "E5", PMPoint.E5))
 		Else
-			InputString = InputString.Replace("!" & VariableName & "E5!", GlobalVariables.oRobot.PostProcessor.item(PRIPostProcessor.enumExternalAxis.E5).ToString)
+			InputString = InputString.Replace("!" & VariableName & "E5!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(PRIPostProcessor.enumExternalAxis.E5).ToString)
 		End If
 
 		If GlobalVariables.oRobot.E6.Exists Then
 			InputString = InputString.Replace("!" & VariableName & "E6!", NcProgram.GetFormatedVariable(VariableName & "E6", PMPoint.E6))
 		Else
-			InputString = InputString.Replace("!" & VariableName & "E6!", GlobalVariables.oRobot.PostProcessor.item(PRIPostProcessor.enumExternalAxis.E6).ToString)
+			InputString = InputString.Replace("!" & VariableName & "E6!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(PRIPostProcessor.enumExternalAxis.E6).ToString)
 		End If
 
 		If GlobalVariables.oRobot.E7.Exists Then
 			InputString = InputString.Replace("!" & VariableName & "E7!", NcProgram.GetFormatedVariable(VariableName & "E7", PMPoint.E7))
 		Else
-			InputString = InputString.Replace("!" & VariableName & "E7!", GlobalVariables.oRobot.PostProcessor.item(PRIPostProcessor.enumExternalAxis.E7).ToString)
+			InputString = InputString.Replace("!" & VariableName & "E7!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(PRIPostProcessor.enumExternalAxis.E7).ToString)
 		End If
 
 		If GlobalVariables.oRobot.E8.Exists Then
 			InputString = InputString.Replace("!" & VariableName & "E8!", NcProgram.GetFormatedVariable(VariableName & "E8", PMPoint.E8))
 		Else
-			InputString = InputString.Replace("!" & VariableName & "E8!", GlobalVariables.oRobot.PostProcessor.item(PRIPostProcessor.enumExternalAxis.E8).ToString)
+			InputString = InputString.Replace("!" & VariableName & "E8!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(PRIPostProcessor.enumExternalAxis.E8).ToString)
 		End If
 
 		If GlobalVariables.oRobot.E9.Exists Then
 			InputString = InputString.Replace("!" & VariableName & "E9!", NcProgram.GetFormatedVariable(VariableName & "E9", PMPoint.E9))
 		Else
-			InputString = InputString.Replace("!" & VariableName & "E9!", GlobalVariables.oRobot.PostProcessor.item(PRIPostProcessor.enumExternalAxis.E9).ToString)
+			InputString = InputString.Replace("!" & VariableName & "E9!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(PRIPostProcessor.enumExternalAxis.E9).ToString)
 		End If
 
 		If GlobalVariables.oRobot.E10.Exists Then
 			InputString = InputString.Replace("!" & VariableName & "E10!", NcProgram.GetFormatedVariable(VariableName & "E10", PMPoint.E10))
 		Else
-			InputString = InputString.Replace("!" & VariableName & "E10!", GlobalVariables.oRobot.PostProcessor.item(PRIPostProcessor.enumExternalAxis.E10).ToString)
+			InputString = InputString.Replace("!" & VariableName & "E10!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(PRIPostProcessor.enumExternalAxis.E10).ToString)
 		End If
 
 		If GlobalVariables.oRobot.E11.Exists Then
 			InputString = InputString.Replace("!" & VariableName & "E11!", NcProgram.GetFormatedVariable(VariableName & "E11", PMPoint.E11))
 		Else
-			InputString = InputString.Replace("!" & VariableName & "E11!", GlobalVariables.oRobot.PostProcessor.item(PRIPostProcessor.enumExternalAxis.E11).ToString)
+			InputString = InputString.Replace("!" & VariableName & "E11!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(PRIPostProcessor.enumExternalAxis.E11).ToString)
 		End If
 
 		If GlobalVariables.oRobot.E12.Exists Then
 			InputString = InputString.Replace("!" & VariableName & "E12!", NcProgram.GetFormatedVariable(VariableName & "E12", PMPoint.E12))
 		Else
-			InputString = InputString.Replace("!" & VariableName & "E12!", GlobalVariables.oRobot.PostProcessor.item(PRIPostProcessor.enumExternalAxis.E12).ToString)
+			InputString = InputString.Replace("!" & VariableName & "E12!", GlobalVariables.oRobot.PostProcessor.ValueIfExternalAxisDoNotExists(PRIPostProcessor.enumExternalAxis.E12).ToString)
 		End If
 
 		' ToString follows the current culture, so a decimal comma is turned into a point.

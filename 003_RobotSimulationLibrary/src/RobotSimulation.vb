@@ -34,7 +34,7 @@ Public Class RobotSimulation
     ''' </summary>
     Public Function GetDate(Optional ByRef Separator As String = "/") As String
 
-        Select Case RobotSimulationLibrary.Configuration.RobotManufacturer
+        Select Case Me.Configuration.RobotManufacturer
 
             Case emunRobotManufacturer.FANUC
                 ' FANUC turns the default "/" into "-". Because Separator is passed ByRef, the
@@ -53,7 +53,7 @@ Public Class RobotSimulation
     ''' </summary>
     Public Function GetTime(Optional ByRef Separator As String = ":") As String
 
-        Select Case RobotSimulationLibrary.Configuration.RobotManufacturer
+        Select Case Me.Configuration.RobotManufacturer
 
             Case emunRobotManufacturer.MOTOMAN
                 Return String.Format("{0:D2}", Date.Now.Hour) & Separator & String.Format("{0:D2}", Date.Now.Minute)
@@ -161,7 +161,7 @@ Public Class RobotSimulation
     ''' </summary>
     Private Sub LoadRobotObjectClass()
 
-        Select Case RobotSimulationLibrary.Configuration.RobotManufacturer
+        Select Case Me.Configuration.RobotManufacturer
 
             ' Each brand object is built from the path of the xml configuration file.
             Case emunRobotManufacturer.AUTODESK
@@ -213,7 +213,7 @@ Public Class RobotSimulation
                 oPANASONIC = New PANASONICRobot(oRobot.Configuration.FilePath)
 
             Case Else
-                Throw New Exception("LoadRobotObjectClass -> Robot not supported: " & RobotSimulationLibrary.Configuration.RobotManufacturer.ToString & "'")
+                Throw New Exception("LoadRobotObjectClass -> Robot not supported: " & Me.Configuration.RobotManufacturer.ToString & "'")
 
         End Select
 
@@ -276,7 +276,7 @@ Public Class RobotSimulation
                 If Not oPANASONIC Is Nothing Then Return True
 
             Case Else
-                Throw New Exception("LoadRobotObjectClass -> Robot not supported: " & RobotSimulationLibrary.Configuration.RobotManufacturer.ToString & "'")
+                Throw New Exception("LoadRobotObjectClass -> Robot not supported: " & Me.Configuration.RobotManufacturer.ToString & "'")
 
         End Select
 
@@ -309,7 +309,7 @@ Public Class RobotSimulation
 
         ' The brand is taken from the configuration, not from a parameter. The object for that
         ' brand must already have been created.
-        Select Case RobotSimulationLibrary.Configuration.RobotManufacturer
+        Select Case Me.Configuration.RobotManufacturer
 
             Case emunRobotManufacturer.AUTODESK
                 Dim oAutodeskPoint As AUTODESKPoint = oAUTODESK.ConvertPowerMILLPointToAutodeskPoint(oPoint, True)
@@ -376,7 +376,7 @@ Public Class RobotSimulation
                 oPRIPostRobPoint = New PRIPostRobotPoint(oPANASONICPoint)
 
             Case Else
-                Throw New Exception("ConvertPowerMILLPointToPRIPostPoint -> Robot not supported: " & RobotSimulationLibrary.Configuration.RobotManufacturer.ToString & "'")
+                Throw New Exception("ConvertPowerMILLPointToPRIPostPoint -> Robot not supported: " & Me.Configuration.RobotManufacturer.ToString & "'")
 
         End Select
 
@@ -391,7 +391,7 @@ Public Class RobotSimulation
     Default Public ReadOnly Property AxisNameInRobotConvention(ByVal Joint As RobotSimulationLibrary.Enumerators.Joint) As String
         Get
 
-            Select Case RobotSimulationLibrary.Configuration.RobotManufacturer
+            Select Case Me.Configuration.RobotManufacturer
 
                 Case emunRobotManufacturer.FANUC
                     Return oFANUC.AxisNameInRobotConvention(Joint)
@@ -442,7 +442,7 @@ Public Class RobotSimulation
                     Return oPANASONIC.AxisNameInRobotConvention(Joint)
 
                 Case Else
-                    Throw New Exception("AxisNameInRobotConvention -> Robot not supported: " & RobotSimulationLibrary.Configuration.RobotManufacturer.ToString & "'")
+                    Throw New Exception("AxisNameInRobotConvention -> Robot not supported: " & Me.Configuration.RobotManufacturer.ToString & "'")
 
             End Select
 
@@ -452,7 +452,7 @@ Public Class RobotSimulation
     Public ReadOnly Property RotaryConventionNameInRobotConvention(ByVal Rotation As Enumerators.Rotations) As String
         Get
 
-            Select Case RobotSimulationLibrary.Configuration.RobotManufacturer
+            Select Case Me.Configuration.RobotManufacturer
 
                 Case emunRobotManufacturer.FANUC
                     Return oFANUC.RotaryConventionNameInRobotConvention(Rotation)
@@ -503,7 +503,7 @@ Public Class RobotSimulation
                     Return oPANASONIC.RotaryConventionNameInRobotConvention(Rotation)
 
                 Case Else
-                    Throw New Exception("RotaryConventionNameInRobotConvention -> Robot not supported: " & RobotSimulationLibrary.Configuration.RobotManufacturer.ToString & "'")
+                    Throw New Exception("RotaryConventionNameInRobotConvention -> Robot not supported: " & Me.Configuration.RobotManufacturer.ToString & "'")
 
             End Select
 
@@ -525,7 +525,7 @@ Public Class RobotSimulation
     Public ReadOnly Property BaseDataConventionType As Enumerators.RotaryConventionType
         Get
 
-            Select Case RobotSimulationLibrary.Configuration.RobotManufacturer
+            Select Case Me.Configuration.RobotManufacturer
 
                 Case emunRobotManufacturer.FANUC
                     Return oFANUC.BaseDataConventionType
@@ -576,7 +576,7 @@ Public Class RobotSimulation
                     Return oPANASONIC.BaseDataConventionType
 
                 Case Else
-                    Throw New Exception("BaseDataConventionType -> Robot not supported: " & RobotSimulationLibrary.Configuration.RobotManufacturer.ToString & "'")
+                    Throw New Exception("BaseDataConventionType -> Robot not supported: " & Me.Configuration.RobotManufacturer.ToString & "'")
 
             End Select
 
@@ -586,7 +586,7 @@ Public Class RobotSimulation
     Public ReadOnly Property BaseDataEulerConvention As MathTools.EulerAngles.enumEulerConvention
         Get
 
-            Select Case RobotSimulationLibrary.Configuration.RobotManufacturer
+            Select Case Me.Configuration.RobotManufacturer
 
                 Case emunRobotManufacturer.FANUC
                     Return oFANUC.BaseDataEulerConvention
@@ -637,7 +637,7 @@ Public Class RobotSimulation
                     Return oPANASONIC.BaseDataEulerConvention
 
                 Case Else
-                    Throw New Exception("BaseDataEulerConvention -> Robot not supported: " & RobotSimulationLibrary.Configuration.RobotManufacturer.ToString & "'")
+                    Throw New Exception("BaseDataEulerConvention -> Robot not supported: " & Me.Configuration.RobotManufacturer.ToString & "'")
 
             End Select
 
@@ -647,7 +647,7 @@ Public Class RobotSimulation
     Public ReadOnly Property ToolDataEulerConvention As MathTools.EulerAngles.enumEulerConvention
         Get
 
-            Select Case RobotSimulationLibrary.Configuration.RobotManufacturer
+            Select Case Me.Configuration.RobotManufacturer
 
                 Case emunRobotManufacturer.FANUC
                     Return oFANUC.ToolDataEulerConvention
@@ -698,7 +698,7 @@ Public Class RobotSimulation
                     Return oPANASONIC.ToolDataEulerConvention
 
                 Case Else
-                    Throw New Exception("ToolDataEulerConvention -> Robot not supported: " & RobotSimulationLibrary.Configuration.RobotManufacturer.ToString & "'")
+                    Throw New Exception("ToolDataEulerConvention -> Robot not supported: " & Me.Configuration.RobotManufacturer.ToString & "'")
 
             End Select
 
@@ -708,7 +708,7 @@ Public Class RobotSimulation
     Public ReadOnly Property PointDefinitionEulerConvention As MathTools.EulerAngles.enumEulerConvention
         Get
 
-            Select Case RobotSimulationLibrary.Configuration.RobotManufacturer
+            Select Case Me.Configuration.RobotManufacturer
 
                 Case emunRobotManufacturer.FANUC
                     Return oFANUC.PointDefinitionEulerConvention
@@ -759,7 +759,7 @@ Public Class RobotSimulation
                     Return oPANASONIC.PointDefinitionEulerConvention
 
                 Case Else
-                    Throw New Exception("PointDefinitionEulerConvention -> Robot not supported: " & RobotSimulationLibrary.Configuration.RobotManufacturer.ToString & "'")
+                    Throw New Exception("PointDefinitionEulerConvention -> Robot not supported: " & Me.Configuration.RobotManufacturer.ToString & "'")
 
             End Select
 
@@ -769,7 +769,7 @@ Public Class RobotSimulation
     Public ReadOnly Property Workplane6AxisOrientation As MathObjects.EulerAngle
         Get
 
-            Select Case RobotSimulationLibrary.Configuration.RobotManufacturer
+            Select Case Me.Configuration.RobotManufacturer
 
                 Case emunRobotManufacturer.FANUC
                     Return oFANUC.Workplane6AxisOrientation
@@ -820,7 +820,7 @@ Public Class RobotSimulation
                     Return oPANASONIC.Workplane6AxisOrientation
 
                 Case Else
-                    Throw New Exception("Workplane6AxisOrientation -> Robot not supported: " & RobotSimulationLibrary.Configuration.RobotManufacturer.ToString & "'")
+                    Throw New Exception("Workplane6AxisOrientation -> Robot not supported: " & Me.Configuration.RobotManufacturer.ToString & "'")
 
             End Select
 
@@ -841,7 +841,7 @@ Public Class RobotSimulation
         Dim vZ As MathObjects.Vector = Matrix.VectorZ
 
         ' Only ABB uses the Y vector. The other brands work from X and Z.
-        Select Case RobotSimulationLibrary.Configuration.RobotManufacturer
+        Select Case Me.Configuration.RobotManufacturer
 
             Case emunRobotManufacturer.ABB
                 ' For ABB a quaternion is computed first, and the Euler angles are then
@@ -898,7 +898,7 @@ Public Class RobotSimulation
                 d = oPANASONIC.GetBaseWorkplaneAngles(vX, vZ, MathTools.enumAngleUnit.Degree)
 
             Case Else
-                Throw New Exception("GetBaseWorkplaneAngles -> Robot not supported: " & RobotSimulationLibrary.Configuration.RobotManufacturer.ToString & "'")
+                Throw New Exception("GetBaseWorkplaneAngles -> Robot not supported: " & Me.Configuration.RobotManufacturer.ToString & "'")
 
         End Select
 
@@ -918,7 +918,7 @@ Public Class RobotSimulation
         Dim vY As MathObjects.Vector = Matrix.VectorY
         Dim vZ As MathObjects.Vector = Matrix.VectorZ
 
-        Select Case RobotSimulationLibrary.Configuration.RobotManufacturer
+        Select Case Me.Configuration.RobotManufacturer
 
             ' For ABB the quaternion is computed first, and the returned Euler angles are
             ' derived from it.
@@ -973,7 +973,7 @@ Public Class RobotSimulation
                 d = oPANASONIC.GetToolWorkplaneAngles(vX, vZ, MathTools.enumAngleUnit.Degree)
 
             Case Else
-                Throw New Exception("GetToolWorkplaneAngles -> Robot not supported: " & RobotSimulationLibrary.Configuration.RobotManufacturer.ToString & "'")
+                Throw New Exception("GetToolWorkplaneAngles -> Robot not supported: " & Me.Configuration.RobotManufacturer.ToString & "'")
 
         End Select
 
@@ -988,7 +988,7 @@ Public Class RobotSimulation
     Public ReadOnly Property PostprocessorCompatibility(Optional ByVal oRobotManufacturer As emunRobotManufacturer = emunRobotManufacturer.AUTODESK) As Enumerators.ConfigurationCompatibility
         Get
 
-            If oRobotManufacturer = emunRobotManufacturer.AUTODESK Then oRobotManufacturer = RobotSimulationLibrary.Configuration.RobotManufacturer
+            If oRobotManufacturer = emunRobotManufacturer.AUTODESK Then oRobotManufacturer = Me.Configuration.RobotManufacturer
 
             Select Case oRobotManufacturer
 
@@ -1058,7 +1058,7 @@ Public Class RobotSimulation
     Public ReadOnly Property CalibrationPosition(Optional ByVal oRobotManufacturer As emunRobotManufacturer = emunRobotManufacturer.AUTODESK) As AxisSet
         Get
 
-            If oRobotManufacturer = emunRobotManufacturer.AUTODESK Then oRobotManufacturer = RobotSimulationLibrary.Configuration.RobotManufacturer
+            If oRobotManufacturer = emunRobotManufacturer.AUTODESK Then oRobotManufacturer = Me.Configuration.RobotManufacturer
 
             Select Case oRobotManufacturer
 
@@ -1129,7 +1129,7 @@ Public Class RobotSimulation
 
         ' AUTODESK means "use the configured manufacturer", so asking explicitly for AUTODESK
         ' gives the configured brand's layout.
-        If oRobotManufacturer = emunRobotManufacturer.AUTODESK Then oRobotManufacturer = RobotSimulationLibrary.Configuration.RobotManufacturer
+        If oRobotManufacturer = emunRobotManufacturer.AUTODESK Then oRobotManufacturer = Me.Configuration.RobotManufacturer
 
         ' Returning "" here prevents the conversion below from running against a brand object
         ' that was never created.
@@ -1202,7 +1202,7 @@ Public Class RobotSimulation
         Get
 
             ' AUTODESK means "use the configured manufacturer", as in the other brand lookups.
-            If oRobotManufacturer = emunRobotManufacturer.AUTODESK Then oRobotManufacturer = RobotSimulationLibrary.Configuration.RobotManufacturer
+            If oRobotManufacturer = emunRobotManufacturer.AUTODESK Then oRobotManufacturer = Me.Configuration.RobotManufacturer
 
             Select Case oRobotManufacturer
 

@@ -143,7 +143,7 @@ Public Class AxisSet
     ''' <summary>
     ''' Create AxisSet
     ''' </summary>
-    Public Sub New(ByVal oPowerMILLSimulationPoint As PowerMILL.PowerMILLSimuPoint, Optional ByVal DecimalPlaces As Integer = 12)
+    Public Sub New(ByVal oPowerMILLSimulationPoint As PowerMILLSimuPoint, Optional ByVal DecimalPlaces As Integer = 12)
 
         ' The default is 12 places. Math.Round accepts only 0 to 15 places and throws outside that
         ' range. GetStringValue rounds again to 8 places on output.

@@ -184,24 +184,24 @@ Public Class JointAngleSmoothing
         ' Modulation runs when at least one of E1 to E12 is rotary and has both the modulo and
         ' home-move settings enabled. The same test is repeated per axis below, so only those axes
         ' are rewritten.
-        If oRobot.E1.Exists AndAlso oRobot.E1.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E1) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E1) Then Modulate = True
-        If oRobot.E2.Exists AndAlso oRobot.E2.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E2) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E2) Then Modulate = True
-        If oRobot.E3.Exists AndAlso oRobot.E3.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E3) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E3) Then Modulate = True
-        If oRobot.E4.Exists AndAlso oRobot.E4.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E4) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E4) Then Modulate = True
-        If oRobot.E5.Exists AndAlso oRobot.E5.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E5) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E5) Then Modulate = True
-        If oRobot.E6.Exists AndAlso oRobot.E6.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E6) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E6) Then Modulate = True
-        If oRobot.E7.Exists AndAlso oRobot.E7.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E7) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E7) Then Modulate = True
-        If oRobot.E8.Exists AndAlso oRobot.E8.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E8) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E8) Then Modulate = True
-        If oRobot.E9.Exists AndAlso oRobot.E9.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E9) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E9) Then Modulate = True
-        If oRobot.E10.Exists AndAlso oRobot.E10.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E10) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E10) Then Modulate = True
-        If oRobot.E11.Exists AndAlso oRobot.E11.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E11) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E11) Then Modulate = True
-        If oRobot.E12.Exists AndAlso oRobot.E12.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E12) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E12) Then Modulate = True
+        If oRobot.E1.Exists AndAlso oRobot.E1.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E1) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E1) Then Modulate = True
+        If oRobot.E2.Exists AndAlso oRobot.E2.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E2) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E2) Then Modulate = True
+        If oRobot.E3.Exists AndAlso oRobot.E3.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E3) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E3) Then Modulate = True
+        If oRobot.E4.Exists AndAlso oRobot.E4.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E4) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E4) Then Modulate = True
+        If oRobot.E5.Exists AndAlso oRobot.E5.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E5) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E5) Then Modulate = True
+        If oRobot.E6.Exists AndAlso oRobot.E6.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E6) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E6) Then Modulate = True
+        If oRobot.E7.Exists AndAlso oRobot.E7.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E7) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E7) Then Modulate = True
+        If oRobot.E8.Exists AndAlso oRobot.E8.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E8) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E8) Then Modulate = True
+        If oRobot.E9.Exists AndAlso oRobot.E9.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E9) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E9) Then Modulate = True
+        If oRobot.E10.Exists AndAlso oRobot.E10.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E10) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E10) Then Modulate = True
+        If oRobot.E11.Exists AndAlso oRobot.E11.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E11) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E11) Then Modulate = True
+        If oRobot.E12.Exists AndAlso oRobot.E12.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E12) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E12) Then Modulate = True
 
         If Modulate Then
             For Each oPoint As PowerMILLSimuPoint In oList.Points
                 Dim TextLine As String = oPoint.TextLine(False)
                 'That is the MAIN PART, take the Axis value actually (aa), and modulate it by 360
-                If oRobot.E1.Exists AndAlso oRobot.E1.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E1) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E1) Then
+                If oRobot.E1.Exists AndAlso oRobot.E1.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E1) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E1) Then
                     ' VB Mod keeps the sign of the dividend, so results lie strictly between -360
                     ' and 360. For example, 725 gives 5, -370 gives -10 and 360 gives 0.
                     Dim ModulatedAxisValue As Double = oPoint.E1 Mod 360.0
@@ -210,47 +210,47 @@ Public Class JointAngleSmoothing
                     ' dot. Otherwise that axis is left unchanged in the line.
                     TextLine = TextLine.Replace(oRobot.E1.Address & oPoint.E1.ToString.Replace(",", "."), oRobot.E1.Address & ModulatedAxisValue.ToString.Replace(",", "."))
                 End If
-                If oRobot.E2.Exists AndAlso oRobot.E2.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E2) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E2) Then
+                If oRobot.E2.Exists AndAlso oRobot.E2.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E2) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E2) Then
                     Dim ModulatedAxisValue As Double = oPoint.E2 Mod 360.0
                     TextLine = TextLine.Replace(oRobot.E2.Address & oPoint.E2.ToString.Replace(",", "."), oRobot.E2.Address & ModulatedAxisValue.ToString.Replace(",", "."))
                 End If
-                If oRobot.E3.Exists AndAlso oRobot.E3.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E3) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E3) Then
+                If oRobot.E3.Exists AndAlso oRobot.E3.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E3) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E3) Then
                     Dim ModulatedAxisValue As Double = oPoint.E3 Mod 360.0
                     TextLine = TextLine.Replace(oRobot.E3.Address & oPoint.E3.ToString.Replace(",", "."), oRobot.E3.Address & ModulatedAxisValue.ToString.Replace(",", "."))
                 End If
-                If oRobot.E4.Exists AndAlso oRobot.E4.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E4) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E4) Then
+                If oRobot.E4.Exists AndAlso oRobot.E4.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E4) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E4) Then
                     Dim ModulatedAxisValue As Double = oPoint.E4 Mod 360.0
                     TextLine = TextLine.Replace(oRobot.E4.Address & oPoint.E4.ToString.Replace(",", "."), oRobot.E4.Address & ModulatedAxisValue.ToString.Replace(",", "."))
                 End If
-                If oRobot.E5.Exists AndAlso oRobot.E5.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E5) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E5) Then
+                If oRobot.E5.Exists AndAlso oRobot.E5.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E5) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E5) Then
                     Dim ModulatedAxisValue As Double = oPoint.E5 Mod 360.0
                     TextLine = TextLine.Replace(oRobot.E5.Address & oPoint.E5.ToString.Replace(",", "."), oRobot.E5.Address & ModulatedAxisValue.ToString.Replace(",", "."))
                 End If
-                If oRobot.E6.Exists AndAlso oRobot.E6.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E6) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E6) Then
+                If oRobot.E6.Exists AndAlso oRobot.E6.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E6) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E6) Then
                     Dim ModulatedAxisValue As Double = oPoint.E6 Mod 360.0
                     TextLine = TextLine.Replace(oRobot.E6.Address & oPoint.E6.ToString.Replace(",", "."), oRobot.E6.Address & ModulatedAxisValue.ToString.Replace(",", "."))
                 End If
-                If oRobot.E7.Exists AndAlso oRobot.E7.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E7) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E7) Then
+                If oRobot.E7.Exists AndAlso oRobot.E7.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E7) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E7) Then
                     Dim ModulatedAxisValue As Double = oPoint.E7 Mod 360.0
                     TextLine = TextLine.Replace(oRobot.E7.Address & oPoint.E7.ToString.Replace(",", "."), oRobot.E7.Address & ModulatedAxisValue.ToString.Replace(",", "."))
                 End If
-                If oRobot.E8.Exists AndAlso oRobot.E8.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E8) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E8) Then
+                If oRobot.E8.Exists AndAlso oRobot.E8.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E8) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E8) Then
                     Dim ModulatedAxisValue As Double = oPoint.E8 Mod 360.0
                     TextLine = TextLine.Replace(oRobot.E8.Address & oPoint.E8.ToString.Replace(",", "."), oRobot.E8.Address & ModulatedAxisValue.ToString.Replace(",", "."))
                 End If
-                If oRobot.E9.Exists AndAlso oRobot.E9.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E9) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E9) Then
+                If oRobot.E9.Exists AndAlso oRobot.E9.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E9) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E9) Then
                     Dim ModulatedAxisValue As Double = oPoint.E9 Mod 360.0
                     TextLine = TextLine.Replace(oRobot.E9.Address & oPoint.E9.ToString.Replace(",", "."), oRobot.E9.Address & ModulatedAxisValue.ToString.Replace(",", "."))
                 End If
-                If oRobot.E10.Exists AndAlso oRobot.E10.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E10) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E10) Then
+                If oRobot.E10.Exists AndAlso oRobot.E10.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E10) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E10) Then
                     Dim ModulatedAxisValue As Double = oPoint.E10 Mod 360.0
                     TextLine = TextLine.Replace(oRobot.E10.Address & oPoint.E10.ToString.Replace(",", "."), oRobot.E10.Address & ModulatedAxisValue.ToString.Replace(",", "."))
                 End If
-                If oRobot.E11.Exists AndAlso oRobot.E11.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E11) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E11) Then
+                If oRobot.E11.Exists AndAlso oRobot.E11.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E11) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E11) Then
                     Dim ModulatedAxisValue As Double = oPoint.E11 Mod 360.0
                     TextLine = TextLine.Replace(oRobot.E11.Address & oPoint.E11.ToString.Replace(",", "."), oRobot.E11.Address & ModulatedAxisValue.ToString.Replace(",", "."))
                 End If
-                If oRobot.E12.Exists AndAlso oRobot.E12.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E12) AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E12) Then
+                If oRobot.E12.Exists AndAlso oRobot.E12.AxisType = AxisType.Rotary AndAlso oRobot.Configuration.IsSimulationExternalAxisModulo(Joint.E12) AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E12) Then
                     Dim ModulatedAxisValue As Double = oPoint.E12 Mod 360.0
                     TextLine = TextLine.Replace(oRobot.E12.Address & oPoint.E12.ToString.Replace(",", "."), oRobot.E12.Address & ModulatedAxisValue.ToString.Replace(",", "."))
                 End If
@@ -286,7 +286,7 @@ Public Class JointAngleSmoothing
 
         For i As Integer = 2 To 18 'not joint 1
             Dim oJoint As Joint = PublicFunctions.GetJointFromIndex(i)
-            If oRobot.Axis(oJoint).Exists AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(oJoint) Then
+            If oRobot.Axis(oJoint).Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(oJoint) Then
                 CurrentDifference = Math.Abs(oPoint1.Axis(oJoint) - oPoint2.Axis(oJoint))
                 If CurrentDifference > MaxDifference Then
                     MaxDifference = CurrentDifference
@@ -394,18 +394,18 @@ Public Class JointAngleSmoothing
 
             ' External axes whose home move is disallowed are left out of the inserted points'
             ' text lines, although their deltas are computed above.
-            If oRobot.E1.Exists AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E1) Then TextLine &= oRobot.E1.Address & Math.Round(oPoint1.E1 + Delta_E1 * i, 6).ToString("0.######").Replace(",", ".") & " "
-            If oRobot.E2.Exists AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E2) Then TextLine &= oRobot.E2.Address & Math.Round(oPoint1.E2 + Delta_E2 * i, 6).ToString("0.######").Replace(",", ".") & " "
-            If oRobot.E3.Exists AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E3) Then TextLine &= oRobot.E3.Address & Math.Round(oPoint1.E3 + Delta_E3 * i, 6).ToString("0.######").Replace(",", ".") & " "
-            If oRobot.E4.Exists AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E4) Then TextLine &= oRobot.E4.Address & Math.Round(oPoint1.E4 + Delta_E4 * i, 6).ToString("0.######").Replace(",", ".") & " "
-            If oRobot.E5.Exists AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E5) Then TextLine &= oRobot.E5.Address & Math.Round(oPoint1.E5 + Delta_E5 * i, 6).ToString("0.######").Replace(",", ".") & " "
-            If oRobot.E6.Exists AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E6) Then TextLine &= oRobot.E6.Address & Math.Round(oPoint1.E6 + Delta_E6 * i, 6).ToString("0.######").Replace(",", ".") & " "
-            If oRobot.E7.Exists AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E7) Then TextLine &= oRobot.E7.Address & Math.Round(oPoint1.E7 + Delta_E7 * i, 6).ToString("0.######").Replace(",", ".") & " "
-            If oRobot.E8.Exists AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E8) Then TextLine &= oRobot.E8.Address & Math.Round(oPoint1.E8 + Delta_E8 * i, 6).ToString("0.######").Replace(",", ".") & " "
-            If oRobot.E9.Exists AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E9) Then TextLine &= oRobot.E9.Address & Math.Round(oPoint1.E9 + Delta_E9 * i, 6).ToString("0.######").Replace(",", ".") & " "
-            If oRobot.E10.Exists AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E10) Then TextLine &= oRobot.E10.Address & Math.Round(oPoint1.E10 + Delta_E10 * i, 6).ToString("0.######").Replace(",", ".") & " "
-            If oRobot.E11.Exists AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E11) Then TextLine &= oRobot.E11.Address & Math.Round(oPoint1.E11 + Delta_E11 * i, 6).ToString("0.######").Replace(",", ".") & " "
-            If oRobot.E12.Exists AndAlso oRobot.Configuration.IsSimulationExternalHomeMoveAllowed(Joint.E12) Then TextLine &= oRobot.E12.Address & Math.Round(oPoint1.E12 + Delta_E12 * i, 6).ToString("0.######").Replace(",", ".") & " "
+            If oRobot.E1.Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E1) Then TextLine &= oRobot.E1.Address & Math.Round(oPoint1.E1 + Delta_E1 * i, 6).ToString("0.######").Replace(",", ".") & " "
+            If oRobot.E2.Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E2) Then TextLine &= oRobot.E2.Address & Math.Round(oPoint1.E2 + Delta_E2 * i, 6).ToString("0.######").Replace(",", ".") & " "
+            If oRobot.E3.Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E3) Then TextLine &= oRobot.E3.Address & Math.Round(oPoint1.E3 + Delta_E3 * i, 6).ToString("0.######").Replace(",", ".") & " "
+            If oRobot.E4.Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E4) Then TextLine &= oRobot.E4.Address & Math.Round(oPoint1.E4 + Delta_E4 * i, 6).ToString("0.######").Replace(",", ".") & " "
+            If oRobot.E5.Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E5) Then TextLine &= oRobot.E5.Address & Math.Round(oPoint1.E5 + Delta_E5 * i, 6).ToString("0.######").Replace(",", ".") & " "
+            If oRobot.E6.Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E6) Then TextLine &= oRobot.E6.Address & Math.Round(oPoint1.E6 + Delta_E6 * i, 6).ToString("0.######").Replace(",", ".") & " "
+            If oRobot.E7.Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E7) Then TextLine &= oRobot.E7.Address & Math.Round(oPoint1.E7 + Delta_E7 * i, 6).ToString("0.######").Replace(",", ".") & " "
+            If oRobot.E8.Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E8) Then TextLine &= oRobot.E8.Address & Math.Round(oPoint1.E8 + Delta_E8 * i, 6).ToString("0.######").Replace(",", ".") & " "
+            If oRobot.E9.Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E9) Then TextLine &= oRobot.E9.Address & Math.Round(oPoint1.E9 + Delta_E9 * i, 6).ToString("0.######").Replace(",", ".") & " "
+            If oRobot.E10.Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E10) Then TextLine &= oRobot.E10.Address & Math.Round(oPoint1.E10 + Delta_E10 * i, 6).ToString("0.######").Replace(",", ".") & " "
+            If oRobot.E11.Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E11) Then TextLine &= oRobot.E11.Address & Math.Round(oPoint1.E11 + Delta_E11 * i, 6).ToString("0.######").Replace(",", ".") & " "
+            If oRobot.E12.Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(Joint.E12) Then TextLine &= oRobot.E12.Address & Math.Round(oPoint1.E12 + Delta_E12 * i, 6).ToString("0.######").Replace(",", ".") & " "
 
             Dim X As Double = Math.Round(oPoint1.X(False) + Delta_X * i, 4) 'round to four digits in accordance to PowerMILL tpl tolerance
             Dim Y As Double = Math.Round(oPoint1.Y(False) + Delta_Y * i, 4) 'round to four digits in accordance to PowerMILL tpl tolerance

@@ -1,0 +1,72 @@
+Imports RobotSimulationLibrary
+
+''' <summary>Loading a simulation and writing the robot program through the post-processor.</summary>
+Public Class PostProcessingTests
+
+    Friend Shared Function WriteProgram(ByVal oRobot As RobotSimulation, ByVal RobSimPath As String) As String
+        Dim sOut As String = Path.Combine(Path.GetTempPath(), "robotlib-" & Guid.NewGuid.ToString("N"))
+        Dim oToolpath As New NcProgram.NcObjects.NCToolpath("Pocket", RobSimPath, New MathObjects.WorkplaneMatrix, New NcProgram.NcObjects.NCTool("EndMill", 3, 0, 0, 150, 0, 0, 0, 0, 10, 150), NcProgram.NcObjects.NCToolpath.enumFileType.Toolpath) With {
+            .FixtureOffset = New NcProgram.NcObjects.NCFixtureOffset("Base", 1, 0, 0, 0, 0, 0, 0, 0)}
+        Dim oSettings As New PRIPostProcessor.Settings("Part1") With {.Directory = sOut, .NcObjectList = New List(Of Object) From {oToolpath}}
+        Assert.True(oRobot.PostProcessor.WriteProgram(oSettings))
+        Return sOut
+    End Function
+
+    <Fact>
+    Public Sub LoadSimulation_ReadsPointsAndToolpathValues()
+        RobotCellTests.LoadCell()
+        Dim oPoints As PowerMILLSimuPointList = NcProgram.LoadPowerMILLPointList(Path.Combine(RobotCellTests.DataFolder, "toolpath.robsim"), Nothing, False)
+        Assert.Equal(3, oPoints.Count)
+        Assert.Equal(PowerMILLSimuPoint.enumPointType.ToolpathPointFirst, oPoints.FirstPoint.PointType)
+        Assert.Equal(20.0, oPoints.LastPoint.A1)
+        Assert.Equal(200.0, oPoints.LastPoint.Y)
+        ' Values not on a line are carried over from the line before.
+        Assert.Equal(2000.0, oPoints.LastPoint.Feedrate)
+        Assert.Equal(3.0, oPoints.MaxTime)
+        Assert.Equal(3, oPoints.Tool)
+        Assert.Equal(12000.0, oPoints.SpindleSpeed)
+        Assert.Equal(2000.0, oPoints.Feedrate_Cut)
+        Assert.Equal(5000.0, oPoints.Feedrate_Rapid)
+        Assert.False(oPoints.IsMultipleFeedrateCut)
+        Dim oRange As PowerMILLSimuPointList.structPointRange = oPoints.GetPointsRange
+        Assert.Equal(-10.0, oRange.A6Min)
+        Assert.Equal(40.0, oRange.A5Max)
+    End Sub
+
+    <Fact>
+    Public Sub LoadSimulation_MissingFileGivesNothing()
+        RobotCellTests.LoadCell()
+        Assert.Null(NcProgram.LoadPowerMILLPointList(Path.Combine(RobotCellTests.DataFolder, "missing.robsim"), Nothing, False))
+        Assert.Throws(Of FileNotFoundException)(Function() New NcProgram.NcObjects.NCToolpath("Missing", Path.Combine(RobotCellTests.DataFolder, "missing.robsim"), New MathObjects.WorkplaneMatrix, Nothing, NcProgram.NcObjects.NCToolpath.enumFileType.Toolpath))
+    End Sub
+
+    <Fact>
+    Public Sub WriteProgram_KukaWritesMainAndToolpathFiles()
+        Dim sOut As String = WriteProgram(RobotCellTests.LoadCell(), Path.Combine(RobotCellTests.DataFolder, "toolpath.robsim"))
+        ' Main file: program name and total time (3 s), the call of the toolpath program, counter #1 restarting at 10 in each file.
+        Assert.Equal("DEF Part1() ; 0:00:03" & vbCrLf & "Pocket() ; 010" & vbCrLf & "END", File.ReadAllText(Path.Combine(sOut, "Part1.src")).Replace(vbCr, "").Replace(vbLf, vbCrLf).Trim)
+        Dim sLines() As String = File.ReadAllLines(Path.Combine(sOut, "Pocket.src"))
+        Assert.Equal("DEF Pocket()", sLines(0))
+        ' First move as a joint move with KUKA status (front, elbow up, wrist not flipped) and turn (A2 negative).
+        Assert.Equal("N010 PTP {X 1000.00,Y 0.00,Z 500.00,A 0.00,B 0.00,C 180.00,S 'B010',T 'B000010'}", sLines(1))
+        ' 2000 mm/min written in mm/s.
+        Assert.Equal("N020 LIN {X 1000.00,Y 100.00,Z 500.00,A 0.00,B 0.00,C 180.00} ; F=33.3", sLines(2))
+        Assert.Equal("N030 LIN {X 1000.00,Y 200.00,Z 500.00,A 0.00,B 0.00,C 180.00} ; F=33.3", sLines(3))
+        Assert.Equal("END", sLines(4))
+    End Sub
+
+    <Fact>
+    Public Sub WriteProgram_AbbWritesQuaternionTargets()
+        Dim sCell As String = RobotCellTests.MakeCell("ABB", EditPost:=Function(post) post _
+            .Replace("<JointMove>N#1 PTP {X !X!,Y !Y!,Z !Z!,A !R1!,B !R2!,C !R3!,S !Configuration.Setting1!,T !Configuration.Setting3!}</JointMove>",
+                     "<JointMove>MoveJ [[!X!,!Y!,!Z!],[!Q1!,!Q2!,!Q3!,!Q4!],[!Configuration.Setting1!,!Configuration.Setting2!,!Configuration.Setting3!,!Configuration.Setting4!]];</JointMove>") _
+            .Replace("<LinearMove>N#1 LIN {X !X!,Y !Y!,Z !Z!,A !R1!,B !R2!,C !R3!} ; F=!Feedrate!</LinearMove>",
+                     "<LinearMove>MoveL [[!X!,!Y!,!Z!],[!Q1!,!Q2!,!Q3!,!Q4!]];</LinearMove>"))
+        Dim sOut As String = WriteProgram(RobotCellTests.LoadCell(sCell), Path.Combine(sCell, "toolpath.robsim"))
+        Dim sLines() As String = File.ReadAllLines(Path.Combine(sOut, "Pocket.src"))
+        ' Tool pointing down: 180 degrees about X, q = (0, 1, 0, 0); A1 0 -> cf1 0, A4 0 -> cf4 0, A6 0 -> cf6 0; cfx 0.
+        Assert.Equal("MoveJ [[1000.00,0.00,500.00],[0,1,0,0],[0,0,0,0]];", sLines(1))
+        Assert.Equal("MoveL [[1000.00,200.00,500.00],[0,1,0,0]];", sLines(3))
+    End Sub
+
+End Class
