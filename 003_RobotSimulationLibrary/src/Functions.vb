@@ -59,11 +59,11 @@ Friend Module Functions
         Return Text
     End Function
 
-    ''' <summary>Replaces each "!Key!" by its value from the dictionary of toolpath variables.</summary>
+    ''' <summary>Replaces each key of the toolpath variables (written with its "!" marks, as "!Program.TotalPointNumber!") by its value.</summary>
     Public Function ReplaceVariablesDictionary(ByVal Text As String, ByVal Variables As Dictionary(Of String, String)) As String
         If Text Is Nothing OrElse Variables Is Nothing Then Return Text
         For Each oPair As KeyValuePair(Of String, String) In Variables
-            Text = Text.Replace("!" & oPair.Key & "!", oPair.Value)
+            Text = Text.Replace(oPair.Key, oPair.Value)
         Next
         Return Text
     End Function

@@ -43,8 +43,8 @@ Public Class PostProcessingTests
     <Fact>
     Public Sub WriteProgram_KukaWritesMainAndToolpathFiles()
         Dim sOut As String = WriteProgram(RobotCellTests.LoadCell(), Path.Combine(RobotCellTests.DataFolder, "toolpath.robsim"))
-        ' Main file: program name and total time (3 s), the call of the toolpath program, counter #1 restarting at 10 in each file.
-        Assert.Equal("DEF Part1() ; 0:00:03" & vbCrLf & "Pocket() ; 010" & vbCrLf & "END", File.ReadAllText(Path.Combine(sOut, "Part1.src")).Replace(vbCr, "").Replace(vbLf, vbCrLf).Trim)
+        ' Main file: program name and total time (3 s), the call of the toolpath program with its point count, counter #1 restarting at 10 in each file.
+        Assert.Equal("DEF Part1() ; 0:00:03" & vbCrLf & "Pocket() ; 010 ; 3 points" & vbCrLf & "END", File.ReadAllText(Path.Combine(sOut, "Part1.src")).Replace(vbCr, "").Replace(vbLf, vbCrLf).Trim)
         Dim sLines() As String = File.ReadAllLines(Path.Combine(sOut, "Pocket.src"))
         Assert.Equal("DEF Pocket()", sLines(0))
         ' First move as a joint move with KUKA status (front, elbow up, wrist not flipped) and turn (A2 negative).
