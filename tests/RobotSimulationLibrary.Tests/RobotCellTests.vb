@@ -41,6 +41,10 @@ Public Class RobotCellTests
         Assert.Equal(-90.0, oRobot.HomeFromMTD.A2)
         Assert.Equal("A0 B-90 C90 D0 E0 F0", oRobot.CalibrationPosition(False))
         Assert.Equal("A2", oRobot(Enumerators.Joint.A2))
+        ' The brand's calibration position (KUKA: A2 -90, A3 90) and the singularity set-up from the arm axes.
+        Assert.Equal(-90.0, oRobot.CalibrationPosition(RobotSimulation.emunRobotManufacturer.KUKA).A2)
+        Assert.Equal(90.0, oRobot.CalibrationPosition(RobotSimulation.emunRobotManufacturer.KUKA).A3)
+        Assert.True(SingularityChecking.CheckSingularity)
         Assert.NotNull(oRobot.PostProcessor)
         Assert.Equal(3.0, oRobot.PostProcessor.Version)
     End Sub
