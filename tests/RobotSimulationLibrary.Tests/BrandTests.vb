@@ -53,6 +53,17 @@ Public Class BrandTests
     End Sub
 
     <Fact>
+    Public Sub Configuration_KukaStatusAndTurnFromTheJoints()
+        Dim oRobot As RobotSimulation = RobotCellTests.LoadCell(RobotCellTests.MakeCell("KUKA"))
+        ' In front of axis 1, A3 above the arm angle (atan(200 / 1200) = 9.5 deg), A5 positive; only A2 negative.
+        Assert.Equal("Status='B010' (2) Turn='B000010' (2)", oRobot.GetRobotConfigurationInformation(New PowerMILLSimuPoint("A0 B-90 C90 D0 E30 F0 (1000,0,500,0,0,-1,1,0,0)", Nothing, Nothing)))
+        ' Behind axis 1, A3 below the arm angle, A5 negative; A2, A3 and A5 negative.
+        Assert.Equal("Status='B101' (5) Turn='B010110' (22)", oRobot.GetRobotConfigurationInformation(New PowerMILLSimuPoint("A0 B-90 C-30 D0 E-30 F0 (-1000,0,500,0,0,-1,1,0,0)", Nothing, Nothing)))
+        ' A1 at 180 turns the front side round: the point at X -1000 is in front again.
+        Assert.StartsWith("Status='B010' (2)", oRobot.GetRobotConfigurationInformation(New PowerMILLSimuPoint("A180 B-90 C90 D0 E30 F0 (-1000,0,500,0,0,-1,1,0,0)", Nothing, Nothing)))
+    End Sub
+
+    <Fact>
     Public Sub EulerFixedXYZ_Fanuc()
         Dim oRobot As RobotSimulation = RobotCellTests.LoadCell(RobotCellTests.MakeCell("FANUC"))
         ' W turns about the fixed X axis, R about the fixed Z axis: the order is the reverse of ZYX.

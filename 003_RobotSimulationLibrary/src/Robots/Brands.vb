@@ -62,8 +62,8 @@ Namespace Robots.KUKA
         Public Function ConvertPowerMILLPointToKukaPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As KUKAPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             Dim p As New KUKAPoint With {.X = oPoint.X(FromTransformMatrix), .Y = oPoint.Y(FromTransformMatrix), .Z = oPoint.Z(FromTransformMatrix), .A = e.R1, .B = e.R2, .C = e.R3}
-            ' Status: bit 0 wrist behind axis 1, bit 1 elbow up, bit 2 axis 5 negative.
-            p.StatusValue = If(IsFront(oPoint, FromTransformMatrix), 0, 1) + If(IsElbowUp(oPoint), 2, 0) + If(IsWristFlipped(oPoint), 4, 0)
+            ' Status: bit 0 wrist behind axis 1, bit 1 elbow up (A3 at or above the arm angle), bit 2 A5 not positive.
+            p.StatusValue = If(IsFront(oPoint, FromTransformMatrix), 0, 1) + If(IsElbowUp(oPoint), 2, 0) + If(oPoint.A5 <= 0, 4, 0)
             ' Turn: bit n set when axis n+1 is negative.
             Dim dAxes() As Double = {oPoint.A1, oPoint.A2, oPoint.A3, oPoint.A4, oPoint.A5, oPoint.A6}
             For iAxis As Integer = 0 To 5
@@ -76,14 +76,14 @@ Namespace Robots.KUKA
         Public X, Y, Z, A, B, C As Double
         Public StatusValue As Integer
         Public TurnValue As Integer
-        ''' <summary>Status as binary digits (three), in KRL form 'B010' when Formatted, else as a number.</summary>
-        Default Public ReadOnly Property Status(ByVal Binary As Boolean, ByVal Formatted As Boolean) As String
+        ''' <summary>Status: three binary digits, in KRL form 'B010' when Formatted; the number when not Binary.</summary>
+        Default Public ReadOnly Property Status(ByVal Formatted As Boolean, ByVal Binary As Boolean) As String
             Get
                 Return Format(StatusValue, 3, Binary, Formatted)
             End Get
         End Property
-        ''' <summary>Turn as binary digits (six), in KRL form 'B000010' when Formatted, else as a number.</summary>
-        Public ReadOnly Property Turn(ByVal Binary As Boolean, ByVal Formatted As Boolean) As String
+        ''' <summary>Turn: six binary digits, in KRL form 'B000010' when Formatted; the number when not Binary.</summary>
+        Public ReadOnly Property Turn(ByVal Formatted As Boolean, ByVal Binary As Boolean) As String
             Get
                 Return Format(TurnValue, 6, Binary, Formatted)
             End Get
