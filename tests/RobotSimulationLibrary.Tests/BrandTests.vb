@@ -35,6 +35,12 @@ Public Class BrandTests
                 Assert.Equal(oPoint.Y, oConverted.Y)
                 Assert.Equal(oRobot.BaseDataConventionType, oConverted.RotaryConvention)
             Next
+            ' The base and tool workplanes of the robot's own frame have no rotation in any convention.
+            Dim oQuaternion As MathObjects.Quaternion = Nothing
+            Dim oAxisAngle As MathObjects.AxisAngle4 = Nothing
+            For Each oEuler As MathObjects.EulerAngle In {oRobot.GetBaseWorkplaneAngles(New MathObjects.Matrix3x3(True), oQuaternion, oAxisAngle), oRobot.GetToolWorkplaneAngles(New MathObjects.Matrix3x3(True), oQuaternion, oAxisAngle)}
+                Assert.Equal(0.0, Math.Abs(oEuler.R1) + Math.Abs(oEuler.R2) + Math.Abs(oEuler.R3), 9)
+            Next
             Assert.NotEqual("", oRobot.OutputWorkplaneName(oManufacturer, Enumerators.PartPosition.Table))
             Assert.NotEqual("", oRobot.AxisNameInRobotConvention(Enumerators.Joint.A1))
         Next
