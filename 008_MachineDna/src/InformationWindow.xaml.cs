@@ -281,7 +281,9 @@ namespace MachineDna
         /// </summary>
         public static FlowDocument NewStatusDocument()
         {
-            return s_flow_doc = new FlowDocument();
+            FlowDocument doc = new FlowDocument();
+            s_flow_doc = doc;
+            return doc;
         }
 
         public static Test2AnalysisStatus Status { get; private set; }
@@ -311,7 +313,9 @@ namespace MachineDna
             s_reported_dna.Clear();
             s_output_dna.Clear();
             s_info.Clear();
-            RebuildFlowDoc();
+            // Only a status document that is on show needs rebuilding; without one (no pane) the
+            // results are used without WPF.
+            if (s_flow_doc != null) RebuildFlowDoc();
         }
 
         /// <summary>
@@ -395,11 +399,12 @@ namespace MachineDna
         /// </summary>
         public static void RebuildFlowDoc()
         {
-            s_flow_doc.Blocks.Clear();
-            s_flow_doc.FontFamily = new System.Windows.Media.FontFamily("Segoe UI");
-            s_flow_doc.FontSize = 12.0;
-            s_flow_doc.TextAlignment = TextAlignment.Left;
-            PopulateFlowDocWithSummary(s_flow_doc);
+            FlowDocument doc = (FlowDocument)s_flow_doc;
+            doc.Blocks.Clear();
+            doc.FontFamily = new System.Windows.Media.FontFamily("Segoe UI");
+            doc.FontSize = 12.0;
+            doc.TextAlignment = TextAlignment.Left;
+            PopulateFlowDocWithSummary(doc);
         }
 
         public static void PopulateFlowDocWithSummary(FlowDocument doc)
@@ -597,7 +602,9 @@ namespace MachineDna
 
         }
 
-        private static FlowDocument s_flow_doc = new FlowDocument();
+        // The document handed out by NewStatusDocument. Held as an object, so that the class's data
+        // can be loaded where WPF cannot (the analysis under Mono).
+        private static object s_flow_doc;
         private static System.Collections.Generic.List<string> s_warnings = new System.Collections.Generic.List<string>();
         private static System.Collections.Generic.List<string> s_errors = new System.Collections.Generic.List<string>();
         private static System.Collections.Generic.List<System.Collections.Generic.KeyValuePair<string, string>> s_info = new System.Collections.Generic.List<System.Collections.Generic.KeyValuePair<string, string>>();

@@ -120,8 +120,14 @@ namespace MachineDna
       }
       catch (Exception ex)
       {
-        System.Windows.MessageBox.Show("Error loading file:\n\n" + ex.ToString());
+        ShowLoadError(ex);
       }
+    }
+
+    // The WPF message box, in its own method so that loading runs where WPF cannot.
+    private static void ShowLoadError(Exception ex)
+    {
+      System.Windows.MessageBox.Show("Error loading file:\n\n" + ex.ToString());
     }
 
     private static void LoadDocument(XmlDocument doc)

@@ -316,15 +316,13 @@ namespace MachineDna
         string mtd_file = MachineConfigurationUtils.GetConfigurationInfo(MachineConfigParameter.MtdPath);
         if (!File.Exists(mtd_file))
         {
-          LocateMTDWindow locate_mtd = new LocateMTDWindow();
-          bool? result = locate_mtd.ShowDialog();
+          string new_path;
+          bool? result = LocateMtd(out new_path);
           if (result == null || result == false)
           {
             message = tm.Translate("The .mtd file previously specified cannot be located.");
             return false;
           }
-
-          string new_path = locate_mtd.NewMTDPath;
 
           // Now readjust path
           MachineConfigurationUtils.SetConfigurationInfo(MachineConfigParameter.MtdPath, new_path);
@@ -349,6 +347,18 @@ namespace MachineDna
       }
 
       return true;
+    }
+
+    /// <summary>
+    /// Asks the user where the .mtd file is now (a WPF window, in its own method so that the
+    /// re-import runs where WPF cannot).
+    /// </summary>
+    private static bool? LocateMtd(out string new_path)
+    {
+      LocateMTDWindow locate_mtd = new LocateMTDWindow();
+      bool? result = locate_mtd.ShowDialog();
+      new_path = locate_mtd.NewMTDPath;
+      return result;
     }
 
     /// <summary>

@@ -4,7 +4,6 @@ using System.Runtime.InteropServices;
 using System.Windows.Controls;
 using System.Reflection;
 
-using MachineDna.Interop.Scripting;
 using PowerMILL;
 
 using Veltelio.Plugins.Framework;

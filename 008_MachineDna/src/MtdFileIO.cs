@@ -904,8 +904,14 @@ namespace MachineDna
       }
       catch (Exception)
       {
-        System.Windows.MessageBox.Show(tm.Translate("An error occured whilst writing the .mtd file."));
+        ShowWriteError(tm);
       }
+    }
+
+    // The WPF message box, in its own method so that the export runs where WPF cannot.
+    private static void ShowWriteError(TranslationManager tm)
+    {
+      System.Windows.MessageBox.Show(tm.Translate("An error occured whilst writing the .mtd file."));
     }
 
     /// <summary>

@@ -42,8 +42,8 @@ namespace MachineDna
                 return false;
 
 
-            // The result of Replace is discarded, so commas stay in the line.
-            line.Replace(',', '.');
+            // Decimal commas become points, as the numbers are read in the invariant culture.
+            line = line.Replace(',', '.');
             return true;
         }
     }

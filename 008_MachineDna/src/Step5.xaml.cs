@@ -4,10 +4,8 @@ using System.Collections.Generic;
 using System.Windows;
 using System.Windows.Controls;
 using System.Windows.Documents;
-using System.Windows.Media.Text;
 using System.Reflection;
 using Veltelio.Plugins.Localisation;
-using MachineDNA.Modelling;
 using System.Windows.Media.Imaging;
 
 namespace MachineDna

@@ -136,10 +136,12 @@ namespace MachineDna
 
 		private void backButton_Click(object sender, RoutedEventArgs e)
 		{
-			// Backing up goes one enum value at a time. A missing step in between, such as one
-			// lying between Step2 and Step5, would throw in ShowStep.
+			// Backing up goes one enum value at a time, over any step that does not exist.
 			int next = (int)currentStep;
 			--next;
+			// Steps this wizard lacks (Step3, Step4) are passed over.
+			while (next > 0 && !s_steps.ContainsKey((WizardSteps)next))
+				--next;
 			if (next < 0)
 				next = 0;
 
@@ -150,9 +152,10 @@ namespace MachineDna
 		{
 			int next = (int)currentStep;
 			++next;
-			// The index is clamped to the number of enum values, which works only if they run from
-			// 0 without gaps.
+			// The index skips steps that do not exist and is clamped to the number of enum values.
 			int num_steps = Enum.GetValues(typeof(WizardSteps)).Length;
+			while (next < num_steps - 1 && !s_steps.ContainsKey((WizardSteps)next))
+				++next;
 			if (next >= num_steps)
 				next = num_steps - 1;
 

@@ -937,13 +937,13 @@ namespace MachineDna
                     switch (plane)
                     {
                         case ExperimentPlane.XY:
-                            plane_parameter = (i == 0) ? MachineDnaGene.MachineXYAccellimit : MachineDnaGene.MachineXYJerklimit;
+                            plane_parameter = (i == 0) ? MachineDnaGene.MaximumAccelerationXY : MachineDnaGene.MaximumJerkXY;
                             break;
                         case ExperimentPlane.YZ:
-                            plane_parameter = (i == 0) ? MachineDnaGene.MachineYZAccellimit : MachineDnaGene.MachineYZJerklimit;
+                            plane_parameter = (i == 0) ? MachineDnaGene.MaximumAccelerationYZ : MachineDnaGene.MaximumJerkYZ;
                             break;
                         case ExperimentPlane.XZ:
-                            plane_parameter = (i == 0) ? MachineDnaGene.MachineZXAccellimit : MachineDnaGene.MachineZXJerklimit;
+                            plane_parameter = (i == 0) ? MachineDnaGene.MaximumAccelerationZX : MachineDnaGene.MaximumJerkZX;
                             break;
                         default:
                             throw new Exception("Invalid plane enum");

@@ -1,0 +1,226 @@
+using System;
+using System.Globalization;
+using System.IO;
+using System.Xml;
+using PowerMILL;
+using Veltelio.Plugins.Framework;
+using Xunit;
+
+namespace MachineDna.Tests
+{
+    /// <summary>
+    /// The plug-in as the host sees it, without its WPF pane: the framework stand-in, initialised
+    /// by the host stand-in's services. (MachineDna.Main itself cannot be loaded without WPF.)
+    /// </summary>
+    public class HostedPlugin : PluginFrameworkWithoutPanes
+    {
+        public override string PluginName { get { return "MachineDNA Profiler"; } }
+        public override string PluginAuthor { get { return "Veltelio"; } }
+        public override string PluginDescription { get { return ""; } }
+        public override string PluginIconPath { get { return "Images/plugin_icon.png"; } }
+        public override Version PluginVersion { get { return new Version(1, 1, 35); } }
+        public override Version PowerMILLVersion { get { return new Version(15, 0, 13); } }
+        public override bool PluginHasOptions { get { return false; } }
+        public override string PluginAssemblyName { get { return "MachineDna"; } }
+        public override Guid PluginGuid { get { return new Guid("C03089DB-B09A-4CBB-A6FF-85C834A5EB0A"); } }
+
+        private static HostedPlugin s_plugin;
+
+        /// <summary>The one plug-in, connected to a host whose units are mm.</summary>
+        public static HostedPlugin Connect()
+        {
+            if (s_plugin == null)
+            {
+                Project project = new Project();
+                project.Information["Units"] = "mm";
+                s_plugin = new HostedPlugin();
+                IPowerMILLPlugin plugin = s_plugin;
+                plugin.PreInitialise("en");
+                plugin.Initialise("MDNA", new PluginServices(project), 0);
+            }
+            CommunicationUtils.PluginCommunications = s_plugin;
+            ControllerTemplateUtils.BuildControllerTemplateList(s_plugin);
+            return s_plugin;
+        }
+    }
+
+    public class MachineDnaTests : IDisposable
+    {
+        private readonly string m_dir;
+
+        public MachineDnaTests()
+        {
+            HostedPlugin.Connect();
+            m_dir = Path.Combine(Path.GetTempPath(), "mdna_" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(m_dir);
+            MachineConfigurationIO.NewDocument();
+            Test2AnalysisResults.Reset();
+        }
+
+        public void Dispose()
+        {
+            Directory.Delete(m_dir, true);
+        }
+
+        private string MachineDir { get { return Path.Combine(m_dir, "Mill1"); } }
+        private string TestDir { get { return Path.Combine(MachineDir, ControllerTemplateUtils.PerformanceTestFolderName); } }
+
+        /// <summary>Step 1 as its text boxes and controller list fill the configuration; writes the test.</summary>
+        private void WritePerformanceTest(string mtd_path)
+        {
+            MachineConfigurationUtils.SetConfigurationInfo(MachineConfigParameter.CreateNewMtdFile, mtd_path == null ? "true" : "false");
+            MachineConfigurationUtils.SetConfigurationInfo(MachineConfigParameter.MtdPath, mtd_path ?? "");
+            MachineConfigurationUtils.SetConfigurationInfo(MachineConfigParameter.Template, ControllerTemplateUtils.TemplatePath(0));
+            MachineConfigurationUtils.SetConfigurationInfo(MachineConfigParameter.TemplateIdentifier, ControllerTemplateUtils.GetTemplateInfo(ControllerTemplateInfo.Identifier));
+            MachineConfigurationUtils.SetConfigurationInfo(MachineConfigParameter.SavePath, m_dir);
+            MachineConfigurationUtils.SetConfigurationInfo(MachineConfigParameter.MachineToolDirectory, "Mill1");
+            MachineConfigurationUtils.SetConfigurationInfo(MachineConfigParameter.MaximumFeedrate, "5000");
+            Assert.True(MachineConfigurationUtils.IsValidForPerformanceTest);
+            Assert.True(ControllerTemplateUtils.WriteTapeFiles(null));
+        }
+
+        /// <summary>A results file as the test program writes it: three planes of circles (radius 0.5 well
+        /// below, 1 above, 2 and 5 just below the feedrate), points, slow feedrate, arcs.</summary>
+        private void WriteResults(string unique_id, params string[] extra)
+        {
+            string circles = "";
+            for (int plane = 1; plane <= 3; plane++)
+            {
+                circles +=
+                    "CIRCLE " + plane + " 3 0.5 5000 1.0 1.141372\n" +
+                    "CIRCLE " + plane + " 3 1 5000 1.0 1.221759\n" +
+                    "CIRCLE " + plane + " 3 2 5000 1.0 1.466381\n" +
+                    "CIRCLE " + plane + " 3 5 5000 1.0 2.165952\n";
+            }
+            File.WriteAllText(Path.Combine(TestDir, "MDNARES.TXT"),
+                "# MachineDNA results\n" +
+                "UNIQUEID " + unique_id + "\n" +
+                circles +
+                "POINTS 10 100 5000 0 1.2\n" +
+                "POINTS 200 100 5000 0 2.01\n" +
+                "POINTS 400 100 5000 0 4.02\n" +
+                "SLOWFEEDRATE 2 20 1000 0 15,08\n" +
+                "ARCSYES 0.05 10.0 12.0\n" +
+                "ARCSNO 20.0 22.5\n" +
+                string.Join("\n", extra) + "\n" +
+                "END\n");
+        }
+
+        private static double ConfigValue(MachineConfigParameter p)
+        {
+            return double.Parse(MachineConfigurationUtils.GetConfigurationInfo(p));
+        }
+
+        [Fact]
+        public void WritePerformanceTestFillsTheTemplateIntoTheMachineToolDirectory()
+        {
+            WritePerformanceTest(null);
+
+            string tape = File.ReadAllText(Path.Combine(TestDir, "MDNATEST.NC"));
+            string id = MachineConfigurationUtils.GetConfigurationInfo(MachineConfigParameter.UniqueID);
+            Assert.Matches("^[A-Z]{8}$", id);
+            Assert.Contains("#100=5000 ", tape);
+            Assert.Contains("DPRNT[UNIQUEID*" + id + "]", tape);
+            Assert.Contains("(MACHINE TOOL Mill1  UNIQUE ID " + id + ")", tape);
+            Assert.DoesNotContain("<", tape);
+            Assert.True(File.Exists(ControllerTemplateUtils.InstructionHtmlPath()));
+            Assert.True(File.Exists(Path.Combine(MachineDir, ControllerTemplateUtils.TemplateFileName)));
+
+            // the configuration kept beside it is the one the analysis reloads
+            XmlDocument config = new XmlDocument();
+            config.Load(Path.Combine(MachineDir, "config.xml"));
+            Assert.Equal(id, XmlNodeUtils.GetChildXmlNodeText(config.DocumentElement, "UniqueID"));
+
+            // a second test with an id keeps the first one's tape file
+            Assert.True(ControllerTemplateUtils.WriteTapeFiles("R2"));
+            Assert.True(File.Exists(Path.Combine(TestDir, "MDNATEST_R2.NC")));
+        }
+
+        [Fact]
+        public void AnalysePerformanceFindsTheLimitsAndDebugReport()
+        {
+            WritePerformanceTest(null);
+            WriteResults(MachineConfigurationUtils.GetConfigurationInfo(MachineConfigParameter.UniqueID));
+            MachineConfigurationIO.NewDocument();
+
+            Test2Analysis.AnalyseTest2ResultsFile(MachineDir);
+
+            Assert.Equal(Test2AnalysisStatus.OK, Test2AnalysisResults.Status);
+            // acceleration from the radius 5 circle, jerk from the radius 2 one (the largest rectangle)
+            foreach (MachineConfigParameter p in new[] { MachineConfigParameter.MaximumAccelerationXY, MachineConfigParameter.MaximumAccelerationYZ, MachineConfigParameter.MaximumAccelerationZX })
+            {
+                Assert.Equal(1306.81, ConfigValue(p), 1);
+            }
+            Assert.Equal(132041.8, ConfigValue(MachineConfigParameter.MaximumJerkZX), 0);
+            Assert.Equal(0.01, ConfigValue(MachineConfigParameter.MinimumTimePerPoint), 4);
+            Assert.Equal(0.5, ConfigValue(MachineConfigParameter.MinimumTestedRadius), 6);
+            Assert.Equal("true", MachineConfigurationUtils.GetConfigurationInfo(MachineConfigParameter.UseArcs));
+            Assert.True(Test2Analysis.ValidateAnalysis());
+
+            // CHECK_VALUE / CHECK_NO_ERROR pass silently
+            Test2AnalysisResults.CheckExtractedValue("Maximum acceleration XY", 1, "1306.8 mm/s");
+            Test2AnalysisResults.CheckError("slower", true);
+
+            string debug = Test2AnalysisDebug.Text;
+            Assert.Contains("Circle limit results - plane XY", debug);
+            Assert.Contains("Limiting: 0.01 0.01", debug);
+        }
+
+        [Fact]
+        public void SaveMtdWritesTheMachineDnaIntoACopyWithItsData()
+        {
+            string old_mtd = Path.Combine(m_dir, "mill.mtd");
+            Directory.CreateDirectory(Path.Combine(m_dir, "data"));
+            File.WriteAllText(Path.Combine(m_dir, "data", "table.dmt"), "solid");
+            File.WriteAllText(old_mtd,
+                "<?xml version=\"1.0\"?>\n<machine xmlns=\"x-schema:PowermillMachineTool\">\n" +
+                "  <head_attach_point PART=\"head\" X=\"0\" Y=\"0\" Z=\"100\" />\n" +
+                "  <machine_part NAME=\"table\">\n    <path FILE=\"data/table.dmt\" />\n  </machine_part>\n</machine>\n");
+            WritePerformanceTest(old_mtd);
+            WriteResults(MachineConfigurationUtils.GetConfigurationInfo(MachineConfigParameter.UniqueID));
+            Test2Analysis.AnalyseTest2ResultsFile(MachineDir);
+
+            string new_mtd = Path.Combine(m_dir, "profiled.mtd");
+            Test2Analysis.ApplyToMachineTool(new_mtd);
+
+            XmlDocument doc = new XmlDocument();
+            doc.Load(new_mtd);
+            XmlNode dna = XmlNodeUtils.GetChildXmlNode(doc.DocumentElement, "MachineDNA");
+            Assert.Equal("1.1.35", XmlNodeUtils.GetXmlNodeAttributeText(dna, "Version"));
+            Assert.Equal("GENERIC_ISO_MACRO_B_1", XmlNodeUtils.GetXmlNodeAttributeText(dna, "TemplateIdentifier"));
+            XmlNode acc = XmlNodeUtils.GetChildXmlNode(dna, "Mode.MaximumAcceleration.XY");
+            Assert.Equal(1306.81, double.Parse(XmlNodeUtils.GetXmlNodeAttributeText(acc, "Value")), 1);
+            Assert.Equal("1", XmlNodeUtils.GetXmlNodeAttributeText(acc, "Valid"));
+            Assert.Equal("1", XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(dna, "Mode.MachineArcs"), "Value"));
+            // the data the .mtd points at is copied beside the new file
+            Assert.True(File.Exists(Path.Combine(m_dir, "profiled", "table.dmt")));
+            Assert.Equal("profiled/table.dmt", XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(doc.DocumentElement, "machine_part.path"), "FILE"));
+        }
+
+        [Fact]
+        public void AnalysisErrorsStopTheExportAndFailScriptedChecks()
+        {
+            // a machine tool directory without its configuration
+            Test2Analysis.AnalyseTest2ResultsFile(m_dir);
+            Test2AnalysisResults.CheckError("doesn't contain the configuration file", false);
+
+            // no results file yet
+            WritePerformanceTest(null);
+            Test2Analysis.AnalyseTest2ResultsFile(MachineDir);
+            Test2AnalysisResults.CheckError("doesn't contain the results file", false);
+
+            // results of another test, with a line that is no number
+            WriteResults("ABCDEFGH", "POINTS 10 100 fast 0 1");
+            Test2Analysis.AnalyseTest2ResultsFile(MachineDir);
+            Assert.Equal(Test2AnalysisStatus.Error, Test2AnalysisResults.Status);
+            Test2AnalysisResults.CheckError("different Unique ID", false);
+            Test2AnalysisResults.CheckError("argument is not a number", false);
+            Test2Analysis.ApplyToMachineTool(Path.Combine(m_dir, "bad.mtd"));
+            Assert.False(File.Exists(Path.Combine(m_dir, "bad.mtd")));
+
+            // CHECK_WARNING of a warning that is not there fails the script
+            Exception e = Assert.ThrowsAny<Exception>(() => Test2AnalysisResults.CheckWarning("unfeasibly large", false));
+            Assert.Contains("Plugin test failure", e.Message);
+        }
+    }
+}
