@@ -11,6 +11,7 @@ Friend Class ncEntityContainer
         Transition
         Home
         CustomAction
+        LOADTool
     End Enum
     Private oNcEntityType As enumNcEntityType
 
