@@ -1,7 +1,7 @@
 ' Stand-in for the host's plug-in API, the part the robot plug-in (005) needs beyond what the rest of
-' this library declares: the tab, spaceball and version-check interfaces of a plug-in. They are the
-' declarations of 005's PowerMILL/PowerMILL_API.vb (that file stays out of the build: its other
-' interfaces repeat 015's and Project.vb's), with the tab's title bitmap beside the pane's.
+' this library declares: the tab and spaceball interfaces of a plug-in. They are the declarations of
+' 005's PowerMILL/PowerMILL_API.vb (that file stays out of the build: its other interfaces repeat
+' 015's, AdditivePlugin.vb's and Project.vb's), with the tab's title bitmap beside the pane's.
 Imports System.Runtime.InteropServices
 
 Namespace Global.PowerMILL
@@ -24,14 +24,6 @@ Public Interface IPowerMILLPluginSpaceball
     Function SpaceballMotion(ByVal X As Int32, ByVal Y As Int32, ByVal Z As Int32, ByVal RX As Int32, ByVal RY As Int32, ByVal RZ As Int32) As Boolean
     Function SpaceballButtonDown(ByVal Button As Int32) As Boolean
     Function SpaceballButtonUp(ByVal Button As Int32) As Boolean
-End Interface
-
-<ComImport(), Guid("34E45BCB-E326-4913-AF9B-A2420151314F"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)> _
-Public Interface IPowerMILLPluginVersionable
-    ''' <summary>
-    ''' pMessage is out-only: the implementation assigns it before returning.
-    ''' </summary>
-    Function PowerMILLVersionSuitable(ByVal Major As Int32, ByVal Minor As Int32, ByVal Issue As Int32, ByVal Codebase As Int32, <Out(), MarshalAs(UnmanagedType.BStr)> ByRef pMessage As String) As Boolean
 End Interface
 
 End Namespace
