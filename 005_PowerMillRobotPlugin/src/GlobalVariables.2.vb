@@ -109,7 +109,9 @@ Friend Class PublicFunctions
     End Sub
 
     Public Shared Sub DisplayPostProcessorEditor(Optional PostprocessorPath As String = "")
-
+        ' The post-processor file is opened with the program the system associates with it.
+        If PostprocessorPath = "" OrElse Not File.Exists(PostprocessorPath) Then Exit Sub
+        Process.Start(New ProcessStartInfo(PostprocessorPath) With {.UseShellExecute = True})
     End Sub
 
     Public Shared Sub DisplaySimulationInformation()
