@@ -279,7 +279,7 @@ Friend Class Startup
 
         'Set back X and W in automatic mode
         PowerMILLFun.LockWorkplaneAll(PowerMILLFun.enumONOFF.StatusOFF)
-        PowerMILLFun.Preview_LinkMoveType(Enumerators.OnOffState.OFF)
+        PowerMILLFun.Preview_LinkMoveType(Enumerators.OnOffState.IsOFF)
         PowerMILLFun.SetToolWorkplaneGiven()
         PowerMILLFun.SimulateToolDirectionNone()
         PowerMILLFun.SimulateSinguarityAngle(0)

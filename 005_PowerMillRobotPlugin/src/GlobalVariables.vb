@@ -61,7 +61,7 @@ Class GlobalVariables
     ''' Only its initializer sets this. Initialize leaves it alone, so a repeated Initialize keeps
     ''' the last constraint.
     ''' </summary>
-    Public Shared oCurrentToolAxisConstraint As ToolAxisConstraint = ToolAxisConstraint.NoConstraint
+    Public Shared oCurrentToolAxisConstraint As ToolAxisConstraint = ToolAxisConstraint.None
     Public Shared oCurrentToolOrientationVectorConstraint As ToolConstraint
     Public Shared oCurrentSpaceConstraint As SpaceConstraint
     Public Shared RobotToolpathSimulationStartPosition As PowerMILLSimuPoint

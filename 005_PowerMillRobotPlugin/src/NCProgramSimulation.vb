@@ -33,7 +33,7 @@ Class NCProgramSimulation
         ' Playback is stopped before any transition list is cleared and rebuilt below.
         StopSimulation()
 
-        If Robot.Configuration.PartPosition = Enumerators.PartPosition.OnRobot Then
+        If Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
             CalculateNCProgramTransitions_PartOnRobot(ReloadSimulationFiles, DoRefreshNCProgramReplayToolbarDisplay)
         Else
             CalculateNCProgramTransitions_ToolOnRobot_2017_WithPowerMILLToolChange()
@@ -67,10 +67,10 @@ Class NCProgramSimulation
         Dim oHomeToolChangeBefore As PowerMILLSimuPoint = Functions.GetCurrentHomePoint() 'Home for tool change
         ' The before and after copies are tagged so that the tool-change stops can be told apart
         ' in the point lists.
-        oHomeToolChangeBefore.PointType = PowerMILLSimuPoint.enumPointType.HomeToolChangeBefore
+        oHomeToolChangeBefore.PointType = PowerMILLSimuPoint.enumPointType.ToolChangeFirst
 
         Dim oHomeToolChangeAfter As PowerMILLSimuPoint = Functions.GetCurrentHomePoint() 'Home for tool change
-        oHomeToolChangeAfter.PointType = PowerMILLSimuPoint.enumPointType.HomeToolChangeAfter
+        oHomeToolChangeAfter.PointType = PowerMILLSimuPoint.enumPointType.ToolChange
 
         'Clear previous transitions
         For Each oToolpath As ncToolpath In oToolPathList
@@ -93,7 +93,7 @@ Class NCProgramSimulation
                 oToolpath.RefreshSimulationFile(False, False)
 
                 'Apply smoothing to slow down the transition for reality
-                oToolpath.PowerMILLPointList = JointAngleSmoothing.GetLinearizedPointList(oToolpath.PowerMILLPointList, Enumerators.JogType.Cartesian, oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.Transition, True, True)
+                oToolpath.PowerMILLPointList = JointAngleSmoothing.GetLinearizedPointList(oToolpath.PowerMILLPointList, Enumerators.JogType.TCP, oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.LinkMove, True, True)
             ElseIf oToolpath.ToolpathType = ncEntityContainer.enumNcEntityType.Home Then
                 oToolpath.RefreshSimulationFile(False, False)
             End If
@@ -121,8 +121,8 @@ Class NCProgramSimulation
                 oForTransitionToolpath.Points.Add(oFirstPoint)
                 ' The linearized approach runs from the tool-change home to the first point of the
                 ' toolpath.
-                oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oForTransitionToolpath, Enumerators.JogType.Cartesian,
-                    oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.Transition, False, False)
+                oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oForTransitionToolpath, Enumerators.JogType.TCP,
+                    oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.LinkMove, False, False)
 
                 'To tool change home point
 
@@ -145,8 +145,8 @@ Class NCProgramSimulation
                     oBeforeTransitionToolpath.Points.Add(oPreviousToolpath.LastPoint)
                     oBeforeTransitionToolpath.Points.Add(oToolpath.FirstPoint)
 
-                    oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oBeforeTransitionToolpath, Enumerators.JogType.Cartesian,
-                     oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, Robot.Configuration.IsSimulationExternalAxisModuloBetweenConsecutiveToolpathWithSameTool, PowerMILLSimuPoint.enumPointType.Transition, False, False)
+                    oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oBeforeTransitionToolpath, Enumerators.JogType.TCP,
+                     oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, Robot.Configuration.IsSimulationExternalAxisModuloBetweenConsecutiveToolpathWithSameTool, PowerMILLSimuPoint.enumPointType.LinkMove, False, False)
 
                 Else
 
@@ -156,7 +156,7 @@ Class NCProgramSimulation
                     ' A new point built from the last point is retyped. This leaves the point type
                     ' of the previous toolpath's own last point unchanged.
                     Dim oLastPointOfPreviousToolPath As PowerMILLSimuPoint = New PowerMILLSimuPoint(oPreviousToolpath.LastPoint)
-                    oLastPointOfPreviousToolPath.PointType = PowerMILLSimuPoint.enumPointType.Transition
+                    oLastPointOfPreviousToolPath.PointType = PowerMILLSimuPoint.enumPointType.LinkMove
                     oAfterTransitionToolpath.Points.Add(oLastPointOfPreviousToolPath)
 
                     'Is toolchange at home
@@ -166,7 +166,7 @@ Class NCProgramSimulation
                         ' the linearized move to home. Without it, that list stays cleared and
                         ' ends up holding only the HomeToolChangeAfter marker.
                         Dim oAfterTransitionToolpath_tmp As PowerMILLSimuPoint = New PowerMILLSimuPoint(oHomeToolChange)
-                        oAfterTransitionToolpath_tmp.PointType = PowerMILLSimuPoint.enumPointType.HomeToolChange
+                        oAfterTransitionToolpath_tmp.PointType = PowerMILLSimuPoint.enumPointType.ToolChange
 
                         'Home may be on the exlcude external axes list
                         If Robot.Configuration.Simulation_ToolChangeAtHomeExcludeExternalAxes = True Then
@@ -179,8 +179,8 @@ Class NCProgramSimulation
                         oAfterTransitionToolpath.Points.Add(oAfterTransitionToolpath_tmp)
 
                         'Transition after
-                        oPreviousToolpath.TransitionPointsAfter = JointAngleSmoothing.GetLinearizedPointList(oAfterTransitionToolpath, Enumerators.JogType.Cartesian,
-                            oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, True, PowerMILLSimuPoint.enumPointType.Transition, False, True)
+                        oPreviousToolpath.TransitionPointsAfter = JointAngleSmoothing.GetLinearizedPointList(oAfterTransitionToolpath, Enumerators.JogType.TCP,
+                            oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, True, PowerMILLSimuPoint.enumPointType.LinkMove, False, True)
 
                     End If
 
@@ -193,13 +193,13 @@ Class NCProgramSimulation
                     ' A retyped copy is used here, so the next toolpath's own first point keeps
                     ' its type.
                     Dim oFirstPointOfThisToolpath As PowerMILLSimuPoint = New PowerMILLSimuPoint(oToolpath.FirstPoint)
-                    oFirstPointOfThisToolpath.PointType = PowerMILLSimuPoint.enumPointType.Transition
+                    oFirstPointOfThisToolpath.PointType = PowerMILLSimuPoint.enumPointType.LinkMove
 
                     'Is toolchange at home
                     If Robot.Configuration.Simulation_ToolChangeAtHome = True Then
 
                         Dim oBeforeTransitionToolpathAfterHomeToolChange_tmp As PowerMILLSimuPoint = New PowerMILLSimuPoint(oHomeToolChange)
-                        oBeforeTransitionToolpathAfterHomeToolChange_tmp.PointType = PowerMILLSimuPoint.enumPointType.HomeToolChange
+                        oBeforeTransitionToolpathAfterHomeToolChange_tmp.PointType = PowerMILLSimuPoint.enumPointType.ToolChange
 
                         'Home may be on the exlcude external axes list
                         If Robot.Configuration.Simulation_ToolChangeAtHomeExcludeExternalAxes = True Then
@@ -211,8 +211,8 @@ Class NCProgramSimulation
 
                         ' The approach starts at the tool-change home, because the move to that
                         ' home was already added to the previous toolpath.
-                        oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oBeforeTransitionToolpathAfterHomeToolChange, Enumerators.JogType.Cartesian,
-                            oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.Transition, True, False)
+                        oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oBeforeTransitionToolpathAfterHomeToolChange, Enumerators.JogType.TCP,
+                            oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.LinkMove, True, False)
 
                     Else
 
@@ -221,8 +221,8 @@ Class NCProgramSimulation
                         oBeforeTransitionToolpathAfterHomeToolChange.Points.Add(oPreviousToolpath.LastPoint)
                         oBeforeTransitionToolpathAfterHomeToolChange.Points.Add(oFirstPointOfThisToolpath)
 
-                        oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oBeforeTransitionToolpathAfterHomeToolChange, Enumerators.JogType.Cartesian,
-                            oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, True, PowerMILLSimuPoint.enumPointType.Transition, False, False)
+                        oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oBeforeTransitionToolpathAfterHomeToolChange, Enumerators.JogType.TCP,
+                            oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, True, PowerMILLSimuPoint.enumPointType.LinkMove, False, False)
 
                     End If
 
@@ -248,8 +248,8 @@ Class NCProgramSimulation
 
                     oLastTransition.Points.Add(oHomeToolChange)
 
-                    oLastToolpath.TransitionPointsAfter = JointAngleSmoothing.GetLinearizedPointList(oLastTransition, Enumerators.JogType.Cartesian,
-                           oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, True, PowerMILLSimuPoint.enumPointType.HomeToolChange, False, True)
+                    oLastToolpath.TransitionPointsAfter = JointAngleSmoothing.GetLinearizedPointList(oLastTransition, Enumerators.JogType.TCP,
+                           oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, True, PowerMILLSimuPoint.enumPointType.ToolChange, False, True)
 
                 End If
 
@@ -259,8 +259,8 @@ Class NCProgramSimulation
             ' handled while its neighbours' transitions were built.
             If oPreviousToolpath IsNot Nothing AndAlso oPreviousToolpath.ToolpathType = 0 Then
 
-                oPreviousToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathStart
-                oPreviousToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathEnd
+                oPreviousToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointFirst
+                oPreviousToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointLast
 
             End If
 
@@ -268,15 +268,15 @@ Class NCProgramSimulation
             ' ToolpathStart and ToolpathEnd markers.
             If oToolpath.ToolpathType = 0 Then
 
-                oToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathStart
-                oToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathEnd
+                oToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointFirst
+                oToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointLast
 
             End If
 
             ' Transition entities are marked TransitionStart and TransitionEnd at their ends.
             If oToolpath.ToolpathType = ncEntityContainer.enumNcEntityType.Transition Then
-                oToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.TransitionStart
-                oToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.TransitionEnd
+                oToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.TransitionPointFirst
+                oToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.TransitionPointLast
             End If
 
             ' The next pass reads this toolpath's LastPoint and ToolNumber, so this must stay the
@@ -328,7 +328,7 @@ Class NCProgramSimulation
                 If ReloadSimulationFiles = True Then oToolpath.RefreshSimulationFile(False, False)
 
                 'If we are in part on robot (aka track is on machine) apply smoothing to slow down the transition for reality
-                oToolpath.PowerMILLPointList = JointAngleSmoothing.GetLinearizedPointList(oToolpath.PowerMILLPointList, Enumerators.JogType.Cartesian, oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.Transition, True, True)
+                oToolpath.PowerMILLPointList = JointAngleSmoothing.GetLinearizedPointList(oToolpath.PowerMILLPointList, Enumerators.JogType.TCP, oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.LinkMove, True, True)
             End If
 
         Next
@@ -347,8 +347,8 @@ Class NCProgramSimulation
 
                 oForTransitionToolpath.Points.Add(oHome)
                 oForTransitionToolpath.Points.Add(oFirstPoint)
-                oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oForTransitionToolpath, Enumerators.JogType.Cartesian,
-                    oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.Transition, False, False)
+                oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oForTransitionToolpath, Enumerators.JogType.TCP,
+                    oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.LinkMove, False, False)
 
                 ' The home is placed ahead of the linearized approach. Without this, the replay
                 ' would begin at the first point of the approach.
@@ -363,7 +363,7 @@ Class NCProgramSimulation
                     oBackToHomeAfterFirstToolPathOnlyIfLessThan2Toolpath.Points.Add(oHome)
 
                     oToolpath.TransitionPointsAfter = JointAngleSmoothing.GetLinearizedPointList(
-                        oBackToHomeAfterFirstToolPathOnlyIfLessThan2Toolpath, Enumerators.JogType.Cartesian, oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, True, PowerMILLSimuPoint.enumPointType.Transition, False, False)
+                        oBackToHomeAfterFirstToolPathOnlyIfLessThan2Toolpath, Enumerators.JogType.TCP, oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, True, PowerMILLSimuPoint.enumPointType.LinkMove, False, False)
 
                     ' The home is appended explicitly after the linearized move, so the list
                     ' always ends on the home point.
@@ -381,14 +381,14 @@ Class NCProgramSimulation
                 oForTransitionToolpath.Points.Add(oPreviousToolpath.LastPoint)
                 oForTransitionToolpath.Points.Add(oToolpath.FirstPoint)
 
-                oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oForTransitionToolpath, Enumerators.JogType.Cartesian,
-                    oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.Transition, False, False)
+                oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oForTransitionToolpath, Enumerators.JogType.TCP,
+                    oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.LinkMove, False, False)
 
                 Dim oBackToHomeAfterLastToolPath As New PowerMILLSimuPointList
                 oBackToHomeAfterLastToolPath.Points.Add(oToolpath.LastPoint)
                 oBackToHomeAfterLastToolPath.Points.Add(oHome)
 
-                oToolpath.TransitionPointsAfter = JointAngleSmoothing.GetLinearizedPointList(oBackToHomeAfterLastToolPath, Enumerators.JogType.Cartesian, oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, True, PowerMILLSimuPoint.enumPointType.Transition, False, False)
+                oToolpath.TransitionPointsAfter = JointAngleSmoothing.GetLinearizedPointList(oBackToHomeAfterLastToolPath, Enumerators.JogType.TCP, oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, True, PowerMILLSimuPoint.enumPointType.LinkMove, False, False)
 
                 oToolpath.TransitionPointsAfter.Points.Add(oHome)
 
@@ -402,28 +402,28 @@ Class NCProgramSimulation
                 oForTransitionToolpath.Points.Add(oPreviousToolpath.LastPoint)
                 oForTransitionToolpath.Points.Add(oToolpath.FirstPoint)
 
-                oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oForTransitionToolpath, Enumerators.JogType.Cartesian,
-                    oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.Transition, False, False)
+                oToolpath.TransitionPointsBefore = JointAngleSmoothing.GetLinearizedPointList(oForTransitionToolpath, Enumerators.JogType.TCP,
+                    oAppConfig.SimulationTransitionsLinearTolerance, oAppConfig.SimulationTransitionsAngularTolerance, False, PowerMILLSimuPoint.enumPointType.LinkMove, False, False)
 
             End If
 
             If oPreviousToolpath IsNot Nothing AndAlso oPreviousToolpath.ToolpathType = 0 Then
 
-                oPreviousToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathStart
-                oPreviousToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathEnd
+                oPreviousToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointFirst
+                oPreviousToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointLast
 
             End If
 
             If oToolpath.ToolpathType = 0 Then
 
-                oToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathStart
-                oToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathEnd
+                oToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointFirst
+                oToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointLast
 
             End If
 
             If oToolpath.ToolpathType = ncEntityContainer.enumNcEntityType.Transition Then
-                oToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.TransitionStart
-                oToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.TransitionEnd
+                oToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.TransitionPointFirst
+                oToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.TransitionPointLast
             End If
 
             oPreviousToolpath = oToolpath

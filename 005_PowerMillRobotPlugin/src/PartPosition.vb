@@ -28,7 +28,7 @@ Class PartPosition
     Public P6 As Point
     Public PLPReversePlane As Boolean = False
     Public PLPReverseLine As Boolean = False
-    Public PLPPlane As Plane = Plane.NoPlane
+    Public PLPPlane As Plane = Plane.Other
     Public PLPLine As XYZ = XYZ.NotSet
 
 
@@ -77,7 +77,7 @@ Class PartPosition
         P6 = New Point
         PLPReversePlane = False
         PLPReverseLine = False
-        PLPPlane = Plane.NoPlane
+        PLPPlane = Plane.Other
         PLPLine = XYZ.NotSet
     End Sub
 

@@ -162,7 +162,7 @@ Class PowerMILLEventsHandling
             End If
 
             Call PowerMILLFun.SimulateTraceRelativeTo(Functions.GetRelativeTraceSpace(GlobalVariables.oAppConfig.TraceRelative))
-            Call PowerMILLFun.Preview_LinkMoveType(RobotSimulationLibrary.Enumerators.OnOffState._ON)
+            Call PowerMILLFun.Preview_LinkMoveType(RobotSimulationLibrary.Enumerators.OnOffState.IsON)
             Call PowerMILLFun.ActivateWorkplane("", False)
 
             ' A name WP1 gives the label "Output workplane (WP1)". A blank or whitespace name
@@ -196,7 +196,7 @@ Class PowerMILLEventsHandling
 
         ' Runs after success and after failure. A failed load has already cleared Robot, and
         ' OrElse keeps the manufacturer from being read in that case.
-        If GlobalVariables.Robot Is Nothing OrElse GlobalVariables.Robot.Configuration.RobotManufacturer = RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.UNDEFINED Then
+        If GlobalVariables.Robot Is Nothing OrElse GlobalVariables.Robot.Configuration.RobotManufacturer = RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.AUTODESK Then
             GlobalVariables.oRobotCell.ButRobotConfiguration.Image = My.Resources.resIcon.RobotConfigurationWarning32_1
         Else
             GlobalVariables.oRobotCell.ButRobotConfiguration.Image = My.Resources.resIcon.RobotConfig32_1
@@ -256,7 +256,7 @@ Class PowerMILLEventsHandling
             GlobalVariables.oDEBUG.AddMessage("Robot deactivated! ERROR = " & ErrorMessage, frmDEBUG.EnumDebugType.IsEvent, Nothing)
         End If
 
-        PowerMILLFun.Preview_LinkMoveType(RobotSimulationLibrary.Enumerators.OnOffState._OFF)
+        PowerMILLFun.Preview_LinkMoveType(RobotSimulationLibrary.Enumerators.OnOffState.IsOFF)
 
         PowerMILLFun.SetToolWorkplaneGiven()
         PowerMILLFun.SimulateToolDirectionNone()
@@ -323,9 +323,9 @@ Class PowerMILLEventsHandling
         ' The position is converted according to the project units, while the axis values above
         ' follow the robot units.
         If PowerMILLProject.Units = PowerMILLAutomation.enumUnit.Imperial Then
-            PosX_Previous = Format(Units.InchToMm(Convert.ToDouble(event_arguments.Item("PosX").Replace(",", "."), GlobalVariables._nfi)), "0.############").Replace(",", ".")
-            PosY_Previous = Format(Units.InchToMm(Convert.ToDouble(event_arguments.Item("PosY").Replace(",", "."), GlobalVariables._nfi)), "0.############").Replace(",", ".")
-            PosZ_Previous = Format(Units.InchToMm(Convert.ToDouble(event_arguments.Item("PosZ").Replace(",", "."), GlobalVariables._nfi)), "0.############").Replace(",", ".")
+            PosX_Previous = Format(MathTools.InchToMm(Convert.ToDouble(event_arguments.Item("PosX").Replace(",", "."), GlobalVariables._nfi)), "0.############").Replace(",", ".")
+            PosY_Previous = Format(MathTools.InchToMm(Convert.ToDouble(event_arguments.Item("PosY").Replace(",", "."), GlobalVariables._nfi)), "0.############").Replace(",", ".")
+            PosZ_Previous = Format(MathTools.InchToMm(Convert.ToDouble(event_arguments.Item("PosZ").Replace(",", "."), GlobalVariables._nfi)), "0.############").Replace(",", ".")
         Else
             PosX_Previous = Format(Convert.ToDouble(event_arguments.Item("PosX").Replace(",", "."), GlobalVariables._nfi), "0.############").Replace(",", ".")
             PosY_Previous = Format(Convert.ToDouble(event_arguments.Item("PosY").Replace(",", "."), GlobalVariables._nfi), "0.############").Replace(",", ".")
@@ -500,7 +500,7 @@ Class PowerMILLEventsHandling
                         If TPSimulationlist.Count = 1 Then 'This is a PRI presimulation
                             Dim SimulationPath As String = IO.Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, TPSimulationlist(0) & ".RobSim")
 
-                            PowerMILLFun.GoToPowerMILLPoint(Functions.GetFirstPointOfRobSimFile(SimulationPath), RobotSimulationLibrary.Enumerators.JogType.Absolute)
+                            PowerMILLFun.GoToPowerMILLPoint(Functions.GetFirstPointOfRobSimFile(SimulationPath), RobotSimulationLibrary.Enumerators.JogType.JOINT)
                             If GlobalVariables.oAppConfig(SimulationPath) Then 'refresh the replay toolbar according to the Autoload property of the RobSim file
                                 GlobalVariables.oReplayToolBarTP.RefreshToolPathSimulation(False, SimulationPath)
                             Else
@@ -1272,10 +1272,10 @@ Class PowerMILLEventsHandling
                     ' SETS AN EQUAL PRIORITY FOR ALL AXES
                     GlobalVariables.Pmill.DialogsAndMessagesOFF(True, False)
                     If GlobalVariables.Robot.IsARobot AndAlso GlobalVariables.Robot.HasExternalAxes Then
-                        Call Functions.SetRobotAxesSamePriority(RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Priority_5,
+                        Call Functions.SetRobotAxesSamePriority(RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsHIGH,
                                                                 WasA1Priority, WasA2Priority, WasA3Priority, WasA4Priority, WasA5Priority, WasA6Priority)
                         If WasExternalAxislock = True Then
-                            Call Functions.SetExternalAxesSamePriority(RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Priority_1,
+                            Call Functions.SetExternalAxesSamePriority(RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsLOW,
                                                                        WasE1Priority, WasE2Priority, WasE3Priority, WasE4Priority, WasE5Priority, WasE6Priority, WasE7Priority, WasE8Priority, WasE9Priority, WasE10Priority, WasE11Priority, WasE12Priority)
                         End If
                     End If
@@ -1624,15 +1624,15 @@ Class PowerMILLEventsHandling
             ' Multiplies every axis output. VeryFast moves twenty times as far per reading as
             ' VerySlow (2 against 0.1), and unknown states use 1.
             Select Case GlobalVariables.oTeachPendant.JogSpeedState
-                Case RobotSimulationLibrary.Enumerators.JogSpeed.VerySlow
+                Case RobotSimulationLibrary.Enumerators.JogSpeed.Speed1
                     dblGlobalSpeedFactor = 0.1
-                Case RobotSimulationLibrary.Enumerators.JogSpeed.Slow
+                Case RobotSimulationLibrary.Enumerators.JogSpeed.Speed2
                     dblGlobalSpeedFactor = 0.5
-                Case RobotSimulationLibrary.Enumerators.JogSpeed.Medium
+                Case RobotSimulationLibrary.Enumerators.JogSpeed.Speed3
                     dblGlobalSpeedFactor = 1
-                Case RobotSimulationLibrary.Enumerators.JogSpeed.Fast
+                Case RobotSimulationLibrary.Enumerators.JogSpeed.Speed4
                     dblGlobalSpeedFactor = 1.5
-                Case RobotSimulationLibrary.Enumerators.JogSpeed.VeryFast
+                Case RobotSimulationLibrary.Enumerators.JogSpeed.Speed5
                     dblGlobalSpeedFactor = 2
                 Case Else
                     dblGlobalSpeedFactor = 1

@@ -178,7 +178,7 @@ Partial Friend Class PowerMILLFun
         Dim bExtWasPr1 As Boolean = False
         ' The saved external priorities are put back further down only when this call returned
         ' True, so that return value decides whether the second restore-and-rerun happens.
-        If GlobalVariables.Robot.E1.Exists And LockExternal = True Then bExtWasPr1 = Functions.SetExternalAxesSamePriority(enumRobotAxisPriority.axis1, PriorE1X, PriorE1Y, PriorE1Z, PriorE1A, PriorE1B, PriorE1C, PriorE2X, PriorE2Y, PriorE2Z, PriorE2A, PriorE2B, PriorE2C)
+        If GlobalVariables.Robot.E1.Exists And LockExternal = True Then bExtWasPr1 = Functions.SetExternalAxesSamePriority(enumRobotAxisPriority.IsLOW, PriorE1X, PriorE1Y, PriorE1Z, PriorE1A, PriorE1B, PriorE1C, PriorE2X, PriorE2Y, PriorE2Z, PriorE2A, PriorE2B, PriorE2C)
 
         Dim sResult As String = GlobalVariables.Pmill.ExecuteEx("SIMULATE TOOLPATH '" & sToolpathName & "'", True)
 
@@ -187,7 +187,7 @@ Partial Friend Class PowerMILLFun
             ' A failed first run is retried with every robot axis at the axis5 priority. The
             ' previous priorities come back through the ByRef arguments and are restored right
             ' after this retry.
-            Functions.SetRobotAxesSamePriority(enumRobotAxisPriority.axis5, PriorXX, PriorXY, PriorXZ, PriorXA, PriorXB, PriorXC)
+            Functions.SetRobotAxesSamePriority(enumRobotAxisPriority.IsHIGH, PriorXX, PriorXY, PriorXZ, PriorXA, PriorXB, PriorXC)
             sResult = GlobalVariables.Pmill.ExecuteEx("SIMULATE TOOLPATH '" & sToolpathName & "'", True)
             Functions.SetRobotAxesPriority(PriorXX, PriorXY, PriorXZ, PriorXA, PriorXB, PriorXC)
             ' After the original priorities are back, the toolpath is simulated once more. sResult

@@ -56,7 +56,7 @@ Partial Class PowerMILLFun
 
         Select Case JogDirection
 
-            Case Enumerators.JogDirection.Right
+            Case Enumerators.JogDirection.JogRight
 
                 ' Linear jogs are converted to inches for imperial projects. Roll, pitch and yaw
                 ' angles are never converted.
@@ -65,64 +65,64 @@ Partial Class PowerMILLFun
                 End If
                 GlobalVariables.Pmill.Execute("SIMULATE JOG RIGHT " & DistanceOrAngle)
 
-            Case Enumerators.JogDirection.Left
+            Case Enumerators.JogDirection.JogLeft
 
                 If PowerMILLProject.Units = enumUnit.Imperial Then
                     DistanceOrAngle = MmToInch(DistanceOrAngle)
                 End If
                 GlobalVariables.Pmill.Execute("SIMULATE JOG LEFT " & DistanceOrAngle)
 
-            Case Enumerators.JogDirection.Up
+            Case Enumerators.JogDirection.JogUp
 
                 If PowerMILLProject.Units = enumUnit.Imperial Then
                     DistanceOrAngle = MmToInch(DistanceOrAngle)
                 End If
                 GlobalVariables.Pmill.Execute("SIMULATE JOG UP " & DistanceOrAngle)
 
-            Case Enumerators.JogDirection.Down
+            Case Enumerators.JogDirection.JogDown
 
                 If PowerMILLProject.Units = enumUnit.Imperial Then
                     DistanceOrAngle = MmToInch(DistanceOrAngle)
                 End If
                 GlobalVariables.Pmill.Execute("SIMULATE JOG DOWN " & DistanceOrAngle)
 
-            Case Enumerators.JogDirection.Out
+            Case Enumerators.JogDirection.JogOut
 
                 If PowerMILLProject.Units = enumUnit.Imperial Then
                     DistanceOrAngle = MmToInch(DistanceOrAngle)
                 End If
                 GlobalVariables.Pmill.Execute("SIMULATE JOG OUT " & DistanceOrAngle)
 
-            Case Enumerators.JogDirection.In
+            Case Enumerators.JogDirection.JogIn
 
                 If PowerMILLProject.Units = enumUnit.Imperial Then
                     DistanceOrAngle = MmToInch(DistanceOrAngle)
                 End If
                 GlobalVariables.Pmill.Execute("SIMULATE JOG IN " & DistanceOrAngle)
 
-            Case Enumerators.JogDirection.Roll
+            Case Enumerators.JogDirection.JogRollPos
 
                 GlobalVariables.Pmill.Execute("SIMULATE JOG ROLL " & DistanceOrAngle)
 
-            Case Enumerators.JogDirection.XMinus
+            Case Enumerators.JogDirection.JogRollNeg
 
                 ' XMinus sends a roll of the negated angle. YMinus and ZMinus do the same for
                 ' pitch and yaw.
                 GlobalVariables.Pmill.Execute("SIMULATE JOG ROLL " & -DistanceOrAngle)
 
-            Case Enumerators.JogDirection.Pitch
+            Case Enumerators.JogDirection.JogPitchPos
 
                 GlobalVariables.Pmill.Execute("SIMULATE JOG PITCH " & DistanceOrAngle)
 
-            Case Enumerators.JogDirection.YMinus
+            Case Enumerators.JogDirection.JogPitchNeg
 
                 GlobalVariables.Pmill.Execute("SIMULATE JOG PITCH " & -DistanceOrAngle)
 
-            Case Enumerators.JogDirection.Yaw
+            Case Enumerators.JogDirection.JogYawPos
 
                 GlobalVariables.Pmill.Execute("SIMULATE JOG YAW " & DistanceOrAngle)
 
-            Case Enumerators.JogDirection.ZMinus
+            Case Enumerators.JogDirection.JogYawNeg
 
                 GlobalVariables.Pmill.Execute("SIMULATE JOG YAW " & -DistanceOrAngle)
 
@@ -185,7 +185,7 @@ Partial Class PowerMILLFun
             Dim sSkim = ""
             ' Plunge, cut and skim values are sent only with skim links on. With links off their
             ' empty strings leave extra spaces in the command.
-            If SkimLinks = OnOffState.Off Then
+            If SkimLinks = OnOffState.IsOFF Then
                 sSkimLinks = "SKIM_LINKS OFF"
             Else
                 sSkimLinks = "SKIM_LINKS ON"
@@ -306,16 +306,16 @@ Partial Class PowerMILLFun
     ''' always reports True whatever the move did. Any type not listed, including DynamicJogging,
     ''' throws.
     ''' </summary>
-    Public Shared Function GoToPowerMILLPoint(ByVal oPointToGo As RobotSimulationLibrary.PowerMILLSimuPoint, Optional ByVal TypeOfMove As JogType = JogType.AxesJogging) As Boolean
+    Public Shared Function GoToPowerMILLPoint(ByVal oPointToGo As RobotSimulationLibrary.PowerMILLSimuPoint, Optional ByVal TypeOfMove As JogType = JogType.JOINT) As Boolean
 
         If oPointToGo Is Nothing Then Exit Function
 
-        If TypeOfMove = JogType.AxesJogging Then
+        If TypeOfMove = JogType.JOINT Then
 
             Call GoToArticularPosition(oPointToGo)
             Return True
 
-        ElseIf TypeOfMove = JogType.CartesianJogging Then
+        ElseIf TypeOfMove = JogType.TCP Then
 
 
             ' Robots with external axes need the variant that also sends absolute external axis
@@ -330,11 +330,11 @@ Partial Class PowerMILLFun
 
             End If
 
-        ElseIf TypeOfMove = JogType.HeadJogging Then
+        ElseIf TypeOfMove = JogType.HEAD Then
 
             Return GoToCartesianCoordinateHEADPosition(oPointToGo)
 
-        ElseIf TypeOfMove = JogType.TableJogging Then
+        ElseIf TypeOfMove = JogType.TABLE Then
 
             Return GoToCartesianCoordinateTABLEPosition(oPointToGo)
 
@@ -356,7 +356,7 @@ Partial Class PowerMILLFun
         result.NeedSmoothing = False
         result.SmoothingEntity = structSmoothingResult.enumType.None
 
-        If DataType = JogType.AxesJogging Then
+        If DataType = JogType.JOINT Then
 
             'joint movement
 
@@ -426,7 +426,7 @@ Partial Class PowerMILLFun
             ' Table jogging maps both points into the table attach-point coordinate system.
             ' Dynamic jogging maps only the start point. Each transform is guarded on its own
             ' because either point may be Nothing here.
-            If DataToSmooth = JogType.TableJogging Then
+            If DataToSmooth = JogType.TABLE Then
                 If Not oFromPoint Is Nothing Then
                     oFromPoint = TransformPowerMILLPointInTableAttachPointCoordinateSystem(oFromPoint)
                 End If
@@ -470,7 +470,7 @@ Partial Class PowerMILLFun
                     MaxJointDistance:=MaxJointDistance,
                     MaxJointAngle:=MaxJointAngle,
                     ModulateExternals:=ModulateExternals,
-                    PointType:=RobotSimulationLibrary.PowerMILLSimuPoint.enumPointType.Kinematic,
+                    PointType:=RobotSimulationLibrary.PowerMILLSimuPoint.enumPointType.LinkMove,
                     ConsiderToolAxis:=True,
                     ConsiderOrientation:=True)
 

@@ -22,9 +22,9 @@ Partial Friend Class PowerMILLFun
         ' Callers always pass millimetres. The command expects project units, so positions are
         ' converted only for imperial projects.
         If PowerMILLProject.Units = PowerMILLAutomation.enumUnit.Imperial Then
-            iX = Units.MmToInch(X)
-            iY = Units.MmToInch(Y)
-            iZ = Units.MmToInch(Z)
+            iX = MathTools.MmToInch(X)
+            iY = MathTools.MmToInch(Y)
+            iZ = MathTools.MmToInch(Z)
         Else
             iX = X
             iY = Y
@@ -48,9 +48,9 @@ Partial Friend Class PowerMILLFun
         Dim iX, iY, iZ As Double
 
         If PowerMILLProject.Units = PowerMILLAutomation.enumUnit.Imperial Then
-            iX = Units.MmToInch(X)
-            iY = Units.MmToInch(Y)
-            iZ = Units.MmToInch(Z)
+            iX = MathTools.MmToInch(X)
+            iY = MathTools.MmToInch(Y)
+            iZ = MathTools.MmToInch(Z)
         Else
             iX = X
             iY = Y
@@ -77,9 +77,9 @@ Partial Friend Class PowerMILLFun
         Dim iX, iY, iZ As Double
 
         If PowerMILLProject.Units = PowerMILLAutomation.enumUnit.Imperial Then
-            iX = Units.MmToInch(X)
-            iY = Units.MmToInch(Y)
-            iZ = Units.MmToInch(Z)
+            iX = MathTools.MmToInch(X)
+            iY = MathTools.MmToInch(Y)
+            iZ = MathTools.MmToInch(Z)
         Else
             iX = X
             iY = Y
@@ -128,7 +128,7 @@ Partial Friend Class PowerMILLFun
                 ' Only linear axes are converted to inches and sent with 9 decimals. Rotary values
                 ' go unchanged with 6 decimals.
                 If PowerMILLProject.Units = PowerMILLAutomation.enumUnit.Imperial And Robot.Axis(oJoint).AxisType = RobotSimulationLibrary.Enumerators.AxisType.Linear Then
-                    _data &= Robot.Axis(oJoint).Address & Math.Round(Units.MmToInch(oAxisSet.Axis(oJoint)), 9).ToString("0.#########").Replace(",", ".") & " "
+                    _data &= Robot.Axis(oJoint).Address & Math.Round(MathTools.MmToInch(oAxisSet.Axis(oJoint)), 9).ToString("0.#########").Replace(",", ".") & " "
                 Else
                     _data &= Robot.Axis(oJoint).Address & Math.Round(oAxisSet.Axis(oJoint), 6).ToString("0.######").Replace(",", ".") & " "
                 End If
@@ -147,7 +147,7 @@ Partial Friend Class PowerMILLFun
             Dim oJoint As RobotSimulationLibrary.Enumerators.Joint = GetJointFromIndex(m)
             If Robot.Axis(oJoint).Exists Then
                 If PowerMILLProject.Units = PowerMILLAutomation.enumUnit.Imperial And Robot.Axis(oJoint).AxisType = RobotSimulationLibrary.Enumerators.AxisType.Linear Then
-                    _data &= Robot.Axis(oJoint).Address & Math.Round(Units.MmToInch(oPoint.Axis(oJoint)), 9).ToString("0.#########").Replace(",", ".") & " "
+                    _data &= Robot.Axis(oJoint).Address & Math.Round(MathTools.MmToInch(oPoint.Axis(oJoint)), 9).ToString("0.#########").Replace(",", ".") & " "
                 Else
                     _data &= Robot.Axis(oJoint).Address & Math.Round(oPoint.Axis(oJoint), 6).ToString("0.######").Replace(",", ".") & " "
                 End If
@@ -159,7 +159,7 @@ Partial Friend Class PowerMILLFun
         Dim iv As Double = Value
         ' Because of AndAlso, AxisName is looked up in the machine file only for imperial
         ' projects.
-        If PowerMILLProject.Units = enumUnit.Imperial AndAlso Robot.MTDFile.Machine.Axis(AxisName).AxisType = RobotSimulationLibrary.Enumerators.AxisType.Linear Then iv = Units.MmToInch(Value)
+        If PowerMILLProject.Units = enumUnit.Imperial AndAlso Robot.MTDFile.Machine.Axis(AxisName).AxisType = RobotSimulationLibrary.Enumerators.AxisType.Linear Then iv = MathTools.MmToInch(Value)
         Dim s_iv As String = Math.Round(iv, 12).ToString("0.############").Replace(",", ".")
         ' The axis name and value are joined without a space, for example "X" and -5 give
         ' "SIMULATE JOG INC X-5". The move is relative to the current position.
@@ -170,7 +170,7 @@ Partial Friend Class PowerMILLFun
         v = Value
 
         If PowerMILLProject.Units = enumUnit.Imperial AndAlso Robot.MTDFile.Machine.Axis(AxisName).AxisType = RobotSimulationLibrary.Enumerators.AxisType.Linear Then
-            iv = Units.MmToInch(Value)
+            iv = MathTools.MmToInch(Value)
         Else
             iv = v
         End If
@@ -186,13 +186,13 @@ Partial Friend Class PowerMILLFun
         v2 = Axis2Value
 
         If PowerMILLProject.Units = enumUnit.Imperial AndAlso Robot.MTDFile.Machine.Axis(Axis1Name).AxisType = RobotSimulationLibrary.Enumerators.AxisType.Linear Then
-            iAxis1Value = Units.MmToInch(Axis1Value)
+            iAxis1Value = MathTools.MmToInch(Axis1Value)
         Else
             iAxis1Value = v1
         End If
 
         If PowerMILLProject.Units = enumUnit.Imperial AndAlso Robot.MTDFile.Machine.Axis(Axis2Name).AxisType = RobotSimulationLibrary.Enumerators.AxisType.Linear Then
-            iAxis2Value = Units.MmToInch(Axis2Value)
+            iAxis2Value = MathTools.MmToInch(Axis2Value)
         Else
             iAxis2Value = v2
         End If
@@ -314,9 +314,9 @@ Partial Friend Class PowerMILLFun
 
         Dim iPointX, iPointY, iPointZ As Double
         If PowerMILLProject.Units = enumUnit.Imperial Then
-            iPointX = Units.MmToInch(Point.X)
-            iPointY = Units.MmToInch(Point.Y)
-            iPointZ = Units.MmToInch(Point.Z)
+            iPointX = MathTools.MmToInch(Point.X)
+            iPointY = MathTools.MmToInch(Point.Y)
+            iPointZ = MathTools.MmToInch(Point.Z)
         Else
             iPointX = Point.X
             iPointY = Point.Y

@@ -246,18 +246,18 @@ Partial Friend Class PowerMILLFun
         '--------------------------------------------------------------------------------
         'Apply the transformations of the axes A18 to A7
         '--------------------------------------------------------------------------------
-        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A18, False, True)
-        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A17, False, True)
-        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A16, False, True)
-        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A15, False, True)
-        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A14, False, True)
-        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A13, False, True)
-        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A12, False, True)
-        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A11, False, True)
-        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A10, False, True)
-        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A9, False, True)
-        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A8, False, True)
-        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A7, False, True)
+        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E12, False, True)
+        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E11, False, True)
+        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E10, False, True)
+        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E9, False, True)
+        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E8, False, True)
+        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E7, False, True)
+        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E6, False, True)
+        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E5, False, True)
+        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E4, False, True)
+        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E3, False, True)
+        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E2, False, True)
+        NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E1, False, True)
 
         'Bring back the point in the world coordinate system
         '--------------------------------------------------------------------------------
@@ -332,65 +332,65 @@ Partial Friend Class PowerMILLFun
         NewPoint.UpdatePointWithNewTransformedTCPData(n_P2ascoord, n_NewPointTCPMatrix.VectorZ, n_NewPointTCPMatrix.VectorX)
 
         'Apply the transformations of the axes A18 to A7, depending on whether each axis is a table part
-        If Robot.Axis(Enumerators.Joint.A18).MachinePart = Enumerators.MachinePart.TablePart Then
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A18, True, True)
+        If Robot.Axis(Enumerators.Joint.E12).MachinePart = Enumerators.MachinePart.Table Then
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E12, True, True)
         Else
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A18, False, True)
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E12, False, True)
         End If
-        If Robot.Axis(Enumerators.Joint.A17).MachinePart = Enumerators.MachinePart.TablePart Then
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A17, True, True)
+        If Robot.Axis(Enumerators.Joint.E11).MachinePart = Enumerators.MachinePart.Table Then
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E11, True, True)
         Else
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A17, False, True)
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E11, False, True)
         End If
-        If Robot.Axis(Enumerators.Joint.A16).MachinePart = Enumerators.MachinePart.TablePart Then
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A16, True, True)
+        If Robot.Axis(Enumerators.Joint.E10).MachinePart = Enumerators.MachinePart.Table Then
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E10, True, True)
         Else
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A16, False, True)
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E10, False, True)
         End If
-        If Robot.Axis(Enumerators.Joint.A15).MachinePart = Enumerators.MachinePart.TablePart Then
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A15, True, True)
+        If Robot.Axis(Enumerators.Joint.E9).MachinePart = Enumerators.MachinePart.Table Then
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E9, True, True)
         Else
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A15, False, True)
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E9, False, True)
         End If
-        If Robot.Axis(Enumerators.Joint.A14).MachinePart = Enumerators.MachinePart.TablePart Then
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A14, True, True)
+        If Robot.Axis(Enumerators.Joint.E8).MachinePart = Enumerators.MachinePart.Table Then
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E8, True, True)
         Else
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A14, False, True)
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E8, False, True)
         End If
-        If Robot.Axis(Enumerators.Joint.A13).MachinePart = Enumerators.MachinePart.TablePart Then
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A13, True, True)
+        If Robot.Axis(Enumerators.Joint.E7).MachinePart = Enumerators.MachinePart.Table Then
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E7, True, True)
         Else
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A13, False, True)
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E7, False, True)
         End If
-        If Robot.Axis(Enumerators.Joint.A12).MachinePart = Enumerators.MachinePart.TablePart Then
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A12, True, True)
+        If Robot.Axis(Enumerators.Joint.E6).MachinePart = Enumerators.MachinePart.Table Then
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E6, True, True)
         Else
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A12, False, True)
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E6, False, True)
         End If
-        If Robot.Axis(Enumerators.Joint.A11).MachinePart = Enumerators.MachinePart.TablePart Then
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A11, True, True)
+        If Robot.Axis(Enumerators.Joint.E5).MachinePart = Enumerators.MachinePart.Table Then
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E5, True, True)
         Else
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A11, False, True)
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E5, False, True)
         End If
-        If Robot.Axis(Enumerators.Joint.A10).MachinePart = Enumerators.MachinePart.TablePart Then
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A10, True, True)
+        If Robot.Axis(Enumerators.Joint.E4).MachinePart = Enumerators.MachinePart.Table Then
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E4, True, True)
         Else
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A10, False, True)
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E4, False, True)
         End If
-        If Robot.Axis(Enumerators.Joint.A9).MachinePart = Enumerators.MachinePart.TablePart Then
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A9, True, True)
+        If Robot.Axis(Enumerators.Joint.E3).MachinePart = Enumerators.MachinePart.Table Then
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E3, True, True)
         Else
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A9, False, True)
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E3, False, True)
         End If
-        If Robot.Axis(Enumerators.Joint.A8).MachinePart = Enumerators.MachinePart.TablePart Then
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A8, True, True)
+        If Robot.Axis(Enumerators.Joint.E2).MachinePart = Enumerators.MachinePart.Table Then
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E2, True, True)
         Else
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A8, False, True)
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E2, False, True)
         End If
-        If Robot.Axis(Enumerators.Joint.A7).MachinePart = Enumerators.MachinePart.TablePart Then
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A7, True, True)
+        If Robot.Axis(Enumerators.Joint.E1).MachinePart = Enumerators.MachinePart.Table Then
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E1, True, True)
         Else
-            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.A7, False, True)
+            NewPoint = TransformPointUsingMTD(NewPoint, Enumerators.Joint.E1, False, True)
         End If
         Return NewPoint
     End Function

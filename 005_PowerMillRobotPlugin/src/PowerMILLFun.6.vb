@@ -31,7 +31,7 @@ Partial Friend Class PowerMILLFun
         Dim TcpWkpDirection As New Vector(oPoint.U, oPoint.V, oPoint.W)
 
         'Compensate the mastering data.
-        If GlobalVariables.Robot.Axis(Joint).AxisType = RobotSimulationLibrary.Enumerators.AxisType.LinearAxis Then
+        If GlobalVariables.Robot.Axis(Joint).AxisType = RobotSimulationLibrary.Enumerators.AxisType.Linear Then
             'Compensate the mastering data using the linear per after transforming it into the right value
             If TranformUsingLinearAxis Then
                 ' This runs only for a linear axis. When TranformUsingLinearAxis is False, nothing

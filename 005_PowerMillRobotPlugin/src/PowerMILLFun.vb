@@ -168,7 +168,7 @@ Partial Friend Class PowerMILLFun
             End If
 
             ' Update tool constraint
-            If GlobalVariables.oCurrentToolAxisConstraint = RobotSimulationLibrary.Enumerators.ToolAxisConstraint.ToolAxis Then
+            If GlobalVariables.oCurrentToolAxisConstraint = RobotSimulationLibrary.Enumerators.ToolAxisConstraint.Direction Then
                 If GlobalVariables.oAppConfig.UpdateVectorConstraint = True Then GlobalVariables.oRemote.GetToolAxisVectorConstrantFromCurrentPosition(False)
             End If
 
@@ -350,9 +350,9 @@ Partial Friend Class PowerMILLFun
             If PowerMILLProject.Units = enumUnit.Imperial Then
                 ' Only the origin has length units, so the result is always in mm whatever the
                 ' project units. For example, an origin X of 2 in becomes 50.8 mm.
-                .Origin.X = Units.InchToMm(.Origin.X)
-                .Origin.Y = Units.InchToMm(.Origin.Y)
-                .Origin.Z = Units.InchToMm(.Origin.Z)
+                .Origin.X = MathTools.InchToMm(.Origin.X)
+                .Origin.Y = MathTools.InchToMm(.Origin.Y)
+                .Origin.Z = MathTools.InchToMm(.Origin.Z)
             End If
 
         End With
@@ -564,7 +564,7 @@ Partial Friend Class PowerMILLFun
             ' The mm inputs are converted to inches before sending, so 25.4 mm is sent as 1.
             ' The coordinates are entered after RELATIVE mode is set with the reference
             ' workplane active.
-            GlobalVariables.Pmill.Execute("MODE NOGUI COORDINPUT COORDINATES " + Units.MmToInch(X).ToString + " " + Units.MmToInch(Y).ToString + " " + Units.MmToInch(Z).ToString)
+            GlobalVariables.Pmill.Execute("MODE NOGUI COORDINPUT COORDINATES " + MathTools.MmToInch(X).ToString + " " + MathTools.MmToInch(Y).ToString + " " + MathTools.MmToInch(Z).ToString)
         Else
             GlobalVariables.Pmill.Execute("MODE NOGUI COORDINPUT COORDINATES " + X.ToString + " " + Y.ToString + " " + Z.ToString)
         End If

@@ -8,24 +8,24 @@ Partial Class PowerMILLFun
         If GlobalVariables.Robot.Axis(Joint).Exists = False Then Exit Sub
         ' Limits are not applied when there is no robot, the joint is absent, or the solver is
         ' NoIK.
-        If GlobalVariables.Robot.Configuration.Solver = RobotSimulationLibrary.Enumerators.Solver.NoIK Then Exit Sub
+        If GlobalVariables.Robot.Configuration.Solver = RobotSimulationLibrary.Enumerators.Solver.Unknown Then Exit Sub
 #Region " Update User Interface "
         For Each ctrl As System.Windows.Forms.Control In GlobalVariables.oRemote.PnlSimulation.Controls
             If ctrl.GetType Is GetType(RobotAxisControl) = True Then
                 If (CType(ctrl, RobotAxisControl).Joint = Joint) Then
 
                     Select Case LimitType
-                        Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.LowerLimit
+                        Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.Min
                             CType(ctrl, RobotAxisControl).Minimum = CInt(Value)
                             ' Value is replaced by what the control holds after the CInt rounding,
                             ' so 12.6 becomes 13 and the host, UserDefineMin and the slider all
                             ' get the same whole number. With no matching control, Value keeps its
                             ' fraction.
                             Value = CType(ctrl, RobotAxisControl).Minimum
-                        Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.UpperLimit
+                        Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.Max
                             CType(ctrl, RobotAxisControl).Maximum = CInt(Value)
                             Value = CType(ctrl, RobotAxisControl).Maximum
-                        Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.ResetLower, RobotSimulationLibrary.Enumerators.RobotAxisLimit.ResetLimits
+                        Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.AsMTD, RobotSimulationLibrary.Enumerators.RobotAxisLimit.AsMTD
                             ' Both reset kinds restore both bounds of the control to the axis Min
                             ' and Max.
                             CType(ctrl, RobotAxisControl).Minimum = CInt(GlobalVariables.Robot.Axis(Joint).Min)
@@ -38,24 +38,24 @@ Partial Class PowerMILLFun
 #End Region
 
         Select Case LimitType
-            Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.LowerLimit
+            Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.Min
                 Dim dValue As Double = Value
                 If PowerMILLProject.Units = PowerMILLAutomation.enumUnit.Imperial Then
                     If GlobalVariables.Robot.Axis(Joint).AxisType = RobotSimulationLibrary.Enumerators.AxisType.Linear Then
                         ' Only linear axes are converted from mm to inch for an Imperial project;
                         ' rotary axes pass through unchanged. UserDefineMin keeps the unconverted
                         ' Value.
-                        dValue = RobotSimulationLibrary.RoboTeachModule.Units.MmToInch(Value)
+                        dValue = RobotSimulationLibrary.MathTools.MmToInch(Value)
                     End If
                 End If
                 GlobalVariables.Pmill.EditMachineAxisParameter(GlobalVariables.Robot.Axis(Joint).Address, "ControlInformation.Min", dValue)
                 GlobalVariables.Robot.Axis(Joint).UserDefineMin = Value
 
-            Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.UpperLimit
+            Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.Max
                 Dim dValue As Double = Value
                 If PowerMILLProject.Units = PowerMILLAutomation.enumUnit.Imperial Then
                     If GlobalVariables.Robot.Axis(Joint).AxisType = RobotSimulationLibrary.Enumerators.AxisType.Linear Then
-                        dValue = RobotSimulationLibrary.RoboTeachModule.Units.MmToInch(Value)
+                        dValue = RobotSimulationLibrary.MathTools.MmToInch(Value)
                     End If
                 End If
                 GlobalVariables.Pmill.EditMachineAxisParameter(GlobalVariables.Robot.Axis(Joint).Address, "ControlInformation.Max", dValue)
@@ -63,7 +63,7 @@ Partial Class PowerMILLFun
 
             ' ResetLower and ResetLimits both write Min and Max back to the host and the user
             ' fields.
-            Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.ResetLower, RobotSimulationLibrary.Enumerators.RobotAxisLimit.ResetLimits
+            Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.AsMTD, RobotSimulationLibrary.Enumerators.RobotAxisLimit.AsMTD
                 GlobalVariables.Pmill.EditMachineAxisParameter(GlobalVariables.Robot.Axis(Joint).Address, "ControlInformation.Min", GlobalVariables.Robot.Axis(Joint).Min)
                 GlobalVariables.Robot.Axis(Joint).UserDefineMin = GlobalVariables.Robot.Axis(Joint).Min
                 GlobalVariables.Pmill.EditMachineAxisParameter(GlobalVariables.Robot.Axis(Joint).Address, "ControlInformation.Max", GlobalVariables.Robot.Axis(Joint).Max)
@@ -80,7 +80,7 @@ Partial Class PowerMILLFun
                     CType(ctrl, RobotAxisControl).Maximum = CInt(GlobalVariables.Robot.Axis(Joint).UserDefineMax)
                     ' Grey marks limits equal to the axis defaults; Firebrick marks user limits
                     ' that differ from them. A reset is always grey.
-                    If LimitType = RobotSimulationLibrary.Enumerators.RobotAxisLimit.ResetLower Or LimitType = RobotSimulationLibrary.Enumerators.RobotAxisLimit.ResetLimits Then
+                    If LimitType = RobotSimulationLibrary.Enumerators.RobotAxisLimit.AsMTD Or LimitType = RobotSimulationLibrary.Enumerators.RobotAxisLimit.AsMTD Then
                         CType(ctrl, RobotAxisControl).LabLimits.ForeColor = System.Drawing.Color.Gray
                     Else
                         If GlobalVariables.Robot.Axis(Joint).UserDefineMin = GlobalVariables.Robot.Axis(Joint).Min AndAlso
@@ -110,9 +110,9 @@ Partial Class PowerMILLFun
             ' the player is updated.
             LockGraphics(True)
             If PowerMILLProject.Units = PowerMILLAutomation.enumUnit.Imperial Then
-                GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "TableAttachPoint.X", RobotSimulationLibrary.RoboTeachModule.Units.MmToInch(X))
-                GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "TableAttachPoint.Y", RobotSimulationLibrary.RoboTeachModule.Units.MmToInch(Y))
-                GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "TableAttachPoint.Z", RobotSimulationLibrary.RoboTeachModule.Units.MmToInch(Z))
+                GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "TableAttachPoint.X", RobotSimulationLibrary.MathTools.MmToInch(X))
+                GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "TableAttachPoint.Y", RobotSimulationLibrary.MathTools.MmToInch(Y))
+                GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "TableAttachPoint.Z", RobotSimulationLibrary.MathTools.MmToInch(Z))
             Else
                 GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "TableAttachPoint.X", X)
                 GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "TableAttachPoint.Y", Y)
@@ -163,9 +163,9 @@ Partial Class PowerMILLFun
                 End If
                 LockGraphics(True)
                 If PowerMILLProject.Units = PowerMILLAutomation.enumUnit.Imperial Then
-                    GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "HeadAttachPoint.X", RobotSimulationLibrary.RoboTeachModule.Units.MmToInch(X))
-                    GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "HeadAttachPoint.Y", RobotSimulationLibrary.RoboTeachModule.Units.MmToInch(Y))
-                    GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "HeadAttachPoint.Z", RobotSimulationLibrary.RoboTeachModule.Units.MmToInch(Z))
+                    GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "HeadAttachPoint.X", RobotSimulationLibrary.MathTools.MmToInch(X))
+                    GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "HeadAttachPoint.Y", RobotSimulationLibrary.MathTools.MmToInch(Y))
+                    GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "HeadAttachPoint.Z", RobotSimulationLibrary.MathTools.MmToInch(Z))
                 Else
                     GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "HeadAttachPoint.X", X)
                     GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "HeadAttachPoint.Y", Y)
@@ -225,24 +225,24 @@ Partial Class PowerMILLFun
         If GlobalVariables.Robot Is Nothing Then Exit Sub
         If GlobalVariables.Robot.Axis(Joint).Exists = False Then Exit Sub
         ' NotDefined and the NoIK solver leave the priority untouched.
-        If Priority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.NotDefined Then Exit Sub
-        If GlobalVariables.Robot.Configuration.Solver = RobotSimulationLibrary.Enumerators.Solver.NoIK Then Exit Sub
+        If Priority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.NotDefine Then Exit Sub
+        If GlobalVariables.Robot.Configuration.Solver = RobotSimulationLibrary.Enumerators.Solver.Unknown Then Exit Sub
 
         ' The host gets the priority as text, and the axis keeps the enum value in
         ' UserDefinedPriority.
         Dim PriorityString As String = "auto_priority"
         Select Case Priority
-            Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Low
+            Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsLOW
                 PriorityString = "low_priority"
-            Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Medium
+            Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsMEDIUM
                 PriorityString = "medium_priority"
-            Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.High
+            Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsHIGH
                 PriorityString = "high_priority"
-            Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Auto
+            Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsAUTO
                 PriorityString = "auto_priority"
-            Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.AutoStatic
+            Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsSTATIC
                 PriorityString = "static_priority"
-            Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.PowerMillDefault
+            Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.AsMTD
                 ' Re-enters with the axis's stored Priority. If that is NotDefined it returns at
                 ' the guard; any value without a case changes nothing.
                 SetRobotAxisPriority(Joint, GlobalVariables.Robot.Axis(Joint).Priority)
@@ -453,9 +453,9 @@ Partial Class PowerMILLFun
 
     Public Shared Sub SetSimulationSolver(ByVal Solver As RobotSimulationLibrary.Enumerators.Solver)
         Select Case Solver
-            Case RobotSimulationLibrary.Enumerators.Solver.PowerMILLSolver
+            Case RobotSimulationLibrary.Enumerators.Solver.Simpost1
                 GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "Post", "SimPost.1")
-            Case RobotSimulationLibrary.Enumerators.Solver.PowerMILLSolver2
+            Case RobotSimulationLibrary.Enumerators.Solver.Simpost2
                 GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "Post", "SimPost.2")
             Case RobotSimulationLibrary.Enumerators.Solver.Pieper
                 GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "Post", "Pieper.")
@@ -472,13 +472,13 @@ Partial Class PowerMILLFun
         ' catch them too. Any other SIMPOST post is read as PowerMILLSolver. The match is
         ' case-insensitive.
         If Stringa.ToUpper(GlobalVariables._InvariantCulture).Contains("SIMPOST.2") Then
-            Return RobotSimulationLibrary.Enumerators.Solver.PowerMILLSolver2
+            Return RobotSimulationLibrary.Enumerators.Solver.Simpost2
         ElseIf Stringa.ToUpper(GlobalVariables._InvariantCulture).Contains("PIEPER") Then
             Return RobotSimulationLibrary.Enumerators.Solver.Pieper
         ElseIf Stringa.ToUpper(GlobalVariables._InvariantCulture).Contains("SIMPOST.1") Then
-            Return RobotSimulationLibrary.Enumerators.Solver.PowerMILLSolver
+            Return RobotSimulationLibrary.Enumerators.Solver.Simpost1
         ElseIf Stringa.ToUpper(GlobalVariables._InvariantCulture).Contains("SIMPOST") Then
-            Return RobotSimulationLibrary.Enumerators.Solver.PowerMILLSolver
+            Return RobotSimulationLibrary.Enumerators.Solver.Simpost1
         Else
             ' NoIK is never returned; a post that matches none of these throws.
             Throw New Exception("Unknown solver: " & Stringa)

@@ -329,10 +329,10 @@ Friend Class PowerMILLRobotProjectMap
 
         'Exit if simulation node not available
         If oSimulationNode Is Nothing Then
-            Return RobotSimulationLibrary.Enumerators.CollisionState.NotAvailable
+            Return RobotSimulationLibrary.Enumerators.CollisionState.NOT_CHECKED
         End If
 
-        Dim oCollisionState As RobotSimulationLibrary.Enumerators.CollisionState = RobotSimulationLibrary.Enumerators.CollisionState.NotAvailable
+        Dim oCollisionState As RobotSimulationLibrary.Enumerators.CollisionState = RobotSimulationLibrary.Enumerators.CollisionState.NOT_CHECKED
 
         If oSimulationNode.HasChildNodes Then
             For Each Node As Xml.XmlNode In oSimulationNode.ChildNodes
@@ -340,8 +340,8 @@ Friend Class PowerMILLRobotProjectMap
                     ' The first Collisions element decides the result; any later ones are ignored.
                     Select Case Node.Attributes.Item("Status").InnerText
                         Case "True" : Return RobotSimulationLibrary.Enumerators.CollisionState.Collision
-                        Case "False" : Return RobotSimulationLibrary.Enumerators.CollisionState.SafeSimulation
-                        Case Else : Return RobotSimulationLibrary.Enumerators.CollisionState.NotAvailable
+                        Case "False" : Return RobotSimulationLibrary.Enumerators.CollisionState.NONE
+                        Case Else : Return RobotSimulationLibrary.Enumerators.CollisionState.NOT_CHECKED
                     End Select
                 End If
             Next
@@ -428,7 +428,7 @@ Friend Class PowerMILLRobotProjectMap
                         Try
                             oSimulationStrategy.Solver.Space = Functions.GetSpaceFromString(Node.Attributes.Item("Space").InnerText)
                         Catch ex As Exception
-                            oSimulationStrategy.Solver.Space = RobotSimulationLibrary.Enumerators.SpaceConstraint.Cartesian
+                            oSimulationStrategy.Solver.Space = RobotSimulationLibrary.Enumerators.SpaceConstraint.MachineTool
                         End Try
 
                         Try

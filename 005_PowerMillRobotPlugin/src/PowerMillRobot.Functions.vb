@@ -137,7 +137,7 @@ Partial Friend Class PowerMillRobot
         Public Shared Function GetPriorityFromString(ByVal Priority As String) As MachineToolDefinition.enumRobotAxisPriority
             Dim Result As MachineToolDefinition.enumRobotAxisPriority
             If [Enum].TryParse(Priority.Trim, True, Result) Then Return Result
-            Return MachineToolDefinition.enumRobotAxisPriority.PowerMillDefault
+            Return MachineToolDefinition.enumRobotAxisPriority.AsMTD
         End Function
 
         ''' <summary>
@@ -217,9 +217,9 @@ Partial Friend Class PowerMillRobot
         ''' </summary>
         Public Shared Function GetMatrix3x3UsingCurrentRobotConvention(ByVal R1 As Double, ByVal R2 As Double, ByVal R3 As Double, ByVal R4 As Double) As MathObjects.Matrix3x3
             Select Case GlobalVariables.Robot.BaseDataConventionType
-                Case Enumerators.RotaryConventionType.enumQuaternion
+                Case Enumerators.RotaryConventionType.Quaternion
                     Return MathTools.Matrix.GetMatrix3x3FromQuaternion(New MathObjects.Quaternion(R1, R2, R3, R4))
-                Case Enumerators.RotaryConventionType.enumAxisAngle
+                Case Enumerators.RotaryConventionType.AxisAngle
                     Return MathTools.AxisAngles.GetMatrix3x3FromAxisAngle(New MathObjects.AxisAngle(R1, R2, R3))
                 Case Else
                     Return MathTools.EulerAngles.GetMatrix3x3FromEulerAngles(New MathObjects.EulerAngle2 With {.EulerConvention = GlobalVariables.Robot.BaseDataEulerConvention, .R1 = R1, .R2 = R2, .R3 = R3})
@@ -320,7 +320,7 @@ Partial Friend Class PowerMillRobot
             ' Automatic: relative to the model when the part moves with the robot or a table,
             ' otherwise relative to the machine.
             If Reference <> PowerMILLFun.enumTraceReference.Automatic Then Return Reference
-            If GlobalVariables.Robot IsNot Nothing AndAlso (GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.OnRobot OrElse GlobalVariables.Robot.HasExternalAxes) Then
+            If GlobalVariables.Robot IsNot Nothing AndAlso (GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head OrElse GlobalVariables.Robot.HasExternalAxes) Then
                 Return PowerMILLFun.enumTraceReference.Model
             End If
             Return PowerMILLFun.enumTraceReference.Machine

@@ -135,9 +135,9 @@ Partial Friend Class PowerMillRobot
                 ' two can disagree without affecting this update.
                 If oTeachPendant IsNot Nothing Then
                     If value Then
-                        oTeachPendant.SetRTCPIcon(RobotSimulationLibrary.Enumerators.OnOffState.On)
+                        oTeachPendant.SetRTCPIcon(RobotSimulationLibrary.Enumerators.OnOffState.IsON)
                     Else
-                        oTeachPendant.SetRTCPIcon(RobotSimulationLibrary.Enumerators.OnOffState.Off)
+                        oTeachPendant.SetRTCPIcon(RobotSimulationLibrary.Enumerators.OnOffState.IsOFF)
                     End If
                 End If
             End Set
@@ -407,7 +407,7 @@ Partial Friend Class PowerMillRobot
             ElseIf GlobalVariables.oRemote.RadZX.Checked Then
                 oCurrentSimulationStrategy.Solver.ToolAxisPlane = RobotSimulationLibrary.Enumerators.Plane.ZX
             Else
-                oCurrentSimulationStrategy.Solver.ToolAxisPlane = RobotSimulationLibrary.Enumerators.Plane.None
+                oCurrentSimulationStrategy.Solver.ToolAxisPlane = RobotSimulationLibrary.Enumerators.Plane.Other
             End If
             oCurrentSimulationStrategy.Solver.ToolAxisVector.X = GlobalVariables.oRemote.TxtToolAxisAxisI.Value
             oCurrentSimulationStrategy.Solver.ToolAxisVector.Y = GlobalVariables.oRemote.TxtToolAxisAxisJ.Value

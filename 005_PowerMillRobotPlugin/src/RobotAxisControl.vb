@@ -14,7 +14,7 @@ Friend Class RobotAxisControl
     Private oValue As Double = 0
     Private oAddress As String = ""
     Private oJoint As RobotSimulationLibrary.Enumerators.Joint = RobotSimulationLibrary.Enumerators.Joint.A1
-    Private oPriority As RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Undefined
+    Private oPriority As RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.NotDefine
     Private oEnableDynLimits As Boolean = False
     Private oToolTip As New ToolTip
 
@@ -56,15 +56,15 @@ Friend Class RobotAxisControl
                 LabPriority.ForeColor = Color.Gray
             Else
                 Select Case oPriority
-                    Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Auto
+                    Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsAUTO
                         LabPriority.Text = "AUTO"
-                    Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Low
+                    Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsLOW
                         LabPriority.Text = "LOW"
-                    Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Medium
+                    Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsMEDIUM
                         LabPriority.Text = "MEDIUM"
-                    Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.High
+                    Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsHIGH
                         LabPriority.Text = "HIGH"
-                    Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Static
+                    Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsSTATIC
                         LabPriority.Text = "STATIC"
                     Case Else
                         LabPriority.Text = "AUTO*"
@@ -150,7 +150,7 @@ Friend Class RobotAxisControl
             End If
             Dim Tolerance As Double
             Try
-                If GlobalVariables.Robot.Axis(Joint).AxisType = RobotSimulationLibrary.Enumerators.AxisType.Angle Then
+                If GlobalVariables.Robot.Axis(Joint).AxisType = RobotSimulationLibrary.Enumerators.AxisType.Rotary Then
                     Tolerance = GlobalVariables.oAppConfig.AxesLimitsAngleTolerance
                 Else
                     Tolerance = GlobalVariables.oAppConfig.AxesLimitsLinearTolerance
@@ -172,7 +172,7 @@ Friend Class RobotAxisControl
 
             ' The stop check uses the axis's own Min and Max rather than the slider bounds, and is
             ' skipped for axes whose user-defined priority is Static.
-            If Not GlobalVariables.Robot Is Nothing AndAlso GlobalVariables.Robot.Axis(Joint).UserDefinedPriority <> RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Static Then
+            If Not GlobalVariables.Robot Is Nothing AndAlso GlobalVariables.Robot.Axis(Joint).UserDefinedPriority <> RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsSTATIC Then
                 If oValue - Tolerance <= GlobalVariables.Robot.Axis(Joint).Min Then
                     StopSimulationAxisLimitReached()
                 ElseIf oValue + Tolerance >= GlobalVariables.Robot.Axis(Joint).Max Then
@@ -479,39 +479,39 @@ Friend Class RobotAxisControl
     End Sub
 
     Private Sub TSPriorityLow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSPriorityLow.Click
-        PowerMILLFun.SetRobotAxisPriority(Joint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Low)
+        PowerMILLFun.SetRobotAxisPriority(Joint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsLOW)
         ' Sets the field directly, not the Priority property, so the priority label is not
         ' refreshed here.
-        oPriority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Low
+        oPriority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsLOW
         GlobalVariables.oRemote.SetConstraintHasBeenApplied(usrPRIRemote.enumConstraintType.Priority)
     End Sub
 
     Private Sub TSPriorityMedium_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSPriorityMedium.Click
-        PowerMILLFun.SetRobotAxisPriority(Joint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Medium)
-        oPriority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Medium
+        PowerMILLFun.SetRobotAxisPriority(Joint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsMEDIUM)
+        oPriority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsMEDIUM
         GlobalVariables.oRemote.SetConstraintHasBeenApplied(usrPRIRemote.enumConstraintType.Priority)
     End Sub
 
     Private Sub TSPriorityHigh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSPriorityHigh.Click
-        PowerMILLFun.SetRobotAxisPriority(Joint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.High)
-        oPriority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.High
+        PowerMILLFun.SetRobotAxisPriority(Joint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsHIGH)
+        oPriority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsHIGH
         GlobalVariables.oRemote.SetConstraintHasBeenApplied(usrPRIRemote.enumConstraintType.Priority)
     End Sub
 
     Private Sub TSPriorityAuto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSPriorityAuto.Click
-        PowerMILLFun.SetRobotAxisPriority(Joint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Auto)
-        oPriority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Auto
+        PowerMILLFun.SetRobotAxisPriority(Joint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsAUTO)
+        oPriority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsAUTO
         GlobalVariables.oRemote.SetConstraintHasBeenApplied(usrPRIRemote.enumConstraintType.Priority)
     End Sub
 
     Private Sub TSPriorityStatic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSPriorityStatic.Click
-        PowerMILLFun.SetRobotAxisPriority(Joint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Static)
-        oPriority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Static
+        PowerMILLFun.SetRobotAxisPriority(Joint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsSTATIC)
+        oPriority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsSTATIC
         GlobalVariables.oRemote.SetConstraintHasBeenApplied(usrPRIRemote.enumConstraintType.Priority)
     End Sub
 
     Private Sub TSResetAngle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSMIResetAngle.Click
-        PowerMILLFun.SetRobotAxisLimit(Joint, RobotSimulationLibrary.Enumerators.RobotAxisLimit.ResetDefault, 0)
+        PowerMILLFun.SetRobotAxisLimit(Joint, RobotSimulationLibrary.Enumerators.RobotAxisLimit.AsMTD, 0)
         GlobalVariables.oRemote.SetConstraintHasBeenApplied(usrPRIRemote.enumConstraintType.AxisLimit)
     End Sub
 

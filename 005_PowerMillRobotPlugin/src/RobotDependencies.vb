@@ -71,7 +71,7 @@ Class RobotDependencies
                End If
             ' Several manufacturers return the same picture set. To change one maker's pictures,
             ' edit only its own Case so the others stay as they are.
-            Case RobotSimulation.emunRobotManufacturer.emunRobotMotoman
+            Case RobotSimulation.emunRobotManufacturer.MOTOMAN
                If PartPosition = Enumerators.PartPosition.Floor Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
@@ -81,7 +81,7 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXn
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotYaskawa
+            Case RobotSimulation.emunRobotManufacturer.MOTOMAN
                If PartPosition = Enumerators.PartPosition.Floor Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
@@ -91,7 +91,7 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Tool_PoR_A1
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotKawasaki
+            Case RobotSimulation.emunRobotManufacturer.KAWASAKI
                If PartPosition = Enumerators.PartPosition.Floor Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A2
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
@@ -111,7 +111,7 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXn
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotFanuc
+            Case RobotSimulation.emunRobotManufacturer.FANUC
                If PartPosition = Enumerators.PartPosition.Floor Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
@@ -121,7 +121,7 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXn
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotNachi
+            Case RobotSimulation.emunRobotManufacturer.NACHI
                If PartPosition = Enumerators.PartPosition.Floor Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
@@ -132,7 +132,7 @@ Class RobotDependencies
                   End If
                End If
             ' Hyundai uses the Y-axis variants (A1Y, ZpYn) rather than the X-axis ones.
-            Case RobotSimulation.emunRobotManufacturer.emunRobotHyundai
+            Case RobotSimulation.emunRobotManufacturer.HYUNDAI
                If PartPosition = Enumerators.PartPosition.Floor Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1Y
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpYn
@@ -152,7 +152,7 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXn
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotABB
+            Case RobotSimulation.emunRobotManufacturer.ABB
                If PartPosition = Enumerators.PartPosition.Floor Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
@@ -163,7 +163,7 @@ Class RobotDependencies
                   End If
                End If
             ' Universal has its own pictures for both part positions.
-            Case RobotSimulation.emunRobotManufacturer.emunRobotUniversal
+            Case RobotSimulation.emunRobotManufacturer.UNIVERSAL
                If PartPosition = Enumerators.PartPosition.Floor Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_Uni
                   Else : Return My.Resources.resToolBaseFrames.Tool_Uni_ZpYn
@@ -173,7 +173,7 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_Uni
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotAutodesk
+            Case RobotSimulation.emunRobotManufacturer.AUTODESK
                If PartPosition = Enumerators.PartPosition.Floor Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1Y
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
@@ -183,7 +183,7 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXp
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotEpson
+            Case RobotSimulation.emunRobotManufacturer.EPSON
                If PartPosition = Enumerators.PartPosition.Floor Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A2Y
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
@@ -193,7 +193,7 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXp
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotHiwin
+            Case RobotSimulation.emunRobotManufacturer.HIWIN
                If PartPosition = Enumerators.PartPosition.Floor Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
@@ -203,7 +203,7 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXn
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotReis
+            Case RobotSimulation.emunRobotManufacturer.REIS
                If PartPosition = Enumerators.PartPosition.Floor Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn

@@ -163,7 +163,7 @@ Friend Class SimulationReplayToolBarNC
 
     Private Sub GoToPoint(ByVal Number As Integer)
         If Number < 0 OrElse Number >= oPoints.Count Then Exit Sub
-        PowerMILLFun.GoToPowerMILLPoint(oPoints(Number), RobotSimulationLibrary.Enumerators.JogType.Standard)
+        PowerMILLFun.GoToPowerMILLPoint(oPoints(Number), RobotSimulationLibrary.Enumerators.JogType.JOINT)
         DisplayPositionInfo(Number)
         If GlobalVariables.oSimulationInfo IsNot Nothing Then GlobalVariables.oSimulationInfo.DisplayInformation(oPoints(Number))
     End Sub

@@ -383,7 +383,7 @@ Friend Class SimulationReplayToolBarTP
             PicStatusAlign.Image = My.Resources.resIcon.Forbidden16
         End If
         PicStatusLimit.Image = My.Resources.resIcon.Question16
-        DisplayCollisionState(RobotSimulationLibrary.Enumerators.CollisionState.Unknown)
+        DisplayCollisionState(RobotSimulationLibrary.Enumerators.CollisionState.NOT_CHECKED)
         PicSafety.Image = My.Resources.resIcon.Question16
         Me.Refresh()
         GC.Collect()
@@ -442,9 +442,9 @@ Friend Class SimulationReplayToolBarTP
         Select Case State
             Case RobotSimulationLibrary.Enumerators.CollisionState.Collision
                 PicStatusCollisions.Image = My.Resources.resIcon.Warning16
-            Case RobotSimulationLibrary.Enumerators.CollisionState.NoCollision
+            Case RobotSimulationLibrary.Enumerators.CollisionState.NONE
                 PicStatusCollisions.Image = My.Resources.resIcon.Valid16Green
-            Case RobotSimulationLibrary.Enumerators.CollisionState.Unknown
+            Case RobotSimulationLibrary.Enumerators.CollisionState.NOT_CHECKED
                 PicStatusCollisions.Image = My.Resources.resIcon.Question16
             Case Else
                 Throw New Exception("Collision state unkown " & State.ToString)
@@ -462,7 +462,7 @@ Friend Class SimulationReplayToolBarTP
 
         ' This stays NoCollision unless a Collision section is found; Unknown sections draw their
         ' hatched line but do not change the overall result.
-        Dim overall_colision As RobotSimulationLibrary.Enumerators.CollisionState = RobotSimulationLibrary.Enumerators.CollisionState.NoCollision
+        Dim overall_colision As RobotSimulationLibrary.Enumerators.CollisionState = RobotSimulationLibrary.Enumerators.CollisionState.NONE
 
         ' Only sections are drawn here; NoCollision sections draw nothing. With a single point
         ' this is 0 and the loop does not run, so a one-point list returns NoCollision whatever
@@ -470,8 +470,8 @@ Friend Class SimulationReplayToolBarTP
         ' zero.
         Dim colision_section_end As Integer = oToolpathSimulationPointList.Points.Count - 1
         Dim current_section_start As Integer
-        Dim current_section_status As RobotSimulationLibrary.Enumerators.CollisionState = RobotSimulationLibrary.Enumerators.CollisionState.Unknown
-        Dim new_status As RobotSimulationLibrary.Enumerators.CollisionState = RobotSimulationLibrary.Enumerators.CollisionState.Unknown
+        Dim current_section_status As RobotSimulationLibrary.Enumerators.CollisionState = RobotSimulationLibrary.Enumerators.CollisionState.NOT_CHECKED
+        Dim new_status As RobotSimulationLibrary.Enumerators.CollisionState = RobotSimulationLibrary.Enumerators.CollisionState.NOT_CHECKED
         current_section_start = 0
         ' Needs at least one point; Points(0) is read before the loop.
         current_section_status = oToolpathSimulationPointList.Points(0).CollisionState
@@ -481,7 +481,7 @@ Friend Class SimulationReplayToolBarTP
 
             If ((new_status = current_section_status) = False) Or i = colision_section_end Then
 
-                If current_section_status = RobotSimulationLibrary.Enumerators.CollisionState.Unknown Then
+                If current_section_status = RobotSimulationLibrary.Enumerators.CollisionState.NOT_CHECKED Then
                     DisplayNewCollisionUnknownLine(current_section_start, i, Translations.Translate("Collision state unknown"))
                 ElseIf current_section_status = RobotSimulationLibrary.Enumerators.CollisionState.Collision Then
                     DisplayNewCollisionLine(current_section_start, i, Translations.Translate("Collision"))
@@ -659,7 +659,7 @@ Friend Class SimulationReplayToolBarTP
             ' point (0 to Count-1) and CheckCollisions is skipped.
             DisplayNewCollisionUnknownLine(0, oToolpathSimulationPointList.Points.Count - 1, Translations.Translate("Collision checking has not been performed for this toolpath simulation"))
 
-            oCollisionState = RobotSimulationLibrary.Enumerators.CollisionState.Unknown
+            oCollisionState = RobotSimulationLibrary.Enumerators.CollisionState.NOT_CHECKED
         Else
             ' CheckCollisions attaches the same three progress handlers. It runs only after they
             ' were removed above, so no event is handled twice.
@@ -671,11 +671,11 @@ Friend Class SimulationReplayToolBarTP
         ' bIsSafetyIssueFound ends True whenever collision checking ran (NoCollision or Collision)
         ' and False for Unknown. Only a Collision result sets the public IsSafetyIssueFound here.
         Select Case oCollisionState
-            Case RobotSimulationLibrary.Enumerators.CollisionState.Unknown
-                DisplayCollisionState(RobotSimulationLibrary.Enumerators.CollisionState.Unknown)
+            Case RobotSimulationLibrary.Enumerators.CollisionState.NOT_CHECKED
+                DisplayCollisionState(RobotSimulationLibrary.Enumerators.CollisionState.NOT_CHECKED)
                 bIsSafetyIssueFound = False
-            Case RobotSimulationLibrary.Enumerators.CollisionState.NoCollision
-                DisplayCollisionState(RobotSimulationLibrary.Enumerators.CollisionState.NoCollision)
+            Case RobotSimulationLibrary.Enumerators.CollisionState.NONE
+                DisplayCollisionState(RobotSimulationLibrary.Enumerators.CollisionState.NONE)
                 bIsSafetyIssueFound = True
             Case RobotSimulationLibrary.Enumerators.CollisionState.Collision
                 DisplayCollisionState(RobotSimulationLibrary.Enumerators.CollisionState.Collision)
@@ -749,7 +749,7 @@ Friend Class SimulationReplayToolBarTP
         If oToolpathSimulationPointList Is Nothing Then Exit Sub
         If oToolpathSimulationPointList.Points.Count = 0 Then Exit Sub
         Dim oPoint As RobotSimulationLibrary.PowerMILLSimuPoint = oToolpathSimulationPointList.Points(Number)
-        PowerMILLFun.GoToPowerMILLPoint(oPoint, RobotSimulationLibrary.Enumerators.JogType.Standard)
+        PowerMILLFun.GoToPowerMILLPoint(oPoint, RobotSimulationLibrary.Enumerators.JogType.JOINT)
         DisplayPositionInfo(Number, oPoint)
 
         If GlobalVariables.oSimulationInfo IsNot Nothing Then GlobalVariables.oSimulationInfo.DisplayInformation(oPoint)

@@ -38,26 +38,26 @@ Class SimulationStrategy
       Me.CellOriginID = ""
 
       Solver = New SolverConstraint
-      A1 = New AxisConstraint(Joint.Joint_1)
-      A2 = New AxisConstraint(Joint.Joint_2)
-      A3 = New AxisConstraint(Joint.Joint_3)
-      A4 = New AxisConstraint(Joint.Joint_4)
-      A5 = New AxisConstraint(Joint.Joint_5)
-      A6 = New AxisConstraint(Joint.Joint_6)
+      A1 = New AxisConstraint(Joint.A1)
+      A2 = New AxisConstraint(Joint.A2)
+      A3 = New AxisConstraint(Joint.A3)
+      A4 = New AxisConstraint(Joint.A4)
+      A5 = New AxisConstraint(Joint.A5)
+      A6 = New AxisConstraint(Joint.A6)
       ' External axis En maps to Joint_(n+6); for example, E1 is Joint_7 and E12 is Joint_18. The
       ' Axis property relies on the same offset.
-      E1 = New AxisConstraint(Joint.Joint_7)
-      E2 = New AxisConstraint(Joint.Joint_8)
-      E3 = New AxisConstraint(Joint.Joint_9)
-      E4 = New AxisConstraint(Joint.Joint_10)
-      E5 = New AxisConstraint(Joint.Joint_11)
-      E6 = New AxisConstraint(Joint.Joint_12)
-      E7 = New AxisConstraint(Joint.Joint_13)
-      E8 = New AxisConstraint(Joint.Joint_14)
-      E9 = New AxisConstraint(Joint.Joint_15)
-      E10 = New AxisConstraint(Joint.Joint_16)
-      E11 = New AxisConstraint(Joint.Joint_17)
-      E12 = New AxisConstraint(Joint.Joint_18)
+      E1 = New AxisConstraint(Joint.E1)
+      E2 = New AxisConstraint(Joint.E2)
+      E3 = New AxisConstraint(Joint.E3)
+      E4 = New AxisConstraint(Joint.E4)
+      E5 = New AxisConstraint(Joint.E5)
+      E6 = New AxisConstraint(Joint.E6)
+      E7 = New AxisConstraint(Joint.E7)
+      E8 = New AxisConstraint(Joint.E8)
+      E9 = New AxisConstraint(Joint.E9)
+      E10 = New AxisConstraint(Joint.E10)
+      E11 = New AxisConstraint(Joint.E11)
+      E12 = New AxisConstraint(Joint.E12)
 
       ' A new strategy has no attach point, so code reading HeadAttachedPoint must allow Nothing.
       Me.HeadAttachedPoint = Nothing
@@ -92,24 +92,24 @@ Class SimulationStrategy
    Default Public Property Axis(ByVal oAxis As Joint) As AxisConstraint
       Get
          Select Case oAxis
-            Case Joint.Joint_1 : Return Me.A1
-            Case Joint.Joint_2 : Return Me.A2
-            Case Joint.Joint_3 : Return Me.A3
-            Case Joint.Joint_4 : Return Me.A4
-            Case Joint.Joint_5 : Return Me.A5
-            Case Joint.Joint_6 : Return Me.A6
-            Case Joint.Joint_7 : Return Me.E1
-            Case Joint.Joint_8 : Return Me.E2
-            Case Joint.Joint_9 : Return Me.E3
-            Case Joint.Joint_10 : Return Me.E4
-            Case Joint.Joint_11 : Return Me.E5
-            Case Joint.Joint_12 : Return Me.E6
-            Case Joint.Joint_13 : Return Me.E7
-            Case Joint.Joint_14 : Return Me.E8
-            Case Joint.Joint_15 : Return Me.E9
-            Case Joint.Joint_16 : Return Me.E10
-            Case Joint.Joint_17 : Return Me.E11
-            Case Joint.Joint_18 : Return Me.E12
+            Case Joint.A1 : Return Me.A1
+            Case Joint.A2 : Return Me.A2
+            Case Joint.A3 : Return Me.A3
+            Case Joint.A4 : Return Me.A4
+            Case Joint.A5 : Return Me.A5
+            Case Joint.A6 : Return Me.A6
+            Case Joint.E1 : Return Me.E1
+            Case Joint.E2 : Return Me.E2
+            Case Joint.E3 : Return Me.E3
+            Case Joint.E4 : Return Me.E4
+            Case Joint.E5 : Return Me.E5
+            Case Joint.E6 : Return Me.E6
+            Case Joint.E7 : Return Me.E7
+            Case Joint.E8 : Return Me.E8
+            Case Joint.E9 : Return Me.E9
+            Case Joint.E10 : Return Me.E10
+            Case Joint.E11 : Return Me.E11
+            Case Joint.E12 : Return Me.E12
             ' Joints outside Joint_1 to Joint_18 raise an Exception rather than returning Nothing.
             Case Else : Throw New Exception("SimulationStrategy.Axis -> Axis not supported: " + oAxis.ToString)
          End Select
@@ -118,24 +118,24 @@ Class SimulationStrategy
          ' Assigning replaces the field reference. The old AxisConstraint object is not updated,
          ' so anyone still holding it keeps the previous settings.
          Select Case oAxis
-            Case Joint.Joint_1 : Me.A1 = Value
-            Case Joint.Joint_2 : Me.A2 = Value
-            Case Joint.Joint_3 : Me.A3 = Value
-            Case Joint.Joint_4 : Me.A4 = Value
-            Case Joint.Joint_5 : Me.A5 = Value
-            Case Joint.Joint_6 : Me.A6 = Value
-            Case Joint.Joint_7 : Me.E1 = Value
-            Case Joint.Joint_8 : Me.E2 = Value
-            Case Joint.Joint_9 : Me.E3 = Value
-            Case Joint.Joint_10 : Me.E4 = Value
-            Case Joint.Joint_11 : Me.E5 = Value
-            Case Joint.Joint_12 : Me.E6 = Value
-            Case Joint.Joint_13 : Me.E7 = Value
-            Case Joint.Joint_14 : Me.E8 = Value
-            Case Joint.Joint_15 : Me.E9 = Value
-            Case Joint.Joint_16 : Me.E10 = Value
-            Case Joint.Joint_17 : Me.E11 = Value
-            Case Joint.Joint_18 : Me.E12 = Value
+            Case Joint.A1 : Me.A1 = Value
+            Case Joint.A2 : Me.A2 = Value
+            Case Joint.A3 : Me.A3 = Value
+            Case Joint.A4 : Me.A4 = Value
+            Case Joint.A5 : Me.A5 = Value
+            Case Joint.A6 : Me.A6 = Value
+            Case Joint.E1 : Me.E1 = Value
+            Case Joint.E2 : Me.E2 = Value
+            Case Joint.E3 : Me.E3 = Value
+            Case Joint.E4 : Me.E4 = Value
+            Case Joint.E5 : Me.E5 = Value
+            Case Joint.E6 : Me.E6 = Value
+            Case Joint.E7 : Me.E7 = Value
+            Case Joint.E8 : Me.E8 = Value
+            Case Joint.E9 : Me.E9 = Value
+            Case Joint.E10 : Me.E10 = Value
+            Case Joint.E11 : Me.E11 = Value
+            Case Joint.E12 : Me.E12 = Value
             Case Else : Throw New Exception("SimulationStrategy.Axis -> Axis not supported: " + oAxis.ToString)
          End Select
       End Set
@@ -182,10 +182,10 @@ Class SimulationStrategy
    ''' new vectors.
    ''' </summary>
    Friend Class SolverConstraint
-      Public Type As Enumerators.Solver = Enumerators.Solver.NONE
+      Public Type As Enumerators.Solver = Enumerators.Solver.Unknown
       Public Vector As RobotSimulationLibrary.MathObjects.Vector = New RobotSimulationLibrary.MathObjects.Vector
       Public Constraint As ToolConstraint = ToolConstraint.ToolCoordinatesKeepDirection
-      Public Space As SpaceConstraint = SpaceConstraint.Workpiece
+      Public Space As SpaceConstraint = SpaceConstraint.Toolpath
       Public Angle As Double = 0
       Public AuxVar As Double = 0
       Public ToolAxisConstraint As ToolAxisConstraint
@@ -195,8 +195,8 @@ Class SimulationStrategy
       Public Sub New()
          Me.Angle = 0
          Me.AuxVar = 0
-         Me.ToolAxisConstraint = ToolAxisConstraint.ZAxis
-         Me.ToolAxisPlane = Plane.NONE
+         Me.ToolAxisConstraint = ToolAxisConstraint.Direction
+         Me.ToolAxisPlane = Plane.Other
          Me.ToolAxisVector = New RobotSimulationLibrary.MathObjects.Vector
       End Sub
    End Class
@@ -207,7 +207,7 @@ Class SimulationStrategy
       Public Address As String = ""
       Public Min As Double = 0
       Public Max As Double = 0
-      Public Priority As enumRobotAxisPriority = enumRobotAxisPriority.enumRobotAxisPriority_High
+      Public Priority As enumRobotAxisPriority = enumRobotAxisPriority.IsHIGH
       Public Value As Double = 0
       Public IsEnabled As Boolean = False
 
@@ -221,7 +221,7 @@ Class SimulationStrategy
          Me.Min = 0
          Me.Max = 0
          Me.Value = 0
-         Me.Priority = enumRobotAxisPriority.enumRobotAxisPriority_High
+         Me.Priority = enumRobotAxisPriority.IsHIGH
          Me.IsEnabled = False
       End Sub
    End Class

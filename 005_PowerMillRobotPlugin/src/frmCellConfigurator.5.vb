@@ -17,7 +17,7 @@ Partial Friend Class frmCellConfigurator
         Me.ButToolWpFollow.Image = My.Resources.resIcon.Follow32x40ON_1
         Me.ButToolWpVector.Image = My.Resources.resIcon.Vector32x40OFF_2
         Me.ButToolWpOrientationVector.Image = My.Resources.resIcon.OrientationVector32x40OFF_2
-        ToolConstraintSelected = Enumerators.ToolConstraint.tcFollow
+        ToolConstraintSelected = Enumerators.ToolConstraint.Follow
     End Sub
 
     Private Sub SetToolWorkplaneVector()
@@ -27,7 +27,7 @@ Partial Friend Class frmCellConfigurator
         Me.ButToolWpFollow.Image = My.Resources.resIcon.Follow32x40OFF_2
         Me.ButToolWpVector.Image = My.Resources.resIcon.Vector32x40ON_1
         Me.ButToolWpOrientationVector.Image = My.Resources.resIcon.OrientationVector32x40OFF_2
-        ToolConstraintSelected = Enumerators.ToolConstraint.tcVector
+        ToolConstraintSelected = Enumerators.ToolConstraint.Vector
     End Sub
 
     ''' <summary>
@@ -41,7 +41,7 @@ Partial Friend Class frmCellConfigurator
         Me.ButToolWpFollow.Image = My.Resources.resIcon.Follow32x40OFF_2
         Me.ButToolWpVector.Image = My.Resources.resIcon.Vector32x40ON_1
         Me.ButToolWpOrientationVector.Image = My.Resources.resIcon.OrientationVector32x40OFF_2
-        ToolConstraintSelected = Enumerators.ToolConstraint.tcFixed
+        ToolConstraintSelected = Enumerators.ToolConstraint.Fixed
     End Sub
 
     Private Sub ButToolWpOrientationVector_Click(ByVal sender As Object,
@@ -81,14 +81,14 @@ Partial Friend Class frmCellConfigurator
     ''' </summary>
     Private Sub CboToolpathMachineSpace_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CboToolpathMachineSpace.SelectedIndexChanged
         If CboToolpathMachineSpace.SelectedIndex = 0 Then
-            SpaceConstraintSelected = Enumerators.SpaceConstraint.scWorld
-            If ToolConstraintSelected = Enumerators.ToolConstraint.tcVector Then
-                ToolConstraintSelected = Enumerators.ToolConstraint.tcFixed
+            SpaceConstraintSelected = Enumerators.SpaceConstraint.MachineTool
+            If ToolConstraintSelected = Enumerators.ToolConstraint.Vector Then
+                ToolConstraintSelected = Enumerators.ToolConstraint.Fixed
             End If
         Else
-            SpaceConstraintSelected = Enumerators.SpaceConstraint.scMachine
-            If ToolConstraintSelected = Enumerators.ToolConstraint.tcFixed Then
-                ToolConstraintSelected = Enumerators.ToolConstraint.tcVector
+            SpaceConstraintSelected = Enumerators.SpaceConstraint.MachineTool
+            If ToolConstraintSelected = Enumerators.ToolConstraint.Fixed Then
+                ToolConstraintSelected = Enumerators.ToolConstraint.Vector
             End If
         End If
 

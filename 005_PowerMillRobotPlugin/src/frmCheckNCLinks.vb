@@ -24,7 +24,7 @@ Friend Class frmCheckNCLinks
         If oList.Count > 0 Then
             ' The robot jogs to the first point before the trace is cleared and switched on, so
             ' the move to the start is never drawn.
-            GoToPowerMILLPoint(oList.Points(0), RobotSimulationLibrary.Enumerators.JogType.JOINTMOV)
+            GoToPowerMILLPoint(oList.Points(0), RobotSimulationLibrary.Enumerators.JogType.JOINT)
             SimulateTraceClear()
             If oAppConfig.SimulationTraceEnabled Then
                 SimulateTrace(enumONOFF.StatusON)
@@ -41,15 +41,15 @@ Friend Class frmCheckNCLinks
                 If bStop Then
                     Exit For
                 End If
-                GoToPowerMILLPoint(oSP, RobotSimulationLibrary.Enumerators.JogType.JOINTMOV)
+                GoToPowerMILLPoint(oSP, RobotSimulationLibrary.Enumerators.JogType.JOINT)
                 ' IsTraceOn keeps the trace from being switched on or off twice in a row.
-                If oSP.PointType = RobotSimulationLibrary.PowerMILLSimuPoint.enumPointType.UNCUT Then
+                If oSP.PointType = RobotSimulationLibrary.PowerMILLSimuPoint.enumPointType.LinkMove Then
                     If IsTraceOn Then
                         SimulateTrace(enumONOFF.StatusOFF)
                         IsTraceOn = False
                     End If
                 End If
-                If oSP.PointType = RobotSimulationLibrary.PowerMILLSimuPoint.enumPointType.CUT_LINE Then
+                If oSP.PointType = RobotSimulationLibrary.PowerMILLSimuPoint.enumPointType.ToolpathPoint Then
                     If (Not IsTraceOn) AndAlso oAppConfig.SimulationTraceEnabled Then
                         SimulateTrace(enumONOFF.StatusON)
                         IsTraceOn = True

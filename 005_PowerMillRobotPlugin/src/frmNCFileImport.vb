@@ -357,12 +357,12 @@ Public Class frmNCFileImport
         ' When detection is off, the thresholds are passed as 0.
         Dim PlungeDetection As Double = 0.0, CutDetection As Double = 0.0, SkimDetection As Double = 0.0 'Declare three double to store the move types detection feedrates values
         If Me.ChkMoveTypeDetection.Checked = True Then
-            LiveMoveTypeDetection = RobotSimulationLibrary.Enumerators.OnOffState.[On]
+            LiveMoveTypeDetection = RobotSimulationLibrary.Enumerators.OnOffState.IsON
             PlungeDetection = Me.TxtPlungeDetection.Value
             CutDetection = Me.TxtCutDetection.Value
             SkimDetection = Me.TxtSkimDetection.Value
         Else
-            LiveMoveTypeDetection = RobotSimulationLibrary.Enumerators.OnOffState.[Off]
+            LiveMoveTypeDetection = RobotSimulationLibrary.Enumerators.OnOffState.IsOFF
         End If
 
         'Import NC file in PowerMILL

@@ -68,7 +68,7 @@ Friend Class frmOrientationVectorsEditor
         End If
         GlobalVariables.oRemote.OnToolWpOrientationVector_Click()
         ' Returns the robot to the position captured before the edit.
-        GoToPowerMILLPoint(oCurrentPos, JogType.Linear)
+        GoToPowerMILLPoint(oCurrentPos, JogType.TCP)
         SimulateToolpathNearestPoint(";")
         ButApplyOriVectorsAngle.Enabled = True
     End Sub

@@ -81,13 +81,13 @@ Friend Class frmPartPositioning
     Private Sub SetRotaryConventionLabelAndFormSize()
 
         'Set text on conventions radio button
-        If (GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.enumQuaternion) Then
+        If (GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion) Then
             ' Runs on load and on every convention radio change. It sets only text, visibility,
             ' fonts and height, so repeated calls give the same layout. The robot caption names
             ' the robot's rotary convention, e.g. "Robot convention (Quaternion)" with translated
             ' words.
             RadRobotConvention.Text = Translations.Translate("Robot convention") & " (" & Translations.Translate("Quaternion") & ")"
-        ElseIf (GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.enumAxisAngle) Then
+        ElseIf (GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.AxisAngle) Then
             RadRobotConvention.Text = Translations.Translate("Robot convention") & " (" & Translations.Translate("Axis-Angle") & ")"
         Else
             RadRobotConvention.Text = Translations.Translate("Robot convention") & " (" & Translations.Translate("Euler") & " " & GlobalVariables.Robot.BaseDataEulerConvention.ToString & ")"
@@ -122,13 +122,13 @@ Friend Class frmPartPositioning
         ElseIf RadRobotConvention.Checked Then
 
             '<<<<<< Robot convention >>>>>>
-            If (GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.enumQuaternion) Then
+            If (GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion) Then
 
                 '<<<<<< Robot Convention: Quaternion Q1,Q2,Q3,Q4 >>>>>>
                 PnlEuler.Visible = False
                 PnlQuat.Visible = True
 
-            ElseIf (GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.enumAxisAngle) Then
+            ElseIf (GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.AxisAngle) Then
 
                 '<<<<<< Robot Convention: Axis Angle: Ax,Ay,Az>>>>>>
                 PnlQuat.Visible = False
@@ -235,7 +235,7 @@ Friend Class frmPartPositioning
             ' in the same sense for the transform below.
             oPartOriginMatrix = RobotSimulationLibrary.MathTools.Matrix.GetInvertMatrix(oPartOriginMatrix)
         ElseIf RadRobotConvention.Checked Then
-            If GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.enumQuaternion Then
+            If GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
                 oPartOriginMatrix = Functions.GetMatrix3x3UsingCurrentRobotConvention2017(TxtQ1.Value, TxtQ2.Value, TxtQ3.Value, TxtQ4.Value)
                 oPartOriginMatrix = RobotSimulationLibrary.MathTools.Matrix.GetInvertMatrix(oPartOriginMatrix)
             Else
@@ -424,12 +424,12 @@ Friend Class frmPartPositioning
             '<<<<<< Nothing to change in the oWorkplaneName >>>>>>
         ElseIf RadRobotConvention.Checked Then
             '<<<<<< Robot Convention >>>>>>
-            If GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.enumQuaternion Then
+            If GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
                 '<<<<<< Robot Convention: Quaternion Q1,Q2,Q3,Q4 >>>>>>
                 oWorkplaneName = TxtWorkplaneName.Text & " (X" & TxtX.Text & ",Y" & TxtY.Text & ",Z" & TxtZ.Text & ",Q1=" & TxtQ1.Text & ",Q2=" & TxtQ2.Text & ",Q3=" & TxtQ3.Text & ",Q4=" & TxtQ4.Text & "," & CboReferenceWkp.Text & "," & CboPartOriginWkp.Text & ")"
                 ' e.g. "Part (X10,Y0,Z5,Q1=1,Q2=0,Q3=0,Q4=0,<reference>,<measured>)".
                 oWorkplaneName = oWorkplaneName.Trim
-            ElseIf GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.enumAxisAngle Then
+            ElseIf GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.AxisAngle Then
                 '<<<<<< Robot Convention: Axis-angle Ax with Ax = Rot angle * x >>>>>>
                 oWorkplaneName = TxtWorkplaneName.Text & " (X" & TxtX.Text & ",Y" & TxtY.Text & ",Z" & TxtZ.Text & ",Ax=" & TxtR1.Text & ",Ay=" & TxtR2.Text & ",Az=" & TxtR3.Text & "," & CboReferenceWkp.Text & "," & CboPartOriginWkp.Text & ")"
                 oWorkplaneName = oWorkplaneName.Trim
@@ -472,7 +472,7 @@ Friend Class frmPartPositioning
             If RadEulerZYXr.Checked Then
                 oPartOriginMatrix = RobotSimulationLibrary.MathTools.EulerAngles.GetMatrix3x3FromEulerAngles(New RobotSimulationLibrary.MathObjects.EulerAngle2 With {.EulerConvention = RobotSimulationLibrary.MathTools.EulerAngles.enumEulerConvention.ZYXr, .R1 = TxtR1.Value, .R2 = TxtR2.Value, .R3 = TxtR3.Value})
             ElseIf RadRobotConvention.Checked Then
-                If GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.enumQuaternion Then
+                If GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
                     oPartOriginMatrix = Functions.GetMatrix3x3UsingCurrentRobotConvention(TxtQ1.Value, TxtQ2.Value, TxtQ3.Value, TxtQ4.Value)
                 Else
                     oPartOriginMatrix = Functions.GetMatrix3x3UsingCurrentRobotConvention(TxtR1.Value, TxtR2.Value, TxtR3.Value)
@@ -550,7 +550,7 @@ Friend Class frmPartPositioning
 
                 '<<<<<< Robot Convention >>>>>>
                 Dim oEulerZYXr As New RobotSimulationLibrary.MathObjects.EulerAngle
-                If GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.enumQuaternion Then
+                If GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
 
                     '<<<<<< Robot Convention: Quaternion Q1,Q2,Q3,Q4 >>>>>>
                     WorkplaneName = TxtWorkplaneName.Text & " (X" & TxtX.Text & ",Y" & TxtY.Text & ",Z" & TxtZ.Text & ",Q1=" & TxtQ1.Text & ",Q2=" & TxtQ2.Text & ",Q3=" & TxtQ3.Text & ",Q4=" & TxtQ4.Text & "," & CboReferenceWkp.Text & "," & CboPartOriginWkp.Text & ")"
@@ -559,7 +559,7 @@ Friend Class frmPartPositioning
                     'Get ZYXr Euler angles from oTempPartOriginMatrix
                     oEulerZYXr = RobotSimulationLibrary.MathTools.GetEulerAngles(RobotSimulationLibrary.MathTools.EulerAngles.enumEulerConvention.ZYXr, oTempPartOriginMatrix)
                     WorkplaneNameValues = CreateWorkplaneTransformFromEulerZYXr(CboPartOriginWkp.Text, oTempPartOriginPoint.X, oTempPartOriginPoint.Y, oTempPartOriginPoint.Z, (oEulerZYXr.R1 / Math.PI * 180.0), (oEulerZYXr.R2 / Math.PI * 180.0), (oEulerZYXr.R3 / Math.PI * 180.0), WorkplaneName)
-                ElseIf GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.enumAxisAngle Then
+                ElseIf GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.AxisAngle Then
 
                     '<<<<<< Robot Convention: Axis-angle Ax with Ax = Rot angle * x >>>>>>
                     WorkplaneName = TxtWorkplaneName.Text & " (X" & TxtX.Text & ",Y" & TxtY.Text & ",Z" & TxtZ.Text & ",Ax=" & TxtR1.Text & ",Ay=" & TxtR2.Text & ",Az=" & TxtR3.Text & "," & CboReferenceWkp.Text & "," & CboPartOriginWkp.Text & ")"

@@ -62,10 +62,10 @@ Partial Friend Class frmRobotConfiguration
             Dim oWP As Workplane
             ' With auto rotation, the constructor takes no orientation, so R1 to R3 are ignored.
             If ChkWorkplaneAutoRotWorld.Checked Then
-                oWP = New Workplane(TxtWorkplaneNameWorld.Text, oWPPosition, Workplane.enumtype.World)
+                oWP = New Workplane(TxtWorkplaneNameWorld.Text, oWPPosition, Workplane.enumtype.RobotWorld)
             Else
                 Dim oWPOrientation As New EulerAngle(TxtWorkplaneR1World.Value, TxtWorkplaneR2World.Value, TxtWorkplaneR3World.Value)
-                oWP = New Workplane(TxtWorkplaneNameWorld.Text, oWPPosition, oWPOrientation, Workplane.enumtype.World)
+                oWP = New Workplane(TxtWorkplaneNameWorld.Text, oWPPosition, oWPOrientation, Workplane.enumtype.RobotWorld)
             End If
             oWorkplanes.Add(oWP)
         End If
@@ -73,10 +73,10 @@ Partial Friend Class frmRobotConfiguration
             Dim oWPPosition As New Point(TxtWorkplaneXAxis6.Value, TxtWorkplaneYAxis6.Value, TxtWorkplaneZAxis6.Value)
             Dim oWP As Workplane
             If ChkWorkplaneAutoRotAxis6.Checked Then
-                oWP = New Workplane(TxtWorkplaneNameAxis6.Text, oWPPosition, Workplane.enumtype.Axis6)
+                oWP = New Workplane(TxtWorkplaneNameAxis6.Text, oWPPosition, Workplane.enumtype.RobotAxis6)
             Else
                 Dim oWPOrientation As New EulerAngle(TxtWorkplaneR1Axis6.Value, TxtWorkplaneR2Axis6.Value, TxtWorkplaneR3Axis6.Value)
-                oWP = New Workplane(TxtWorkplaneNameAxis6.Text, oWPPosition, oWPOrientation, Workplane.enumtype.Axis6)
+                oWP = New Workplane(TxtWorkplaneNameAxis6.Text, oWPPosition, oWPOrientation, Workplane.enumtype.RobotAxis6)
             End If
             oWorkplanes.Add(oWP)
         End If
@@ -124,20 +124,20 @@ Partial Friend Class frmRobotConfiguration
 
         'Save Solver
         If RadIKSimPost1.Checked Then
-            GlobalVariables.Robot.Configuration.Solver = Solver.SimPost1
+            GlobalVariables.Robot.Configuration.Solver = Enumerators.Solver.SimPost1
         ElseIf RadIKSimPost2.Checked Then
-            GlobalVariables.Robot.Configuration.Solver = Solver.SimPost2
+            GlobalVariables.Robot.Configuration.Solver = Enumerators.Solver.SimPost2
         ElseIf RadIKPieper.Checked Then
             ' A Pieper choice is replaced by SimPost1 whenever the robot has external axes, and
             ' the user is not told.
             If GlobalVariables.Robot.HasExternalAxes Then
-                GlobalVariables.Robot.Configuration.Solver = Solver.SimPost1
+                GlobalVariables.Robot.Configuration.Solver = Enumerators.Solver.SimPost1
             Else
-                GlobalVariables.Robot.Configuration.Solver = Solver.Pieper
+                GlobalVariables.Robot.Configuration.Solver = Enumerators.Solver.Pieper
             End If
         Else
             'No solver selected, block everything and display error
-            GlobalVariables.Robot.Configuration.Solver = Solver.SimPost1
+            GlobalVariables.Robot.Configuration.Solver = Enumerators.Solver.SimPost1
             Throw New Exception("Unknown solver!")
         End If
 
@@ -145,33 +145,33 @@ Partial Friend Class frmRobotConfiguration
         GlobalVariables.oRemote.EnableDisableSolverFunctionalities()
 
         'Save SimulationOptions
-        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.Joint07_E1) = ChkModuloE1.Checked
-        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.Joint08_E2) = ChkModuloE2.Checked
-        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.Joint09_E3) = ChkModuloE3.Checked
-        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.Joint10_E4) = ChkModuloE4.Checked
-        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.Joint11_E5) = ChkModuloE5.Checked
-        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.Joint12_E6) = ChkModuloE6.Checked
-        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.Joint13_E7) = ChkModuloE7.Checked
-        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.Joint14_E8) = ChkModuloE8.Checked
-        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.Joint15_E9) = ChkModuloE9.Checked
-        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.Joint16_E10) = ChkModuloE10.Checked
-        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.Joint17_E11) = ChkModuloE11.Checked
-        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.Joint18_E12) = ChkModuloE12.Checked
+        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.E1) = ChkModuloE1.Checked
+        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.E2) = ChkModuloE2.Checked
+        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.E3) = ChkModuloE3.Checked
+        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.E4) = ChkModuloE4.Checked
+        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.E5) = ChkModuloE5.Checked
+        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.E6) = ChkModuloE6.Checked
+        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.E7) = ChkModuloE7.Checked
+        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.E8) = ChkModuloE8.Checked
+        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.E9) = ChkModuloE9.Checked
+        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.E10) = ChkModuloE10.Checked
+        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.E11) = ChkModuloE11.Checked
+        GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModulo(Joint.E12) = ChkModuloE12.Checked
         GlobalVariables.Robot.Configuration.IsSimulationExternalAxisModuloBetweenConsecutiveToolpathWithSameTool = ChkModulateBetweenToolpathWithSameTool.Checked
 
         'Save ControledAxesOptions
-        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.Joint07_E1) = ChkIsControlledAxisE1.Checked
-        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.Joint08_E2) = ChkIsControlledAxisE2.Checked
-        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.Joint09_E3) = ChkIsControlledAxisE3.Checked
-        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.Joint10_E4) = ChkIsControlledAxisE4.Checked
-        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.Joint11_E5) = ChkIsControlledAxisE5.Checked
-        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.Joint12_E6) = ChkIsControlledAxisE6.Checked
-        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.Joint13_E7) = ChkIsControlledAxisE7.Checked
-        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.Joint14_E8) = ChkIsControlledAxisE8.Checked
-        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.Joint15_E9) = ChkIsControlledAxisE9.Checked
-        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.Joint16_E10) = ChkIsControlledAxisE10.Checked
-        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.Joint17_E11) = ChkIsControlledAxisE11.Checked
-        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.Joint18_E12) = ChkIsControlledAxisE12.Checked
+        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.E1) = ChkIsControlledAxisE1.Checked
+        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.E2) = ChkIsControlledAxisE2.Checked
+        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.E3) = ChkIsControlledAxisE3.Checked
+        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.E4) = ChkIsControlledAxisE4.Checked
+        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.E5) = ChkIsControlledAxisE5.Checked
+        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.E6) = ChkIsControlledAxisE6.Checked
+        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.E7) = ChkIsControlledAxisE7.Checked
+        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.E8) = ChkIsControlledAxisE8.Checked
+        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.E9) = ChkIsControlledAxisE9.Checked
+        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.E10) = ChkIsControlledAxisE10.Checked
+        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.E11) = ChkIsControlledAxisE11.Checked
+        GlobalVariables.Robot.Configuration.IsExternalAxisControlled(Joint.E12) = ChkIsControlledAxisE12.Checked
 
         'Save Joint Coupling
         GlobalVariables.Robot.Configuration.LinkedMotionA2A3 = ChkLinkedMotionA2A3.Checked
@@ -191,16 +191,16 @@ Partial Friend Class frmRobotConfiguration
 
         'Save Toolholder Database
         If RadToolsFromControler.Checked Then
-            GlobalVariables.Robot.Configuration.ToolDatabaseType = ToolDatabaseType.RobotCNTL
+            GlobalVariables.Robot.Configuration.ToolDatabaseType = Enumerators.ToolDatabaseType.RobotControler
         ElseIf RadToolsFromSpindleCalibration.Checked Then
             ' The database sub-option is read only when spindle calibration is chosen.
             If (RadToolsFromSpindleCalibration_Database.Checked) Then
-                GlobalVariables.Robot.Configuration.ToolDatabaseType = ToolDatabaseType.SpindleCalibrationGlobalDatabase
+                GlobalVariables.Robot.Configuration.ToolDatabaseType = Enumerators.ToolDatabaseType.SpindleCalibration_ToolLengthDatabase
             Else
-                GlobalVariables.Robot.Configuration.ToolDatabaseType = ToolDatabaseType.SpindleCalibrationLocalDataase
+                GlobalVariables.Robot.Configuration.ToolDatabaseType = Enumerators.ToolDatabaseType.SpindleCalibration_ToolGaugeLength
             End If
         ElseIf RadToolFromDatabase.Checked Then
-            GlobalVariables.Robot.Configuration.ToolDatabaseType = ToolDatabaseType.PowerMillTool
+            GlobalVariables.Robot.Configuration.ToolDatabaseType = Enumerators.ToolDatabaseType.ToolDatabase
         End If
 
         'Save Tool Database
@@ -248,9 +248,9 @@ Partial Friend Class frmRobotConfiguration
         ' An index outside 0 to 4, such as -1, leaves FixtureOffsetCoordinateSystem unchanged.
         Select Case CboFixtureOffsetCoordinateSystem.SelectedIndex
             Case 0
-                GlobalVariables.Robot.Configuration.FixtureOffsetCoordinateSystem = Workplane.enumtype.World
+                GlobalVariables.Robot.Configuration.FixtureOffsetCoordinateSystem = Workplane.enumtype.RobotWorld
             Case 1
-                GlobalVariables.Robot.Configuration.FixtureOffsetCoordinateSystem = Workplane.enumtype.Axis6
+                GlobalVariables.Robot.Configuration.FixtureOffsetCoordinateSystem = Workplane.enumtype.RobotAxis6
             Case 2
                 GlobalVariables.Robot.Configuration.FixtureOffsetCoordinateSystem = Workplane.enumtype.User1
             Case 3

@@ -140,7 +140,7 @@ Partial Friend Class frmRobotConfiguration
         ' one, and the last entry wins.
         For Each Work In GlobalVariables.Robot.Configuration.Workplanes
             Select Case Work.Type
-                Case RobotConfiguration.Workplane.enumtype.World
+                Case RobotConfiguration.Workplane.enumtype.RobotWorld
                     TxtWorkplaneNameWorld.Text = Work.Name
                     TxtWorkplaneXWorld.Text = Work.Position.X.ToString
                     TxtWorkplaneYWorld.Text = Work.Position.Y.ToString
@@ -158,7 +158,7 @@ Partial Friend Class frmRobotConfiguration
                         TxtWorkplaneR3World.Text = Work.Orientation.R3.ToString
                         ChkWorkplaneAutoRotWorld.Checked = False
                     End If
-                Case RobotConfiguration.Workplane.enumtype.Axis6
+                Case RobotConfiguration.Workplane.enumtype.RobotAxis6
                     TxtWorkplaneNameAxis6.Text = Work.Name
                     TxtWorkplaneXAxis6.Text = Work.Position.X.ToString
                     TxtWorkplaneYAxis6.Text = Work.Position.Y.ToString
@@ -378,25 +378,25 @@ Partial Friend Class frmRobotConfiguration
 
                 'Set the tool option
                 If GlobalVariables.Robot.Configuration.SpindleCalibrations(True).Count = 0 Then
-                    If GlobalVariables.Robot.Configuration.ToolDatabaseType = RobotSimulationLibrary.Enumerators.ToolDatabaseType.FromSpindleCalibration_PowerMILL OrElse
-                        GlobalVariables.Robot.Configuration.ToolDatabaseType = RobotSimulationLibrary.Enumerators.ToolDatabaseType.FromSpindleCalibration_Database Then
+                    If GlobalVariables.Robot.Configuration.ToolDatabaseType = RobotSimulationLibrary.Enumerators.ToolDatabaseType.SpindleCalibration_ToolGaugeLength OrElse
+                        GlobalVariables.Robot.Configuration.ToolDatabaseType = RobotSimulationLibrary.Enumerators.ToolDatabaseType.SpindleCalibration_ToolLengthDatabase Then
                         ' This changes the shared configuration, not just the form. With no
                         ' spindle calibration the calibration radio is disabled below, so the
                         ' stored source is moved to FromController to match an option the user can
                         ' still pick.
-                        GlobalVariables.Robot.Configuration.ToolDatabaseType = RobotSimulationLibrary.Enumerators.ToolDatabaseType.FromController
+                        GlobalVariables.Robot.Configuration.ToolDatabaseType = RobotSimulationLibrary.Enumerators.ToolDatabaseType.RobotControler
                     End If
                     RadToolsFromSpindleCalibration.Enabled = False
                 End If
 
                 Select Case GlobalVariables.Robot.Configuration.ToolDatabaseType
-                    Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.FromSpindleCalibration_Database
+                    Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.SpindleCalibration_ToolLengthDatabase
                         RadToolsFromSpindleCalibration.Checked = True
                         RadToolsFromSpindleCalibration_Database.Checked = True
-                    Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.FromSpindleCalibration_PowerMILL
+                    Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.SpindleCalibration_ToolGaugeLength
                         RadToolsFromSpindleCalibration.Checked = True
                         RadToolsFromSpindleCalibration_PowerMILL.Checked = True
-                    Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.Pmill
+                    Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.ToolDatabase
                         RadToolFromDatabase.Checked = True
                     Case Else
                         ' FromController and any unlisted type both select the controller option.

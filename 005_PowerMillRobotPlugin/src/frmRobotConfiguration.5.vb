@@ -17,7 +17,7 @@ Partial Friend Class frmRobotConfiguration
 
         If GlobalVariables.Robot.ToolDataConventionType = Enumerators.RotaryConventionType.HeadHead Then
 
-            ColR1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Enumerators.Rotations.A1)
+            ColR1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Enumerators.Rotations.R1)
             ColR2.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Enumerators.Rotations.A21)
             ColR3.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Enumerators.Rotations.A22)
             'When the tool data convention is fixed at (A1, A21 and A22 or A1,A2 and A3) in the machine file, column for R4 should not be visible in the databases
@@ -37,9 +37,9 @@ Partial Friend Class frmRobotConfiguration
 
         Else
             'undefined
-            ColR1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Enumerators.Rotations.A1)
-            ColR2.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Enumerators.Rotations.A2)
-            ColR3.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Enumerators.Rotations.A3)
+            ColR1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Enumerators.Rotations.R1)
+            ColR2.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Enumerators.Rotations.R2)
+            ColR3.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Enumerators.Rotations.R3)
             ColR4.Text = Translations.Translate("Not used")
             ColR4.Width = 0  'colR4 column not visible
 
@@ -117,7 +117,7 @@ Partial Friend Class frmRobotConfiguration
         End If
 
         ' Control the visibility of the tool change frame indication
-        If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.PartOnRobot Then
+        If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
             BoxToolChange.Enabled = False
         End If
 
@@ -174,9 +174,9 @@ Partial Friend Class frmRobotConfiguration
         ' Index 0 is the part-on-table entry, in the order added above. Any other index, including
         ' -1 when nothing is selected, is treated as part on robot.
         If CboKinematic.SelectedIndex = 0 Then
-            LoadAvailabelListOfPostProcessors(oRobotManufacturer, Enumerators.PartPosition.PartOnTable, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
+            LoadAvailabelListOfPostProcessors(oRobotManufacturer, Enumerators.PartPosition.Table, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
         Else
-            LoadAvailabelListOfPostProcessors(oRobotManufacturer, Enumerators.PartPosition.PartOnRobot, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
+            LoadAvailabelListOfPostProcessors(oRobotManufacturer, Enumerators.PartPosition.Head, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
         End If
 
     End Sub
@@ -315,9 +315,9 @@ Partial Friend Class frmRobotConfiguration
 
         Dim oRobotManufacturer = RobotSimulationLibrary.RobotSimulation.GetRobotManufacturerFromName(CboManufacturer.Text)
         If CboKinematic.SelectedIndex = 0 Then
-            LoadAvailabelListOfPostProcessors(oRobotManufacturer, Enumerators.PartPosition.PartOnTable, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
+            LoadAvailabelListOfPostProcessors(oRobotManufacturer, Enumerators.PartPosition.Table, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
         Else
-            LoadAvailabelListOfPostProcessors(oRobotManufacturer, Enumerators.PartPosition.PartOnRobot, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
+            LoadAvailabelListOfPostProcessors(oRobotManufacturer, Enumerators.PartPosition.Head, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
         End If
 
     End Sub
@@ -678,24 +678,24 @@ Partial Friend Class frmRobotConfiguration
         ' Only one that supports both leaves the user free to choose.
         Select Case GlobalVariables.Robot.PostprocessorCompatibility(oRobotManufacturer)
 
-            Case RobotSimulationLibrary.Enumerators.ConfigurationCompatibility.ComatibleWithPartOnTable
+            Case RobotSimulationLibrary.Enumerators.ConfigurationCompatibility.PartOnTable_Only
                 CboKinematic.SelectedIndex = 0
                 CboKinematic.Enabled = False
 
-            Case RobotSimulationLibrary.Enumerators.ConfigurationCompatibility.ComatibleWithPartOnTRobot
+            Case RobotSimulationLibrary.Enumerators.ConfigurationCompatibility.PartOnRobot_Only
                 CboKinematic.SelectedIndex = 1
                 CboKinematic.Enabled = False
 
-            Case RobotSimulationLibrary.Enumerators.ConfigurationCompatibility.ComatibleWithBoth
+            Case RobotSimulationLibrary.Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
                 CboKinematic.Enabled = True
 
         End Select
 
         'No events occure on a combo when change SelectedItem. SelectedIndexChanged should be put here to evaluate trigger the graphic update when combos changes
         If CboKinematic.SelectedIndex = 0 Then
-            LoadAvailabelListOfPostProcessors(oRobotManufacturer, Enumerators.PartPosition.PartOnTable, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
+            LoadAvailabelListOfPostProcessors(oRobotManufacturer, Enumerators.PartPosition.Table, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
         Else
-            LoadAvailabelListOfPostProcessors(oRobotManufacturer, Enumerators.PartPosition.PartOnRobot, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
+            LoadAvailabelListOfPostProcessors(oRobotManufacturer, Enumerators.PartPosition.Head, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
         End If
 
 

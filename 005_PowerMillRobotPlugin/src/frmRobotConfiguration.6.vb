@@ -352,14 +352,14 @@ Partial Friend Class frmRobotConfiguration
 
             NewWorkplane = New RobotSimulationLibrary.RobotConfiguration.Workplane(TxtWorkplaneNameWorld.Text, _
                             New Point(TxtWorkplaneXWorld.Value, TxtWorkplaneYWorld.Value, TxtWorkplaneZWorld.Value), _
-                            RobotSimulationLibrary.RobotConfiguration.Workplane.enumtype.WORLD)
+                            RobotSimulationLibrary.RobotConfiguration.Workplane.enumtype.RobotWorld)
 
         Else
 
             NewWorkplane = New RobotSimulationLibrary.RobotConfiguration.Workplane(TxtWorkplaneNameWorld.Text, _
                             New Point(TxtWorkplaneXWorld.Value, TxtWorkplaneYWorld.Value, TxtWorkplaneZWorld.Value), _
                             New EulerAngle(TxtWorkplaneR1World.Value, TxtWorkplaneR2World.Value, TxtWorkplaneR3World.Value), _
-                            RobotSimulationLibrary.RobotConfiguration.Workplane.enumtype.WORLD)
+                            RobotSimulationLibrary.RobotConfiguration.Workplane.enumtype.RobotWorld)
 
         End If
 
@@ -367,7 +367,7 @@ Partial Friend Class frmRobotConfiguration
         ' and twelve external axes come from the form. The robot is moved before the workplane is
         ' created.
         If Me.ChkCalibrationUseDefault.Checked Then
-            Call PowerMILLFun.GoToArticularPosition(GlobalVariables.Robot.CalibrationPosition(RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.IRB))
+            Call PowerMILLFun.GoToArticularPosition(GlobalVariables.Robot.CalibrationPosition(RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.ABB))
         Else
             Call PowerMILLFun.GoToArticularPosition(New RobotSimulationLibrary.AxisSet(TxtCalibrationA1.Value, TxtCalibrationA2.Value, TxtCalibrationA3.Value, TxtCalibrationA4.Value, TxtCalibrationA5.Value, TxtCalibrationA6.Value, TxtCalibrationE1.Value, TxtCalibrationE2.Value, TxtCalibrationE3.Value, TxtCalibrationE4.Value, TxtCalibrationE5.Value, TxtCalibrationE6.Value, TxtCalibrationE7.Value, TxtCalibrationE8.Value, TxtCalibrationE9.Value, TxtCalibrationE10.Value, TxtCalibrationE11.Value, TxtCalibrationE12.Value))
         End If
@@ -384,16 +384,16 @@ Partial Friend Class frmRobotConfiguration
         ' Workplane6AxisOrientation instead of the entered angles.
         If Me.ChkWorkplaneAutoRotAxis6.Checked Then
 
-            NewWorkplane = New RobotSimulationLibrary.RobotConfiguration.Workplane(TxtWorkplaneNameAxis6.Text, New Point(TxtWorkplaneXAxis6.Value, TxtWorkplaneYAxis6.Value, TxtWorkplaneZAxis6.Value), GlobalVariables.Robot.Workplane6AxisOrientation, RobotSimulationLibrary.RobotConfiguration.Workplane.enumtype.AXIS6)
+            NewWorkplane = New RobotSimulationLibrary.RobotConfiguration.Workplane(TxtWorkplaneNameAxis6.Text, New Point(TxtWorkplaneXAxis6.Value, TxtWorkplaneYAxis6.Value, TxtWorkplaneZAxis6.Value), GlobalVariables.Robot.Workplane6AxisOrientation, RobotSimulationLibrary.RobotConfiguration.Workplane.enumtype.RobotAxis6)
 
         Else
 
-            NewWorkplane = New RobotSimulationLibrary.RobotConfiguration.Workplane(TxtWorkplaneNameAxis6.Text, New Point(TxtWorkplaneXAxis6.Value, TxtWorkplaneYAxis6.Value, TxtWorkplaneZAxis6.Value), New EulerAngle(TxtWorkplaneR1Axis6.Value, TxtWorkplaneR2Axis6.Value, TxtWorkplaneR3Axis6.Value), RobotSimulationLibrary.RobotConfiguration.Workplane.enumtype.AXIS6)
+            NewWorkplane = New RobotSimulationLibrary.RobotConfiguration.Workplane(TxtWorkplaneNameAxis6.Text, New Point(TxtWorkplaneXAxis6.Value, TxtWorkplaneYAxis6.Value, TxtWorkplaneZAxis6.Value), New EulerAngle(TxtWorkplaneR1Axis6.Value, TxtWorkplaneR2Axis6.Value, TxtWorkplaneR3Axis6.Value), RobotSimulationLibrary.RobotConfiguration.Workplane.enumtype.RobotAxis6)
 
         End If
 
         If Me.ChkCalibrationUseDefault.Checked Then
-            Call PowerMILLFun.GoToArticularPosition(GlobalVariables.Robot.CalibrationPosition(RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.IRB))
+            Call PowerMILLFun.GoToArticularPosition(GlobalVariables.Robot.CalibrationPosition(RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.ABB))
         Else
             Call PowerMILLFun.GoToArticularPosition(New RobotSimulationLibrary.AxisSet(TxtCalibrationA1.Value, TxtCalibrationA2.Value, TxtCalibrationA3.Value, TxtCalibrationA4.Value, TxtCalibrationA5.Value, TxtCalibrationA6.Value, TxtCalibrationE1.Value, TxtCalibrationE2.Value, TxtCalibrationE3.Value, TxtCalibrationE4.Value, TxtCalibrationE5.Value, TxtCalibrationE6.Value, TxtCalibrationE7.Value, TxtCalibrationE8.Value, TxtCalibrationE9.Value, TxtCalibrationE10.Value, TxtCalibrationE11.Value, TxtCalibrationE12.Value))
         End If
@@ -410,7 +410,7 @@ Partial Friend Class frmRobotConfiguration
         NewWorkplane = New RobotSimulationLibrary.RobotConfiguration.Workplane(TxtWorkplaneNameUser1.Text, New Point(TxtWorkplaneXUser1.Value, TxtWorkplaneYUser1.Value, TxtWorkplaneZUser1.Value), New EulerAngle(TxtWorkplaneR1User1.Value, TxtWorkplaneR2User1.Value, TxtWorkplaneR3User1.Value), RobotSimulationLibrary.RobotConfiguration.Workplane.enumtype.User1)
 
         If Me.ChkCalibrationUseDefault.Checked Then
-            Call PowerMILLFun.GoToArticularPosition(GlobalVariables.Robot.CalibrationPosition(RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.IRB))
+            Call PowerMILLFun.GoToArticularPosition(GlobalVariables.Robot.CalibrationPosition(RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.ABB))
         Else
             Call PowerMILLFun.GoToArticularPosition(New RobotSimulationLibrary.AxisSet(TxtCalibrationA1.Value, TxtCalibrationA2.Value, TxtCalibrationA3.Value, TxtCalibrationA4.Value, TxtCalibrationA5.Value, TxtCalibrationA6.Value, TxtCalibrationE1.Value, TxtCalibrationE2.Value, TxtCalibrationE3.Value, TxtCalibrationE4.Value, TxtCalibrationE5.Value, TxtCalibrationE6.Value, TxtCalibrationE7.Value, TxtCalibrationE8.Value, TxtCalibrationE9.Value, TxtCalibrationE10.Value, TxtCalibrationE11.Value, TxtCalibrationE12.Value))
         End If
@@ -426,7 +426,7 @@ Partial Friend Class frmRobotConfiguration
         NewWorkplane = New RobotSimulationLibrary.RobotConfiguration.Workplane(TxtWorkplaneNameUser2.Text, New Point(TxtWorkplaneXUser2.Value, TxtWorkplaneYUser2.Value, TxtWorkplaneZUser2.Value), New EulerAngle(TxtWorkplaneR1User2.Value, TxtWorkplaneR2User2.Value, TxtWorkplaneR3User2.Value), RobotSimulationLibrary.RobotConfiguration.Workplane.enumtype.User2)
 
         If Me.ChkCalibrationUseDefault.Checked Then
-            Call PowerMILLFun.GoToArticularPosition(GlobalVariables.Robot.CalibrationPosition(RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.IRB))
+            Call PowerMILLFun.GoToArticularPosition(GlobalVariables.Robot.CalibrationPosition(RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.ABB))
         Else
             Call PowerMILLFun.GoToArticularPosition(New RobotSimulationLibrary.AxisSet(TxtCalibrationA1.Value, TxtCalibrationA2.Value, TxtCalibrationA3.Value, TxtCalibrationA4.Value, TxtCalibrationA5.Value, TxtCalibrationA6.Value, TxtCalibrationE1.Value, TxtCalibrationE2.Value, TxtCalibrationE3.Value, TxtCalibrationE4.Value, TxtCalibrationE5.Value, TxtCalibrationE6.Value, TxtCalibrationE7.Value, TxtCalibrationE8.Value, TxtCalibrationE9.Value, TxtCalibrationE10.Value, TxtCalibrationE11.Value, TxtCalibrationE12.Value))
         End If
@@ -441,7 +441,7 @@ Partial Friend Class frmRobotConfiguration
         NewWorkplane = New RobotSimulationLibrary.RobotConfiguration.Workplane(TxtWorkplaneNameUser3.Text, New Point(TxtWorkplaneXUser3.Value, TxtWorkplaneYUser3.Value, TxtWorkplaneZUser3.Value), New EulerAngle(TxtWorkplaneR1User3.Value, TxtWorkplaneR2User3.Value, TxtWorkplaneR3User3.Value), RobotSimulationLibrary.RobotConfiguration.Workplane.enumtype.User3)
 
         If Me.ChkCalibrationUseDefault.Checked Then
-            Call PowerMILLFun.GoToArticularPosition(GlobalVariables.Robot.CalibrationPosition(RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.IRB))
+            Call PowerMILLFun.GoToArticularPosition(GlobalVariables.Robot.CalibrationPosition(RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.ABB))
         Else
             Call PowerMILLFun.GoToArticularPosition(New RobotSimulationLibrary.AxisSet(TxtCalibrationA1.Value, TxtCalibrationA2.Value, TxtCalibrationA3.Value, TxtCalibrationA4.Value, TxtCalibrationA5.Value, TxtCalibrationA6.Value, TxtCalibrationE1.Value, TxtCalibrationE2.Value, TxtCalibrationE3.Value, TxtCalibrationE4.Value, TxtCalibrationE5.Value, TxtCalibrationE6.Value, TxtCalibrationE7.Value, TxtCalibrationE8.Value, TxtCalibrationE9.Value, TxtCalibrationE10.Value, TxtCalibrationE11.Value, TxtCalibrationE12.Value))
         End If

@@ -86,7 +86,7 @@ Partial Friend Class frmSpindleCalibration
                 Dim sAttachText As String = ""
                 ' With the part in the world, the result is moved from the flange frame into the
                 ' robot world workplane frame. Otherwise the raw result is shown as is.
-                If GlobalVariables.Robot.Configuration.PartPosition = RobotSimulationLibrary.Enumerators.PartPosition.World Then
+                If GlobalVariables.Robot.Configuration.PartPosition = RobotSimulationLibrary.Enumerators.PartPosition.Table Then
                     Dim oFlangeOrientation As RobotSimulationLibrary.MathObjects.EulerAngle = Nothing
                     If GlobalVariables.Robot.Configuration.WorkplaneAxis6.OrientationAuto Then
                         oFlangeOrientation = GlobalVariables.Robot.Workplane6AxisOrientation

@@ -428,7 +428,7 @@ Partial Friend Class frmSpindleCalibration
         If oSpindleCalibXml Is Nothing Then oSpindleCalibXml = Robot.Configuration.XmlDOM
 
         ' The probe pictures depend on whether the part sits on the table or on the robot.
-        If Robot.Configuration.PartPosition = Enumerators.PartPosition.PartOnTable Then
+        If Robot.Configuration.PartPosition = Enumerators.PartPosition.Table Then
             PicShortProbe.Image = My.Resources.resPictures.SpindleCalibrationShortProbePoT
             PicLongProbe.Image = My.Resources.resPictures.SpindleCalibrationLongProbePoT
         Else
@@ -441,7 +441,7 @@ Partial Friend Class frmSpindleCalibration
         If Not EditMode Then
             Select Case Robot.Configuration.RobotManufacturer
                 Case RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.ABB,
-                     RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.COMAU_S2,
+                     RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.COMAU,
                      RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.Panasonic,
                      RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.Yamaha,
                      RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.Janome
@@ -471,7 +471,7 @@ Partial Friend Class frmSpindleCalibration
     Private Sub UpdateInfoText()
         ' With the part on the robot, the direction is read in the robot world workplane.
         ' Otherwise it is read in the 6th axis workplane.
-        If Robot.Configuration.PartPosition = Enumerators.PartPosition.PartOnRobot Then
+        If Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
             If RadDefineX.Checked Then
                 LabXYDirection.Text = Translations.Translate("Tool workplane X axis direction (in robot world workplane)")
             Else
@@ -520,7 +520,7 @@ Partial Friend Class frmSpindleCalibration
 
         ' With the part on the robot the points are called measures. Otherwise they are called
         ' teach points.
-        If Robot.Configuration.PartPosition = Enumerators.PartPosition.PartOnRobot Then
+        If Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
             LabSPMeas1.Text = Translations.Translate("Measure 1")
             ChkSPMeas2.Text = Translations.Translate("Measure 2")
             ChkSPMeas3.Text = Translations.Translate("Measure 3")
@@ -540,7 +540,7 @@ Partial Friend Class frmSpindleCalibration
         RadDefineY.Text = Translations.Translate("Define Y axis")
         ' TranslateMe always writes the Y-axis wording. UpdateInfoText replaces it when Define X
         ' is selected.
-        If Robot.Configuration.PartPosition = Enumerators.PartPosition.PartOnRobot Then
+        If Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
             LabXYDirection.Text = Translations.Translate("Tool workplane Y axis direction (in the robot world workplane)")
         Else
             LabXYDirection.Text = Translations.Translate("Tool workplane Y axis direction (in the robot 6th axis workplane)")

@@ -346,7 +346,7 @@ Partial Friend Class frmSpindleCalibration
         Dim oFlange As RobotConfiguration.Workplane = Nothing
         ' Only the first workplane of type Flange is used; any later ones are ignored.
         For Each oWorkplane In GlobalVariables.Robot.Configuration.Workplanes
-            If oWorkplane.Type = RobotConfiguration.Workplane.enumtype.Flange Then
+            If oWorkplane.Type = RobotConfiguration.Workplane.enumtype.RobotAxis6 Then
                 oFlange = oWorkplane
                 bFound = True
                 Exit For
@@ -388,7 +388,7 @@ Partial Friend Class frmSpindleCalibration
         Dim oFlange As RobotConfiguration.Workplane = Nothing
         ' oFlange here holds the first World-type workplane, not a flange.
         For Each oWorkplane In GlobalVariables.Robot.Configuration.Workplanes
-            If oWorkplane.Type = RobotConfiguration.Workplane.enumtype.World Then
+            If oWorkplane.Type = RobotConfiguration.Workplane.enumtype.RobotWorld Then
                 oFlange = oWorkplane
                 bFound = True
                 Exit For
@@ -427,7 +427,7 @@ Partial Friend Class frmSpindleCalibration
         ButCheck.Refresh()
         ' The opacity is captured before any change. It is lowered to 25 only in the flange case.
         oCurrentSpindleOpacity = PowerMILLFun.GetMachineAxis6Opacity()
-        If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Flange Then
+        If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
             CreateTheTCPFromWorkplaneFlange()
             PowerMILLFun.SetMachineAxis6Opacity(25)
         Else

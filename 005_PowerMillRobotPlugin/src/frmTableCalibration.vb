@@ -555,9 +555,9 @@ Friend Class frmTableCalibration
             TxtTableQ4.Enabled = False
 
         Else
-            LabTableR1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Rotations.Rot1)
-            LabTableR2.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Rotations.Rot2)
-            LabTableR3.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Rotations.Rot3)
+            LabTableR1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Rotations.R1)
+            LabTableR2.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Rotations.R2)
+            LabTableR3.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(Rotations.R3)
 
             TxtTableQ1.Text = ""
             TxtTableQ2.Text = ""
@@ -1010,7 +1010,7 @@ Friend Class frmTableCalibration
         Dim foundWp As Boolean = False
         Dim flangeWp As Workplane = Nothing
         For Each wp As Workplane In GlobalVariables.Robot.Configuration.Workplanes
-            If wp.Type = Workplane.enumtype.RobotFlange Then
+            If wp.Type = Workplane.enumtype.RobotAxis6 Then
                 flangeWp = wp
                 foundWp = True
                 Exit For
@@ -1042,7 +1042,7 @@ Friend Class frmTableCalibration
         Dim foundWp As Boolean = False
         Dim flangeWp As Workplane = Nothing
         For Each wp As Workplane In GlobalVariables.Robot.Configuration.Workplanes
-            If wp.Type = Workplane.enumtype.World Then
+            If wp.Type = Workplane.enumtype.RobotWorld Then
                 flangeWp = wp
                 foundWp = True
                 Exit For

@@ -263,7 +263,7 @@ Friend Class frmTeachAndLearn
                 sTextLine = oStream.ReadLine
                 If Not sTextLine.Trim().StartsWith("(") Then
                     ' non sono commenti 
-                    PowerMILLFun.GoToPowerMILLPoint(New RobotSimulationLibrary.PowerMILLSimuPoint(sTextLine, Nothing, Nothing, False), RobotSimulationLibrary.Enumerators.JogType.JogPTP)
+                    PowerMILLFun.GoToPowerMILLPoint(New RobotSimulationLibrary.PowerMILLSimuPoint(sTextLine, Nothing, Nothing, False), RobotSimulationLibrary.Enumerators.JogType.JOINT)
                     AddCurrentPosition()
                 End If
             Loop

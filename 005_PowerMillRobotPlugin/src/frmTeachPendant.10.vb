@@ -33,11 +33,11 @@ Partial Class frmTeachPendant
             Dim oFinalRotationMatrix3x3 As RobotSimulationLibrary.MathObjects.Matrix3x3
             If GlobalVariables.oAppConfig.TeachPendantRotaryConvention = Enums.RotaryConvention.Robot Then
                 'We get the tool data convention obtained from the controller
-                If GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.EULER_ANGLES Then
+                If GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Euler Then
                     ' Euler input follows the point definition convention of the robot, not the
                     ' fixed X_Y_Z_EXTRINSIC used in the other branches.
                     oFinalRotationMatrix3x3 = RobotSimulationLibrary.MathTools.Matrix.GetMatrix3x3FromEulerAngles(R1, R2, R3, GlobalVariables.Robot.PointDefinitionEulerConvention)
-                ElseIf GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.AXIS_ANGLES Then
+                ElseIf GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.AxisAngle Then
                     Dim oAxisAngle As New RobotSimulationLibrary.MathObjects.Vector(R1, R2, R3)
                     ' A zero vector has no axis direction. It is replaced by a tiny vector of norm
                     ' about 0.000173 (sqrt(3) x 0.0001), which gives a rotation very close to none
@@ -139,9 +139,9 @@ Partial Class frmTeachPendant
                 ' block and the one after the move must keep the same IsARobot and
                 ' LockExternalAxisWhileJogging conditions, or priorities would be restored from
                 ' unset variables.
-                SetRobotAxesSamePriority(RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.ROBOT_AXIS_PRIORITY_5, PriorityOfA1, PriorityOfA2, PriorityOfA3, PriorityOfA4, PriorityOfA5, PriorityOfA6)
+                SetRobotAxesSamePriority(RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsHIGH, PriorityOfA1, PriorityOfA2, PriorityOfA3, PriorityOfA4, PriorityOfA5, PriorityOfA6)
                 If LockExternalAxisWhileJogging Then
-                    SetExternalAxesSamePriority(RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.ROBOT_AXIS_PRIORITY_1, PriorityOfE1, PriorityOfE2, PriorityOfE3, PriorityOfE4, PriorityOfE5, PriorityOfE6, PriorityOfE7, PriorityOfE8, PriorityOfE9, PriorityOfE10, PriorityOfE11, PriorityOfE12)
+                    SetExternalAxesSamePriority(RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsLOW, PriorityOfE1, PriorityOfE2, PriorityOfE3, PriorityOfE4, PriorityOfE5, PriorityOfE6, PriorityOfE7, PriorityOfE8, PriorityOfE9, PriorityOfE10, PriorityOfE11, PriorityOfE12)
                 End If
             End If
 
@@ -150,11 +150,11 @@ Partial Class frmTeachPendant
             GlobalVariables.Pmill.DialogsAndMessagesOFF()
             Dim MovingIsOK As Boolean = True
             If JogCoordinateSystem = Jog.HEAD Then
-                MovingIsOK = PowerMILLFun.GoToPowerMILLPoint(oSimuPointClicked, oSimuHeadPoint, RobotSimulationLibrary.Enumerators.JogType.JOG_HEAD, JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MoveLINAfterJogging), JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MovePTPAfterJogging))
+                MovingIsOK = PowerMILLFun.GoToPowerMILLPoint(oSimuPointClicked, oSimuHeadPoint, RobotSimulationLibrary.Enumerators.JogType.HEAD, JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.Linear), JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.Joint))
             ElseIf JogCoordinateSystem = Jog.TABLE Then
-                MovingIsOK = PowerMILLFun.GoToPowerMILLPoint(oSimuPointClicked, oSimuHeadPoint, RobotSimulationLibrary.Enumerators.JogType.JOG_TABLE, JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MoveLINAfterJogging), JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MovePTPAfterJogging))
+                MovingIsOK = PowerMILLFun.GoToPowerMILLPoint(oSimuPointClicked, oSimuHeadPoint, RobotSimulationLibrary.Enumerators.JogType.TABLE, JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.Linear), JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.Joint))
             Else
-                MovingIsOK = PowerMILLFun.GoToPowerMILLPoint(oSimuPointClicked, oSimuHeadPoint, RobotSimulationLibrary.Enumerators.JogType.JOG_ROBOT, JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MoveLINAfterJogging), JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MovePTPAfterJogging))
+                MovingIsOK = PowerMILLFun.GoToPowerMILLPoint(oSimuPointClicked, oSimuHeadPoint, RobotSimulationLibrary.Enumerators.JogType.TCP, JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.Linear), JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.Joint))
             End If
             GlobalVariables.Pmill.DialogsAndMessagesON()
 
@@ -462,7 +462,7 @@ Partial Class frmTeachPendant
         GlobalVariables.Pmill.DialogsAndMessagesOFF()
 
         ' The current point is passed as the start of an axis-by-axis jog.
-        Dim MovingIsOK As Boolean = PowerMILLFun.GoToPowerMILLPoint(oPowerMillSimuPointToMove, oCurrentPowerMILLSimuPoint, RobotSimulationLibrary.Enumerators.JogType.JOG_AXIS_BY_AXIS, JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MoveLINAfterJogging), JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.MovePTPAfterJogging))
+        Dim MovingIsOK As Boolean = PowerMILLFun.GoToPowerMILLPoint(oPowerMillSimuPointToMove, oCurrentPowerMILLSimuPoint, RobotSimulationLibrary.Enumerators.JogType.JOINT, JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.Linear), JogSpeedSmoothing(RobotSimulationLibrary.Enumerators.RobotMoveType.Joint))
         GlobalVariables.Pmill.DialogsAndMessagesON()
         PowerMILLFun.ExecuteCommonActionAfterJog()
 

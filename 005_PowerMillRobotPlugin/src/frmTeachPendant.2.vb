@@ -104,7 +104,7 @@ Partial Friend Class frmTeachPendant
         End Select
         ' Only orientation changes here: the position argument is Nothing, and Z1 comes before Y1.
         PowerMILLSimuPointJog.UpdatePointWithNewTransformedTCPData(Nothing, Z1, Y1)
-        GoToPowerMILLPoint(PowerMILLSimuPointJog, JogType.JogTable)
+        GoToPowerMILLPoint(PowerMILLSimuPointJog, JogType.TABLE)
         StopDynamicJog = False
         WaitForDynamicJog()
         Application.DoEvents()
@@ -128,7 +128,7 @@ Partial Friend Class frmTeachPendant
                     Z1 = RotateAroundAxis(V2, New Point(0, 0, 0), V2, Value * Direction)
             End Select
             PowerMILLSimuPointJog.UpdatePointWithNewTransformedTCPData(Nothing, Z1, Y1)
-            GoToPowerMILLPoint(PowerMILLSimuPointJog, JogType.JogTable)
+            GoToPowerMILLPoint(PowerMILLSimuPointJog, JogType.TABLE)
             Application.DoEvents()
         End While
         ExecuteCommonActionAfterJog()
@@ -159,7 +159,7 @@ Partial Friend Class frmTeachPendant
                 RotationPoint = TranslatePointAlongVector(New Point(PowerMILLSimuPoint.X, PowerMILLSimuPoint.Y, PowerMILLSimuPoint.Z), V2, Value * Direction)
         End Select
         PowerMILLSimuPoint.UpdatePointWithNewTransformedTCPData(RotationPoint)
-        GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.JogTable)
+        GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.TABLE)
         StopDynamicJog = False
         WaitForDynamicJog()
         Application.DoEvents()
@@ -177,7 +177,7 @@ Partial Friend Class frmTeachPendant
                     RotationPoint = TranslatePointAlongVector(New Point(PowerMILLSimuPoint.X, PowerMILLSimuPoint.Y, PowerMILLSimuPoint.Z), V2, Value * Direction)
             End Select
             PowerMILLSimuPoint.UpdatePointWithNewTransformedTCPData(RotationPoint)
-            GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.JogTable)
+            GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.TABLE)
             Application.DoEvents()
         End While
         ExecuteCommonActionAfterJog()
@@ -190,7 +190,7 @@ Partial Friend Class frmTeachPendant
         Dim PowerMILLSimuPoint As PowerMILLSimuPoint = PowerMILLFun.TransformPowerMILLPointInDynamicTableCoordinateSystem(PowerMILLProject.CurrentRobotPosition)
         Dim RotationPoint As Point = RotateAroundAxis(New Point(PowerMILLSimuPoint.X, PowerMILLSimuPoint.Y, PowerMILLSimuPoint.Z), Axis, Value * Direction)
         PowerMILLSimuPoint.UpdatePointWithNewTransformedTCPData(RotationPoint)
-        GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.JogTable)
+        GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.TABLE)
         StopDynamicJog = False
         WaitForDynamicJog()
         Application.DoEvents()
@@ -198,7 +198,7 @@ Partial Friend Class frmTeachPendant
             PowerMILLSimuPoint = PowerMILLFun.TransformPowerMILLPointInDynamicTableCoordinateSystem(PowerMILLProject.CurrentRobotPosition)
             RotationPoint = RotateAroundAxis(New Point(PowerMILLSimuPoint.X, PowerMILLSimuPoint.Y, PowerMILLSimuPoint.Z), Axis, Value * Direction)
             PowerMILLSimuPoint.UpdatePointWithNewTransformedTCPData(RotationPoint)
-            GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.JogTable)
+            GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.TABLE)
             Application.DoEvents()
         End While
         ExecuteCommonActionAfterJog()
@@ -213,7 +213,7 @@ Partial Friend Class frmTeachPendant
         Dim PowerMILLSimuPoint As PowerMILLSimuPoint = PowerMILLFun.TransformPowerMILLPointInStaticRobotCoordinateSystem(PowerMILLProject.CurrentRobotPosition)
         Dim RotationPoint As Point = RotateAroundAxis(New Point(PowerMILLSimuPoint.X, PowerMILLSimuPoint.Y, PowerMILLSimuPoint.Z), Axis, Value * Direction)
         PowerMILLSimuPoint.UpdatePointWithNewTransformedTCPData(RotationPoint)
-        GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.JogTool)
+        GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.TCP)
         StopDynamicJog = False
         WaitForDynamicJog()
         Application.DoEvents()
@@ -221,7 +221,7 @@ Partial Friend Class frmTeachPendant
             PowerMILLSimuPoint = PowerMILLFun.TransformPowerMILLPointInStaticRobotCoordinateSystem(PowerMILLProject.CurrentRobotPosition)
             RotationPoint = RotateAroundAxis(New Point(PowerMILLSimuPoint.X, PowerMILLSimuPoint.Y, PowerMILLSimuPoint.Z), Axis, Value * Direction)
             PowerMILLSimuPoint.UpdatePointWithNewTransformedTCPData(RotationPoint)
-            GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.JogTool)
+            GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.TCP)
             Application.DoEvents()
         End While
         ExecuteCommonActionAfterJog()
@@ -244,7 +244,7 @@ Partial Friend Class frmTeachPendant
                 RotationPoint = TranslatePointAlongVector(New Point(PowerMILLSimuPoint.X, PowerMILLSimuPoint.Y, PowerMILLSimuPoint.Z), New Vector(0, 0, 1), Value * Direction)
         End Select
         PowerMILLSimuPoint.UpdatePointWithNewTransformedTCPData(RotationPoint)
-        GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.JogTable)
+        GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.TABLE)
         StopDynamicJog = False
         WaitForDynamicJog()
         Application.DoEvents()
@@ -259,7 +259,7 @@ Partial Friend Class frmTeachPendant
                     RotationPoint = TranslatePointAlongVector(New Point(PowerMILLSimuPoint.X, PowerMILLSimuPoint.Y, PowerMILLSimuPoint.Z), New Vector(0, 0, 1), Value * Direction)
             End Select
             PowerMILLSimuPoint.UpdatePointWithNewTransformedTCPData(RotationPoint)
-            GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.JogTable)
+            GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.TABLE)
             Application.DoEvents()
         End While
         ExecuteCommonActionAfterJog()
@@ -280,7 +280,7 @@ Partial Friend Class frmTeachPendant
                 RotationPoint = TranslatePointAlongVector(New Point(PowerMILLSimuPoint.X, PowerMILLSimuPoint.Y, PowerMILLSimuPoint.Z), New Vector(0, 0, 1), Value * Direction)
         End Select
         PowerMILLSimuPoint.UpdatePointWithNewTransformedTCPData(RotationPoint)
-        GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.JogTool)
+        GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.TCP)
         StopDynamicJog = False
         WaitForDynamicJog()
         Application.DoEvents()
@@ -295,7 +295,7 @@ Partial Friend Class frmTeachPendant
                     RotationPoint = TranslatePointAlongVector(New Point(PowerMILLSimuPoint.X, PowerMILLSimuPoint.Y, PowerMILLSimuPoint.Z), New Vector(0, 0, 1), Value * Direction)
             End Select
             PowerMILLSimuPoint.UpdatePointWithNewTransformedTCPData(RotationPoint)
-            GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.JogTool)
+            GoToPowerMILLPoint(PowerMILLSimuPoint, JogType.TCP)
             Application.DoEvents()
         End While
         ExecuteCommonActionAfterJog()
@@ -317,8 +317,8 @@ Partial Friend Class frmTeachPendant
         Dim ExternalAxesPriority1, ExternalAxesPriority2, ExternalAxesPriority3, ExternalAxesPriority4, ExternalAxesPriority5,
         ExternalAxesPriority6, ExternalAxesPriority7, ExternalAxesPriority8, ExternalAxesPriority9, ExternalAxesPriority10, ExternalAxesPriority11, ExternalAxesPriority12 As enumRobotAxisPriority
         If Robot.IsARobot Then
-            SetRobotAxesSamePriority(enumRobotAxisPriority.Auxiliary, AxesPriority1, AxesPriority2, AxesPriority3, AxesPriority4, AxesPriority5, AxesPriority6)
-            If LockExternalAxisWhileJogging Then SetExternalAxesSamePriority(enumRobotAxisPriority.Forced, ExternalAxesPriority1, ExternalAxesPriority2, ExternalAxesPriority3, ExternalAxesPriority4, ExternalAxesPriority5, ExternalAxesPriority6, ExternalAxesPriority7, ExternalAxesPriority8, ExternalAxesPriority9, ExternalAxesPriority10, ExternalAxesPriority11, ExternalAxesPriority12)
+            SetRobotAxesSamePriority(enumRobotAxisPriority.IsHIGH, AxesPriority1, AxesPriority2, AxesPriority3, AxesPriority4, AxesPriority5, AxesPriority6)
+            If LockExternalAxisWhileJogging Then SetExternalAxesSamePriority(enumRobotAxisPriority.IsSTATIC, ExternalAxesPriority1, ExternalAxesPriority2, ExternalAxesPriority3, ExternalAxesPriority4, ExternalAxesPriority5, ExternalAxesPriority6, ExternalAxesPriority7, ExternalAxesPriority8, ExternalAxesPriority9, ExternalAxesPriority10, ExternalAxesPriority11, ExternalAxesPriority12)
         End If
         DoJog(oDirection, Value)
         StopDynamicJog = False

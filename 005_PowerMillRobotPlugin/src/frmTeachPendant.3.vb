@@ -34,7 +34,7 @@ Partial Class frmTeachPendant
         ' the same condition, so LockExternalAxisWhileJogging must not change while a jog runs.
         Dim ExtPriority1, ExtPriority2, ExtPriority3, ExtPriority4, ExtPriority5, ExtPriority6, ExtPriority7, ExtPriority8, ExtPriority9, ExtPriority10, ExtPriority11, ExtPriority12 As MachineToolDefinition.enumRobotAxisPriority
         If GlobalVariables.Robot.IsARobot AndAlso LockExternalAxisWhileJogging Then
-            Functions.SetExternalAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.Locked, ExtPriority1, ExtPriority2, ExtPriority3, ExtPriority4, ExtPriority5, ExtPriority6, ExtPriority7, ExtPriority8, ExtPriority9, ExtPriority10, ExtPriority11, ExtPriority12)
+            Functions.SetExternalAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.IsSTATIC, ExtPriority1, ExtPriority2, ExtPriority3, ExtPriority4, ExtPriority5, ExtPriority6, ExtPriority7, ExtPriority8, ExtPriority9, ExtPriority10, ExtPriority11, ExtPriority12)
         End If
         If Not StopDynamicJog Then
             ' Linked A2/A3 motion is used only when configured and RTCP is off. If it fails, the
@@ -133,9 +133,9 @@ Partial Class frmTeachPendant
         If GlobalVariables.Robot.IsARobot Then
             ' Robot axes get Highest priority and external axes may be locked, for robots only.
             ' The same tests guard the restore after the loop.
-            Functions.SetRobotAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.Highest, RobotPriority1, RobotPriority2, RobotPriority3, RobotPriority4, RobotPriority5, RobotPriority6)
+            Functions.SetRobotAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.IsHIGH, RobotPriority1, RobotPriority2, RobotPriority3, RobotPriority4, RobotPriority5, RobotPriority6)
             If LockExternalAxisWhileJogging Then
-                Functions.SetExternalAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.Locked, ExtPriority1, ExtPriority2, ExtPriority3, ExtPriority4, ExtPriority5, ExtPriority6, ExtPriority7, ExtPriority8, ExtPriority9, ExtPriority10, ExtPriority11, ExtPriority12)
+                Functions.SetExternalAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.IsSTATIC, ExtPriority1, ExtPriority2, ExtPriority3, ExtPriority4, ExtPriority5, ExtPriority6, ExtPriority7, ExtPriority8, ExtPriority9, ExtPriority10, ExtPriority11, ExtPriority12)
             End If
         End If
         PowerMILLFun.GoToCartesianCoordinate(NewMatrix.Origin.X, NewMatrix.Origin.Y, NewMatrix.Origin.Z, NewMatrix.VectorZ.X, NewMatrix.VectorZ.Y, NewMatrix.VectorZ.Z, NewMatrix.VectorX.X, NewMatrix.VectorX.Y, NewMatrix.VectorX.Z)
@@ -189,9 +189,9 @@ Partial Class frmTeachPendant
         CurrentPoint = New MathObjects.Point(CurrentPosition.X(True), CurrentPosition.Y(True), CurrentPosition.Z(True))
         NewPoint = MathTools.TranslatePointAlongVector(CurrentPoint, TranslationVector, Distance)
         If GlobalVariables.Robot.IsARobot Then
-            Functions.SetRobotAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.Highest, RobotPriority1, RobotPriority2, RobotPriority3, RobotPriority4, RobotPriority5, RobotPriority6)
+            Functions.SetRobotAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.IsHIGH, RobotPriority1, RobotPriority2, RobotPriority3, RobotPriority4, RobotPriority5, RobotPriority6)
             If LockExternalAxisWhileJogging Then
-                Functions.SetExternalAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.Locked, ExtPriority1, ExtPriority2, ExtPriority3, ExtPriority4, ExtPriority5, ExtPriority6, ExtPriority7, ExtPriority8, ExtPriority9, ExtPriority10, ExtPriority11, ExtPriority12)
+                Functions.SetExternalAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.IsSTATIC, ExtPriority1, ExtPriority2, ExtPriority3, ExtPriority4, ExtPriority5, ExtPriority6, ExtPriority7, ExtPriority8, ExtPriority9, ExtPriority10, ExtPriority11, ExtPriority12)
             End If
         End If
         PowerMILLFun.GoToCartesianCoordinate(NewPoint.X, NewPoint.Y, NewPoint.Z)

@@ -277,7 +277,7 @@ Partial Friend Class frmTeachPendant
         ' icons, any other type gets the rotary ones, and a missing axis gets the generic plus and
         ' minus icons. The icons for A1 to A5 are not touched here.
         If Robot.A6.Exists Then
-            If Robot.A6.AxisType = AxisType.Movable Then
+            If Robot.A6.AxisType = AxisType.Linear Then
                 ButA6Neg.Image = My.Resources.resIcon.MovNeg24_1
                 ButA6Pos.Image = My.Resources.resIcon.MovPos24_1
             Else
@@ -292,7 +292,7 @@ Partial Friend Class frmTeachPendant
         ' E1 applies the same icon to both button pairs so the main and Bis buttons stay
         ' identical.
         If Robot.E1.Exists Then
-            If Robot.E1.AxisType = AxisType.Movable Then
+            If Robot.E1.AxisType = AxisType.Linear Then
                 ButE1Neg.Image = My.Resources.resIcon.MovNeg24_1
                 ButE1Pos.Image = My.Resources.resIcon.MovPos24_1
                 ButE1NegBis.Image = My.Resources.resIcon.MovNeg24_1
@@ -312,7 +312,7 @@ Partial Friend Class frmTeachPendant
 
         ' The same dual-pair icon rule as E1 applies here.
         If Robot.E2.Exists Then
-            If Robot.E2.AxisType = AxisType.Movable Then
+            If Robot.E2.AxisType = AxisType.Linear Then
                 ButE2Neg.Image = My.Resources.resIcon.MovNeg24_1
                 ButE2Pos.Image = My.Resources.resIcon.MovPos24_1
                 ButE2NegBis.Image = My.Resources.resIcon.MovNeg24_1
@@ -333,7 +333,7 @@ Partial Friend Class frmTeachPendant
         ' From E3 onward only one button pair exists, using the same Movable, rotary or absent
         ' icon choice.
         If Robot.E3.Exists Then
-            If Robot.E3.AxisType = AxisType.Movable Then
+            If Robot.E3.AxisType = AxisType.Linear Then
                 ButE3Neg.Image = My.Resources.resIcon.MovNeg24_1
                 ButE3Pos.Image = My.Resources.resIcon.MovPos24_1
             Else
@@ -346,7 +346,7 @@ Partial Friend Class frmTeachPendant
         End If
 
         If Robot.E4.Exists Then
-            If Robot.E4.AxisType = AxisType.Movable Then
+            If Robot.E4.AxisType = AxisType.Linear Then
                 ButE4Neg.Image = My.Resources.resIcon.MovNeg24_1
                 ButE4Pos.Image = My.Resources.resIcon.MovPos24_1
             Else
@@ -359,7 +359,7 @@ Partial Friend Class frmTeachPendant
         End If
 
         If Robot.E5.Exists Then
-            If Robot.E5.AxisType = AxisType.Movable Then
+            If Robot.E5.AxisType = AxisType.Linear Then
                 ButE5Neg.Image = My.Resources.resIcon.MovNeg24_1
                 ButE5Pos.Image = My.Resources.resIcon.MovPos24_1
             Else
@@ -372,7 +372,7 @@ Partial Friend Class frmTeachPendant
         End If
 
         If Robot.E6.Exists Then
-            If Robot.E6.AxisType = AxisType.Movable Then
+            If Robot.E6.AxisType = AxisType.Linear Then
                 ButE6Neg.Image = My.Resources.resIcon.MovNeg24_1
                 ButE6Pos.Image = My.Resources.resIcon.MovPos24_1
             Else
@@ -385,7 +385,7 @@ Partial Friend Class frmTeachPendant
         End If
 
         If Robot.E7.Exists Then
-            If Robot.E7.AxisType = AxisType.Movable Then
+            If Robot.E7.AxisType = AxisType.Linear Then
                 ButE7Neg.Image = My.Resources.resIcon.MovNeg24_1
                 ButE7Pos.Image = My.Resources.resIcon.MovPos24_1
             Else
@@ -398,7 +398,7 @@ Partial Friend Class frmTeachPendant
         End If
 
         If Robot.E8.Exists Then
-            If Robot.E8.AxisType = AxisType.Movable Then
+            If Robot.E8.AxisType = AxisType.Linear Then
                 ButE8Neg.Image = My.Resources.resIcon.MovNeg24_1
                 ButE8Pos.Image = My.Resources.resIcon.MovPos24_1
             Else
@@ -411,7 +411,7 @@ Partial Friend Class frmTeachPendant
         End If
 
         If Robot.E9.Exists Then
-            If Robot.E9.AxisType = AxisType.Movable Then
+            If Robot.E9.AxisType = AxisType.Linear Then
                 ButE9Neg.Image = My.Resources.resIcon.MovNeg24_1
                 ButE9Pos.Image = My.Resources.resIcon.MovPos24_1
             Else
@@ -424,7 +424,7 @@ Partial Friend Class frmTeachPendant
         End If
 
         If Robot.E10.Exists Then
-            If Robot.E10.AxisType = AxisType.Movable Then
+            If Robot.E10.AxisType = AxisType.Linear Then
                 ButE10Neg.Image = My.Resources.resIcon.MovNeg24_1
                 ButE10Pos.Image = My.Resources.resIcon.MovPos24_1
             Else
@@ -437,7 +437,7 @@ Partial Friend Class frmTeachPendant
         End If
 
         If Robot.E11.Exists Then
-            If Robot.E11.AxisType = AxisType.Movable Then
+            If Robot.E11.AxisType = AxisType.Linear Then
                 ButE11Neg.Image = My.Resources.resIcon.MovNeg24_1
                 ButE11Pos.Image = My.Resources.resIcon.MovPos24_1
             Else
@@ -450,7 +450,7 @@ Partial Friend Class frmTeachPendant
         End If
 
         If Robot.E12.Exists Then
-            If Robot.E12.AxisType = AxisType.Movable Then
+            If Robot.E12.AxisType = AxisType.Linear Then
                 ButE12Neg.Image = My.Resources.resIcon.MovNeg24_1
                 ButE12Pos.Image = My.Resources.resIcon.MovPos24_1
             Else
@@ -502,9 +502,9 @@ Partial Friend Class frmTeachPendant
     Friend Sub SetRTCPIcon(ByVal State As RobotSimulationLibrary.Enumerators.OnOffState)
         ' There is no Case Else, so any other OnOffState value leaves the current icon unchanged.
         Select Case State
-            Case OnOffState.On
+            Case OnOffState.IsON
                 TSRTCP.Image = My.Resources.resIcon.RTCPOn24_2
-            Case OnOffState.Off
+            Case OnOffState.IsOFF
                 TSRTCP.Image = My.Resources.resIcon.RTCPOff24_2
         End Select
     End Sub

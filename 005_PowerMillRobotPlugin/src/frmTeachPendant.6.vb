@@ -142,9 +142,9 @@ Partial Friend Class frmTeachPendant
         LabUserWorkplaneName.BackColor = ScreenBackColor
         LabOriginWorkplaneName.BackColor = ScreenBackColor
         If PowerMillRobot.GlobalProperties.RTCP Then
-            SetRTCPIcon(OnOffState.On)
+            SetRTCPIcon(OnOffState.IsON)
         Else
-            SetRTCPIcon(OnOffState.Off)
+            SetRTCPIcon(OnOffState.IsOFF)
         End If
         TSSpaceBall.Visible = oAppConfig.SpaceBallEnabled
         TSSpparatorSpaceBall.Visible = oAppConfig.SpaceBallEnabled
@@ -437,7 +437,7 @@ Partial Friend Class frmTeachPendant
             Return
         End If
         Dim Tolerance As Double = 0
-        If oAxis.AxisType = AxisType.Rotating Then
+        If oAxis.AxisType = AxisType.Rotary Then
             Tolerance = oAppConfig.AxesLimitsAngleTolerance
         Else
             Tolerance = oAppConfig.AxesLimitsLinearTolerance
@@ -537,36 +537,36 @@ Partial Friend Class frmTeachPendant
                     ' In the tool system, the X direction is reversed when the part is not in
                     ' front of the robot.
                     If Robot.Configuration.PartPosition = PartPosition.Front Then
-                        JogTCP(JogDirection.XPos, JogSpeed(AxisType.Linear))
+                        JogTCP(JogDirection.JogUp, JogSpeed(AxisType.Linear))
                     Else
-                        JogTCP(JogDirection.XNeg, JogSpeed(AxisType.Linear))
+                        JogTCP(JogDirection.JogDown, JogSpeed(AxisType.Linear))
                     End If
                 Case Jog.HEAD
                     ' HEAD in robot space jogs like the tool system. In machine-tool space the
                     ' tool moves along X instead.
                     If oCurrentRobotSpace = RobotSpace.Robot Then
                         If Robot.Configuration.PartPosition = PartPosition.Front Then
-                            JogTCP(JogDirection.XPos, JogSpeed(AxisType.Linear))
+                            JogTCP(JogDirection.JogUp, JogSpeed(AxisType.Linear))
                         Else
-                            JogTCP(JogDirection.XNeg, JogSpeed(AxisType.Linear))
+                            JogTCP(JogDirection.JogDown, JogSpeed(AxisType.Linear))
                         End If
                     Else
-                        JogMoveTOOLInMachineToolSpace(XYZ.X, Direction.Pos, JogSpeed(AxisType.Linear))
+                        JogMoveTOOLInMachineToolSpace(XYZ.X, Direction.Positive, JogSpeed(AxisType.Linear))
                     End If
 
                 Case Jog.TABLE
-                    JogMoveTABLE(XYZ.X, Direction.Pos, JogSpeed(AxisType.Linear))
+                    JogMoveTABLE(XYZ.X, Direction.Positive, JogSpeed(AxisType.Linear))
 
                 Case Jog.TCPUser
-                    JogMoveAlongWorkplane(UserJOGWorkplane, XYZ.X, Direction.Pos)
+                    JogMoveAlongWorkplane(UserJOGWorkplane, XYZ.X, Direction.Positive)
 
                 Case Jog.TCPWorld
-                    JogMoveAlongWorkplane("", XYZ.X, Direction.Pos)
+                    JogMoveAlongWorkplane("", XYZ.X, Direction.Positive)
 
                 Case Jog.TCPRobot
                     ' The robot system jogs along the workplane currently named in the robot
                     ' cell's origin box.
-                    JogMoveAlongWorkplane(oRobotCell.CboRobotOrigin.Text, XYZ.X, Direction.Pos)
+                    JogMoveAlongWorkplane(oRobotCell.CboRobotOrigin.Text, XYZ.X, Direction.Positive)
 
             End Select
 

@@ -25,9 +25,9 @@ Partial Friend Class frmTeachPendant
             Select Case JogCoordinateSystem
                 Case Jog.TCPTool
                     If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
-                        JogTCP(Enumerators.JogDirection.NegY, JogSpeed(Enumerators.AxisType.Linear))
+                        JogTCP(Enumerators.JogDirection.JogRight, JogSpeed(Enumerators.AxisType.Linear))
                     Else
-                        JogTCP(Enumerators.JogDirection.PosY, JogSpeed(Enumerators.AxisType.Linear))
+                        JogTCP(Enumerators.JogDirection.JogLeft, JogSpeed(Enumerators.AxisType.Linear))
                     End If
                 Case Jog.HEAD
                     ' In machine-tool space HEAD follows the button's own axis and sign (X
@@ -39,9 +39,9 @@ Partial Friend Class frmTeachPendant
                         ' the other too, or HEAD and TCPTool jog differently outside machine-tool
                         ' space.
                         If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
-                            JogTCP(Enumerators.JogDirection.NegY, JogSpeed(Enumerators.AxisType.Linear))
+                            JogTCP(Enumerators.JogDirection.JogRight, JogSpeed(Enumerators.AxisType.Linear))
                         Else
-                            JogTCP(Enumerators.JogDirection.PosY, JogSpeed(Enumerators.AxisType.Linear))
+                            JogTCP(Enumerators.JogDirection.JogLeft, JogSpeed(Enumerators.AxisType.Linear))
                         End If
                     End If
                 Case Jog.TABLE
@@ -74,18 +74,18 @@ Partial Friend Class frmTeachPendant
             Select Case JogCoordinateSystem
                 Case Jog.TCPTool
                     If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
-                        JogTCP(Enumerators.JogDirection.NegX, JogSpeed(Enumerators.AxisType.Linear))
+                        JogTCP(Enumerators.JogDirection.JogDown, JogSpeed(Enumerators.AxisType.Linear))
                     Else
-                        JogTCP(Enumerators.JogDirection.PosX, JogSpeed(Enumerators.AxisType.Linear))
+                        JogTCP(Enumerators.JogDirection.JogUp, JogSpeed(Enumerators.AxisType.Linear))
                     End If
                 Case Jog.HEAD
                     If oCurrentRobotSpace = RobotSpace.MachineTool Then
                         JogMoveTOOLInMachineToolSpace(Enumerators.XYZ.Y, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Linear))
                     Else
                         If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
-                            JogTCP(Enumerators.JogDirection.NegX, JogSpeed(Enumerators.AxisType.Linear))
+                            JogTCP(Enumerators.JogDirection.JogDown, JogSpeed(Enumerators.AxisType.Linear))
                         Else
-                            JogTCP(Enumerators.JogDirection.PosX, JogSpeed(Enumerators.AxisType.Linear))
+                            JogTCP(Enumerators.JogDirection.JogUp, JogSpeed(Enumerators.AxisType.Linear))
                         End If
                     End If
                 Case Jog.TABLE
@@ -114,18 +114,18 @@ Partial Friend Class frmTeachPendant
             Select Case JogCoordinateSystem
                 Case Jog.TCPTool
                     If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
-                        JogTCP(Enumerators.JogDirection.PosX, JogSpeed(Enumerators.AxisType.Linear))
+                        JogTCP(Enumerators.JogDirection.JogUp, JogSpeed(Enumerators.AxisType.Linear))
                     Else
-                        JogTCP(Enumerators.JogDirection.NegX, JogSpeed(Enumerators.AxisType.Linear))
+                        JogTCP(Enumerators.JogDirection.JogDown, JogSpeed(Enumerators.AxisType.Linear))
                     End If
                 Case Jog.HEAD
                     If oCurrentRobotSpace = RobotSpace.MachineTool Then
                         JogMoveTOOLInMachineToolSpace(Enumerators.XYZ.Y, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Linear))
                     Else
                         If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
-                            JogTCP(Enumerators.JogDirection.PosX, JogSpeed(Enumerators.AxisType.Linear))
+                            JogTCP(Enumerators.JogDirection.JogUp, JogSpeed(Enumerators.AxisType.Linear))
                         Else
-                            JogTCP(Enumerators.JogDirection.NegX, JogSpeed(Enumerators.AxisType.Linear))
+                            JogTCP(Enumerators.JogDirection.JogDown, JogSpeed(Enumerators.AxisType.Linear))
                         End If
                     End If
                 Case Jog.TABLE
@@ -153,18 +153,18 @@ Partial Friend Class frmTeachPendant
             Select Case JogCoordinateSystem
                 Case Jog.TCPTool
                     If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
-                        JogTCP(Enumerators.JogDirection.PosZ, JogSpeed(Enumerators.AxisType.Linear))
+                        JogTCP(Enumerators.JogDirection.JogOut, JogSpeed(Enumerators.AxisType.Linear))
                     Else
-                        JogTCP(Enumerators.JogDirection.NegZ, JogSpeed(Enumerators.AxisType.Linear))
+                        JogTCP(Enumerators.JogDirection.JogIn, JogSpeed(Enumerators.AxisType.Linear))
                     End If
                 Case Jog.HEAD
                     If oCurrentRobotSpace = RobotSpace.MachineTool Then
                         JogMoveTOOLInMachineToolSpace(Enumerators.XYZ.Z, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Linear))
                     Else
                         If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
-                            JogTCP(Enumerators.JogDirection.PosZ, JogSpeed(Enumerators.AxisType.Linear))
+                            JogTCP(Enumerators.JogDirection.JogOut, JogSpeed(Enumerators.AxisType.Linear))
                         Else
-                            JogTCP(Enumerators.JogDirection.NegZ, JogSpeed(Enumerators.AxisType.Linear))
+                            JogTCP(Enumerators.JogDirection.JogIn, JogSpeed(Enumerators.AxisType.Linear))
                         End If
                     End If
                 Case Jog.TABLE
@@ -192,18 +192,18 @@ Partial Friend Class frmTeachPendant
             Select Case JogCoordinateSystem
                 Case Jog.TCPTool
                     If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
-                        JogTCP(Enumerators.JogDirection.NegZ, JogSpeed(Enumerators.AxisType.Linear))
+                        JogTCP(Enumerators.JogDirection.JogIn, JogSpeed(Enumerators.AxisType.Linear))
                     Else
-                        JogTCP(Enumerators.JogDirection.PosZ, JogSpeed(Enumerators.AxisType.Linear))
+                        JogTCP(Enumerators.JogDirection.JogOut, JogSpeed(Enumerators.AxisType.Linear))
                     End If
                 Case Jog.HEAD
                     If oCurrentRobotSpace = RobotSpace.MachineTool Then
                         JogMoveTOOLInMachineToolSpace(Enumerators.XYZ.Z, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Linear))
                     Else
                         If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
-                            JogTCP(Enumerators.JogDirection.NegZ, JogSpeed(Enumerators.AxisType.Linear))
+                            JogTCP(Enumerators.JogDirection.JogIn, JogSpeed(Enumerators.AxisType.Linear))
                         Else
-                            JogTCP(Enumerators.JogDirection.PosZ, JogSpeed(Enumerators.AxisType.Linear))
+                            JogTCP(Enumerators.JogDirection.JogOut, JogSpeed(Enumerators.AxisType.Linear))
                         End If
                     End If
                 Case Jog.TABLE
@@ -249,17 +249,17 @@ Partial Friend Class frmTeachPendant
     Private Sub ButRxPos_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButRxPos.MouseDown
         Select Case JogCoordinateSystem
             Case Jog.TCPTool
-                JogTCP(Enumerators.JogDirection.PosRX, JogSpeed(Enumerators.AxisType.Angular))
+                JogTCP(Enumerators.JogDirection.JogRollPos, JogSpeed(Enumerators.AxisType.Rotary))
             Case Jog.HEAD
                 If oCurrentRobotSpace = RobotSpace.MachineTool Then
                     ' In machine-tool space HEAD rotates about the machine X axis. In any other
                     ' space it rotates about the tool axis through JogTCP.
-                    JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.X, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Angular))
+                    JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.X, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Rotary))
                 Else
-                    JogTCP(Enumerators.JogDirection.PosRX, JogSpeed(Enumerators.AxisType.Angular))
+                    JogTCP(Enumerators.JogDirection.JogRollPos, JogSpeed(Enumerators.AxisType.Rotary))
                 End If
             Case Jog.TABLE
-                JogRotateTABLE(Enumerators.XYZ.X, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Angular))
+                JogRotateTABLE(Enumerators.XYZ.X, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Rotary))
             Case Jog.TCPRobot
                 ' Rotation about a workplane also takes no JogSpeed argument. It reads the robot
                 ' origin name at the moment of the press.
@@ -276,15 +276,15 @@ Partial Friend Class frmTeachPendant
     Private Sub ButRxNeg_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButRxNeg.MouseDown
         Select Case JogCoordinateSystem
             Case Jog.TCPTool
-                JogTCP(Enumerators.JogDirection.NegRX, JogSpeed(Enumerators.AxisType.Angular))
+                JogTCP(Enumerators.JogDirection.JogRollNeg, JogSpeed(Enumerators.AxisType.Rotary))
             Case Jog.HEAD
                 If oCurrentRobotSpace = RobotSpace.MachineTool Then
-                    JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.X, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Angular))
+                    JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.X, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Rotary))
                 Else
-                    JogTCP(Enumerators.JogDirection.NegRX, JogSpeed(Enumerators.AxisType.Angular))
+                    JogTCP(Enumerators.JogDirection.JogRollNeg, JogSpeed(Enumerators.AxisType.Rotary))
                 End If
             Case Jog.TABLE
-                JogRotateTABLE(Enumerators.XYZ.X, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Angular))
+                JogRotateTABLE(Enumerators.XYZ.X, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Rotary))
             Case Jog.TCPRobot
                 JogRotateAroundWorkplane(GlobalVariables.oRobotCell.CboRobotOrigin.Text, Enumerators.XYZ.X, Enumerators.Direction.Negative)
             Case Jog.TCPUser
@@ -299,15 +299,15 @@ Partial Friend Class frmTeachPendant
     Private Sub ButRyPos_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButRyPos.MouseDown
         Select Case JogCoordinateSystem
             Case Jog.TCPTool
-                JogTCP(Enumerators.JogDirection.PosRY, JogSpeed(Enumerators.AxisType.Angular))
+                JogTCP(Enumerators.JogDirection.JogPitchPos, JogSpeed(Enumerators.AxisType.Rotary))
             Case Jog.HEAD
                 If oCurrentRobotSpace = RobotSpace.MachineTool Then
-                    JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.Y, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Angular))
+                    JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.Y, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Rotary))
                 Else
-                    JogTCP(Enumerators.JogDirection.PosRY, JogSpeed(Enumerators.AxisType.Angular))
+                    JogTCP(Enumerators.JogDirection.JogPitchPos, JogSpeed(Enumerators.AxisType.Rotary))
                 End If
             Case Jog.TABLE
-                JogRotateTABLE(Enumerators.XYZ.Y, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Angular))
+                JogRotateTABLE(Enumerators.XYZ.Y, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Rotary))
             Case Jog.TCPRobot
                 JogRotateAroundWorkplane(GlobalVariables.oRobotCell.CboRobotOrigin.Text, Enumerators.XYZ.Y, Enumerators.Direction.Positive)
             Case Jog.TCPUser
@@ -322,15 +322,15 @@ Partial Friend Class frmTeachPendant
     Private Sub ButRyNeg_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButRyNeg.MouseDown
         Select Case JogCoordinateSystem
             Case Jog.TCPTool
-                JogTCP(Enumerators.JogDirection.NegRY, JogSpeed(Enumerators.AxisType.Angular))
+                JogTCP(Enumerators.JogDirection.JogPitchNeg, JogSpeed(Enumerators.AxisType.Rotary))
             Case Jog.HEAD
                 If oCurrentRobotSpace = RobotSpace.MachineTool Then
-                    JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.Y, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Angular))
+                    JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.Y, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Rotary))
                 Else
-                    JogTCP(Enumerators.JogDirection.NegRY, JogSpeed(Enumerators.AxisType.Angular))
+                    JogTCP(Enumerators.JogDirection.JogPitchNeg, JogSpeed(Enumerators.AxisType.Rotary))
                 End If
             Case Jog.TABLE
-                JogRotateTABLE(Enumerators.XYZ.Y, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Angular))
+                JogRotateTABLE(Enumerators.XYZ.Y, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Rotary))
             Case Jog.TCPRobot
                 JogRotateAroundWorkplane(GlobalVariables.oRobotCell.CboRobotOrigin.Text, Enumerators.XYZ.Y, Enumerators.Direction.Negative)
             Case Jog.TCPUser
@@ -345,15 +345,15 @@ Partial Friend Class frmTeachPendant
     Private Sub ButRzPos_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButRzPos.MouseDown
         Select Case JogCoordinateSystem
             Case Jog.TCPTool
-                JogTCP(Enumerators.JogDirection.PosRZ, JogSpeed(Enumerators.AxisType.Angular))
+                JogTCP(Enumerators.JogDirection.JogYawPos, JogSpeed(Enumerators.AxisType.Rotary))
             Case Jog.HEAD
                 If oCurrentRobotSpace = RobotSpace.MachineTool Then
-                    JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.Z, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Angular))
+                    JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.Z, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Rotary))
                 Else
-                    JogTCP(Enumerators.JogDirection.PosRZ, JogSpeed(Enumerators.AxisType.Angular))
+                    JogTCP(Enumerators.JogDirection.JogYawPos, JogSpeed(Enumerators.AxisType.Rotary))
                 End If
             Case Jog.TABLE
-                JogRotateTABLE(Enumerators.XYZ.Z, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Angular))
+                JogRotateTABLE(Enumerators.XYZ.Z, Enumerators.Direction.Positive, JogSpeed(Enumerators.AxisType.Rotary))
             Case Jog.TCPRobot
                 JogRotateAroundWorkplane(GlobalVariables.oRobotCell.CboRobotOrigin.Text, Enumerators.XYZ.Z, Enumerators.Direction.Positive)
             Case Jog.TCPUser
@@ -368,15 +368,15 @@ Partial Friend Class frmTeachPendant
     Private Sub ButRzNeg_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButRzNeg.MouseDown
         Select Case JogCoordinateSystem
             Case Jog.TCPTool
-                JogTCP(Enumerators.JogDirection.NegRZ, JogSpeed(Enumerators.AxisType.Angular))
+                JogTCP(Enumerators.JogDirection.JogYawNeg, JogSpeed(Enumerators.AxisType.Rotary))
             Case Jog.HEAD
                 If oCurrentRobotSpace = RobotSpace.MachineTool Then
-                    JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.Z, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Angular))
+                    JogRotateTOOLInMachineToolSpace(Enumerators.XYZ.Z, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Rotary))
                 Else
-                    JogTCP(Enumerators.JogDirection.NegRZ, JogSpeed(Enumerators.AxisType.Angular))
+                    JogTCP(Enumerators.JogDirection.JogYawNeg, JogSpeed(Enumerators.AxisType.Rotary))
                 End If
             Case Jog.TABLE
-                JogRotateTABLE(Enumerators.XYZ.Z, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Angular))
+                JogRotateTABLE(Enumerators.XYZ.Z, Enumerators.Direction.Negative, JogSpeed(Enumerators.AxisType.Rotary))
 
             Case Jog.TCPRobot
                 JogRotateAroundWorkplane(GlobalVariables.oRobotCell.CboRobotOrigin.Text, Enumerators.XYZ.Z, Enumerators.Direction.Negative)

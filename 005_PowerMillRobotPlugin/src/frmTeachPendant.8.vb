@@ -158,51 +158,51 @@ Partial Friend Class frmTeachPendant
     ''' the AxisType.A step.
     ''' </summary>
     Private Sub ButA1Neg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButA1Neg.MouseDown
-        ExecuteAxisJog(Joint.A1, JogSpeed(AxisType.A), Direction.NEGATIVE)
+        ExecuteAxisJog(Joint.A1, JogSpeed(AxisType.Rotary), Direction.NEGATIVE)
     End Sub
 
     Private Sub ButA1Pos_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButA1Pos.MouseDown
-        ExecuteAxisJog(Joint.A1, JogSpeed(AxisType.A), Direction.POSITIVE)
+        ExecuteAxisJog(Joint.A1, JogSpeed(AxisType.Rotary), Direction.POSITIVE)
     End Sub
 
     Private Sub ButA2Neg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButA2Neg.MouseDown
-        ExecuteAxisJog(Joint.A2, JogSpeed(AxisType.A), Direction.NEGATIVE)
+        ExecuteAxisJog(Joint.A2, JogSpeed(AxisType.Rotary), Direction.NEGATIVE)
     End Sub
 
     Private Sub ButA2Pos_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButA2Pos.MouseDown
-        ExecuteAxisJog(Joint.A2, JogSpeed(AxisType.A), Direction.POSITIVE)
+        ExecuteAxisJog(Joint.A2, JogSpeed(AxisType.Rotary), Direction.POSITIVE)
     End Sub
 
     Private Sub ButA3Neg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButA3Neg.MouseDown
-        ExecuteAxisJog(Joint.A3, JogSpeed(AxisType.A), Direction.NEGATIVE)
+        ExecuteAxisJog(Joint.A3, JogSpeed(AxisType.Rotary), Direction.NEGATIVE)
     End Sub
 
     Private Sub ButA3Pos_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButA3Pos.MouseDown
-        ExecuteAxisJog(Joint.A3, JogSpeed(AxisType.A), Direction.POSITIVE)
+        ExecuteAxisJog(Joint.A3, JogSpeed(AxisType.Rotary), Direction.POSITIVE)
     End Sub
 
     Private Sub ButA4Neg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButA4Neg.MouseDown
-        ExecuteAxisJog(Joint.A4, JogSpeed(AxisType.A), Direction.NEGATIVE)
+        ExecuteAxisJog(Joint.A4, JogSpeed(AxisType.Rotary), Direction.NEGATIVE)
     End Sub
 
     Private Sub ButA4Pos_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButA4Pos.MouseDown
-        ExecuteAxisJog(Joint.A4, JogSpeed(AxisType.A), Direction.POSITIVE)
+        ExecuteAxisJog(Joint.A4, JogSpeed(AxisType.Rotary), Direction.POSITIVE)
     End Sub
 
     Private Sub ButA5Neg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButA5Neg.MouseDown
-        ExecuteAxisJog(Joint.A5, JogSpeed(AxisType.A), Direction.NEGATIVE)
+        ExecuteAxisJog(Joint.A5, JogSpeed(AxisType.Rotary), Direction.NEGATIVE)
     End Sub
 
     Private Sub ButA5Pos_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButA5Pos.MouseDown
-        ExecuteAxisJog(Joint.A5, JogSpeed(AxisType.A), Direction.POSITIVE)
+        ExecuteAxisJog(Joint.A5, JogSpeed(AxisType.Rotary), Direction.POSITIVE)
     End Sub
 
     Private Sub ButA6Neg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButA6Neg.MouseDown
-        ExecuteAxisJog(Joint.A6, JogSpeed(AxisType.A), Direction.NEGATIVE)
+        ExecuteAxisJog(Joint.A6, JogSpeed(AxisType.Rotary), Direction.NEGATIVE)
     End Sub
 
     Private Sub ButA6Pos_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButA6Pos.MouseDown
-        ExecuteAxisJog(Joint.A6, JogSpeed(AxisType.A), Direction.POSITIVE)
+        ExecuteAxisJog(Joint.A6, JogSpeed(AxisType.Rotary), Direction.POSITIVE)
     End Sub
 
 
@@ -313,12 +313,12 @@ Partial Friend Class frmTeachPendant
     ''' Stepping by 1 assumes the levels are consecutive enum values.
     ''' </summary>
     Private Sub ButSpeedUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSpeedUp.Click
-        If oCurrentJogSpeed < Enumerators.JogSpeed.Level5 Then oCurrentJogSpeed += 1
+        If oCurrentJogSpeed < Enumerators.JogSpeed.Speed5 Then oCurrentJogSpeed += 1
         DisplayJogSpeedInformations()
     End Sub
 
     Private Sub ButSpeedDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSpeedDown.Click
-        If oCurrentJogSpeed > Enumerators.JogSpeed.Level1 Then oCurrentJogSpeed -= 1
+        If oCurrentJogSpeed > Enumerators.JogSpeed.Speed1 Then oCurrentJogSpeed -= 1
         DisplayJogSpeedInformations()
     End Sub
 
@@ -328,18 +328,18 @@ Partial Friend Class frmTeachPendant
     ''' </summary>
     Private Sub DisplayJogSpeedInformations()
         Select Case oCurrentJogSpeed
-            Case Enumerators.JogSpeed.Level1
+            Case Enumerators.JogSpeed.Speed1
                 PicSpeed.Image = My.Resources.resIcon.Speed1
-            Case Enumerators.JogSpeed.Level2
+            Case Enumerators.JogSpeed.Speed2
                 PicSpeed.Image = My.Resources.resIcon.Speed2
-            Case Enumerators.JogSpeed.Level3
+            Case Enumerators.JogSpeed.Speed3
                 PicSpeed.Image = My.Resources.resIcon.Speed3
-            Case Enumerators.JogSpeed.Level4
+            Case Enumerators.JogSpeed.Speed4
                 PicSpeed.Image = My.Resources.resIcon.Speed4
-            Case Enumerators.JogSpeed.Level5
+            Case Enumerators.JogSpeed.Speed5
                 PicSpeed.Image = My.Resources.resIcon.Speed5
         End Select
-        DisplayInformation(Translate("Speed") & "  " & Translate("Move") & ": " & JogSpeed(AxisType.T) & "mm " & Translate("Rotate") & ": " & JogSpeed(AxisType.A) & "deg", False)
+        DisplayInformation(Translate("Speed") & "  " & Translate("Move") & ": " & JogSpeed(AxisType.Linear) & "mm " & Translate("Rotate") & ": " & JogSpeed(AxisType.Rotary) & "deg", False)
     End Sub
 
 #End Region
@@ -379,7 +379,7 @@ Partial Friend Class frmTeachPendant
         If PowerMILLSimuPointOfUndoPosition IsNot Nothing Then
             PowerMillRobot.GlobalProperties.RTCP = False
 
-            PowerMILLFun.GoToPowerMILLPoint(PowerMILLSimuPointOfUndoPosition, JogType.Simple)
+            PowerMILLFun.GoToPowerMILLPoint(PowerMILLSimuPointOfUndoPosition, JogType.JOINT)
 
             ButUndo.Enabled = False
         End If
@@ -397,7 +397,7 @@ Partial Friend Class frmTeachPendant
     ''' Location at (470,290).
     ''' </summary>
     Private Sub frmTeachPendant_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
-        mouse_offset = New Point(-e.X, -e.Y)
+        mouse_offset = New System.Drawing.Point(-e.X, -e.Y)
     End Sub
 
     Private Sub frmTeachPendant_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
@@ -408,7 +408,7 @@ Partial Friend Class frmTeachPendant
         ' The window moves only while the left button is held. MousePosition is in screen
         ' coordinates, which matches Location.
         If e.Button = System.Windows.Forms.MouseButtons.Left Then
-            Dim mousePos As Point = MousePosition
+            Dim mousePos As System.Drawing.Point = MousePosition
             mousePos.Offset(mouse_offset.X, mouse_offset.Y)
             Location = mousePos
         End If
@@ -555,7 +555,7 @@ Partial Friend Class frmTeachPendant
             End If
         Next
 
-        PowerMILLFun.GoToPowerMILLPoint(New PowerMILLSimuPoint(oHomeAxisSet.ToString(), Nothing, Nothing, False), PowerMILLProject.CurrentRobotPosition(False), JogType.Simple, JogSpeedSmoothing(RobotMoveType.JointMotion), JogSpeedSmoothing(RobotMoveType.LinearInJoint), True)
+        PowerMILLFun.GoToPowerMILLPoint(New PowerMILLSimuPoint(oHomeAxisSet.ToString(), Nothing, Nothing, False), PowerMILLProject.CurrentRobotPosition(False), JogType.JOINT, JogSpeedSmoothing(RobotMoveType.Joint), JogSpeedSmoothing(RobotMoveType.Linear), True)
         TSButHome.Enabled = True
     End Sub
 

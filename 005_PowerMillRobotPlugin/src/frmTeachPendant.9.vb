@@ -419,7 +419,7 @@ Partial Friend Class frmTeachPendant
       If RDestination.RobotMoveType = RobotMoveType.Joint Then
         Success = GoToPowerMILLPoint(RDestination, CurrentRobotPosition, JogType.Joint, Me.PointLinearString, Me.PointJointString)
       Else
-        Success = GoToPowerMILLPoint(RDestination, CurrentRobotPosition, JogType.Linear, Me.PointLinearString, Me.PointJointString)
+        Success = GoToPowerMILLPoint(RDestination, CurrentRobotPosition, JogType.TCP, Me.PointLinearString, Me.PointJointString)
       End If
 
       Pmill.DialogsAndMessagesON(True)

@@ -182,7 +182,7 @@ Friend Class frmToolCalibration
             ' does not come from TxtToolNumber. For example, the third row gives tool number 3.
             Dim ToolNumber As Integer = GlobalVariables.oRobotConfiguration.ListToolDatabase.SelectedItems.Item(0).Index + 1
 
-            If Robot.ToolDataConventionType = RotaryConventionType.Q1Q2Q3Q4 Then
+            If Robot.ToolDataConventionType = RotaryConventionType.Quaternion Then
                 oRobotConfiguration.AddNewTool(ToolName, ToolNumber, TxtToolX.Value, TxtToolY.Value, TxtToolZ.Value, TxtToolQ1.Value, TxtToolQ2.Value, TxtToolQ3.Value, TxtToolQ4.Value, 0, TxtToolLenght.Value)
             ElseIf Robot.ToolDataConventionType = RotaryConventionType.Q1Q2Q3Q4_AxisOrientation Then
                 ' This convention has only three values, so the fourth orientation argument is
@@ -341,14 +341,14 @@ Friend Class frmToolCalibration
         ' The labels and enabled boxes follow the robot's convention. The quaternion convention
         ' uses four boxes, axis orientation uses three, and the other conventions label R1 to R3
         ' and clear the Q boxes.
-        If Robot.ToolDataConventionType = RotaryConventionType.Q1Q2Q3Q4 Then
+        If Robot.ToolDataConventionType = RotaryConventionType.Quaternion Then
             LabToolR1.Text = "Rz"
             LabToolR2.Text = "Ry"
             LabToolR3.Text = "Rx"
-            LabToolQ1.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.A1)
-            LabToolQ2.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.A2)
-            LabToolQ3.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.A3)
-            LabToolQ4.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.A4)
+            LabToolQ1.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.R1)
+            LabToolQ2.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.R2)
+            LabToolQ3.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.R3)
+            LabToolQ4.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.R4)
             TxtToolQ1.Enabled = True
             TxtToolQ2.Enabled = True
             TxtToolQ3.Enabled = True
@@ -358,9 +358,9 @@ Friend Class frmToolCalibration
             LabToolR1.Text = "Rz"
             LabToolR2.Text = "Ry"
             LabToolR3.Text = "Rx"
-            LabToolQ1.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.A1)
-            LabToolQ2.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.A2)
-            LabToolQ3.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.A3)
+            LabToolQ1.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.R1)
+            LabToolQ2.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.R2)
+            LabToolQ3.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.R3)
             LabToolQ4.Text = ""
             TxtToolQ1.Enabled = True
             TxtToolQ2.Enabled = True
@@ -368,9 +368,9 @@ Friend Class frmToolCalibration
             TxtToolQ4.Enabled = False
 
         Else
-            LabToolR1.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.A1)
-            LabToolR2.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.A2)
-            LabToolR3.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.A3)
+            LabToolR1.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.R1)
+            LabToolR2.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.R2)
+            LabToolR3.Text = Robot.RotaryConventionNameInRobotConvention(Rotations.R3)
             TxtToolQ1.Text = ""
             TxtToolQ1.Enabled = False
             TxtToolQ2.Text = ""
@@ -414,7 +414,7 @@ Friend Class frmToolCalibration
                 TxtToolR2.Text = Math.Round(ToolResult.R2, DecimalPlacesAngles).ToString
                 TxtToolR3.Text = Math.Round(ToolResult.R3, DecimalPlacesAngles).ToString
 
-                If Robot.ToolDataConventionType = RotaryConventionType.Q1Q2Q3Q4 Then
+                If Robot.ToolDataConventionType = RotaryConventionType.Quaternion Then
                     Dim ToolAngles As RobotSimulationLibrary.MathObjects.Quaternion = RobotSimulationLibrary.MathTools.GetQuaternionFromMatrix3x3(ToolResult.RotationMatrix)
 
                     ' Quaternion parts are rounded to 8 places. The "0.########" format drops

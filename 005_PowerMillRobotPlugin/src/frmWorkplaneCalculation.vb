@@ -159,7 +159,7 @@ Friend Class frmWorkplaneCalculation
         ' Both base and tool labels are chosen from the base data convention. Quaternion boxes are
         ' enabled only for the user quaternion and axis-angle conventions, and axis-angle disables
         ' Q4.
-        If GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.UserQuaternions Then
+        If GlobalVariables.Robot.BaseDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
             BoxBaseEuler.Text = Translate("Euler") & " ZYXr"
             BoxToolEuler.Text = Translate("Euler") & " ZYXr"
             LabBaseEulerRot1.Text = "Rz"
@@ -211,12 +211,12 @@ Friend Class frmWorkplaneCalculation
             BoxBaseEuler.Text = Translate("Euler") & " " & GlobalVariables.Robot.BaseDataEulerConvention.ToString
             BoxToolEuler.Text = Translate("Euler") & " " & GlobalVariables.Robot.ToolDataEulerConvention.ToString
 
-            LabBaseEulerRot1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.Rotation1)
-            LabBaseEulerRot2.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.Rotation2)
-            LabBaseEulerRot3.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.Rotation3)
-            LabToolEulerRot1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.Rotation1)
-            LabToolEulerRot2.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.Rotation2)
-            LabToolEulerRot3.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.Rotation3)
+            LabBaseEulerRot1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.R1)
+            LabBaseEulerRot2.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.R2)
+            LabBaseEulerRot3.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.R3)
+            LabToolEulerRot1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.R1)
+            LabToolEulerRot2.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.R2)
+            LabToolEulerRot3.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.R3)
             LabToolQ1.Text = "Q1"
             LabToolQ2.Text = "Q2"
             LabToolQ3.Text = "Q3"
@@ -252,7 +252,7 @@ Friend Class frmWorkplaneCalculation
         ' reverse, and the fixture offset case mirrors both choices.
         Select Case oDisplayType
             Case enumType.ToolDatabase
-                If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Traditionnal Or GlobalVariables.Robot.Configuration.RobotManufacturer = RobotSimulation.emunRobotManufacturer.NACHI Then
+                If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Table Or GlobalVariables.Robot.Configuration.RobotManufacturer = RobotSimulation.emunRobotManufacturer.NACHI Then
                     BoxBaseWorkplane.Enabled = False
                     ChkTransferBase.Visible = False
                     ChkTransferTool.Visible = False
@@ -264,7 +264,7 @@ Friend Class frmWorkplaneCalculation
                 ButSendToUserParametersList.Text = Translate("Add to tool database")
                 ButSendToUserParametersList.Visible = True
             Case enumType.FixtureOffset
-                If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Traditionnal Or GlobalVariables.Robot.Configuration.RobotManufacturer = RobotSimulation.emunRobotManufacturer.NACHI Then
+                If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Table Or GlobalVariables.Robot.Configuration.RobotManufacturer = RobotSimulation.emunRobotManufacturer.NACHI Then
                     BoxToolWorkplane.Enabled = False
                     ChkTransferBase.Visible = False
                     ChkTransferTool.Visible = False
@@ -356,7 +356,7 @@ Friend Class frmWorkplaneCalculation
                     TxtToolQ2.Text = Math.Round(oAxisAngle.Vector.Y * oAxisAngle.AngleInRadians, 8).ToString("0.########")
                     TxtToolQ3.Text = Math.Round(oAxisAngle.Vector.Z * oAxisAngle.AngleInRadians, 8).ToString("0.########")
                     TxtToolQ4.Text = ""
-                ElseIf GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.UserQuaternions Then
+                ElseIf GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
                     TxtToolQ1.Text = Math.Round(oQuat.Q1, 8).ToString("0.########")
                     TxtToolQ2.Text = Math.Round(oQuat.Q2, 8).ToString("0.########")
                     TxtToolQ3.Text = Math.Round(oQuat.Q3, 8).ToString("0.########")
@@ -415,7 +415,7 @@ Friend Class frmWorkplaneCalculation
                     TxtBaseQ2.Text = Math.Round(oAxisAngle.Vector.Y * oAxisAngle.AngleInRadians, 8).ToString("0.########")
                     TxtBaseQ3.Text = Math.Round(oAxisAngle.Vector.Z * oAxisAngle.AngleInRadians, 8).ToString("0.########")
                     TxtBaseQ4.Text = ""
-                ElseIf GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.UserQuaternions Then
+                ElseIf GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
                     TxtBaseQ1.Text = Math.Round(oQuat.Q1, 8).ToString("0.########")
                     TxtBaseQ2.Text = Math.Round(oQuat.Q2, 8).ToString("0.########")
                     TxtBaseQ3.Text = Math.Round(oQuat.Q3, 8).ToString("0.########")
@@ -542,7 +542,7 @@ Friend Class frmWorkplaneCalculation
                     ' The Euler order sent differs by manufacturer. For these three, R1 goes to
                     ' the X rotation tag and R3 to the Z rotation tag. For ABB and all others, R1
                     ' goes to the Z rotation tag and R3 to the X rotation tag.
-                    Case RobotSimulation.emunRobotManufacturer.DEFAULT_YRC, RobotSimulation.emunRobotManufacturer.DEFAULT_ROBT, RobotSimulation.emunRobotManufacturer.KUKA
+                    Case RobotSimulation.emunRobotManufacturer.MOTOMAN, RobotSimulation.emunRobotManufacturer.ABB, RobotSimulation.emunRobotManufacturer.KUKA
                         If ChkTransferTool.Checked Then
                             oList.Add("WkpToolRx", TxtToolR1.Text)
                             oList.Add("WkpToolRy", TxtToolR2.Text)
@@ -642,7 +642,7 @@ Friend Class frmWorkplaneCalculation
                     ' Only the EulerAngle convention writes Euler values into columns 6 to 8.
                     ' Every other convention writes Q1 to Q3, plus Q4 into column 9. In the Euler
                     ' case column 9 is left unchanged.
-                    If GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.EulerAngle Then
+                    If GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Euler Then
                         GlobalVariables.oFixtureOffsetDatabase.ListFixtureOffset.SelectedItems(0).SubItems(6).Text = GetValueInString(dBaseRot1)
                         GlobalVariables.oFixtureOffsetDatabase.ListFixtureOffset.SelectedItems(0).SubItems(7).Text = GetValueInString(dBaseRot2)
                         GlobalVariables.oFixtureOffsetDatabase.ListFixtureOffset.SelectedItems(0).SubItems(8).Text = GetValueInString(dBaseRot3)
@@ -658,7 +658,7 @@ Friend Class frmWorkplaneCalculation
                     GlobalVariables.oFixtureOffsetDatabase.ListFixtureOffset.SelectedItems(0).SubItems(3).Text = GetValueInString(dToolX)
                     GlobalVariables.oFixtureOffsetDatabase.ListFixtureOffset.SelectedItems(0).SubItems(4).Text = GetValueInString(dToolY)
                     GlobalVariables.oFixtureOffsetDatabase.ListFixtureOffset.SelectedItems(0).SubItems(5).Text = GetValueInString(dToolZ)
-                    If GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.EulerAngle Then
+                    If GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Euler Then
                         GlobalVariables.oFixtureOffsetDatabase.ListFixtureOffset.SelectedItems(0).SubItems(6).Text = GetValueInString(dToolRot1)
                         GlobalVariables.oFixtureOffsetDatabase.ListFixtureOffset.SelectedItems(0).SubItems(7).Text = GetValueInString(dToolRot2)
                         GlobalVariables.oFixtureOffsetDatabase.ListFixtureOffset.SelectedItems(0).SubItems(8).Text = GetValueInString(dToolRot3)
@@ -680,7 +680,7 @@ Friend Class frmWorkplaneCalculation
                 If BoxBaseWorkplane.Enabled Then
                     ' Quaternions pass four rotation values. Axis-angle and Euler pass three,
                     ' followed by zeros.
-                    If GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.UserQuaternions Then
+                    If GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
                         GlobalVariables.oRobotConfiguration.AddNewTool(Translate("New tool"), iID, dBaseX, dBaseY, dBaseZ, dBaseQ1, dBaseQ2, dBaseQ3, dBaseQ4, 0, 0)
                     ElseIf GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.AxisAngle Then
                         GlobalVariables.oRobotConfiguration.AddNewTool(Translate("New tool"), iID, dBaseX, dBaseY, dBaseZ, dBaseQ1, dBaseQ2, dBaseQ3, 0, 0, 0)
@@ -688,7 +688,7 @@ Friend Class frmWorkplaneCalculation
                         GlobalVariables.oRobotConfiguration.AddNewTool(Translate("New tool"), iID, dBaseX, dBaseY, dBaseZ, dBaseRot1, dBaseRot2, dBaseRot3, 0, 0, 0)
                     End If
                 Else
-                    If GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.UserQuaternions Then
+                    If GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
                         GlobalVariables.oRobotConfiguration.AddNewTool(Translate("New tool"), iID, dToolX, dToolY, dToolZ, dToolQ1, dToolQ2, dToolQ3, dToolQ4, 0, 0)
                     ElseIf GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.AxisAngle Then
                         GlobalVariables.oRobotConfiguration.AddNewTool(Translate("New tool"), iID, dToolX, dToolY, dToolZ, dToolQ1, dToolQ2, dToolQ3, 0, 0, 0)

@@ -450,7 +450,7 @@ Friend Class ncToolpath
             If Me.ToolpathType = enumNcEntityType.Transition Then
                 'Transition forcée
                 For Each P As PowerMILLSimuPoint In Me.oPoints.Points
-                    P.PointType = PowerMILLSimuPoint.enumPointType.Transition
+                    P.PointType = PowerMILLSimuPoint.enumPointType.LinkMove
                 Next
             ElseIf Me.ToolpathType = enumNcEntityType.Home Then
                 'Home

@@ -134,7 +134,7 @@ Partial Friend Class usrPRIPost
                     Dim R3 As Double
                     Dim R4 As Double
                     Select Case Robot.ToolDataConventionType
-                        Case RobotSimulationLibrary.Enumerators.RotaryConventionType.EULER_ZYX
+                        Case RobotSimulationLibrary.Enumerators.RotaryConventionType.Euler
                             R1 = ToolWorkplaneObj.R1
                             R2 = ToolWorkplaneObj.R2
                             R3 = ToolWorkplaneObj.R3
@@ -219,7 +219,7 @@ Partial Friend Class usrPRIPost
                 Dim R3 As Double
                 Dim R4 As Double
                 Select Case Robot.ToolDataConventionType
-                    Case RobotSimulationLibrary.Enumerators.RotaryConventionType.EULER_ZYX
+                    Case RobotSimulationLibrary.Enumerators.RotaryConventionType.Euler
                         R1 = ToolWorkplaneObj.R1
                         R2 = ToolWorkplaneObj.R2
                         R3 = ToolWorkplaneObj.R3

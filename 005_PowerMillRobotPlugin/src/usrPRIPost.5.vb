@@ -471,22 +471,22 @@ Partial Friend Class usrPRIPost
         Dim NewTool As NCTool = Nothing
 
         Select Case DatabaseType
-            Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.ToolLengthDatabase
+            Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.SpindleCalibration_ToolLengthDatabase
                 'Available only if a Tool Chanege Database file is provided.
                 'In this case, let's look in the file.
                 NewTool = GetNcToolFromCalibration_ToolLengthDatabase(NcToolpath.ToolNumber)
 
-            Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.ToolGaugeLength
+            Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.SpindleCalibration_ToolGaugeLength
                 'Take the tool set using a Spindle calibration that represents the tool gauge length
                 'The tool number will be 0
                 'The tool name will be the toolpath name. So if the toolpath is a transition, the tool name will be the transition name.
                 'This is needed when the spindle is calibrate using a different tool gauge length for each toolpath.
                 NewTool = GetNcToolFromCalibration_ToolGaugeLength(NcToolpath)
 
-            Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.PowerMILLToolDatabase
+            Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.ToolDatabase
                 'Get the tool in the PowerMILL tool database
                 NewTool = GetNcToolFromToolDatabase(NcToolpath.ToolNumber)
-            Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.NoToolDataBase
+            Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.RobotControler
                 'The Tool Datas are not defined, therefore the transformation does not include the tool length
                 If GlobalVariables.Robot.ToolDataConventionType = RobotSimulationLibrary.Enumerators.RotaryConventionType.OpalV0 Then
                     'With this case, the tool data are defined in the reference system that is identical to 25 degrees BC (used with Opal with a milling spindle version 0)
@@ -500,7 +500,7 @@ Partial Friend Class usrPRIPost
 
         If NewTool Is Nothing Then
             ' For ToolGaugeLength, Nothing means no parent toolpath was found for this simulation.
-            If DatabaseType = RobotSimulationLibrary.Enumerators.ToolDatabaseType.ToolGaugeLength Then
+            If DatabaseType = RobotSimulationLibrary.Enumerators.ToolDatabaseType.SpindleCalibration_ToolGaugeLength Then
                 Throw New Exception(Translate("Impossible to extract the PowerMill tool length to use with the spindle calibration. \nNo parent toolpath has been found for the simulation") & " '" & NcToolpath.RobSimFileName & "'")
             Else
                 Throw New Exception("GetToolDefinition -> " & Translate("Tool definition cannot be calculated") & Environment.NewLine &
@@ -531,34 +531,34 @@ Partial Friend Class usrPRIPost
             'Check the Database in use has values to provide.
             Select Case GlobalVariables.Robot.Configuration.ToolDatabaseType
 
-                Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.NoToolDataBase
-                    Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.NoToolDataBase
+                Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.RobotControler
+                    Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.RobotControler
 
-                Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.ToolLengthDatabase
+                Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.SpindleCalibration_ToolLengthDatabase
                     'The Tool Length database has no values
                     If GlobalVariables.Robot.Configuration.SpindleCalibrations(False).Count < 1 Then
                         ' This message appears on each write while no calibration exists, and the
                         ' program is then written without tool lengths.
                         MessageBox.Show(Translate("No Spindle calibration has been defined so tool definitions cannot be automatically calculated. Perform a spindle calibration and try again"), "PowerMill Robot", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.NoToolDataBase
+                        Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.RobotControler
                     Else
-                        Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.ToolLengthDatabase
+                        Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.SpindleCalibration_ToolLengthDatabase
                     End If
 
-                Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.ToolGaugeLength
+                Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.SpindleCalibration_ToolGaugeLength
                     'The Tool Length database has no values
                     If GlobalVariables.Robot.Configuration.SpindleCalibrations(False).Count < 1 Then
                         MessageBox.Show(Translate("No Spindle calibration has been defined so tool definitions cannot be automatically calculated. Perform a spindle calibration and try again"), "PowerMill Robot", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.NoToolDataBase
+                        Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.RobotControler
                     Else
-                        Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.ToolGaugeLength
+                        Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.SpindleCalibration_ToolGaugeLength
                     End If
 
-                Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.PowerMILLToolDatabase
-                    Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.PowerMILLToolDatabase
+                Case RobotSimulationLibrary.Enumerators.ToolDatabaseType.ToolDatabase
+                    Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.ToolDatabase
             End Select
         Else
-            Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.NoToolDataBase
+            Return RobotSimulationLibrary.Enumerators.ToolDatabaseType.RobotControler
         End If
 
     End Function

@@ -381,7 +381,7 @@ Partial Friend Class usrPRIPost
 #Region "Context Strip Menu"
 
 	Private Sub LoadNCEntityContextMenuStrip()
-		If GlobalVariables.Robot.PostProcessor.OutputType = OutputType.Machine Then
+		If GlobalVariables.Robot.PostProcessor.OutputType = OutputType.CNC Then
 			MenuAddNCCommand.Visible = False
 		Else
 			MenuAddNCCommand.Visible = True

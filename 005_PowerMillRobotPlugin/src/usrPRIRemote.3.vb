@@ -62,11 +62,11 @@ Partial Friend Class usrPRIRemote
 
         ' Any value other than Plane or Vector is applied as Free.
         Select Case GlobalVariables.oCurrentToolAxisConstraint
-            Case RobotSimulationLibrary.Enumerators.ToolAxisConstraint.Free
+            Case RobotSimulationLibrary.Enumerators.ToolAxisConstraint.None
                 ButToolAxisFree_Click(Nothing, Nothing)
             Case RobotSimulationLibrary.Enumerators.ToolAxisConstraint.Plane
                 ButToolAxisPlane_Click(Nothing, Nothing)
-            Case RobotSimulationLibrary.Enumerators.ToolAxisConstraint.Vector
+            Case RobotSimulationLibrary.Enumerators.ToolAxisConstraint.Direction
                 ButToolAxisVector_Click(Nothing, Nothing)
             Case Else 'Maybe never happens
                 ButToolAxisFree_Click(Nothing, Nothing)
@@ -423,7 +423,7 @@ Partial Friend Class usrPRIRemote
         For Each AxisControl As RobotAxisControl In PnlSimulation.Controls
 
             Select Case GlobalVariables.Robot.Configuration.Solver
-                Case RobotSimulationLibrary.Enumerators.Solver.Classic, RobotSimulationLibrary.Enumerators.Solver.Advanced
+                Case RobotSimulationLibrary.Enumerators.Solver.Simpost1, RobotSimulationLibrary.Enumerators.Solver.Simpost2
                     AxisControl.LabAxisName.ContextMenuStrip = AxisControl.MenuPriority
                     AxisControl.LabPriority.ContextMenuStrip = AxisControl.MenuPriority
                     AxisControl.LabLimits.ContextMenuStrip = AxisControl.MenuMinLimit
@@ -432,15 +432,15 @@ Partial Friend Class usrPRIRemote
                 ' Automatic is set again afterwards. This block runs once for each axis control,
                 ' so all 18 joints are reset again on every pass.
                 Case RobotSimulationLibrary.Enumerators.Solver.Automatic
-                    GlobalVariables.Robot.Configuration.Solver = RobotSimulationLibrary.Enumerators.Solver.Classic
+                    GlobalVariables.Robot.Configuration.Solver = RobotSimulationLibrary.Enumerators.Solver.Simpost1
 
                     ' Indexes 1 to 18 cover the six robot axes and the twelve external axes. Only
                     ' joints that exist are changed, and each gets no limit and Free priority.
                     For AxisIndex As Integer = 1 To 18
                         Dim TheJoint As RobotSimulationLibrary.Enumerators.Joint = RobotSimulationLibrary.PublicFunctions.GetJointFromIndex(AxisIndex)
                         If GlobalVariables.Robot.Axis(TheJoint).Exists Then
-                            PowerMILLFun.SetRobotAxisLimit(TheJoint, RobotSimulationLibrary.Enumerators.RobotAxisLimit.None, 0.0)
-                            PowerMILLFun.SetRobotAxisPriority(TheJoint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.Free)
+                            PowerMILLFun.SetRobotAxisLimit(TheJoint, RobotSimulationLibrary.Enumerators.RobotAxisLimit.UnSet, 0.0)
+                            PowerMILLFun.SetRobotAxisPriority(TheJoint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsAUTO)
                         End If
                     Next
 

@@ -81,9 +81,9 @@ Partial Friend Class usrPRIRemote
             ' When the part position is not Ascending, the jog direction of this button is
             ' inverted.
             If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.Ascending Then
-                ExecuteJog(JogDirection.XPositive, TxtJogIncrement.Value)
+                ExecuteJog(JogDirection.JogUp, TxtJogIncrement.Value)
             Else
-                ExecuteJog(JogDirection.XNegative, TxtJogIncrement.Value)
+                ExecuteJog(JogDirection.JogDown, TxtJogIncrement.Value)
             End If
         Catch ex As Exception
         End Try
@@ -94,9 +94,9 @@ Partial Friend Class usrPRIRemote
 
         Try
             If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.Ascending Then
-                ExecuteJog(JogDirection.XNegative, TxtJogIncrement.Value)
+                ExecuteJog(JogDirection.JogDown, TxtJogIncrement.Value)
             Else
-                ExecuteJog(JogDirection.XPositive, TxtJogIncrement.Value)
+                ExecuteJog(JogDirection.JogUp, TxtJogIncrement.Value)
             End If
         Catch ex As Exception
         End Try
@@ -107,9 +107,9 @@ Partial Friend Class usrPRIRemote
 
         Try
             If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.Ascending Then
-                ExecuteJog(JogDirection.YPositive, TxtJogIncrement.Value)
+                ExecuteJog(JogDirection.JogLeft, TxtJogIncrement.Value)
             Else
-                ExecuteJog(JogDirection.YNegative, TxtJogIncrement.Value)
+                ExecuteJog(JogDirection.JogRight, TxtJogIncrement.Value)
             End If
         Catch ex As Exception
         End Try
@@ -120,9 +120,9 @@ Partial Friend Class usrPRIRemote
 
         Try
             If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.Ascending Then
-                ExecuteJog(JogDirection.YNegative, TxtJogIncrement.Value)
+                ExecuteJog(JogDirection.JogRight, TxtJogIncrement.Value)
             Else
-                ExecuteJog(JogDirection.YPositive, TxtJogIncrement.Value)
+                ExecuteJog(JogDirection.JogLeft, TxtJogIncrement.Value)
             End If
         Catch ex As Exception
         End Try
@@ -133,9 +133,9 @@ Partial Friend Class usrPRIRemote
 
         Try
             If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.Ascending Then
-                ExecuteJog(JogDirection.ZPositive, TxtJogIncrement.Value)
+                ExecuteJog(JogDirection.JogOut, TxtJogIncrement.Value)
             Else
-                ExecuteJog(JogDirection.ZNegative, TxtJogIncrement.Value)
+                ExecuteJog(JogDirection.JogIn, TxtJogIncrement.Value)
             End If
         Catch ex As Exception
         End Try
@@ -146,9 +146,9 @@ Partial Friend Class usrPRIRemote
 
         Try
             If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.Ascending Then
-                ExecuteJog(JogDirection.ZNegative, TxtJogIncrement.Value)
+                ExecuteJog(JogDirection.JogIn, TxtJogIncrement.Value)
             Else
-                ExecuteJog(JogDirection.ZPositive, TxtJogIncrement.Value)
+                ExecuteJog(JogDirection.JogOut, TxtJogIncrement.Value)
             End If
         Catch ex As Exception
         End Try
@@ -223,10 +223,10 @@ Partial Friend Class usrPRIRemote
         ' to the restore calls after the loop. They are used only under the same IsARobot and
         ' lock conditions.
         If GlobalVariables.Robot.IsARobot Then
-            SetRobotAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.Medium,
+            SetRobotAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.IsMEDIUM,
                                      A1Pr, A2Pr, A3Pr, A4Pr, A5Pr, A6Pr)
             If IsJogLockExternalAxes = True Then
-                SetExternalAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.Low,
+                SetExternalAxesSamePriority(MachineToolDefinition.enumRobotAxisPriority.IsLOW,
                                             L7Pr, L8Pr, L9Pr, L10Pr, L11Pr, L12Pr,
                                             A7Pr, A8Pr, A9Pr, A10Pr, A11Pr, A12Pr)
             End If
@@ -272,7 +272,7 @@ Partial Friend Class usrPRIRemote
     Private Sub ButJogYawPos_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButJogRZNeg.MouseDown
 
         Try
-            ExecuteJog(JogDirection.AuxiliaryVariableTurnPositively, TxtJogIncrement.Value)
+            ExecuteJog(JogDirection.JogYawPos, TxtJogIncrement.Value)
         Catch ex As Exception
         End Try
 
@@ -281,7 +281,7 @@ Partial Friend Class usrPRIRemote
     Private Sub ButJogYawNeg_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButJogRZPos.MouseDown
 
         Try
-            ExecuteJog(JogDirection.AuxiliaryVariableTurnNegatively, TxtJogIncrement.Value)
+            ExecuteJog(JogDirection.JogYawNeg, TxtJogIncrement.Value)
         Catch ex As Exception
         End Try
 
@@ -927,14 +927,14 @@ Partial Friend Class usrPRIRemote
 
         'Set the hob constraint space variable according to index
         If CboToolpathMachineSpace.SelectedIndex = 0 Then
-            GlobalVariables.oCurrentSpaceConstraint = Enumerators.SpaceConstraint.MachineSpace
+            GlobalVariables.oCurrentSpaceConstraint = Enumerators.SpaceConstraint.MachineTool
         Else
-            GlobalVariables.oCurrentSpaceConstraint = Enumerators.SpaceConstraint.ToolpathSpace
+            GlobalVariables.oCurrentSpaceConstraint = Enumerators.SpaceConstraint.Toolpath
         End If
 
         ' The vector is refreshed only while a vector constraint is active. False keeps the
         ' constraint from being activated again.
-        If GlobalVariables.oCurrentToolOrientationVectorConstraint = Enumerators.ToolConstraint.ToolWpVector Or
+        If GlobalVariables.oCurrentToolOrientationVectorConstraint = Enumerators.ToolConstraint.Vector Or
            GlobalVariables.oCurrentToolOrientationVectorConstraint = Enumerators.ToolConstraint.Both Then
             'Update the constraint vector with the changes (if a vector constraint is currently active)
             GetOrientationVectorConstrantFromCurrentPosition(False)

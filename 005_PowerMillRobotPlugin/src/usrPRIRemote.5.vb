@@ -197,7 +197,7 @@ Partial Friend Class usrPRIRemote
         IsRobotDisplayed = True
 
         'Display solver (if exists)
-        If Robot.MTDFile.Solver <> Enumerators.Solver.None Then
+        If Robot.MTDFile.Solver <> Enumerators.Solver.Unknown Then
             ' For robots, this text is later replaced by DisplayCurrentRobotConfig.
             TxtRobotCurrentConfig.Text = " (" & Robot.MTDFile.Solver.ToString & ")"
         Else
@@ -277,7 +277,7 @@ Partial Friend Class usrPRIRemote
         End If
 
         'Go to the saved robot position
-        PowerMILLFun.GoToPowerMILLPoint(RobotToolpathSimulationStartPosition, Enumerators.JogType.LinearAbsolute)
+        PowerMILLFun.GoToPowerMILLPoint(RobotToolpathSimulationStartPosition, Enumerators.JogType.TCP)
 
         'Disable controls
         oRemote.EnablePlayButtons(False)
@@ -338,7 +338,7 @@ Partial Friend Class usrPRIRemote
                 oRemote.OnToolWpFollow_Click()
             Case Enumerators.ToolConstraint.Vector
                 oRemote.OnToolWpVector_Click()
-            Case Enumerators.ToolConstraint.OrientationVector
+            Case Enumerators.ToolConstraint.Given
                 oRemote.OnToolWpOrientationVector_Click()
             Case Enumerators.ToolConstraint.Fixed
                 oRemote.OnToolWpFixed_Click()
@@ -351,9 +351,9 @@ Partial Friend Class usrPRIRemote
     End Sub
     Public Sub SetToolAxisConstraint(ByVal Constraint As Enumerators.ToolAxisConstraint)
         Select Case Constraint
-            Case Enumerators.ToolAxisConstraint.Free
+            Case Enumerators.ToolAxisConstraint.None
                 oRemote.OnToolAxisFree_Click()
-            Case Enumerators.ToolAxisConstraint.Vector
+            Case Enumerators.ToolAxisConstraint.Direction
                 oRemote.OnToolAxisVector_Click()
             Case Enumerators.ToolAxisConstraint.Plane
                 oRemote.OnToolAxisPlane_Click()

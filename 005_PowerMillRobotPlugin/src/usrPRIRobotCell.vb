@@ -226,8 +226,8 @@ Friend Class usrPRIRobotCell
             ' over to axes the new setup omits.
             Dim oCurrentJoint As RobotSimulationLibrary.Enumerators.Joint = RobotSimulationLibrary.PublicFunctions.GetJointFromIndex(IndexAxis)
             If Robot.Axis(oCurrentJoint).Exists Then
-                PowerMILLFun.SetRobotAxisLimit(oCurrentJoint, RobotSimulationLibrary.Enumerators.RobotAxisLimit.ComputerLimitSwitch, 0)
-                PowerMILLFun.SetRobotAxisPriority(oCurrentJoint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.NotSet)
+                PowerMILLFun.SetRobotAxisLimit(oCurrentJoint, RobotSimulationLibrary.Enumerators.RobotAxisLimit.UnSet, 0)
+                PowerMILLFun.SetRobotAxisPriority(oCurrentJoint, RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.NotDefine)
             End If
         Next
         If GlobalVariables.IsRobotLoading = True Then Pmill.DialogsAndMessagesON(True, False)
@@ -310,7 +310,7 @@ Friend Class usrPRIRobotCell
                                             ' An empty or blank MIN or MAX leaves the reset limit
                                             ' in place.
                                             If sMin.Trim <> "" Then
-                                                PowerMILLFun.SetRobotAxisLimit(oCurrentJoint, RobotSimulationLibrary.Enumerators.RobotAxisLimit.LowerLimit, Convert.ToDouble(sMin, _nfi))
+                                                PowerMILLFun.SetRobotAxisLimit(oCurrentJoint, RobotSimulationLibrary.Enumerators.RobotAxisLimit.Min, Convert.ToDouble(sMin, _nfi))
                                             End If
                                         Catch ex As Exception
                                         End Try
@@ -318,7 +318,7 @@ Friend Class usrPRIRobotCell
                                         Try
                                             Dim sMax As String = oElementProp.Attributes("MAX").InnerText.Replace(",", ".")
                                             If sMax.Trim <> "" Then
-                                                PowerMILLFun.SetRobotAxisLimit(oCurrentJoint, RobotSimulationLibrary.Enumerators.RobotAxisLimit.UpperLimit, Convert.ToDouble(sMax, _nfi))
+                                                PowerMILLFun.SetRobotAxisLimit(oCurrentJoint, RobotSimulationLibrary.Enumerators.RobotAxisLimit.Max, Convert.ToDouble(sMax, _nfi))
                                             End If
                                         Catch ex As Exception
                                         End Try
