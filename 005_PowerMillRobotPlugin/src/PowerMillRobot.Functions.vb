@@ -90,9 +90,10 @@ Partial Friend Class PowerMillRobot
         End Sub
 
         ''' <summary>
-        ''' Same as SetRobotAxesSamePriority for the twelve external axes.
+        ''' Same as SetRobotAxesSamePriority for the twelve external axes. True when the robot has
+        ''' external axes, whose priorities were then changed.
         ''' </summary>
-        Public Shared Sub SetExternalAxesSamePriority(ByVal Priority As MachineToolDefinition.enumRobotAxisPriority,
+        Public Shared Function SetExternalAxesSamePriority(ByVal Priority As MachineToolDefinition.enumRobotAxisPriority,
                                                       ByRef WasE1 As MachineToolDefinition.enumRobotAxisPriority, ByRef WasE2 As MachineToolDefinition.enumRobotAxisPriority,
                                                       ByRef WasE3 As MachineToolDefinition.enumRobotAxisPriority, ByRef WasE4 As MachineToolDefinition.enumRobotAxisPriority,
                                                       ByRef WasE5 As MachineToolDefinition.enumRobotAxisPriority, ByRef WasE6 As MachineToolDefinition.enumRobotAxisPriority,
@@ -112,7 +113,8 @@ Partial Friend Class PowerMillRobot
             WasE11 = GlobalVariables.Robot.E11.UserDefinedPriority
             WasE12 = GlobalVariables.Robot.E12.UserDefinedPriority
             SetExternalAxesPriority(Priority, Priority, Priority, Priority, Priority, Priority, Priority, Priority, Priority, Priority, Priority, Priority)
-        End Sub
+            Return GlobalVariables.Robot.HasExternalAxes
+        End Function
 
         Public Shared Sub SetExternalAxesPriority(ByVal E1 As MachineToolDefinition.enumRobotAxisPriority, ByVal E2 As MachineToolDefinition.enumRobotAxisPriority,
                                                   ByVal E3 As MachineToolDefinition.enumRobotAxisPriority, ByVal E4 As MachineToolDefinition.enumRobotAxisPriority,
@@ -215,12 +217,12 @@ Partial Friend Class PowerMillRobot
         ''' The rotation of a tool or base given in the robot's own convention (quaternion, or three
         ''' angles with R4 unused).
         ''' </summary>
-        Public Shared Function GetMatrix3x3UsingCurrentRobotConvention(ByVal R1 As Double, ByVal R2 As Double, ByVal R3 As Double, ByVal R4 As Double) As MathObjects.Matrix3x3
+        Public Shared Function GetMatrix3x3UsingCurrentRobotConvention(ByVal R1 As Double, ByVal R2 As Double, ByVal R3 As Double, Optional ByVal R4 As Double = 0) As MathObjects.Matrix3x3
             Select Case GlobalVariables.Robot.BaseDataConventionType
                 Case Enumerators.RotaryConventionType.Quaternion
                     Return MathTools.Matrix.GetMatrix3x3FromQuaternion(New MathObjects.Quaternion(R1, R2, R3, R4))
                 Case Enumerators.RotaryConventionType.AxisAngle
-                    Return MathTools.AxisAngles.GetMatrix3x3FromAxisAngle(New MathObjects.AxisAngle(R1, R2, R3))
+                    Return MathTools.AxisAngles.GetMatrix3x3FromAxisAngle(New MathObjects.AxisAngle3(R1, R2, R3))
                 Case Else
                     Return MathTools.EulerAngles.GetMatrix3x3FromEulerAngles(New MathObjects.EulerAngle2 With {.EulerConvention = GlobalVariables.Robot.BaseDataEulerConvention, .R1 = R1, .R2 = R2, .R3 = R3})
             End Select

@@ -18,7 +18,7 @@ Partial Class frmTeachPendant
             GlobalStop = False
 
             Dim oRootProgramWorkplaneMatrix As RobotSimulationLibrary.MathObjects.WorkplaneMatrix = oMatrix
-            Dim oPowerMILLWorkplaneMatrix As RobotSimulationLibrary.MathObjects.WorkplaneMatrix = PowerMILLFun.GetPowerMILLWorkplaneMatrix() 'Position screen are given in the active coordinate system
+            Dim oPowerMILLWorkplaneMatrix As RobotSimulationLibrary.MathObjects.WorkplaneMatrix = PowerMILLFun.GetPowerMILLWorkplaneMatrix(PowerMILLProject.ActiveWorkplaneName) 'Position screen are given in the active coordinate system
 
             ' The typed X, Y and Z are given in the active PowerMILL workplane and are converted
             ' against the program workplane held in oMatrix. The tool vectors below use the same

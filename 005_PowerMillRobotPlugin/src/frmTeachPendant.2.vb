@@ -20,7 +20,7 @@ Partial Friend Class frmTeachPendant
     ''' Starts True, so no repeat loop runs until a jog method clears it.
     ''' </summary>
     Private StopDynamicJog As Boolean = True
-    Private oCurrentJogSpeed As JogSpeed = JogSpeed.Speed50
+    Private oCurrentJogSpeed As Enumerators.JogSpeed = Enumerators.JogSpeed.Speed3
     Private oCurrentScreen As enumScreen = enumScreen.Coordinates
     Private oCurrentlyTeachAndLearnActive As Boolean = False
     Private TeachAndLearnProgramHasChanged As Boolean = False
