@@ -60,7 +60,7 @@ Class RobotDependencies
             Case RobotSimulation.emunRobotManufacturer.emunRobotFamatec
                ' Only Floor is tested explicitly; every other PartPosition gets the second picture
                ' pair. Likewise, any FrameType other than Base gets the tool-side picture.
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A2
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
                   End If
@@ -72,7 +72,7 @@ Class RobotDependencies
             ' Several manufacturers return the same picture set. To change one maker's pictures,
             ' edit only its own Case so the others stay as they are.
             Case RobotSimulation.emunRobotManufacturer.MOTOMAN
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -82,7 +82,7 @@ Class RobotDependencies
                   End If
                End If
             Case RobotSimulation.emunRobotManufacturer.MOTOMAN
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -92,7 +92,7 @@ Class RobotDependencies
                   End If
                End If
             Case RobotSimulation.emunRobotManufacturer.KAWASAKI
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A2
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
                   End If
@@ -102,7 +102,7 @@ Class RobotDependencies
                   End If
                End If
             Case RobotSimulation.emunRobotManufacturer.emunRobotDenso
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A2
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -112,7 +112,7 @@ Class RobotDependencies
                   End If
                End If
             Case RobotSimulation.emunRobotManufacturer.FANUC
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -122,7 +122,7 @@ Class RobotDependencies
                   End If
                End If
             Case RobotSimulation.emunRobotManufacturer.NACHI
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -133,7 +133,7 @@ Class RobotDependencies
                End If
             ' Hyundai uses the Y-axis variants (A1Y, ZpYn) rather than the X-axis ones.
             Case RobotSimulation.emunRobotManufacturer.HYUNDAI
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1Y
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpYn
                   End If
@@ -143,7 +143,7 @@ Class RobotDependencies
                   End If
                End If
             Case RobotSimulation.emunRobotManufacturer.emunRobotHP
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -153,7 +153,7 @@ Class RobotDependencies
                   End If
                End If
             Case RobotSimulation.emunRobotManufacturer.ABB
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
                   End If
@@ -164,7 +164,7 @@ Class RobotDependencies
                End If
             ' Universal has its own pictures for both part positions.
             Case RobotSimulation.emunRobotManufacturer.UNIVERSAL
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_Uni
                   Else : Return My.Resources.resToolBaseFrames.Tool_Uni_ZpYn
                   End If
@@ -174,7 +174,7 @@ Class RobotDependencies
                   End If
                End If
             Case RobotSimulation.emunRobotManufacturer.AUTODESK
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1Y
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
                   End If
@@ -184,7 +184,7 @@ Class RobotDependencies
                   End If
                End If
             Case RobotSimulation.emunRobotManufacturer.EPSON
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A2Y
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
                   End If
@@ -194,7 +194,7 @@ Class RobotDependencies
                   End If
                End If
             Case RobotSimulation.emunRobotManufacturer.HIWIN
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -204,7 +204,7 @@ Class RobotDependencies
                   End If
                End If
             Case RobotSimulation.emunRobotManufacturer.REIS
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If

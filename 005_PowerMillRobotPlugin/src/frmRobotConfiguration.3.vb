@@ -25,13 +25,13 @@ Partial Friend Class frmRobotConfiguration
         End Try
 
         'Part Position
-        Dim eCurrentPartPosition As PartPosition = Nothing
+        Dim eCurrentPartPosition As Enumerators.PartPosition = Nothing
         ' Only index 0 means OnFloorOrOnStand. Any other index, including -1 when nothing is
         ' selected, gives Suspended.
         If CboKinematic.SelectedIndex = 0 Then
-            eCurrentPartPosition = PartPosition.OnFloorOrOnStand
+            eCurrentPartPosition = Enumerators.PartPosition.Table
         Else
-            eCurrentPartPosition = PartPosition.Suspended
+            eCurrentPartPosition = Enumerators.PartPosition.Head
         End If
 
         'Check if the robot configuration has changed in a way that requires reloading the robot

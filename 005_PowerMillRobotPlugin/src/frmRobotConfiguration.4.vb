@@ -35,7 +35,7 @@ Partial Friend Class frmRobotConfiguration
                 CboManufacturer.Text = "AUTODESK"
             End If
 
-            If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.PartOnRotaryTableA1 Then
+            If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
                 CboKinematic.SelectedIndex = 1
             Else
                 CboKinematic.SelectedIndex = 0

@@ -202,9 +202,9 @@ Partial Friend Class frmRobotConfiguration
 
                 'Refresh the list
                 If (Me.CboKinematic.SelectedIndex = 0) Then
-                    LoadAvailabelListOfPostProcessors(GlobalVariables.Robot.Configuration.RobotManufacturer, RobotSimulationLibrary.Enumerators.PartPosition.FloorMounted, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
+                    LoadAvailabelListOfPostProcessors(GlobalVariables.Robot.Configuration.RobotManufacturer, Enumerators.PartPosition.Table, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
                 Else
-                    LoadAvailabelListOfPostProcessors(GlobalVariables.Robot.Configuration.RobotManufacturer, RobotSimulationLibrary.Enumerators.PartPosition.Gantry, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
+                    LoadAvailabelListOfPostProcessors(GlobalVariables.Robot.Configuration.RobotManufacturer, Enumerators.PartPosition.Head, GlobalVariables.Robot.NumberOfExternalAxes, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
                 End If
 
                 ' The copy is looked up by its file name without extension. If the reloaded list

@@ -195,7 +195,7 @@ Friend Class frmTableCalibration
 
             ' With the part on the flange, the centre and axes are re-expressed from the world
             ' workplane into the axis 6 workplane before being written.
-            If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.PartMounted Then
+            If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Head Then
                 Dim e6InFlange As EulerAngle
 
                 If GlobalVariables.Robot.Configuration.WorkplaneAxis6.OrientationAuto Then
@@ -993,7 +993,7 @@ Friend Class frmTableCalibration
 
         ' Table-mounted parts use the World workplane as parent; anything else uses the robot
         ' flange workplane.
-        If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.TableMounted Then
+        If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Table Then
             CreateTheWkpFromWorkplaneWorld()
         Else
             CreateTheWkpFromWorkplaneFlange()

@@ -536,7 +536,7 @@ Partial Friend Class frmTeachPendant
                 Case Jog.TCPTool
                     ' In the tool system, the X direction is reversed when the part is not in
                     ' front of the robot.
-                    If Robot.Configuration.PartPosition = PartPosition.Front Then
+                    If Robot.Configuration.PartPosition = Enumerators.PartPosition.Table Then
                         JogTCP(JogDirection.JogUp, JogSpeed(AxisType.Linear))
                     Else
                         JogTCP(JogDirection.JogDown, JogSpeed(AxisType.Linear))
@@ -545,7 +545,7 @@ Partial Friend Class frmTeachPendant
                     ' HEAD in robot space jogs like the tool system. In machine-tool space the
                     ' tool moves along X instead.
                     If oCurrentRobotSpace = RobotSpace.Robot Then
-                        If Robot.Configuration.PartPosition = PartPosition.Front Then
+                        If Robot.Configuration.PartPosition = Enumerators.PartPosition.Table Then
                             JogTCP(JogDirection.JogUp, JogSpeed(AxisType.Linear))
                         Else
                             JogTCP(JogDirection.JogDown, JogSpeed(AxisType.Linear))

@@ -80,7 +80,7 @@ Partial Friend Class usrPRIRemote
         Try
             ' When the part position is not Ascending, the jog direction of this button is
             ' inverted.
-            If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.Ascending Then
+            If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Table Then
                 ExecuteJog(JogDirection.JogUp, TxtJogIncrement.Value)
             Else
                 ExecuteJog(JogDirection.JogDown, TxtJogIncrement.Value)
@@ -93,7 +93,7 @@ Partial Friend Class usrPRIRemote
     Private Sub ButJogDown_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButJogXNeg.MouseDown
 
         Try
-            If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.Ascending Then
+            If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Table Then
                 ExecuteJog(JogDirection.JogDown, TxtJogIncrement.Value)
             Else
                 ExecuteJog(JogDirection.JogUp, TxtJogIncrement.Value)
@@ -106,7 +106,7 @@ Partial Friend Class usrPRIRemote
     Private Sub ButJogLeft_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButJogYPos.MouseDown
 
         Try
-            If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.Ascending Then
+            If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Table Then
                 ExecuteJog(JogDirection.JogLeft, TxtJogIncrement.Value)
             Else
                 ExecuteJog(JogDirection.JogRight, TxtJogIncrement.Value)
@@ -119,7 +119,7 @@ Partial Friend Class usrPRIRemote
     Private Sub ButJogRight_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButJogYNeg.MouseDown
 
         Try
-            If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.Ascending Then
+            If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Table Then
                 ExecuteJog(JogDirection.JogRight, TxtJogIncrement.Value)
             Else
                 ExecuteJog(JogDirection.JogLeft, TxtJogIncrement.Value)
@@ -132,7 +132,7 @@ Partial Friend Class usrPRIRemote
     Private Sub ButJogOut_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButJogZPos.MouseDown
 
         Try
-            If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.Ascending Then
+            If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Table Then
                 ExecuteJog(JogDirection.JogOut, TxtJogIncrement.Value)
             Else
                 ExecuteJog(JogDirection.JogIn, TxtJogIncrement.Value)
@@ -145,7 +145,7 @@ Partial Friend Class usrPRIRemote
     Private Sub ButJogIn_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButJogZNeg.MouseDown
 
         Try
-            If GlobalVariables.Robot.Configuration.PartPosition = PartPosition.Ascending Then
+            If GlobalVariables.Robot.Configuration.PartPosition = Enumerators.PartPosition.Table Then
                 ExecuteJog(JogDirection.JogIn, TxtJogIncrement.Value)
             Else
                 ExecuteJog(JogDirection.JogOut, TxtJogIncrement.Value)
