@@ -14,7 +14,7 @@ using Xunit;
 public class MachineMapTests : IDisposable
 {
     private readonly TrodeFiles files = new TrodeFiles();
-    private readonly TranslationManager translator = new TranslationManager();
+    private readonly TranslationManager translator = TranslationManager.Instance(Guid.NewGuid());
 
     public void Dispose() => files.Dispose();
 
