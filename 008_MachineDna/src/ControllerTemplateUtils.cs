@@ -13,7 +13,7 @@ namespace MachineDna
     /// The controller templates installed with the plug-in, and the writing of a template's
     /// performance test. Each template is a folder under Templates beside the plug-in: an XML file
     /// &lt;ControllerTemplate Name Identifier MainOutput Instructions&gt; describing it, and a Tape
-    /// folder whose files (tape files and the instructions page) are copied into the performance
+    /// folder whose files (tape files and the instructions page) are written into the performance
     /// test folder with the TemplatePlaceholders filled in.
     /// </summary>
     static class ControllerTemplateUtils
@@ -126,26 +126,24 @@ namespace MachineDna
 
             try
             {
-                tape_dir.CopyTo(test_dir, true);
+                Directory.CreateDirectory(test_dir);
 
                 MachineConfigurationUtils.RegenerateUniqueID();
                 double feedrate = double.Parse(MachineConfigurationUtils.GetConfigurationInfo(MachineConfigParameter.MaximumFeedrate));
 
                 foreach (FileInfo file in tape_dir.GetFiles())
                 {
-                    string path = Path.Combine(test_dir, file.Name);
-                    string text = File.ReadAllText(path);
+                    string text = File.ReadAllText(file.FullName);
                     text = text.Replace(TemplatePlaceholders.MaxFeedrate, feedrate.ToString(CultureInfo.InvariantCulture));
                     text = text.Replace(TemplatePlaceholders.FolderName, MachineConfigurationUtils.GetConfigurationInfo(MachineConfigParameter.MachineToolDirectory));
                     text = text.Replace(TemplatePlaceholders.UniqueID, MachineConfigurationUtils.GetConfigurationInfo(MachineConfigParameter.UniqueID));
-                    File.WriteAllText(path, text);
 
-                    if (!string.IsNullOrEmpty(unique_id) && file.Name != instructions)
+                    string name = file.Name;
+                    if (!string.IsNullOrEmpty(unique_id) && name != instructions)
                     {
-                        string id_path = Path.Combine(test_dir, Path.GetFileNameWithoutExtension(file.Name) + "_" + unique_id + file.Extension);
-                        File.Copy(path, id_path, true);
-                        File.Delete(path);
+                        name = Path.GetFileNameWithoutExtension(name) + "_" + unique_id + file.Extension;
                     }
+                    File.WriteAllText(Path.Combine(test_dir, name), text);
                 }
 
                 File.Copy(template, Path.Combine(machine_dir, TemplateFileName), true);

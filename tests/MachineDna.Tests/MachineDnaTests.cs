@@ -131,9 +131,11 @@ namespace MachineDna.Tests
             config.Load(Path.Combine(MachineDir, "config.xml"));
             Assert.Equal(id, XmlNodeUtils.GetChildXmlNodeText(config.DocumentElement, "UniqueID"));
 
-            // a second test with an id keeps the first one's tape file
+            // a second test with an id (and a new unique ID) leaves the first one's tape file
             Assert.True(ControllerTemplateUtils.WriteTapeFiles("R2"));
-            Assert.True(File.Exists(Path.Combine(TestDir, "MDNATEST_R2.NC")));
+            string id2 = MachineConfigurationUtils.GetConfigurationInfo(MachineConfigParameter.UniqueID);
+            Assert.Contains("DPRNT[UNIQUEID*" + id2 + "]", File.ReadAllText(Path.Combine(TestDir, "MDNATEST_R2.NC")));
+            Assert.Equal(tape, File.ReadAllText(Path.Combine(TestDir, "MDNATEST.NC")));
         }
 
         [Fact]
