@@ -36,7 +36,10 @@ namespace MachineDna.Tests
                 s_plugin = new HostedPlugin();
                 IPowerMILLPlugin plugin = s_plugin;
                 plugin.PreInitialise("en");
-                plugin.Initialise("MDNA", new PluginServices(project), 0);
+                PluginServices services = new PluginServices(project);
+                // the host hands each event it raises to the plug-in's ProcessEvent
+                services.EventSink = (token, xml) => plugin.ProcessEvent(xml);
+                plugin.Initialise("MDNA", services, 0);
             }
             CommunicationUtils.PluginCommunications = s_plugin;
             ControllerTemplateUtils.BuildControllerTemplateList(s_plugin);
@@ -197,6 +200,23 @@ namespace MachineDna.Tests
             // the data the .mtd points at is copied beside the new file
             Assert.True(File.Exists(Path.Combine(m_dir, "profiled", "table.dmt")));
             Assert.Equal("profiled/table.dmt", XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(doc.DocumentElement, "machine_part.path"), "FILE"));
+        }
+
+        [Fact]
+        public void UnitsChangedInTheHostSwitchesTheShownUnits()
+        {
+            HostedPlugin plugin = HostedPlugin.Connect();
+            GuiUtils.Initialise();
+            plugin.Services.RaiseHostEvent("UnitsChanged", "Units", "inch");
+            try
+            {
+                Assert.Equal("1 in", GuiUtils.FormattedConvertFromMM(25.4));
+            }
+            finally
+            {
+                plugin.Services.RaiseHostEvent("UnitsChanged", "Units", "mm");
+            }
+            Assert.Equal("25.4 mm", GuiUtils.FormattedConvertFromMM(25.4));
         }
 
         [Fact]
