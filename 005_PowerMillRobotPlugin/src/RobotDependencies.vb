@@ -60,7 +60,7 @@ Class RobotDependencies
             Case RobotSimulation.emunRobotManufacturer.emunRobotFamatec
                ' Only Floor is tested explicitly; every other PartPosition gets the second picture
                ' pair. Likewise, any FrameType other than Base gets the tool-side picture.
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A2
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
                   End If
@@ -71,8 +71,8 @@ Class RobotDependencies
                End If
             ' Several manufacturers return the same picture set. To change one maker's pictures,
             ' edit only its own Case so the others stay as they are.
-            Case RobotSimulation.emunRobotManufacturer.emunRobotMotoman
-               If PartPosition = Enumerators.PartPosition.Floor Then
+            Case RobotSimulation.emunRobotManufacturer.MOTOMAN
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -81,8 +81,8 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXn
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotYaskawa
-               If PartPosition = Enumerators.PartPosition.Floor Then
+            Case RobotSimulation.emunRobotManufacturer.MOTOMAN
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -91,8 +91,8 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Tool_PoR_A1
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotKawasaki
-               If PartPosition = Enumerators.PartPosition.Floor Then
+            Case RobotSimulation.emunRobotManufacturer.KAWASAKI
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A2
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
                   End If
@@ -102,7 +102,7 @@ Class RobotDependencies
                   End If
                End If
             Case RobotSimulation.emunRobotManufacturer.emunRobotDenso
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A2
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -111,8 +111,8 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXn
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotFanuc
-               If PartPosition = Enumerators.PartPosition.Floor Then
+            Case RobotSimulation.emunRobotManufacturer.FANUC
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -121,8 +121,8 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXn
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotNachi
-               If PartPosition = Enumerators.PartPosition.Floor Then
+            Case RobotSimulation.emunRobotManufacturer.NACHI
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -132,8 +132,8 @@ Class RobotDependencies
                   End If
                End If
             ' Hyundai uses the Y-axis variants (A1Y, ZpYn) rather than the X-axis ones.
-            Case RobotSimulation.emunRobotManufacturer.emunRobotHyundai
-               If PartPosition = Enumerators.PartPosition.Floor Then
+            Case RobotSimulation.emunRobotManufacturer.HYUNDAI
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1Y
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpYn
                   End If
@@ -143,7 +143,7 @@ Class RobotDependencies
                   End If
                End If
             Case RobotSimulation.emunRobotManufacturer.emunRobotHP
-               If PartPosition = Enumerators.PartPosition.Floor Then
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -152,8 +152,8 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXn
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotABB
-               If PartPosition = Enumerators.PartPosition.Floor Then
+            Case RobotSimulation.emunRobotManufacturer.ABB
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
                   End If
@@ -163,8 +163,8 @@ Class RobotDependencies
                   End If
                End If
             ' Universal has its own pictures for both part positions.
-            Case RobotSimulation.emunRobotManufacturer.emunRobotUniversal
-               If PartPosition = Enumerators.PartPosition.Floor Then
+            Case RobotSimulation.emunRobotManufacturer.UNIVERSAL
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_Uni
                   Else : Return My.Resources.resToolBaseFrames.Tool_Uni_ZpYn
                   End If
@@ -173,8 +173,8 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_Uni
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotAutodesk
-               If PartPosition = Enumerators.PartPosition.Floor Then
+            Case RobotSimulation.emunRobotManufacturer.AUTODESK
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1Y
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
                   End If
@@ -183,8 +183,8 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXp
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotEpson
-               If PartPosition = Enumerators.PartPosition.Floor Then
+            Case RobotSimulation.emunRobotManufacturer.EPSON
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A2Y
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXp
                   End If
@@ -193,8 +193,8 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXp
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotHiwin
-               If PartPosition = Enumerators.PartPosition.Floor Then
+            Case RobotSimulation.emunRobotManufacturer.HIWIN
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If
@@ -203,8 +203,8 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXn
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotReis
-               If PartPosition = Enumerators.PartPosition.Floor Then
+            Case RobotSimulation.emunRobotManufacturer.REIS
+               If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
                   End If

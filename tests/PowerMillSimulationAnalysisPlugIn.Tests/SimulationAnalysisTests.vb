@@ -14,6 +14,9 @@ Public Class SimulationAnalysisTests
                             Assert.Equal("usrMainPane", pane.Parent.GetType().Name)
                             Assert.True(r.Services.IsSubscribed("EntityActivated"))
                             ' PING answers with a PONG command to the host.
+                            ' PING.GRAPH answers only while the analysis window is open.
+                            r.Command("PING.GRAPH")
+                            Assert.Empty(r.Services.CommandLog.Where(Function(l) l.Contains("PONG")))
                             r.Command("PING")
                             Assert.Contains("PLUGIN {80F45F46-D932-4431-8424-F972B1B4E61B} PONG=6F69BD81-0AB0-4F66-AB2D-6291CC0BCCE0", r.Services.CommandLog)
                         End Sub)
@@ -78,7 +81,7 @@ Public Class SimulationAnalysisJobTests
     End Sub
 
     <Fact>
-    Public Sub LoadErrors_MissingFileIsReported_BadLineFails()
+    Public Sub LoadErrors_MissingFileIsReported_BadLineFailsTheLoad()
         HostRun.Run(30, Sub(r)
                             r.Command("ROBSIM=" & Path.Combine(r.Folder, "missing.pmsim"))
                             Assert.Contains("PowerMill Simulation Analysis", r.Messages)
@@ -86,7 +89,10 @@ Public Class SimulationAnalysisJobTests
 
                             Dim bad As String = Path.Combine(r.Folder, "bad.pmsim")
                             File.WriteAllLines(bad, {HostRun.PointLine(0), "A1 B2 C3 (1,2)"})
-                            Assert.ThrowsAny(Of Exception)(Sub() r.Command("ROBSIM=" & bad))
+                            Dim errors As New List(Of String)
+                            AddHandler r.Services.Logged, Sub(l) If l.StartsWith("plug-in error") Then errors.Add(l)
+                            r.Command("ROBSIM=" & bad)
+                            Assert.Single(errors)
                         End Sub)
     End Sub
 
@@ -140,10 +146,23 @@ Public Class SimulationAnalysisJobTests
     End Sub
 
     <Fact>
+    Public Sub PointsWithoutTimeShowOnlyThePointBase()
+        HostRun.Run(20, Sub(r)
+                            File.WriteAllLines(Path.Combine(r.Folder, "notime.pmsim"), Enumerable.Range(0, 20).Select(Function(k) HostRun.PointLine(k).Replace("TIME=", "T=")))
+                            Dim f As Form = r.OpenGraph("notime.pmsim")
+                            Dim zoomPane As Control = r.Find(Of Control)("ChartWithZoom", f)
+                            Assert.False(r.Find(Of RadioButton)("RadTimeBasedMainGraph", zoomPane).Visible)
+                            Assert.True(r.Find(Of Chart)("Graph", zoomPane).Series("A0").Enabled)
+                        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub JogAndGotoPositionCommandsMoveTheSlider()
         HostRun.Run(50, Sub(r)
                             Dim f As Form = r.OpenGraph()
                             Dim track As TrackBar = r.Find(Of TrackBar)("TrackSimulation", f)
+                            r.Command("PING.GRAPH")
+                            Assert.Contains("PONG=6F69BD81", r.Services.CommandLog.Last())
                             r.Command("JOGPOSITION=5")
                             Assert.Equal(5, track.Value)
                             Assert.StartsWith("SIMULATE JOG ABS A2.5 B40.5", r.Services.CommandLog.Last())
@@ -155,7 +174,7 @@ Public Class SimulationAnalysisJobTests
     End Sub
 
     <Fact>
-    Public Sub HostEventsEnableAndDisableTheRecording()
+    Public Sub HostEventsEnableAndDisableTheRecordingAndTrackTheProject()
         HostRun.Run(10, Sub(r)
                             Dim play As Button = r.Find(Of Button)("ButSimulatePlay")
                             r.Services.Execute("DEACTIVATE TOOLPATH")
@@ -167,6 +186,13 @@ Public Class SimulationAnalysisJobTests
                             r.Services.Execute("DEACTIVATE MACHINETOOL")
                             r.Pump()
                             Assert.False(r.Find(Of Control)("ButOpenExistingRobSim").Enabled)
+                            ' Project events keep the project's name and path.
+                            r.Services.Execute("PROJECT SAVE AS """ & Path.Combine(r.Folder, "newproj") & """")
+                            r.Pump()
+                            Assert.EndsWith("newproj", PowerMillSimulationAnalysisPlugIn.PowerMILLProject.Path)
+                            r.Services.Execute("PROJECT CLOSE")
+                            r.Pump()
+                            Assert.Equal("", PowerMillSimulationAnalysisPlugIn.PowerMILLProject.Path)
                         End Sub)
     End Sub
 
