@@ -86,8 +86,13 @@ namespace MachineDna.Tests
         /// below, 1 above, 2 and 5 just below the feedrate), points, slow feedrate, arcs.</summary>
         private void WriteResults(string unique_id, params string[] extra)
         {
+            WriteResults(3, unique_id, extra);
+        }
+
+        private void WriteResults(int planes, string unique_id, params string[] extra)
+        {
             string circles = "";
-            for (int plane = 1; plane <= 3; plane++)
+            for (int plane = 1; plane <= planes; plane++)
             {
                 circles +=
                     "CIRCLE " + plane + " 3 0.5 5000 1.0 1.141372\n" +
@@ -200,6 +205,34 @@ namespace MachineDna.Tests
             // the data the .mtd points at is copied beside the new file
             Assert.True(File.Exists(Path.Combine(m_dir, "profiled", "table.dmt")));
             Assert.Equal("profiled/table.dmt", XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(doc.DocumentElement, "machine_part.path"), "FILE"));
+        }
+
+        [Fact]
+        public void SaveMtdKeepsTheValidDnaOfTheFileWhereTheTestFoundNone()
+        {
+            string old_mtd = Path.Combine(m_dir, "mill.mtd");
+            File.WriteAllText(old_mtd,
+                "<?xml version=\"1.0\"?>\n<machine>\n  <MachineDNA Version=\"1.1.0\">\n    <Mode>\n" +
+                "      <MaximumAcceleration>\n        <XY Value=\"2000\" Valid=\"1\" />\n      </MaximumAcceleration>\n" +
+                "      <MinimumTestedRadius Value=\"3\" Valid=\"1\" />\n    </Mode>\n  </MachineDNA>\n</machine>\n");
+            WritePerformanceTest(old_mtd);
+            // no circles in the XY plane, so no common radius either
+            WriteResults(2, MachineConfigurationUtils.GetConfigurationInfo(MachineConfigParameter.UniqueID));
+            Test2Analysis.AnalyseTest2ResultsFile(MachineDir);
+            Test2AnalysisResults.CheckWarning("No test results exist for circles in XY", false);
+
+            Test2Analysis.ApplyToMachineTool(old_mtd);
+
+            XmlDocument doc = new XmlDocument();
+            doc.Load(old_mtd);
+            XmlNode mode = XmlNodeUtils.GetChildXmlNode(doc.DocumentElement, "MachineDNA.Mode");
+            Assert.Equal("2000", XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(mode, "MaximumAcceleration.XY"), "Value"));
+            Assert.Equal("3", XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(mode, "MinimumTestedRadius"), "Value"));
+            XmlNode jerk = XmlNodeUtils.GetChildXmlNode(mode, "MaximumJerk.XY");
+            Assert.Equal("0.0", XmlNodeUtils.GetXmlNodeAttributeText(jerk, "Value"));
+            Assert.Equal("0", XmlNodeUtils.GetXmlNodeAttributeText(jerk, "Valid"));
+            Assert.Equal(1306.81, double.Parse(XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(mode, "MaximumAcceleration.YZ"), "Value")), 1);
+            Assert.Equal("1.1.35", XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(doc.DocumentElement, "MachineDNA"), "Version"));
         }
 
         [Fact]
