@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Xml;
@@ -233,6 +234,36 @@ namespace MachineDna.Tests
             Assert.Equal("0", XmlNodeUtils.GetXmlNodeAttributeText(jerk, "Valid"));
             Assert.Equal(1306.81, double.Parse(XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(mode, "MaximumAcceleration.YZ"), "Value")), 1);
             Assert.Equal("1.1.35", XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(doc.DocumentElement, "MachineDNA"), "Version"));
+        }
+
+        [Fact]
+        public void LimitFinderRejectsARectangleThatHoldsAFailedCircle()
+        {
+            CircleTestResult p = new CircleTestResult(1000, 100000, 0.5, CircleTestFeedrate.BelowTargetFeedrate, 5);
+            CircleTestResult q = new CircleTestResult(3000, 20000, 0.5, CircleTestFeedrate.BelowTargetFeedrate, 5);
+            CircleTestResult r = new CircleTestResult(500, 10000, 0.5, CircleTestFeedrate.BelowTargetFeedrate, 5);
+            CircleTestResult reached = new CircleTestResult(9000, 900000, 0.5, CircleTestFeedrate.AchievedTargetFeedrate, 5);
+            CircleTestResult acc, jerk;
+
+            // q's acceleration with p's jerk is the largest product, but r failed inside it
+            Assert.True(LimitFinder.FindLimits(new List<CircleTestResult> { p, q, r, reached }, out acc, out jerk));
+            Assert.Same(r, acc);
+            Assert.Same(p, jerk);
+
+            // one circle short of its feedrate is no pair
+            Assert.False(LimitFinder.FindLimits(new List<CircleTestResult> { p, reached }, out acc, out jerk));
+            Assert.Null(acc);
+        }
+
+        [Fact]
+        public void SpreadOverHalfTheLimitIsPoor()
+        {
+            Assert.Equal(SpreadAnalysis.SpreadStatus.OK, new SpreadAnalysis(10, new List<double> { 9, 13 }).Status);
+            SpreadAnalysis poor = new SpreadAnalysis(10, new List<double> { 9, 16 });
+            Assert.Equal(SpreadAnalysis.SpreadStatus.Poor, poor.Status);
+            Assert.Equal("60", poor.SpreadPercentage);
+            Assert.Equal(SpreadAnalysis.SpreadStatus.SinglePoint, new SpreadAnalysis(10, new List<double> { 16 }).Status);
+            Assert.Equal(SpreadAnalysis.SpreadStatus.NoLimit, new SpreadAnalysis(null, new List<double> { 9, 16 }).Status);
         }
 
         [Fact]
