@@ -3,11 +3,12 @@ Imports RobotSimulationLibrary
 ''' <summary>Loading a simulation and writing the robot program through the post-processor.</summary>
 Public Class PostProcessingTests
 
-    Friend Shared Function WriteProgram(ByVal oRobot As RobotSimulation, ByVal RobSimPath As String) As String
+    Friend Shared Function WriteProgram(ByVal oRobot As RobotSimulation, ByVal RobSimPath As String, Optional ByVal Services As PowerMILL.PluginServices = Nothing) As String
         Dim sOut As String = Path.Combine(Path.GetTempPath(), "robotlib-" & Guid.NewGuid.ToString("N"))
         Dim oToolpath As New NcProgram.NcObjects.NCToolpath("Pocket", RobSimPath, New MathObjects.WorkplaneMatrix, New NcProgram.NcObjects.NCTool("EndMill", 3, 0, 0, 150, 0, 0, 0, 0, 10, 150), NcProgram.NcObjects.NCToolpath.enumFileType.Toolpath) With {
             .FixtureOffset = New NcProgram.NcObjects.NCFixtureOffset("Base", 1, 0, 0, 0, 0, 0, 0, 0)}
-        Dim oSettings As New PRIPostProcessor.Settings("Part1") With {.Directory = sOut, .NcObjectList = New List(Of Object) From {oToolpath}}
+        Dim oSettings As New PRIPostProcessor.Settings("Part1") With {.Directory = sOut, .NcObjectList = New List(Of Object) From {oToolpath},
+            .PowerMILLPluginServices = Services, .PowerMILLPluginToken = If(Services Is Nothing, "", "robot-token")}
         Assert.True(oRobot.PostProcessor.WriteProgram(oSettings))
         Return sOut
     End Function
@@ -67,6 +68,13 @@ Public Class PostProcessingTests
         ' Tool pointing down: 180 degrees about X, q = (0, 1, 0, 0); A1 0 -> cf1 0, A4 0 -> cf4 0, A6 0 -> cf6 0; cfx 0.
         Assert.Equal("MoveJ [[1000.00,0.00,500.00],[0,1,0,0],[0,0,0,0]];", sLines(1))
         Assert.Equal("MoveL [[1000.00,200.00,500.00],[0,1,0,0]];", sLines(3))
+    End Sub
+
+    <Fact>
+    Public Sub WriteProgram_WithTheHostsServicesSendsItsMacroSetUp()
+        Dim oServices As New PowerMILL.PluginServices(Nothing)
+        WriteProgram(RobotCellTests.LoadCell(), Path.Combine(RobotCellTests.DataFolder, "toolpath.robsim"), oServices)
+        Assert.Equal({"DIALOGS MESSAGE OFF", "EDIT PAR CREATE INT 'PRIMacroCodeEvaluationCheck'", "DIALOGS MESSAGE ON", "DIALOGS ERROR ON", "ECHO OFF DCPDEBUG UNTRACE COMMAND ACCEPT"}, oServices.CommandLog.Take(5).ToArray)
     End Sub
 
 End Class
