@@ -109,7 +109,9 @@ Friend Class PublicFunctions
     End Sub
 
     Public Shared Sub DisplayPostProcessorEditor(Optional PostprocessorPath As String = "")
-
+        ' The post-processor file is opened with the program the system associates with it.
+        If PostprocessorPath = "" OrElse Not File.Exists(PostprocessorPath) Then Exit Sub
+        Process.Start(New ProcessStartInfo(PostprocessorPath) With {.UseShellExecute = True})
     End Sub
 
     Public Shared Sub DisplaySimulationInformation()
@@ -277,7 +279,7 @@ Friend Class Startup
 
         'Set back X and W in automatic mode
         PowerMILLFun.LockWorkplaneAll(PowerMILLFun.enumONOFF.StatusOFF)
-        PowerMILLFun.Preview_LinkMoveType(Enumerators.OnOffState.OFF)
+        PowerMILLFun.Preview_LinkMoveType(Enumerators.OnOffState.IsOFF)
         PowerMILLFun.SetToolWorkplaneGiven()
         PowerMILLFun.SimulateToolDirectionNone()
         PowerMILLFun.SimulateSinguarityAngle(0)

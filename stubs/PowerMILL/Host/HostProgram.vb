@@ -1,7 +1,8 @@
 ' Stand-in for the host CAM program (not the real host). Started under Mono + Xvfb:
 '   PowerMILLHost.exe [--project FILE] [--log FILE] [--script FILE] [--locale xx] ASSEMBLY CLASS [ASSEMBLY CLASS ...]
 ' It creates each plug-in class by its full name (as the COM host does), calls it in the host's
-' order (PreInitialise, PowerMILLVersionSuitable where the plug-in has it, Initialise, panes, tabs)
+' order (PreInitialise, PowerMILLVersionSuitable where the plug-in has it, Initialise, its ribbon
+' (DefineTranslatedRibbon) where it has one, panes, tabs)
 ' by name through reflection (an interface member first, as the COM host calls by slot, then a
 ' public one), shows the panes and tabs in one window, sends the command box's lines to
 ' ProcessCommand, runs host macro lines (PluginServices.Execute) and delivers the events the
@@ -41,7 +42,11 @@ Public Module HostProgram
         Dim form As New HostForm(services, locale)
         form.Show()
         For Each p As String() In plugins
-            form.LoadPlugin(Path.GetFullPath(p(0)), p(1))
+            Try
+                form.LoadPlugin(Path.GetFullPath(p(0)), p(1))
+            Catch ex As Exception
+                services.Log("could not load " & p(1) & ": " & ex.ToString())
+            End Try
         Next
         If scriptFile IsNot Nothing Then form.RunScript(File.ReadAllLines(scriptFile))
         Application.Run(form)
@@ -55,6 +60,8 @@ Public Module HostProgram
     ''' </summary>
     Friend Function ResolveFromPluginFolders(ByVal sender As Object, ByVal e As ResolveEventArgs) As Assembly
         Dim name As String = New AssemblyName(e.Name).Name
+        Dim loaded As Assembly = AppDomain.CurrentDomain.GetAssemblies().FirstOrDefault(Function(x) x.GetName().Name = name)
+        If loaded IsNot Nothing Then Return loaded
         For Each folder As String In PluginFolders
             Dim f As String = Path.Combine(folder, name & ".dll")
             If File.Exists(f) Then Return Assembly.LoadFrom(f)
@@ -144,6 +151,8 @@ Public Class HostForm
         oPlugins.Add(p)
         PluginServices.CallMember(o, "Initialise", p.Token, oServices, Handle.ToInt32())
         p.Name = CStr(PluginServices.CallMember(o, "Name"))
+        ' A plug-in with its own ribbon entries defines them now.
+        If Has(t, "DefineTranslatedRibbon") Then PluginServices.CallMember(o, "DefineTranslatedRibbon")
         oPluginChoice.Items.Add(p.Name)
         oPluginChoice.SelectedIndex = 0
         oServices.Log("Initialised " & p.Name)
@@ -267,9 +276,6 @@ Public Class HostForm
         If line.StartsWith("WAIT ", StringComparison.OrdinalIgnoreCase) Then
             wait = CInt(line.Substring(5).Trim())
         ElseIf line.Equals("EXIT", StringComparison.OrdinalIgnoreCase) Then
-            For Each p As LoadedPlugin In oPlugins
-                CallPlugin(Sub() PluginServices.CallMember(p.Instance, "Uninitialise"))
-            Next
             Close()
             Return
         Else
@@ -281,6 +287,11 @@ Public Class HostForm
 
     Protected Overrides Sub OnFormClosing(e As FormClosingEventArgs)
         oScriptTimer.Stop()
+        ' The host unloads its plug-ins when it closes.
+        For Each p As LoadedPlugin In oPlugins
+            CallPlugin(Sub() PluginServices.CallMember(p.Instance, "Uninitialise"))
+        Next
+        oPlugins.Clear()
         MyBase.OnFormClosing(e)
     End Sub
 
