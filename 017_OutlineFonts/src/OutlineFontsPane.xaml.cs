@@ -1,5 +1,4 @@
 using Veltelio.Plugins.Framework;
-using Veltelio.Plugins.Interfaces;
 using Veltelio.Plugins.Localisation;
 using FontSettings = OutlineFonts.FontUtils.FontSettings;
 using Microsoft.Windows.Controls;

@@ -8,7 +8,6 @@ using System.Windows.Documents;
 using Veltelio.Plugins.Localisation;
 using Veltelio.Plugins.Events;
 using Veltelio.Plugins.Utils;
-using Veltelio.Plugins.Debugging;
 using Veltelio.Plugins.Framework;
 
 namespace OutlineFonts
