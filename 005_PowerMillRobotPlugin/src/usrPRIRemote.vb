@@ -39,12 +39,12 @@ Partial Friend Class usrPRIRemote
     Friend WithEvents ButBatchSimulate As System.Windows.Forms.Button
 
     ''' <summary>
-    ''' These fields have no initializers, so they start as False or Nothing, and code that reads
-    ''' them before assignment sees those defaults. Being public, they can also be changed by any
+    ''' IsSimulationToolBarLoading has no initializer, so it starts False, and code that reads it
+    ''' before assignment sees that default. Being public, these fields can also be changed by any
     ''' code holding a reference to this control, not only by the class itself.
     ''' </summary>
     Public IsSimulationToolBarLoading As Boolean
-    Public oToolTip As System.Windows.Forms.ToolTip
+    Public oToolTip As New System.Windows.Forms.ToolTip
 
     ''' <summary>
     ''' StopDynamicJog and IsAllowedToRecordSimulation begin as False, and RobotProgramTabPage
