@@ -1,0 +1,104 @@
+Imports System.Threading
+Imports PowerMILL
+Imports PowerMILLHost
+
+''' <summary>
+''' Starts the host stand-in with the robot plug-in, on its own UI thread, on a project made in a
+''' temp folder. The plug-in's user data (Application.cfg, ...) go to that folder too.
+''' </summary>
+Public Class HostRun
+    Public Property Folder As String
+    Public Property Services As PluginServices
+    Public Property Host As HostForm
+    Public Property Messages As New List(Of String)
+
+    Public Shared ReadOnly PluginPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerMillRobotPlugin.dll")
+
+    Public Shared Sub Run(ByVal Action As Action(Of HostRun))
+        Dim failure As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Dim r As New HostRun
+                                Try
+                                    r.Start()
+                                    Action(r)
+                                Catch ex As Exception
+                                    failure = ex
+                                Finally
+                                    r.Stop()
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        t.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Private Sub Start()
+        Folder = Path.Combine(Path.GetTempPath(), "robot-test-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(Folder, "project"))
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Folder, "data"))
+        File.WriteAllText(Path.Combine(Folder, "project.txt"),
+            "project " & Path.Combine(Folder, "project") & vbLf &
+            "parameter version = 2027.0.0" & vbLf &
+            "parameter codebase = 12000" & vbLf &
+            "parameter powermill.Status.Dialog.Message = 1" & vbLf &
+            "parameter powermill.Status.Dialog.Error = 1" & vbLf &
+            "information CollisionDetectionOn = 0" & vbLf &
+            "toolpath tp1 active" & vbLf)
+        Services = New PluginServices(Project.Load(Path.Combine(Folder, "project.txt")))
+        Host = New HostForm(Services, "en")
+        Host.Show()
+        ' Message boxes are answered: their text is kept.
+        Dim closer As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If f IsNot Host AndAlso f.Modal Then
+                                            Messages.Add(f.Text)
+                                            f.Close()
+                                        End If
+                                    Next
+                                End Sub
+        closer.Start()
+        Host.LoadPlugin(PluginPath, "PowerMillRobotPlugin.PowerMILLPlugIn")
+        Pump()
+    End Sub
+
+    Private Sub [Stop]()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Close()
+        Next
+        Try
+            Directory.Delete(Folder, True)
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>Lets queued window messages and host events run.</summary>
+    Public Sub Pump(Optional ByVal Milliseconds As Integer = 300)
+        Dim until As DateTime = DateTime.Now.AddMilliseconds(Milliseconds)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop While DateTime.Now < until
+    End Sub
+
+    ''' <summary>A line typed into the host's command box for the plug-in.</summary>
+    Public Sub Command(ByVal Line As String)
+        Services.Execute("PLUGIN * " & Line)
+        Pump()
+    End Sub
+
+    ''' <summary>The plug-in's controls shown in the host window, by their class name.</summary>
+    Public Function Shown(ByVal TypeName As String) As Control
+        Dim todo As New Stack(Of Control)
+        todo.Push(Host)
+        While todo.Count > 0
+            Dim c As Control = todo.Pop()
+            If c.GetType().Name = TypeName Then Return c
+            For Each child As Control In c.Controls
+                todo.Push(child)
+            Next
+        End While
+        Return Nothing
+    End Function
+End Class
