@@ -85,6 +85,7 @@ Public Class Enumerators
         TCP
         HEAD
         TABLE
+        DynamicJogging
     End Enum
 
     Public Enum Joint
@@ -134,6 +135,7 @@ Public Class Enumerators
     Public Enum OutputType
         Robot
         CNC
+        XML
     End Enum
 
     Public Enum PartPosition
@@ -163,12 +165,19 @@ Public Class Enumerators
         Joint = 0
         Linear = 1
         Circular = 9
+        ProfiNet = 10
     End Enum
 
     Public Enum RotaryConventionType
         Euler
         Quaternion
         AxisAngle
+        HeadHead
+        HeadHeadHead
+        OnlyR4
+        R4AndOtherCombination
+        OpalV0
+        Q1Q2Q3Q4_AxisOrientation
     End Enum
 
     Public Enum Rotations
@@ -176,6 +185,11 @@ Public Class Enumerators
         R2
         R3
         R4
+        A11
+        A12
+        A21
+        A22
+        A31
     End Enum
 
     Public Enum Solver
@@ -183,11 +197,13 @@ Public Class Enumerators
         Simpost1
         Simpost2
         Pieper
+        Automatic
     End Enum
 
     Public Enum SpaceConstraint
         MachineTool
         Toolpath
+        Direction
     End Enum
 
     Public Enum TimeStyle
@@ -213,6 +229,14 @@ Public Class Enumerators
         Point
         Towards
         Vector
+        ReverseZ
+        Normal
+        Normals
+        Tool
+        Guide
+        UserDefined
+        Both
+        ToolCoordinatesKeepDirection
     End Enum
 
     Public Enum ToolDatabaseType
@@ -220,6 +244,7 @@ Public Class Enumerators
         SpindleCalibration_ToolLengthDatabase
         SpindleCalibration_ToolGaugeLength
         ToolDatabase
+        Calibration
     End Enum
 
     Public Enum Units
@@ -231,6 +256,9 @@ Public Class Enumerators
         X
         Y
         Z
+        NotSet
+        OT6CartesianMachine
+        OT7CartesianAdvancedMachine
     End Enum
 
 End Class

@@ -107,7 +107,7 @@ Public Module MathTools
     ''' Moves a tool point along a linear axis by Distance (the opposite way when ReverseDirection);
     ''' its vectors keep their direction. The objects passed in are changed.
     ''' </summary>
-    Public Sub TranslatePointAndVector(ByRef oPoint As Point, ByRef oVectorZ As Vector, ByRef oVectorX As Vector, ByVal oAxisVector As Vector, ByVal Distance As Double, ByVal ReverseDirection As Boolean)
+    Public Sub TranslatePointAndVector(ByRef oPoint As Point, ByRef oVectorZ As Vector, ByRef oVectorX As Vector, ByVal oAxisVector As Vector, ByVal Distance As Double, Optional ByVal ReverseDirection As Boolean = False)
         Dim oNew As Point = TranslatePointAlongVector(oPoint, oAxisVector, If(ReverseDirection, -Distance, Distance))
         oPoint.X = oNew.X : oPoint.Y = oNew.Y : oPoint.Z = oNew.Z
     End Sub
@@ -116,7 +116,7 @@ Public Module MathTools
     ''' Turns a tool point and its vectors by Angle degrees about the axis line (origin, vector),
     ''' the other way when ReverseDirection. The objects passed in are changed.
     ''' </summary>
-    Public Sub RotatePointAndVector(ByRef oPoint As Point, ByRef oVectorZ As Vector, ByRef oVectorX As Vector, ByVal oAxisOrigin As Point, ByVal oAxisVector As Vector, ByVal Angle As Double, ByVal ReverseDirection As Boolean)
+    Public Sub RotatePointAndVector(ByRef oPoint As Point, ByRef oVectorZ As Vector, ByRef oVectorX As Vector, ByVal oAxisOrigin As Point, ByVal oAxisVector As Vector, ByVal Angle As Double, Optional ByVal ReverseDirection As Boolean = False)
         Dim oRotation As Matrix3x3 = AxisAngles.GetMatrix3x3FromAxisAngle(New AxisAngle4(If(ReverseDirection, -Angle, Angle) * Math.PI / 180.0, oAxisVector))
         Dim oRelative As New Vector(oPoint.X - oAxisOrigin.X, oPoint.Y - oAxisOrigin.Y, oPoint.Z - oAxisOrigin.Z)
         Dim oTurned As Vector = Matrix.Multiply(oRotation, oRelative)
@@ -126,6 +126,46 @@ Public Module MathTools
         Dim oX As Vector = Matrix.Multiply(oRotation, oVectorX)
         oVectorX.X = oX.X : oVectorX.Y = oX.Y : oVectorX.Z = oX.Z
     End Sub
+
+    ''' <summary>The vector turned by Angle degrees about the line (oAxisOrigin, oAxisVector), its tip taken as a point.</summary>
+    Public Function RotateAroundAxis(ByVal oVector As Vector, ByVal oAxisOrigin As Point, ByVal oAxisVector As Vector, ByVal Angle As Double) As Vector
+        Dim oTip As New Point(oVector.X, oVector.Y, oVector.Z)
+        RotatePointAndVector(oTip, New Vector(0, 0, 1), New Vector(1, 0, 0), oAxisOrigin, oAxisVector, Angle)
+        Return New Vector(oTip.X, oTip.Y, oTip.Z)
+    End Function
+
+    ''' <summary>The point turned by Angle degrees about the X, Y or Z axis of its frame (through the origin).</summary>
+    Public Function RotateAroundAxis(ByVal oPoint As Point, ByVal Axis As Enumerators.XYZ, ByVal Angle As Double) As Point
+        Dim oAxisVector As Vector
+        Select Case Axis
+            Case Enumerators.XYZ.X : oAxisVector = New Vector(1, 0, 0)
+            Case Enumerators.XYZ.Y : oAxisVector = New Vector(0, 1, 0)
+            Case Else : oAxisVector = New Vector(0, 0, 1)
+        End Select
+        Dim oTurned As Vector = RotateAroundAxis(New Vector(oPoint.X, oPoint.Y, oPoint.Z), New Point(0, 0, 0), oAxisVector, Angle)
+        Return New Point(oTurned.X, oTurned.Y, oTurned.Z)
+    End Function
+
+    Public Function GetMiddleOfTwoPoints(ByVal P1 As Point, ByVal P2 As Point) As Point
+        Return New Point((P1.X + P2.X) / 2, (P1.Y + P2.Y) / 2, (P1.Z + P2.Z) / 2)
+    End Function
+
+    ''' <summary>
+    ''' A direction given in the toolpath space of a point (the part, carried by the robot's rotary
+    ''' table axes) expressed in machine tool space: turned about each rotary axis of the table by
+    ''' the point's value of that axis, the axis nearest the part (E12) first. Linear axes and axes
+    ''' of the head leave a direction as it is.
+    ''' </summary>
+    Public Function TransformVectorFromToolpathSpaceToMachineToolSpace(ByVal oRobot As RobotSimulation, ByVal oPoint As PowerMILLSimuPoint, ByVal oVector As Vector) As Vector
+        Dim oResult As New Vector(oVector.X, oVector.Y, oVector.Z)
+        For Joint As Enumerators.Joint = Enumerators.Joint.E12 To Enumerators.Joint.E1 Step -1
+            Dim oAxis As MachineToolDefinition.MachineAxis = oRobot.Axis(Joint)
+            If oAxis.Exists AndAlso oAxis.AxisType = Enumerators.AxisType.Rotary AndAlso oAxis.MachinePart = Enumerators.MachinePart.Table Then
+                oResult = RotateAroundAxis(oResult, New Point(0, 0, 0), oAxis.AxisVector, oPoint.Axis(Joint))
+            End If
+        Next
+        Return oResult
+    End Function
 
     ''' <summary>
     ''' Circle through three points. Collinear or coincident points give an invalid ArcInfo.
@@ -327,6 +367,11 @@ Public Module MathTools
     End Function
 
     ''' <summary>Convention names and their rotation sequences.</summary>
+    ''' <summary>The Euler convention of that name (as listed by [Enum].GetNames); an unknown name throws.</summary>
+    Public Function GetEulerConventionfromString(ByVal Name As String) As EulerAngles.enumEulerConvention
+        Return CType([Enum].Parse(GetType(EulerAngles.enumEulerConvention), Name), EulerAngles.enumEulerConvention)
+    End Function
+
     Public Class EulerAngles
         ''' <summary>
         ''' ZYX, ZYXr, RayRxRz_ZYX: R1 about Z, then R2 about the new Y, then R3 about the new X (Rz, Ry', Rx'').

@@ -136,6 +136,8 @@ Partial Public Class NcProgram
         Public ReadOnly Property Visible As Boolean
         Public ReadOnly Property Variable As String
         Public Property Value As String
+        ''' <summary>The value the parameter was read with, before any change of Value.</summary>
+        Public ReadOnly Property DefaultValue As String
         Public ReadOnly Property Items As List(Of String)
         Public ReadOnly Property Unit As String
         Public ReadOnly Property Tag As String
@@ -145,6 +147,7 @@ Partial Public Class NcProgram
             Me.Visible = Visible
             Me.Variable = Variable
             Me.Value = Value
+            Me.DefaultValue = Value
             Me.Items = If(Items, New List(Of String))
             Me.Unit = Unit
             Me.Tag = Tag

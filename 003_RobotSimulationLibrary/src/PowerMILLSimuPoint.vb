@@ -544,11 +544,7 @@ Public Class PowerMILLSimuPoint
         End Get
     End Property
 
-    ''' <summary>
-    ''' Unlike X, Y and Z, the vector getters have no default, so every caller must say which frame
-    ''' it wants.
-    ''' </summary>
-    Public ReadOnly Property I(ByVal FromTransformMatrix As Boolean) As Double
+    Public ReadOnly Property I(Optional ByVal FromTransformMatrix As Boolean = True) As Double
         Get
             If FromTransformMatrix = True And IsTransformPowerMILLPointUsingPRIPostSettings = False Then
                 Return oITransform
@@ -559,7 +555,7 @@ Public Class PowerMILLSimuPoint
     End Property
 
 
-    Public ReadOnly Property J(ByVal FromTransformMatrix As Boolean) As Double
+    Public ReadOnly Property J(Optional ByVal FromTransformMatrix As Boolean = True) As Double
         Get
             If FromTransformMatrix = True And IsTransformPowerMILLPointUsingPRIPostSettings = False Then
                 Return oJTransform
@@ -570,7 +566,7 @@ Public Class PowerMILLSimuPoint
     End Property
 
 
-    Public ReadOnly Property K(ByVal FromTransformMatrix As Boolean) As Double
+    Public ReadOnly Property K(Optional ByVal FromTransformMatrix As Boolean = True) As Double
         Get
             If FromTransformMatrix = True And IsTransformPowerMILLPointUsingPRIPostSettings = False Then
                 Return oKTransform
@@ -580,7 +576,7 @@ Public Class PowerMILLSimuPoint
         End Get
     End Property
 
-    Public ReadOnly Property U(ByVal FromTransformMatrix As Boolean) As Double
+    Public ReadOnly Property U(Optional ByVal FromTransformMatrix As Boolean = True) As Double
         Get
             If FromTransformMatrix = True And IsTransformPowerMILLPointUsingPRIPostSettings = False Then
                 Return oUTransform
@@ -590,7 +586,7 @@ Public Class PowerMILLSimuPoint
         End Get
     End Property
 
-    Public ReadOnly Property V(ByVal FromTransformMatrix As Boolean) As Double
+    Public ReadOnly Property V(Optional ByVal FromTransformMatrix As Boolean = True) As Double
         Get
             If FromTransformMatrix = True And IsTransformPowerMILLPointUsingPRIPostSettings = False Then
                 Return oVTransform
@@ -600,7 +596,7 @@ Public Class PowerMILLSimuPoint
         End Get
     End Property
 
-    Public ReadOnly Property W(ByVal FromTransformMatrix As Boolean) As Double
+    Public ReadOnly Property W(Optional ByVal FromTransformMatrix As Boolean = True) As Double
         Get
             If FromTransformMatrix = True And IsTransformPowerMILLPointUsingPRIPostSettings = False Then
                 Return oWTransform
@@ -620,7 +616,7 @@ Public Class PowerMILLSimuPoint
     End Property
 
 #Region "New"
-    Public Sub New(ByVal FullPowerMILLPointLine As String, ByVal oMatrix As MathObjects.WorkplaneMatrix, ByVal PreviousPoint As PowerMILLSimuPoint, Optional ByVal FastMode As Boolean = False)
+    Public Sub New(ByVal FullPowerMILLPointLine As String, ByVal oMatrix As MathObjects.WorkplaneMatrix, Optional ByVal PreviousPoint As PowerMILLSimuPoint = Nothing, Optional ByVal FastMode As Boolean = False)
         ' Must be set before parsing, because ExtractPointData and NormalizeVectors read it to
         ' skip coordinates, machining values and normalization.
         oFastMode = FastMode
@@ -1004,7 +1000,7 @@ Public Class PowerMILLSimuPoint
 #End Region
 
 #Region "Update point with a new transformed matrix"
-    Public Sub UpdatePointWithNewTransformedTCPData(ByVal oPoint As MathObjects.Point, ByVal oToolAxis As MathObjects.Vector, ByVal oOrientationvector As MathObjects.Vector)
+    Public Sub UpdatePointWithNewTransformedTCPData(ByVal oPoint As MathObjects.Point, Optional ByVal oToolAxis As MathObjects.Vector = Nothing, Optional ByVal oOrientationvector As MathObjects.Vector = Nothing)
         'Update the point X, Y, Z, I, J, K, U, V, W values of the original point based on the input transformed values
 
         'EXTREMELY IMPORTANT: DO NOT CHANGE ANYTHING EXCEPT FOR THE VALUES INSIDE THE PARENTHESES

@@ -140,6 +140,13 @@ Public Class PowerMILLSimuPointList
             Return Points.Where(Function(p) p.MoveType = PowerMILLSimuPoint.enumMoveType.Feed_Move).Select(Function(p) p.Feedrate).Distinct().Count() > 1
         End Get
     End Property
+
+    ''' <summary>True when the simulation file carried a collision state for at least one point.</summary>
+    Public ReadOnly Property IsCollisionChecked As Boolean
+        Get
+            Return Points.Any(Function(p) p.CollisionState <> Enumerators.CollisionState.NOT_CHECKED)
+        End Get
+    End Property
 #End Region
 
 #Region "Joint ranges"

@@ -2539,6 +2539,11 @@ Public Class RobotSimulation
         MITSUBISHI = 13
         REIS = 14
         PANASONIC = 15
+        DENSO = 16
+        FAMATEC = 17
+        HP = 18
+        JANOME = 19
+        YAMAHA = 20
     End Enum
 
 End Class

@@ -86,7 +86,7 @@ Public Class CheckingTests
     <Fact>
     Public Sub Licence_TheStandInRefusesEveryRobotLanguage()
         Dim oResult As Dictionary(Of String, Integer) = New PRILicensingCheckResult().GetLicenseCheckResult()
-        Assert.Equal(16, oResult.Count)
+        Assert.Equal([Enum].GetValues(GetType(RobotSimulation.emunRobotManufacturer)).Length, oResult.Count)
         Assert.Contains("KUKA|ROBOT--KUKA", oResult.Keys)
         Assert.All(oResult.Values, Sub(d) Assert.Equal(0, d))
         ' The refusal comes from the licence back end itself, not from a missing library.
