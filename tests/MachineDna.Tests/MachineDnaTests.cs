@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Xml;
@@ -36,7 +37,10 @@ namespace MachineDna.Tests
                 s_plugin = new HostedPlugin();
                 IPowerMILLPlugin plugin = s_plugin;
                 plugin.PreInitialise("en");
-                plugin.Initialise("MDNA", new PluginServices(project), 0);
+                PluginServices services = new PluginServices(project);
+                // the host hands each event it raises to the plug-in's ProcessEvent
+                services.EventSink = (token, xml) => plugin.ProcessEvent(xml);
+                plugin.Initialise("MDNA", services, 0);
             }
             CommunicationUtils.PluginCommunications = s_plugin;
             ControllerTemplateUtils.BuildControllerTemplateList(s_plugin);
@@ -83,8 +87,13 @@ namespace MachineDna.Tests
         /// below, 1 above, 2 and 5 just below the feedrate), points, slow feedrate, arcs.</summary>
         private void WriteResults(string unique_id, params string[] extra)
         {
+            WriteResults(3, unique_id, extra);
+        }
+
+        private void WriteResults(int planes, string unique_id, params string[] extra)
+        {
             string circles = "";
-            for (int plane = 1; plane <= 3; plane++)
+            for (int plane = 1; plane <= planes; plane++)
             {
                 circles +=
                     "CIRCLE " + plane + " 3 0.5 5000 1.0 1.141372\n" +
@@ -131,9 +140,11 @@ namespace MachineDna.Tests
             config.Load(Path.Combine(MachineDir, "config.xml"));
             Assert.Equal(id, XmlNodeUtils.GetChildXmlNodeText(config.DocumentElement, "UniqueID"));
 
-            // a second test with an id keeps the first one's tape file
+            // a second test with an id (and a new unique ID) leaves the first one's tape file
             Assert.True(ControllerTemplateUtils.WriteTapeFiles("R2"));
-            Assert.True(File.Exists(Path.Combine(TestDir, "MDNATEST_R2.NC")));
+            string id2 = MachineConfigurationUtils.GetConfigurationInfo(MachineConfigParameter.UniqueID);
+            Assert.Contains("DPRNT[UNIQUEID*" + id2 + "]", File.ReadAllText(Path.Combine(TestDir, "MDNATEST_R2.NC")));
+            Assert.Equal(tape, File.ReadAllText(Path.Combine(TestDir, "MDNATEST.NC")));
         }
 
         [Fact]
@@ -195,6 +206,81 @@ namespace MachineDna.Tests
             // the data the .mtd points at is copied beside the new file
             Assert.True(File.Exists(Path.Combine(m_dir, "profiled", "table.dmt")));
             Assert.Equal("profiled/table.dmt", XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(doc.DocumentElement, "machine_part.path"), "FILE"));
+        }
+
+        [Fact]
+        public void SaveMtdKeepsTheValidDnaOfTheFileWhereTheTestFoundNone()
+        {
+            string old_mtd = Path.Combine(m_dir, "mill.mtd");
+            File.WriteAllText(old_mtd,
+                "<?xml version=\"1.0\"?>\n<machine>\n  <MachineDNA Version=\"1.1.0\">\n    <Mode>\n" +
+                "      <MaximumAcceleration>\n        <XY Value=\"2000\" Valid=\"1\" />\n      </MaximumAcceleration>\n" +
+                "      <MinimumTestedRadius Value=\"3\" Valid=\"1\" />\n    </Mode>\n  </MachineDNA>\n</machine>\n");
+            WritePerformanceTest(old_mtd);
+            // no circles in the XY plane, so no common radius either
+            WriteResults(2, MachineConfigurationUtils.GetConfigurationInfo(MachineConfigParameter.UniqueID));
+            Test2Analysis.AnalyseTest2ResultsFile(MachineDir);
+            Test2AnalysisResults.CheckWarning("No test results exist for circles in XY", false);
+
+            Test2Analysis.ApplyToMachineTool(old_mtd);
+
+            XmlDocument doc = new XmlDocument();
+            doc.Load(old_mtd);
+            XmlNode mode = XmlNodeUtils.GetChildXmlNode(doc.DocumentElement, "MachineDNA.Mode");
+            Assert.Equal("2000", XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(mode, "MaximumAcceleration.XY"), "Value"));
+            Assert.Equal("3", XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(mode, "MinimumTestedRadius"), "Value"));
+            XmlNode jerk = XmlNodeUtils.GetChildXmlNode(mode, "MaximumJerk.XY");
+            Assert.Equal("0.0", XmlNodeUtils.GetXmlNodeAttributeText(jerk, "Value"));
+            Assert.Equal("0", XmlNodeUtils.GetXmlNodeAttributeText(jerk, "Valid"));
+            Assert.Equal(1306.81, double.Parse(XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(mode, "MaximumAcceleration.YZ"), "Value")), 1);
+            Assert.Equal("1.1.35", XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(doc.DocumentElement, "MachineDNA"), "Version"));
+        }
+
+        [Fact]
+        public void LimitFinderRejectsARectangleThatHoldsAFailedCircle()
+        {
+            CircleTestResult p = new CircleTestResult(1000, 100000, 0.5, CircleTestFeedrate.BelowTargetFeedrate, 5);
+            CircleTestResult q = new CircleTestResult(3000, 20000, 0.5, CircleTestFeedrate.BelowTargetFeedrate, 5);
+            CircleTestResult r = new CircleTestResult(500, 10000, 0.5, CircleTestFeedrate.BelowTargetFeedrate, 5);
+            CircleTestResult reached = new CircleTestResult(9000, 900000, 0.5, CircleTestFeedrate.AchievedTargetFeedrate, 5);
+            CircleTestResult acc, jerk;
+
+            // q's acceleration with p's jerk is the largest product, but r failed inside it
+            Assert.True(LimitFinder.FindLimits(new List<CircleTestResult> { p, q, r, reached }, out acc, out jerk));
+            Assert.Same(r, acc);
+            Assert.Same(p, jerk);
+
+            // one circle short of its feedrate is no pair
+            Assert.False(LimitFinder.FindLimits(new List<CircleTestResult> { p, reached }, out acc, out jerk));
+            Assert.Null(acc);
+        }
+
+        [Fact]
+        public void SpreadOverHalfTheLimitIsPoor()
+        {
+            Assert.Equal(SpreadAnalysis.SpreadStatus.OK, new SpreadAnalysis(10, new List<double> { 9, 13 }).Status);
+            SpreadAnalysis poor = new SpreadAnalysis(10, new List<double> { 9, 16 });
+            Assert.Equal(SpreadAnalysis.SpreadStatus.Poor, poor.Status);
+            Assert.Equal("60", poor.SpreadPercentage);
+            Assert.Equal(SpreadAnalysis.SpreadStatus.SinglePoint, new SpreadAnalysis(10, new List<double> { 16 }).Status);
+            Assert.Equal(SpreadAnalysis.SpreadStatus.NoLimit, new SpreadAnalysis(null, new List<double> { 9, 16 }).Status);
+        }
+
+        [Fact]
+        public void UnitsChangedInTheHostSwitchesTheShownUnits()
+        {
+            HostedPlugin plugin = HostedPlugin.Connect();
+            GuiUtils.Initialise();
+            plugin.Services.RaiseHostEvent("UnitsChanged", "Units", "inch");
+            try
+            {
+                Assert.Equal("1 in", GuiUtils.FormattedConvertFromMM(25.4));
+            }
+            finally
+            {
+                plugin.Services.RaiseHostEvent("UnitsChanged", "Units", "mm");
+            }
+            Assert.Equal("25.4 mm", GuiUtils.FormattedConvertFromMM(25.4));
         }
 
         [Fact]
