@@ -148,6 +148,8 @@ Public Class HostForm
             End If
         End If
         oServices.Plugins(p.Guid) = o
+        ' A plug-in also addresses its own queued commands by the token it was given.
+        oServices.Plugins(p.Token.Trim("{"c, "}"c)) = o
         oPlugins.Add(p)
         PluginServices.CallMember(o, "Initialise", p.Token, oServices, Handle.ToInt32())
         p.Name = CStr(PluginServices.CallMember(o, "Name"))
