@@ -1,6 +1,6 @@
-// Test-time stand-in for System.Windows.Media.Color of WPF's PresentationCore, which Mono does not
-// have: an sRGB colour with alpha, made by FromRgb (what the plug-in framework stand-in's
-// CommandUtils.GetColourTokens calls). Only copied beside tests/OutlineFonts.Tests.
+// Run-time stand-in for System.Windows.Media.Color of WPF's PresentationCore under Mono, which has
+// no WPF: an sRGB colour with alpha, made by FromRgb (what the plug-in framework stand-in's
+// CommandUtils.GetColourTokens calls for 017's COLOUR command).
 namespace System.Windows.Media
 {
     public struct Color
