@@ -1,6 +1,6 @@
 // Run-time stand-in for WPF's PresentationCore under Mono, which has no WPF: the members the
-// additive plug-in's code calls on its windows, so that the plug-in's classes load and its window
-// logic runs without a screen. Nothing is drawn.
+// additive and electrode plug-ins' code calls on their windows, so that their classes load and
+// their window logic runs without a screen. Nothing is drawn.
 namespace System.Windows
 {
     public enum Visibility

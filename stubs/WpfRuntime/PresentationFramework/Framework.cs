@@ -1,7 +1,8 @@
 // Run-time stand-in for WPF's PresentationFramework under Mono, which has no WPF: the members the
-// additive plug-in's code calls, so that its classes load and its window logic runs without a
-// screen. A window does not load its XAML and draws nothing; Show and Close only change IsVisible
-// and raise Closing. MessageBox writes the message to the console, as in a run without a user.
+// additive and electrode plug-ins' code calls, so that their classes load and their window logic
+// runs without a screen. A window does not load its XAML and draws nothing; Show and Close only
+// change IsVisible and raise Closing. MessageBox writes the message to the console, as in a run
+// without a user.
 using System.ComponentModel;
 
 [assembly: System.Windows.ThemeInfo(System.Windows.ResourceDictionaryLocation.None, System.Windows.ResourceDictionaryLocation.SourceAssembly)]
