@@ -14,10 +14,15 @@ Public Class HostRun
 
     Public Shared ReadOnly PluginPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerMillRobotPlugin.dll")
 
-    Public Shared Sub Run(ByVal Action As Action(Of HostRun))
+    ''' <summary>With WithRobot, the project's active machine tool is the library's sample six-axis
+    ''' robot (copied to the temp folder), and the project answers the axis and tool position
+    ''' parameters the host would compute.</summary>
+    Public Property WithRobot As Boolean
+
+    Public Shared Sub Run(ByVal Action As Action(Of HostRun), Optional ByVal WithRobot As Boolean = False)
         Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
-                                Dim r As New HostRun
+                                Dim r As New HostRun With {.WithRobot = WithRobot}
                                 Try
                                     r.Start()
                                     Action(r)
@@ -45,6 +50,26 @@ Public Class HostRun
             "parameter powermill.Status.Dialog.Error = 1" & vbLf &
             "information CollisionDetectionOn = 0" & vbLf &
             "toolpath tp1 active" & vbLf)
+        If WithRobot Then
+            Directory.CreateDirectory(Path.Combine(Folder, "robot"))
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "Robots", "Generic", "SixAxis", "SixAxis.mtd"), Path.Combine(Folder, "robot", "SixAxis.mtd"))
+            Dim robot As New Text.StringBuilder
+            robot.Append("parameter Units = Metric" & vbLf)
+            robot.Append("machinetool SixAxis active" & vbLf)
+            robot.Append("  PathName = " & Path.Combine(Folder, "robot", "SixAxis.mtd") & vbLf)
+            robot.Append("  Post = SimPost.1" & vbLf)
+            For Each a As String In {"A", "B", "C", "D", "E", "F"}
+                robot.Append("parameter machine()." & a & " = 0" & vbLf)
+            Next
+            For Each v As KeyValuePair(Of String, Double()) In New Dictionary(Of String, Double()) From {
+                    {"tool_tip_position()", {1075, 0, 1250}}, {"gauge_face_position()", {1075, 0, 1250}},
+                    {"tool_axis_direction()", {1, 0, 0}}, {"orientation_vector_direction()", {0, 0, -1}}}
+                For i As Integer = 0 To 2
+                    robot.Append("parameter " & v.Key & "[" & i & "] = " & v.Value(i).ToString(Globalization.CultureInfo.InvariantCulture) & vbLf)
+                Next
+            Next
+            File.AppendAllText(Path.Combine(Folder, "project.txt"), robot.ToString())
+        End If
         Services = New PluginServices(Project.Load(Path.Combine(Folder, "project.txt")))
         Host = New HostForm(Services, "en")
         Host.Show()
