@@ -147,8 +147,10 @@ Partial Public Class PluginServices
     ''' lines), PRINT PAR [TERSE] "expr" / PRINT VALUE expr (prints the value), ACTIVATE TYPE "name"
     ''' (raises EntityDeactivated/EntityActivated), DEACTIVATE TYPE, DELETE TYPE "name",
     ''' CREATE TYPE "name", RENAME TYPE "old" "new", PROJECT SAVE [AS "path"], PROJECT CLOSE,
-    ''' PROJECT OPEN "path", SIMULATE TOOLPATH name|; / RECORD ON "file" / RECORD OFF / PLAY, PLUGIN {guid} text (the plug-in's ProcessCommand gets " text"; "*": the first plug-in).
-    ''' Anything else is only recorded. Returns what the command prints.
+    ''' PROJECT OPEN "path", SIMULATE TOOLPATH name|; / RECORD ON "file" / RECORD OFF / PLAY, PLUGIN {guid} text (the plug-in's ProcessCommand gets " text"; "*": the first plug-in),
+    ''' EDIT PAR CREATE INT|REAL|STRING 'name', $name = expr (user parameters, Macro.vb).
+    ''' Anything else is only recorded. A macro stops at its first line that fails (a missing
+    ''' macro, an unknown parameter, a bad expression). Returns what the command prints.
     ''' </summary>
     Public Function Execute(ByVal Command As String) As String
         Dim output As New StringBuilder
@@ -158,8 +160,8 @@ Partial Public Class PluginServices
         Return output.ToString()
     End Function
 
-    Private Sub ExecuteLine(ByVal Line As String, ByVal Output As StringBuilder)
-        If Line = "" Then Return
+    Private Function ExecuteLine(ByVal Line As String, ByVal Output As StringBuilder) As Boolean
+        If Line = "" Then Return True
         CommandLog.Add(Line)
         Dim m As Match
 
@@ -168,12 +170,29 @@ Partial Public Class PluginServices
             Dim f As String = m.Groups(1).Value & m.Groups(2).Value & m.Groups(3).Value
             If Not File.Exists(f) Then
                 Log("macro not found: " & f)
-                Return
+                Return False
             End If
             For Each l As String In File.ReadAllLines(f)
-                ExecuteLine(l.Trim(), Output)
+                If Not ExecuteLine(l.Trim(), Output) Then
+                    Log("macro stopped: " & f)
+                    Return False
+                End If
             Next
-            Return
+            Return True
+        End If
+
+        m = Regex.Match(Line, "^EDIT\s+PAR\s+CREATE\s+(\w+)\s+(?:'(\w+)'|""(\w+)""|(\w+))\s*$", RegexOptions.IgnoreCase)
+        If m.Success Then
+            If oProject.CreateUserParameter(m.Groups(1).Value, m.Groups(2).Value & m.Groups(3).Value & m.Groups(4).Value) Then Return True
+            Log("unknown parameter type: " & m.Groups(1).Value)
+            Return False
+        End If
+
+        m = Regex.Match(Line, "^\$(\w+)\s*=\s*(.+)$")
+        If m.Success Then
+            If oProject.AssignUserParameter(m.Groups(1).Value, m.Groups(2).Value) Then Return True
+            Log("cannot assign: " & Line)
+            Return False
         End If
 
         m = Regex.Match(Line, "^PLUGIN\s+\{?([0-9A-F-]{36}|\*)\}?(.*)$", RegexOptions.IgnoreCase)
@@ -190,7 +209,7 @@ Partial Public Class PluginServices
             Else
                 Log("no plug-in " & m.Groups(1).Value)
             End If
-            Return
+            Return True
         End If
 
         m = Regex.Match(Line, "^PRINT\s+(?:PAR(?:AMETER)?\s+(?:TERSE\s+)?|VALUE\s+)(.+)$", RegexOptions.IgnoreCase)
@@ -198,10 +217,11 @@ Partial Public Class PluginServices
             Dim v As String = oProject.Evaluate(m.Groups(1).Value)
             If v Is Nothing Then
                 Log("unknown parameter: " & m.Groups(1).Value)
-            Else
-                Output.AppendLine(v)
+                Return False
             End If
-            Return
+            ' Printed lines end as the host's do, with CR LF.
+            Output.Append(v).Append(vbCrLf)
+            Return True
         End If
 
         m = Regex.Match(Line, "^(ACTIVATE|DEACTIVATE|DELETE|CREATE|RENAME)\s+(\w+)\s*(""[^""]*""|'[^']*'|\S+)?\s*(""[^""]*""|'[^']*'|\S+)?", RegexOptions.IgnoreCase)
@@ -213,7 +233,7 @@ Partial Public Class PluginServices
                     Dim e As Entity = c(CObj(name))
                     If e Is Nothing Then
                         Log("no " & c.EntityType & " " & name)
-                        Return
+                        Return True
                     End If
                     If c.Active IsNot Nothing AndAlso c.Active IsNot e Then Deactivate(c)
                     c.Active = e
@@ -234,7 +254,7 @@ Partial Public Class PluginServices
                         RaiseHostEvent("EntityRenamed", "EntityType", EventTypeName(c), "Name", e.Name, "PreviousName", name)
                     End If
             End Select
-            Return
+            Return True
         End If
 
         m = Regex.Match(Line, "^PROJECT\s+(SAVE|CLOSE|OPEN)(?:\s+AS)?\s*(""[^""]*""|'[^']*'|\S+)?", RegexOptions.IgnoreCase)
@@ -256,7 +276,7 @@ Partial Public Class PluginServices
                     oProject.Path = path
                     RaiseHostEvent("ProjectOpened", "Path", path)
             End Select
-            Return
+            Return True
         End If
 
         m = Regex.Match(Line, "^SIMULATE\s+(RECORD\s+ON|RECORD\s+OFF|TOOLPATH|PLAY)\s*(.*)$", RegexOptions.IgnoreCase)
@@ -273,7 +293,8 @@ Partial Public Class PluginServices
                     Play()
             End Select
         End If
-    End Sub
+        Return True
+    End Function
 
     Private oRecordFile As String
     Private oSimulatedToolpath As Entity

@@ -194,7 +194,7 @@ End Class
 ''' The open project: its path, its parameters (expression = value, as PRINT PAR / GetParameterValue
 ''' answer them), the answers to RequestInformation, and its entities.
 ''' </summary>
-Public Class Project
+Partial Public Class Project
 
     Public Property Path As String = ""
     Public ReadOnly Property Parameters As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
@@ -291,7 +291,8 @@ Public Class Project
     ''' <summary>
     ''' Answers a parameter expression: entity('type','name').Attribute (an empty name is the
     ''' active entity; Name is the entity's name), entity_exists('type','name') (or of an
-    ''' entity(...)), active('type'), projectpath, project_pathname, else the project file's parameter lines. Nothing when none answers.
+    ''' entity(...)), active('type'), projectpath, project_pathname, the project file's parameter lines, else
+    ''' an expression of user parameters (Macro.vb). Nothing when none answers.
     ''' </summary>
     Public Function Evaluate(ByVal Expression As String) As String
         Dim ex As String = Unquote(Expression.Trim())
@@ -319,7 +320,9 @@ Public Class Project
         If Regex.IsMatch(ex, "^project_pathname\(\s*\d\s*\)$", RegexOptions.IgnoreCase) Then
             Return If(ex.Replace(" ", "").ToLowerInvariant().EndsWith("(1)"), Name, Path)
         End If
-        Return Nothing
+        ' "$a + 1" is read unquoted, 'a' + 'b' as given.
+        Dim value As Object = If(EvaluateExpression(ex), EvaluateExpression(Expression))
+        Return If(value Is Nothing, Nothing, FormatValue(value))
     End Function
 
     Public Function FindEntity(ByVal EntityType As String, ByVal Name As String) As Entity

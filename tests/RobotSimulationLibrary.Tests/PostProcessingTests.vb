@@ -70,6 +70,34 @@ Public Class PostProcessingTests
         Assert.Equal("MoveL [[1000.00,200.00,500.00],[0,1,0,0]];", sLines(3))
     End Sub
 
+    ''' <summary>The sample cell with its linear move written by a host macro (lines joined by LF).</summary>
+    Private Shared Function MakeMacroCell(ByVal ParamArray MacroLines() As String) As String
+        Return RobotCellTests.MakeCell("KUKA", EditPost:=Function(post) post.Replace(
+            "<LinearMove>N#1 LIN {X !X!,Y !Y!,Z !Z!,A !R1!,B !R2!,C !R3!} ; F=!Feedrate!</LinearMove>",
+            "<LinearMove Language=""Macro"">" & String.Join(vbLf, MacroLines) & "</LinearMove>"))
+    End Function
+
+    <Fact>
+    Public Sub WriteProgram_MacroCommandIsComputedByTheHost()
+        Dim sCell As String = MakeMacroCell("EDIT PAR CREATE REAL 'PRIFeed'", "$PRIFeed = (!Feedrate! + 0.2) * 3 / 2",
+                                            "EDIT PAR CREATE STRING 'PRIMove'", "$PRIMove = 'LIN Y ' + '!Y!'",
+                                            "PRINT PAR TERSE ""$PRIMove""", "PRINT PAR TERSE ""$PRIFeed""")
+        Dim sOut As String = WriteProgram(RobotCellTests.LoadCell(sCell), Path.Combine(sCell, "toolpath.robsim"), New PowerMILL.PluginServices(Nothing))
+        Dim sLines() As String = File.ReadAllLines(Path.Combine(sOut, "Pocket.src"))
+        ' Feedrate 33.3 mm/s: (33.3 + 0.2) * 3 / 2 = 50.25, each point with its own Y.
+        Assert.Equal({"LIN Y 100.00", "50.25", "LIN Y 200.00", "50.25", "END"}, sLines.Skip(2).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub WriteProgram_FailingMacroStopsPostProcessing()
+        ' PRIUnknown was never created: the host stops the macro before the evaluation check is set.
+        Dim sCell As String = MakeMacroCell("$PRIUnknown = 1", "PRINT PAR TERSE ""'LIN'""")
+        Dim sOut As String = WriteProgram(RobotCellTests.LoadCell(sCell), Path.Combine(sCell, "toolpath.robsim"), New PowerMILL.PluginServices(Nothing))
+        Dim sLines() As String = File.ReadAllLines(Path.Combine(sOut, "Pocket.src"))
+        ' The macro text is written as it was and no later point follows.
+        Assert.Equal({"$PRIUnknown = 1", "PRINT PAR TERSE ""'LIN'""", "END"}, sLines.Skip(2).ToArray)
+    End Sub
+
     <Fact>
     Public Sub WriteProgram_WithTheHostsServicesSendsItsMacroSetUp()
         Dim oServices As New PowerMILL.PluginServices(Nothing)
