@@ -338,7 +338,7 @@ Friend Class PowerMILLRobotProjectMap
             For Each Node As Xml.XmlNode In oSimulationNode.ChildNodes
                 If Node.Name = "Collisions" Then
                     ' The first Collisions element decides the result; any later ones are ignored.
-                    Select Case Node.Attributes.Item("Status").InnerText
+                    Select Case Node.Attributes("Status").InnerText
                         Case "True" : Return RobotSimulationLibrary.Enumerators.CollisionState.Collision
                         Case "False" : Return RobotSimulationLibrary.Enumerators.CollisionState.NONE
                         Case Else : Return RobotSimulationLibrary.Enumerators.CollisionState.NOT_CHECKED
@@ -377,18 +377,18 @@ Friend Class PowerMILLRobotProjectMap
                 Select Case Node.Name
                     Case "Robot"
                         Try
-                            oSimulationStrategy.RobotName = Node.Attributes.Item("Name").InnerText
+                            oSimulationStrategy.RobotName = Node.Attributes("Name").InnerText
                         Catch ex As Exception
                             oSimulationStrategy.RobotName = ""
                         End Try
                     Case "Cell"
                         Try
-                            oSimulationStrategy.CellOriginID = Node.Attributes.Item("OriginID").InnerText
+                            oSimulationStrategy.CellOriginID = Node.Attributes("OriginID").InnerText
                         Catch ex As Exception
                             oSimulationStrategy.CellOriginID = ""
                         End Try
                         Try
-                            oSimulationStrategy.CellConfiguration = Node.Attributes.Item("Configuration").InnerText
+                            oSimulationStrategy.CellConfiguration = Node.Attributes("Configuration").InnerText
                         Catch ex As Exception
                             oSimulationStrategy.CellConfiguration = ""
                         End Try
@@ -396,45 +396,45 @@ Friend Class PowerMILLRobotProjectMap
                         Try
                             ' I, J and K are parsed as a group: if any one fails, all three are
                             ' reset to 0.
-                            oSimulationStrategy.Solver.Vector.X = Convert.ToDouble(Node.Attributes.Item("I").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            oSimulationStrategy.Solver.Vector.Y = Convert.ToDouble(Node.Attributes.Item("J").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            oSimulationStrategy.Solver.Vector.Z = Convert.ToDouble(Node.Attributes.Item("K").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.Solver.Vector.X = Convert.ToDouble(Node.Attributes("I").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.Solver.Vector.Y = Convert.ToDouble(Node.Attributes("J").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.Solver.Vector.Z = Convert.ToDouble(Node.Attributes("K").InnerText.Replace(",", "."), GlobalVariables._nfi)
                         Catch ex As Exception
                             oSimulationStrategy.Solver.Vector.X = 0
                             oSimulationStrategy.Solver.Vector.Y = 0
                             oSimulationStrategy.Solver.Vector.Z = 0
                         End Try
                         Try
-                            oSimulationStrategy.Solver.Angle = Convert.ToDouble(Node.Attributes.Item("Angle").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.Solver.Angle = Convert.ToDouble(Node.Attributes("Angle").InnerText.Replace(",", "."), GlobalVariables._nfi)
                         Catch ex As Exception
                             oSimulationStrategy.Solver.Angle = 0
                         End Try
                         Try
-                            oSimulationStrategy.Solver.Type = Functions.GetSimulationSolverFromString(Node.Attributes.Item("Type").InnerText)
+                            oSimulationStrategy.Solver.Type = Functions.GetSimulationSolverFromString(Node.Attributes("Type").InnerText)
                         Catch ex As Exception
                             ' Nothing here gives the default value of the Type property's type.
                             oSimulationStrategy.Solver.Type = Nothing
                         End Try
                         Try
-                            oSimulationStrategy.Solver.AuxVar = Convert.ToDouble(Node.Attributes.Item("AuxVar").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.Solver.AuxVar = Convert.ToDouble(Node.Attributes("AuxVar").InnerText.Replace(",", "."), GlobalVariables._nfi)
                         Catch ex As Exception
                             oSimulationStrategy.Solver.AuxVar = 0
                         End Try
                         Try
-                            oSimulationStrategy.Solver.Constraint = Functions.GetConstraintFromString(Node.Attributes.Item("Constraint").InnerText)
+                            oSimulationStrategy.Solver.Constraint = Functions.GetConstraintFromString(Node.Attributes("Constraint").InnerText)
                         Catch ex As Exception
                             oSimulationStrategy.Solver.Constraint = RobotSimulationLibrary.Enumerators.ToolConstraint.Fixed
                         End Try
                         Try
-                            oSimulationStrategy.Solver.Space = Functions.GetSpaceFromString(Node.Attributes.Item("Space").InnerText)
+                            oSimulationStrategy.Solver.Space = Functions.GetSpaceFromString(Node.Attributes("Space").InnerText)
                         Catch ex As Exception
                             oSimulationStrategy.Solver.Space = RobotSimulationLibrary.Enumerators.SpaceConstraint.MachineTool
                         End Try
 
                         Try
-                            oSimulationStrategy.Solver.ToolAxisVector.X = Convert.ToDouble(Node.Attributes.Item("ToolAxisI").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            oSimulationStrategy.Solver.ToolAxisVector.Y = Convert.ToDouble(Node.Attributes.Item("ToolAxisJ").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            oSimulationStrategy.Solver.ToolAxisVector.Z = Convert.ToDouble(Node.Attributes.Item("ToolAxisK").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.Solver.ToolAxisVector.X = Convert.ToDouble(Node.Attributes("ToolAxisI").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.Solver.ToolAxisVector.Y = Convert.ToDouble(Node.Attributes("ToolAxisJ").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.Solver.ToolAxisVector.Z = Convert.ToDouble(Node.Attributes("ToolAxisK").InnerText.Replace(",", "."), GlobalVariables._nfi)
                         Catch ex As Exception
                             oSimulationStrategy.Solver.ToolAxisVector.X = 0
                             oSimulationStrategy.Solver.ToolAxisVector.Y = 0
@@ -444,25 +444,25 @@ Friend Class PowerMILLRobotProjectMap
                         End Try
 
                         Try
-                            oSimulationStrategy.Solver.ToolAxisConstraint = Functions.GetToolAxisConstraintFromString(Node.Attributes.Item("ToolAxisConstraint").InnerText)
+                            oSimulationStrategy.Solver.ToolAxisConstraint = Functions.GetToolAxisConstraintFromString(Node.Attributes("ToolAxisConstraint").InnerText)
                         Catch ex As Exception
                             oSimulationStrategy.Solver.ToolAxisConstraint = RobotSimulationLibrary.Enumerators.ToolAxisConstraint.None
                         End Try
 
                         Try
-                            oSimulationStrategy.Solver.ToolAxisPlane = Functions.GetPlaneFromString(Node.Attributes.Item("ToolAxisPlane").InnerText)
+                            oSimulationStrategy.Solver.ToolAxisPlane = Functions.GetPlaneFromString(Node.Attributes("ToolAxisPlane").InnerText)
                         Catch ex As Exception
                             oSimulationStrategy.Solver.ToolAxisPlane = RobotSimulationLibrary.Enumerators.Plane.XY
                         End Try
 
                     Case "SingularityAvoidance"
                         Try
-                            oSimulationStrategy.Singularities.Wrist = Convert.ToBoolean(Node.Attributes.Item("Wrist").InnerText)
+                            oSimulationStrategy.Singularities.Wrist = Convert.ToBoolean(Node.Attributes("Wrist").InnerText)
                         Catch ex As Exception
                             oSimulationStrategy.Singularities.Wrist = False
                         End Try
                         Try
-                            oSimulationStrategy.Singularities.Automatic = Convert.ToBoolean(Node.Attributes.Item("Automatic").InnerText)
+                            oSimulationStrategy.Singularities.Automatic = Convert.ToBoolean(Node.Attributes("Automatic").InnerText)
                         Catch ex As Exception
                             oSimulationStrategy.Singularities.Automatic = False
                         End Try
@@ -472,15 +472,15 @@ Friend Class PowerMILLRobotProjectMap
                             ' fails, the whole point becomes Nothing instead of being partly
                             ' filled.
                             oSimulationStrategy.HeadAttachedPoint = New RobotSimulationLibrary.MachineToolDefinition.HeadAttachPoint()
-                            oSimulationStrategy.HeadAttachedPoint.X = Convert.ToDouble(Node.Attributes.Item("X").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            oSimulationStrategy.HeadAttachedPoint.Y = Convert.ToDouble(Node.Attributes.Item("Y").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            oSimulationStrategy.HeadAttachedPoint.Z = Convert.ToDouble(Node.Attributes.Item("Z").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            oSimulationStrategy.HeadAttachedPoint.I = Convert.ToDouble(Node.Attributes.Item("I").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            oSimulationStrategy.HeadAttachedPoint.J = Convert.ToDouble(Node.Attributes.Item("J").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            oSimulationStrategy.HeadAttachedPoint.K = Convert.ToDouble(Node.Attributes.Item("K").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            oSimulationStrategy.HeadAttachedPoint.U = Convert.ToDouble(Node.Attributes.Item("U").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            oSimulationStrategy.HeadAttachedPoint.V = Convert.ToDouble(Node.Attributes.Item("V").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            oSimulationStrategy.HeadAttachedPoint.W = Convert.ToDouble(Node.Attributes.Item("W").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.HeadAttachedPoint.X = Convert.ToDouble(Node.Attributes("X").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.HeadAttachedPoint.Y = Convert.ToDouble(Node.Attributes("Y").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.HeadAttachedPoint.Z = Convert.ToDouble(Node.Attributes("Z").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.HeadAttachedPoint.I = Convert.ToDouble(Node.Attributes("I").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.HeadAttachedPoint.J = Convert.ToDouble(Node.Attributes("J").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.HeadAttachedPoint.K = Convert.ToDouble(Node.Attributes("K").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.HeadAttachedPoint.U = Convert.ToDouble(Node.Attributes("U").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.HeadAttachedPoint.V = Convert.ToDouble(Node.Attributes("V").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            oSimulationStrategy.HeadAttachedPoint.W = Convert.ToDouble(Node.Attributes("W").InnerText.Replace(",", "."), GlobalVariables._nfi)
                         Catch ex As Exception
                             oSimulationStrategy.HeadAttachedPoint = Nothing
                         End Try
@@ -489,15 +489,15 @@ Friend Class PowerMILLRobotProjectMap
                         Try
                             ' An axis that fails to parse is disabled. If even its Name can't be
                             ' resolved, the inner Catch ignores the element.
-                            Dim axisConstraint As SimulationStrategy.AxisConstraint = oSimulationStrategy(RobotSimulationLibrary.PublicFunctions.GetJointFromString(Node.Attributes.Item("Name").InnerText))
+                            Dim axisConstraint As SimulationStrategy.AxisConstraint = oSimulationStrategy(RobotSimulationLibrary.PublicFunctions.GetJointFromString(Node.Attributes("Name").InnerText))
                             axisConstraint.IsEnabled = True
-                            axisConstraint.Min = Convert.ToDouble(Node.Attributes.Item("Min").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            axisConstraint.Max = Convert.ToDouble(Node.Attributes.Item("Max").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            axisConstraint.Value = Convert.ToDouble(Node.Attributes.Item("Value").InnerText.Replace(",", "."), GlobalVariables._nfi)
-                            axisConstraint.Priority = Functions.GetPriorityFromString(Node.Attributes.Item("Priority").InnerText)
+                            axisConstraint.Min = Convert.ToDouble(Node.Attributes("Min").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            axisConstraint.Max = Convert.ToDouble(Node.Attributes("Max").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            axisConstraint.Value = Convert.ToDouble(Node.Attributes("Value").InnerText.Replace(",", "."), GlobalVariables._nfi)
+                            axisConstraint.Priority = Functions.GetPriorityFromString(Node.Attributes("Priority").InnerText)
                         Catch ex As Exception
                             Try
-                                oSimulationStrategy(RobotSimulationLibrary.PublicFunctions.GetJointFromString(Node.Attributes.Item("Name").InnerText)).IsEnabled = False
+                                oSimulationStrategy(RobotSimulationLibrary.PublicFunctions.GetJointFromString(Node.Attributes("Name").InnerText)).IsEnabled = False
                             Catch ex2 As Exception
                             End Try
                         End Try
@@ -507,7 +507,7 @@ Friend Class PowerMILLRobotProjectMap
                         Try
                             ' CType accepts the "True"/"False" text written by
                             ' AddToolpathSimulation; anything unparsable counts as no issue.
-                            oSimulationStrategy.IssueState = CType(Node.Attributes.Item("State").InnerText, Boolean)
+                            oSimulationStrategy.IssueState = CType(Node.Attributes("State").InnerText, Boolean)
                         Catch ex As Exception
                             oSimulationStrategy.IssueState = False
                         End Try
@@ -547,7 +547,7 @@ Friend Class PowerMILLRobotProjectMap
                 If Node.Name = "Simulations" Then
                     'Check if any child node has the simulation name
                     For Each NodeChild As Xml.XmlNode In Node.ChildNodes
-                        If NodeChild.Name = "Simulation" And NodeChild.Attributes.Item("Name").InnerText = SimulationName Then
+                        If NodeChild.Name = "Simulation" And NodeChild.Attributes("Name").InnerText = SimulationName Then
                             ' Only the first match is removed. Exit For right after RemoveChild
                             ' stops the For Each from going on over the collection it just
                             ' changed.
@@ -585,7 +585,7 @@ Friend Class PowerMILLRobotProjectMap
                             For Each Node3 As Xml.XmlNode In Node2.ChildNodes
                                 ' After RemoveChild the inner loop exits at once. The outer loops
                                 ' go on over collections that were not modified.
-                                If Node3.Name = "Simulation" And Node3.Attributes.Item("Name").InnerText = SimulationName Then
+                                If Node3.Name = "Simulation" And Node3.Attributes("Name").InnerText = SimulationName Then
                                     Node2.RemoveChild(Node3)
                                     Exit For
                                 End If
@@ -654,7 +654,7 @@ Friend Class PowerMILLRobotProjectMap
 
         If oToolpathsNode.HasChildNodes Then
             For Each Node As Xml.XmlNode In oToolpathsNode.ChildNodes
-                If Node.Name = "Toolpath" AndAlso Node.Attributes.Item("ID") IsNot Nothing AndAlso Node.Attributes.Item("ID").InnerText = ToolpathID Then
+                If Node.Name = "Toolpath" AndAlso Node.Attributes("ID") IsNot Nothing AndAlso Node.Attributes("ID").InnerText = ToolpathID Then
                     If Node.HasChildNodes Then
                         For Each Node2 As Xml.XmlNode In Node.ChildNodes
                             If Node2.Name = "Simulations" AndAlso Node2.HasChildNodes Then
@@ -662,7 +662,7 @@ Friend Class PowerMILLRobotProjectMap
                                 'Search all Saved simulations for the specified toolpath
                                 For Each Node3 As Xml.XmlNode In Node2.ChildNodes
                                     ' Assumes every Simulation element carries a Name attribute.
-                                    If Node3.Name = "Simulation" Then oSimulationList.Add(Node3.Attributes.Item("Name").InnerText)
+                                    If Node3.Name = "Simulation" Then oSimulationList.Add(Node3.Attributes("Name").InnerText)
                                 Next
 
                                 'Return Simulation for the specified toolpath
@@ -696,8 +696,8 @@ Friend Class PowerMILLRobotProjectMap
 
                             'Search all Saved simulations for the specified toolpath
                             For Each Node3 As Xml.XmlNode In Node2.ChildNodes
-                                If Node3.Name = "Simulation" AndAlso Node3.Attributes.Item("Name").InnerText = SimulationName AndAlso Node.Attributes.Item("ID") IsNot Nothing Then
-                                    Dim ToolpathID As String = Node.Attributes.Item("ID").InnerText
+                                If Node3.Name = "Simulation" AndAlso Node3.Attributes("Name").InnerText = SimulationName AndAlso Node.Attributes("ID") IsNot Nothing Then
+                                    Dim ToolpathID As String = Node.Attributes("ID").InnerText
                                     ' Returns on the first match whose ID exists, so if a name
                                     ' were stored under several toolpaths, the first in document
                                     ' order wins.
@@ -724,7 +724,7 @@ Friend Class PowerMILLRobotProjectMap
         'Try to get the desired node
         If oToolpathsNode.HasChildNodes Then
             For Each Node As Xml.XmlNode In oToolpathsNode.ChildNodes
-                If Node.Name = "Toolpath" AndAlso Node.Attributes.Item("ID") IsNot Nothing AndAlso Node.Attributes.Item("ID").InnerText = ToolpathID Then
+                If Node.Name = "Toolpath" AndAlso Node.Attributes("ID") IsNot Nothing AndAlso Node.Attributes("ID").InnerText = ToolpathID Then
                     Return Node
                 End If
             Next
@@ -767,7 +767,7 @@ Friend Class PowerMILLRobotProjectMap
             For Each Node As Xml.XmlNode In oToolpathsNode.ChildNodes
 
                 'Return the toolpath entity if exist
-                If Node.Name = "Toolpath" AndAlso Node.Attributes.Item("ID") IsNot Nothing AndAlso Node.Attributes.Item("ID").InnerText = ToolpathID Then
+                If Node.Name = "Toolpath" AndAlso Node.Attributes("ID") IsNot Nothing AndAlso Node.Attributes("ID").InnerText = ToolpathID Then
                     If Node.HasChildNodes Then
 
                         For Each Node2 As Xml.XmlNode In Node.ChildNodes
@@ -777,7 +777,7 @@ Friend Class PowerMILLRobotProjectMap
                                 For Each Node3 As Xml.XmlNode In Node2.ChildNodes
                                     ' And evaluates both sides, so each child of Simulations must
                                     ' carry a Name attribute, whatever its element name.
-                                    If Node3.Name = "Simulation" And Node3.Attributes.Item("Name").InnerText = SimulationName Then
+                                    If Node3.Name = "Simulation" And Node3.Attributes("Name").InnerText = SimulationName Then
                                         Return Node3
                                     End If
                                 Next
@@ -810,7 +810,7 @@ Friend Class PowerMILLRobotProjectMap
         If oSimulationNode IsNot Nothing Then
             ' Only the stored name changes; the strategy, issue and collision data stay with the
             ' node.
-            oSimulationNode.Attributes.Item("Name").InnerText = NewSimulationName
+            oSimulationNode.Attributes("Name").InnerText = NewSimulationName
             oXML.Save()
         End If
     End Sub

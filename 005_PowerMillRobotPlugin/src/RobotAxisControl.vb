@@ -244,12 +244,13 @@ Friend Class RobotAxisControl
     End Property
 
     ''' <summary>
-    ''' The value of this joint in the host's current robot position, read again from the host when
-    ''' ForceReread is set (as saved in a positions file).
+    ''' The joint's value as the host holds it (what a positions file saves); with AsInHost False,
+    ''' the value shown in the box instead (they differ on a linked A3).
     ''' </summary>
-    Public ReadOnly Property CurrentPowerMillValue(ByVal ForceReread As Boolean) As Double
+    Public ReadOnly Property CurrentPowerMillValue(ByVal AsInHost As Boolean) As Double
         Get
-            Return PowerMILLProject.CurrentRobotPosition(ForceReread).Axis(oJoint)
+            If AsInHost Then Return oValue
+            Return ValueDisplayed
         End Get
     End Property
 

@@ -121,8 +121,8 @@ Friend Class frmWorkplaneCalculation
                         ' ignore case.
                         If oItem.Name.ToUpper <> "#COMMENT" Then
                             ' Entries with a blank Name are skipped.
-                            If oItem.Attributes.Item("Name").InnerText.Trim <> "" Then
-                                CboWorkplaneToCreate.Items.Add(oItem.Attributes.Item("Name").InnerText)
+                            If oItem.Attributes("Name").InnerText.Trim <> "" Then
+                                CboWorkplaneToCreate.Items.Add(oItem.Attributes("Name").InnerText)
                             End If
                         End If
                     Next

@@ -11,6 +11,8 @@ Public Class HostRun
     Public Property Services As PluginServices
     Public Property Host As HostForm
     Public Property Messages As New List(Of String)
+    ''' <summary>The file name the next file dialog of the plug-in is answered with.</summary>
+    Public Property FileAnswer As String
 
     Public Shared ReadOnly PluginPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerMillRobotPlugin.dll")
 
@@ -79,7 +81,21 @@ Public Class HostRun
                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                         If f IsNot Host AndAlso f.Modal Then
                                             Messages.Add(f.Text)
-                                            f.Close()
+                                            If FileAnswer IsNot Nothing AndAlso f.GetType().Name = "frmGetFileSave" Then
+                                                ' The user types the name and saves.
+                                                f.Controls.Find("TxtName", True)(0).Text = FileAnswer
+                                                FileAnswer = Nothing
+                                                CType(f.Controls.Find("ButSave", True)(0), Button).PerformClick()
+                                            ElseIf FileAnswer IsNot Nothing AndAlso f.GetType().Name = "frmGetFileOpen" Then
+                                                ' The user picks the file in the list and opens it.
+                                                Dim list As ListView = CType(f.Controls.Find("ListFile", True)(0), ListView)
+                                                Dim item As ListViewItem = list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = FileAnswer)
+                                                item.Selected = True
+                                                FileAnswer = Nothing
+                                                CType(f.Controls.Find("ButOpen", True)(0), Button).PerformClick()
+                                            Else
+                                                f.Close()
+                                            End If
                                         End If
                                     Next
                                 End Sub
@@ -111,6 +127,30 @@ Public Class HostRun
     Public Sub Command(ByVal Line As String)
         Services.Execute("PLUGIN * " & Line)
         Pump()
+    End Sub
+
+    ''' <summary>Clicks a button the way the user does: its tab page brought to the front first.</summary>
+    Public Sub Click(ByVal Target As Button)
+        Dim c As Control = Target
+        While c IsNot Nothing
+            If TypeOf c Is TabPage AndAlso TypeOf c.Parent Is TabControl Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        End While
+        Pump(100)
+        Target.PerformClick()
+        Pump()
+    End Sub
+
+    ''' <summary>The host's robot position event for the six axis values.</summary>
+    Public Sub MoveRobot(ByVal ParamArray Values As Double())
+        Dim fields As New List(Of String)
+        For i As Integer = 0 To 5
+            fields.AddRange({"ABCDEF".Substring(i, 1), Values(i).ToString(Globalization.CultureInfo.InvariantCulture)})
+        Next
+        fields.AddRange({"PosX", "1000", "PosY", "0", "PosZ", "1200", "DirI", "1", "DirJ", "0", "DirK", "0", "AuxI", "0", "AuxJ", "0", "AuxK", "-1",
+                         "Tool", "1", "Feed", "1000", "MoveType", "1", "ComponentType", "0", "PointGeometry", "0", "CollisionState", "0", "SpindleSpeed", "0", "Time", "0"})
+        Services.RaiseHostEvent("MachineToolMovement", fields.ToArray())
+        Pump(800)
     End Sub
 
     ''' <summary>The plug-in's controls shown in the host window, by their class name.</summary>

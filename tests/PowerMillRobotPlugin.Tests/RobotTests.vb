@@ -15,14 +15,28 @@ Public Class RobotTests
                         Assert.Contains(r.Messages, Function(m) m <> "")
                         Assert.Equal("A", GlobalVariables.oRemote.RobotAxisA1.Address)
                         Assert.Equal("F", GlobalVariables.oRemote.RobotAxisA6.Address)
-                        r.Services.RaiseHostEvent("MachineToolMovement", "A", "10", "B", "20", "C", "-30", "D", "0", "E", "45", "F", "5",
-                                                  "PosX", "1000", "PosY", "0", "PosZ", "1200", "DirI", "1", "DirJ", "0", "DirK", "0",
-                                                  "AuxI", "0", "AuxJ", "0", "AuxK", "-1", "Tool", "1", "Feed", "1000", "MoveType", "1",
-                                                  "ComponentType", "0", "PointGeometry", "0", "CollisionState", "0", "SpindleSpeed", "0", "Time", "0")
-                        r.Pump(800)
+                        r.MoveRobot(10, 20, -30, 0, 45, 5)
                         Assert.Equal(10.0, GlobalVariables.oRemote.RobotAxisA1.Value, 3)
                         Assert.Equal(-30.0, GlobalVariables.oRemote.RobotAxisA3.Value, 3)
                         Assert.Equal(45.0, GlobalVariables.oRemote.RobotAxisA5.Value, 3)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub PositionIsSavedAndOpenedBack()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.MoveRobot(10, 20, -30, 0, 45, 5)
+                        r.FileAnswer = "pos1"
+                        r.Click(GlobalVariables.oRemote.ButSaveCurrentPosition)
+                        Dim saved As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfPositions, "pos1.RobPos")
+                        Assert.True(File.Exists(saved))
+                        Assert.Contains("VALUE=""-30""", File.ReadAllText(saved))
+                        r.MoveRobot(0, 0, 0, 0, 0, 0)
+                        r.FileAnswer = "pos1"
+                        r.Click(GlobalVariables.oRemote.ButOpenExistingPosition)
+                        ' The robot is sent back to the saved axis values.
+                        Assert.Contains(r.Services.CommandLog, Function(l) l.StartsWith("SIMULATE JOG ABS A10 B20 C-30 D0 E45 F5"))
                     End Sub, WithRobot:=True)
     End Sub
 
