@@ -129,6 +129,12 @@ Public Class HostRun
         Pump()
     End Sub
 
+    ''' <summary>Raises a control's event the way a user's action does (KeyDown, MouseDown, ...).</summary>
+    Public Sub Raise(ByVal Target As Control, ByVal EventName As String, ByVal Args As EventArgs)
+        Target.GetType().GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
+        Pump()
+    End Sub
+
     ''' <summary>Clicks a button the way the user does: its tab page brought to the front first.</summary>
     Public Sub Click(ByVal Target As Button)
         Dim c As Control = Target

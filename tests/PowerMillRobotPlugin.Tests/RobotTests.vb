@@ -40,4 +40,48 @@ Public Class RobotTests
                     End Sub, WithRobot:=True)
     End Sub
 
+    <Fact>
+    Public Sub AxisValueTypedInTheControlJogsTheAxis()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim box As TextBox = CType(GlobalVariables.oRemote.RobotAxisA2.Controls.Find("TxtValue", True)(0), TextBox)
+                        box.Text = "35"
+                        r.Raise(box, "KeyDown", New KeyEventArgs(Keys.Enter))
+                        Assert.Contains("SIMULATE JOG ABS B35", r.Services.CommandLog)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub ReplayBarStepsThroughARecordedSimulation()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim sim As String = Path.Combine(r.Folder, "tp1.RobSim")
+                        File.WriteAllLines(sim, {"(Software: test)",
+                                                 "A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                                 "A5 B10 C-10 D0 E20 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0.5",
+                                                 "A10 B20 C-20 D0 E40 F0 (900,100,1100,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=1",
+                                                 "(End)"})
+                        ' Loading the robot deactivated the toolpath: the user activates it again.
+                        r.Services.Execute("ACTIVATE TOOLPATH ""tp1""")
+                        r.Pump()
+                        GlobalVariables.oReplayToolBarTP.RefreshToolPathSimulation(False, sim)
+                        r.Pump()
+                        Dim bar As TrackBar = GlobalVariables.oReplayToolBarTP.TrackSimulation
+                        Assert.Equal(2, bar.Maximum)
+                        bar.Value = 2
+                        r.Pump()
+                        Assert.StartsWith("SIMULATE JOG ABS A10 B20 C-20", r.Services.CommandLog.Last(Function(l) l.StartsWith("SIMULATE JOG ABS")))
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub UnloadButtonUnloadsTheRobot()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Assert.NotNull(GlobalVariables.Robot)
+                        r.Click(GlobalVariables.oLibrary.ButUnloadCurrentRobot)
+                        Assert.Null(GlobalVariables.Robot)
+                    End Sub, WithRobot:=True)
+    End Sub
+
 End Class
