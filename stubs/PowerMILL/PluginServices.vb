@@ -27,7 +27,6 @@ Partial Public Class PluginServices
     Private ReadOnly oLogFile As String
     Private ReadOnly oSubscriptions As New Dictionary(Of Integer, KeyValuePair(Of String, String))
     Private oNextSubscription As Integer = 1
-    Private oProgress As Integer = -1
 
     ''' <summary>Plug-ins by their GUID (upper case, no braces), for PLUGIN commands.</summary>
     Public ReadOnly Property Plugins As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
@@ -182,7 +181,12 @@ Partial Public Class PluginServices
             Dim target As Object = Nothing
             If m.Groups(1).Value = "*" Then target = Plugins.Values.FirstOrDefault()
             If target IsNot Nothing OrElse Plugins.TryGetValue(m.Groups(1).Value, target) Then
-                CallMember(target, "ProcessCommand", m.Groups(2).Value)
+                Try
+                    CallMember(target, "ProcessCommand", m.Groups(2).Value)
+                Catch ex As Exception
+                    ' As the host does, a plug-in's failure is reported, not passed to the sender.
+                    Log("plug-in error: " & ex.ToString())
+                End Try
             Else
                 Log("no plug-in " & m.Groups(1).Value)
             End If
@@ -388,26 +392,16 @@ Partial Public Class PluginServices
     End Sub
 
     Public Sub StartProgressBreak(ByVal Token As String, ByVal Message As String) Implements IPluginServices.StartProgressBreak
-        oProgress = 0
         Log("StartProgressBreak: " & Message)
     End Sub
 
     Public Sub UpdateProgressBreak(ByVal Token As String, ByVal Percentage As Integer) Implements IPluginServices.UpdateProgressBreak
-        oProgress = Percentage
         Log("UpdateProgressBreak: " & Percentage)
     End Sub
 
     Public Sub EndProgressBreak(ByVal Token As String) Implements IPluginServices.EndProgressBreak
-        oProgress = -1
         Log("EndProgressBreak")
     End Sub
-
-    ''' <summary>The last progress percentage, -1 when no progress break runs.</summary>
-    Public ReadOnly Property Progress As Integer
-        Get
-            Return oProgress
-        End Get
-    End Property
 
     Public Sub StartRibbonEntry(ByVal PluginGuid As String, ByVal EntryType As String, ByVal Label As String)
         Log("StartRibbonEntry(" & EntryType & ", " & Label & ")")
