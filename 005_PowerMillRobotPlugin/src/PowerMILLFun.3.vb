@@ -374,7 +374,7 @@ Partial Class PowerMILLFun
 
             'cartesian movement
 
-            Dim DistanceToCompare = GetDistanceBetween2Points(oFromPoint.X(ReturnTableValue:=True), oFromPoint.Y(ReturnTableValue:=True), oFromPoint.Z(ReturnTableValue:=True), oPointToGo.X(ReturnTableValue:=True), oPointToGo.Y(ReturnTableValue:=True), oPointToGo.Z(ReturnTableValue:=True))
+            Dim DistanceToCompare = GetDistanceBetween2Points(oFromPoint.X(FromTransformMatrix:=True), oFromPoint.Y(FromTransformMatrix:=True), oFromPoint.Z(FromTransformMatrix:=True), oPointToGo.X(FromTransformMatrix:=True), oPointToGo.Y(FromTransformMatrix:=True), oPointToGo.Z(FromTransformMatrix:=True))
 
             If DistanceToCompare > GlobalVariables.SmoothingMinValue Then
 
@@ -420,7 +420,7 @@ Partial Class PowerMILLFun
         ' this one at its first step.
         GlobalVariables.GlobalStop = False
 
-        GlobalVariables.oDEBUG.AddMessage("Position to go: " & oPointToGo.TextLine(, ""), frmDEBUG.EnumDebugType.IsOther)
+        GlobalVariables.oDEBUG.AddMessage("Position to go: " & oPointToGo.TextLine(), frmDEBUG.EnumDebugType.IsOther)
 
         If GlobalVariables.Robot.HasExternalAxes Then
             ' Table jogging maps both points into the table attach-point coordinate system.
@@ -457,22 +457,20 @@ Partial Class PowerMILLFun
             GlobalVariables.oDEBUG.AddMessage("Calculating steps...", frmDEBUG.EnumDebugType.IsOther)
 
             ' The two-point list is expanded into intermediate steps limited by MaxJointDistance
-            ' and MaxJointAngle, with tool axis and orientation taken into account. The loop below
+            ' and MaxJointAngle. The loop below
             ' then visits every returned point in order.
             Dim SmoothingPoints =
                 JointAngleSmoothing.GetLinearizedPointList(
-                    InputPointList:=
+                    oPowerMILLSimuPointList:=
                         New RobotSimulationLibrary.PowerMILLSimuPointList With
                         {
                             .Points = New List(Of PowerMILLSimuPoint) From {oFromPoint, oPointToGo}
                         },
-                    DataType:=DataToSmooth,
-                    MaxJointDistance:=MaxJointDistance,
-                    MaxJointAngle:=MaxJointAngle,
-                    ModulateExternals:=ModulateExternals,
-                    PointType:=RobotSimulationLibrary.PowerMILLSimuPoint.enumPointType.LinkMove,
-                    ConsiderToolAxis:=True,
-                    ConsiderOrientation:=True)
+                    DataToSmooth:=DataToSmooth,
+                    MaxLinearValue:=MaxJointDistance,
+                    MaxAngularValue:=MaxJointAngle,
+                    ModulateExternalRotaryAxes:=ModulateExternals,
+                    oPointType:=RobotSimulationLibrary.PowerMILLSimuPoint.enumPointType.LinkMove)
 
 
             GlobalVariables.oDEBUG.AddMessage("Number of steps: " & SmoothingPoints.Count, frmDEBUG.EnumDebugType.IsOther)
@@ -528,13 +526,13 @@ Partial Class PowerMILLFun
         ' Point coordinates are held in millimetres and are converted only when the project is
         ' imperial.
         If PowerMILLProject.Units = enumUnit.Imperial Then
-            X = MmToInch(oPoint.X(ReturnTableValue:=True))
-            Y = MmToInch(oPoint.Y(ReturnTableValue:=True))
-            Z = MmToInch(oPoint.Z(ReturnTableValue:=True))
+            X = MmToInch(oPoint.X(FromTransformMatrix:=True))
+            Y = MmToInch(oPoint.Y(FromTransformMatrix:=True))
+            Z = MmToInch(oPoint.Z(FromTransformMatrix:=True))
         Else
-            X = oPoint.X(ReturnTableValue:=True)
-            Y = oPoint.Y(ReturnTableValue:=True)
-            Z = oPoint.Z(ReturnTableValue:=True)
+            X = oPoint.X(FromTransformMatrix:=True)
+            Y = oPoint.Y(FromTransformMatrix:=True)
+            Z = oPoint.Z(FromTransformMatrix:=True)
         End If
 
         ' Positions are rounded to 8 places and directions to 12. The "0.#" pattern drops trailing
@@ -569,13 +567,13 @@ Partial Class PowerMILLFun
         Dim Y As Double
         Dim Z As Double
         If PowerMILLProject.Units = enumUnit.Imperial Then
-            X = MmToInch(oPoint.X(ReturnTableValue:=True))
-            Y = MmToInch(oPoint.Y(ReturnTableValue:=True))
-            Z = MmToInch(oPoint.Z(ReturnTableValue:=True))
+            X = MmToInch(oPoint.X(FromTransformMatrix:=True))
+            Y = MmToInch(oPoint.Y(FromTransformMatrix:=True))
+            Z = MmToInch(oPoint.Z(FromTransformMatrix:=True))
         Else
-            X = oPoint.X(ReturnTableValue:=True)
-            Y = oPoint.Y(ReturnTableValue:=True)
-            Z = oPoint.Z(ReturnTableValue:=True)
+            X = oPoint.X(FromTransformMatrix:=True)
+            Y = oPoint.Y(FromTransformMatrix:=True)
+            Z = oPoint.Z(FromTransformMatrix:=True)
         End If
 
 
@@ -606,13 +604,13 @@ Partial Class PowerMILLFun
 
         If PowerMILLProject.Units = enumUnit.Imperial Then
             ' Unlike the head and table moves, this one sends the non-table coordinates.
-            X = MmToInch(oPoint.X(ReturnTableValue:=False))
-            Y = MmToInch(oPoint.Y(ReturnTableValue:=False))
-            Z = MmToInch(oPoint.Z(ReturnTableValue:=False))
+            X = MmToInch(oPoint.X(FromTransformMatrix:=False))
+            Y = MmToInch(oPoint.Y(FromTransformMatrix:=False))
+            Z = MmToInch(oPoint.Z(FromTransformMatrix:=False))
         Else
-            X = oPoint.X(ReturnTableValue:=False)
-            Y = oPoint.Y(ReturnTableValue:=False)
-            Z = oPoint.Z(ReturnTableValue:=False)
+            X = oPoint.X(FromTransformMatrix:=False)
+            Y = oPoint.Y(FromTransformMatrix:=False)
+            Z = oPoint.Z(FromTransformMatrix:=False)
         End If
 
         Dim sX As String = Round(X, 8).ToString("0.########").Replace(",", ".")

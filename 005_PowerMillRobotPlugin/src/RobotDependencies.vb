@@ -57,7 +57,7 @@ Class RobotDependencies
    Shared ReadOnly Property GetCurrentRobotFrameDescriptionImage(ByVal PartPosition As Enumerators.PartPosition, ByVal FrameType As Enumerators.FrameType) As Image
       Get
          Select Case GlobalVariables.Robot.Configuration.RobotManufacturer
-            Case RobotSimulation.emunRobotManufacturer.emunRobotFamatec
+            Case RobotSimulation.emunRobotManufacturer.FAMATEC
                ' Only Floor is tested explicitly; every other PartPosition gets the second picture
                ' pair. Likewise, any FrameType other than Base gets the tool-side picture.
                If PartPosition = Enumerators.PartPosition.Table Then
@@ -101,7 +101,7 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXp
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotDenso
+            Case RobotSimulation.emunRobotManufacturer.DENSO
                If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A2
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
@@ -142,7 +142,7 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpYn
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.emunRobotHP
+            Case RobotSimulation.emunRobotManufacturer.HP
                If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
                   Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn

@@ -340,7 +340,7 @@ Partial Friend Class frmRobotConfiguration
                     Dim oRobotPosition As New RobotSimulationLibrary.PowerMILLSimuPoint(strReadLine, Nothing, Nothing, False)
                     ' Each entry is stored as the joint-position text of the parsed point.
                     ' Selecting an entry later parses that text again.
-                    Me.ListToolChangeSequence.Items.Add(oRobotPosition.JointPositions(Enumerators.PositionType.CurrentPosition))
+                    Me.ListToolChangeSequence.Items.Add(oRobotPosition.JointPositions())
                 End If
             Loop
             objFileReader.Close()
