@@ -15,14 +15,72 @@ Public Class RobotTests
                         Assert.Contains(r.Messages, Function(m) m <> "")
                         Assert.Equal("A", GlobalVariables.oRemote.RobotAxisA1.Address)
                         Assert.Equal("F", GlobalVariables.oRemote.RobotAxisA6.Address)
-                        r.Services.RaiseHostEvent("MachineToolMovement", "A", "10", "B", "20", "C", "-30", "D", "0", "E", "45", "F", "5",
-                                                  "PosX", "1000", "PosY", "0", "PosZ", "1200", "DirI", "1", "DirJ", "0", "DirK", "0",
-                                                  "AuxI", "0", "AuxJ", "0", "AuxK", "-1", "Tool", "1", "Feed", "1000", "MoveType", "1",
-                                                  "ComponentType", "0", "PointGeometry", "0", "CollisionState", "0", "SpindleSpeed", "0", "Time", "0")
-                        r.Pump(800)
+                        r.MoveRobot(10, 20, -30, 0, 45, 5)
                         Assert.Equal(10.0, GlobalVariables.oRemote.RobotAxisA1.Value, 3)
                         Assert.Equal(-30.0, GlobalVariables.oRemote.RobotAxisA3.Value, 3)
                         Assert.Equal(45.0, GlobalVariables.oRemote.RobotAxisA5.Value, 3)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub PositionIsSavedAndOpenedBack()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.MoveRobot(10, 20, -30, 0, 45, 5)
+                        r.FileAnswer = "pos1"
+                        r.Click(GlobalVariables.oRemote.ButSaveCurrentPosition)
+                        Dim saved As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfPositions, "pos1.RobPos")
+                        Assert.True(File.Exists(saved))
+                        Assert.Contains("VALUE=""-30""", File.ReadAllText(saved))
+                        r.MoveRobot(0, 0, 0, 0, 0, 0)
+                        r.FileAnswer = "pos1"
+                        r.Click(GlobalVariables.oRemote.ButOpenExistingPosition)
+                        ' The robot is sent back to the saved axis values.
+                        Assert.Contains(r.Services.CommandLog, Function(l) l.StartsWith("SIMULATE JOG ABS A10 B20 C-30 D0 E45 F5"))
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub AxisValueTypedInTheControlJogsTheAxis()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim box As TextBox = CType(GlobalVariables.oRemote.RobotAxisA2.Controls.Find("TxtValue", True)(0), TextBox)
+                        box.Text = "35"
+                        r.Raise(box, "KeyDown", New KeyEventArgs(Keys.Enter))
+                        Assert.Contains("SIMULATE JOG ABS B35", r.Services.CommandLog)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub ReplayBarStepsThroughARecordedSimulation()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim sim As String = Path.Combine(r.Folder, "tp1.RobSim")
+                        File.WriteAllLines(sim, {"(Software: test)",
+                                                 "A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                                 "A5 B10 C-10 D0 E20 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0.5",
+                                                 "A10 B20 C-20 D0 E40 F0 (900,100,1100,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=1",
+                                                 "(End)"})
+                        ' Loading the robot deactivated the toolpath: the user activates it again.
+                        r.Services.Execute("ACTIVATE TOOLPATH ""tp1""")
+                        r.Pump()
+                        GlobalVariables.oReplayToolBarTP.RefreshToolPathSimulation(False, sim)
+                        r.Pump()
+                        Dim bar As TrackBar = GlobalVariables.oReplayToolBarTP.TrackSimulation
+                        Assert.Equal(2, bar.Maximum)
+                        bar.Value = 2
+                        r.Pump()
+                        Assert.StartsWith("SIMULATE JOG ABS A10 B20 C-20", r.Services.CommandLog.Last(Function(l) l.StartsWith("SIMULATE JOG ABS")))
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub UnloadButtonUnloadsTheRobot()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Assert.NotNull(GlobalVariables.Robot)
+                        r.Click(GlobalVariables.oLibrary.ButUnloadCurrentRobot)
+                        Assert.Null(GlobalVariables.Robot)
                     End Sub, WithRobot:=True)
     End Sub
 
