@@ -135,6 +135,12 @@ Public Class HostForm
         Dim o As Object = p.Instance
         oServices.Log("Load " & ClassName & " from " & AssemblyPath)
 
+        ' The host loads a plug-in only when it holds the licences the plug-in names; the stand-in
+        ' holds none, so a plug-in that names any is refused.
+        If Has(t, "RequiredLicenses") AndAlso CStr(PluginServices.CallMember(o, "RequiredLicenses")) <> "" Then
+            oServices.Log("Licence refused: " & ClassName & " is not loaded")
+            Return
+        End If
         PluginServices.CallMember(o, "PreInitialise", oLocale)
         If Has(t, "PowerMILLVersionSuitable") Then
             Dim v As Integer() = HostVersion()
