@@ -147,7 +147,8 @@ Partial Public Class PluginServices
     ''' lines), PRINT PAR [TERSE] "expr" / PRINT VALUE expr (prints the value), ACTIVATE TYPE "name"
     ''' (raises EntityDeactivated/EntityActivated), DEACTIVATE TYPE, DELETE TYPE "name",
     ''' CREATE TYPE "name", RENAME TYPE "old" "new", PROJECT SAVE [AS "path"], PROJECT CLOSE,
-    ''' PROJECT OPEN "path", SIMULATE TOOLPATH name|; / RECORD ON "file" / RECORD OFF / PLAY, PLUGIN {guid} text (the plug-in's ProcessCommand gets " text"; "*": the first plug-in),
+    ''' PROJECT OPEN "path", EXPORT LEVEL "name" FILE "file", IMPORT TOOLPATH FILE "file" NAME "name",
+    ''' SIMULATE TOOLPATH name|; / RECORD ON "file" / RECORD OFF / PLAY, PLUGIN {guid} text (the plug-in's ProcessCommand gets " text"; "*": the first plug-in),
     ''' EDIT PAR CREATE INT|REAL|STRING 'name', $name = expr (user parameters, Macro.vb).
     ''' Anything else is only recorded. A macro stops at its first line that fails (a missing
     ''' macro, an unknown parameter, a bad expression). Returns what the command prints.
@@ -235,9 +236,7 @@ Partial Public Class PluginServices
                         Log("no " & c.EntityType & " " & name)
                         Return True
                     End If
-                    If c.Active IsNot Nothing AndAlso c.Active IsNot e Then Deactivate(c)
-                    c.Active = e
-                    RaiseHostEvent("EntityActivated", "EntityType", EventTypeName(c), "Name", e.Name)
+                    Activate(c, e)
                 Case "DEACTIVATE"
                     Deactivate(c)
                 Case "CREATE"
@@ -256,6 +255,12 @@ Partial Public Class PluginServices
             End Select
             Return True
         End If
+
+        m = Regex.Match(Line, "^EXPORT\s+LEVEL\s+(""[^""]*""|'[^']*'|\S+)\s+FILE\s+(""[^""]*""|'[^']*'|\S+)", RegexOptions.IgnoreCase)
+        If m.Success Then Return ExportLevel(Project.Unquote(m.Groups(1).Value), Project.Unquote(m.Groups(2).Value))
+
+        m = Regex.Match(Line, "^IMPORT\s+TOOLPATH\s+FILE\s+(""[^""]*""|'[^']*'|\S+)\s+NAME\s+(""[^""]*""|'[^']*'|\S+)", RegexOptions.IgnoreCase)
+        If m.Success Then Return ImportToolpath(Project.Unquote(m.Groups(1).Value), Project.Unquote(m.Groups(2).Value))
 
         m = Regex.Match(Line, "^PROJECT\s+(SAVE|CLOSE|OPEN)(?:\s+AS)?\s*(""[^""]*""|'[^']*'|\S+)?", RegexOptions.IgnoreCase)
         If m.Success Then
@@ -320,6 +325,52 @@ Partial Public Class PluginServices
     ''' <summary>An entity type as events name it: "Toolpath", "Machinetool", "Ncprogram".</summary>
     Private Shared Function EventTypeName(ByVal c As EntityCollection) As String
         Return Char.ToUpperInvariant(c.EntityType(0)) & c.EntityType.Substring(1)
+    End Function
+
+    Private Sub Activate(ByVal c As EntityCollection, ByVal e As Entity)
+        If c.Active IsNot Nothing AndAlso c.Active IsNot e Then Deactivate(c)
+        c.Active = e
+        RaiseHostEvent("EntityActivated", "EntityType", EventTypeName(c), "Name", e.Name)
+    End Sub
+
+    ''' <summary>
+    ''' EXPORT LEVEL "name" FILE "file". The stand-in has no geometry of its own: a level's model
+    ''' geometry is the STL file that its "stl" attribute names in the project file, copied to the
+    ''' file as it is (no workplane transform).
+    ''' </summary>
+    Private Function ExportLevel(ByVal Name As String, ByVal Target As String) As Boolean
+        Dim level As Entity = oProject.Levels(CObj(Name))
+        Dim source As String = Nothing
+        If level Is Nothing OrElse Not level.Attributes.TryGetValue("stl", source) OrElse Not File.Exists(source) Then
+            Log("no model geometry for level " & Name)
+            Return False
+        End If
+        File.Copy(source, Target, True)
+        Log("exported level " & Name & " to " & Target)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' IMPORT TOOLPATH FILE "file" NAME "name": the file becomes a new toolpath of that name (a
+    ''' name already taken gets the first free suffix: name_1, name_2, ...), which is activated.
+    ''' The stand-in draws nothing.
+    ''' </summary>
+    Private Function ImportToolpath(ByVal FileName As String, ByVal Name As String) As Boolean
+        If Not File.Exists(FileName) Then
+            Log("no toolpath file " & FileName)
+            Return False
+        End If
+        Dim c As EntityCollection = oProject.Toolpaths
+        Dim unique As String = Name
+        Dim i As Integer = 0
+        While c(CObj(unique)) IsNot Nothing
+            i += 1
+            unique = Name & "_" & i
+        End While
+        c.Add(unique)
+        RaiseHostEvent("EntityCreated", "EntityType", EventTypeName(c), "Name", unique)
+        Activate(c, c(CObj(unique)))
+        Return True
     End Function
 
     Private Sub Deactivate(ByVal c As EntityCollection)

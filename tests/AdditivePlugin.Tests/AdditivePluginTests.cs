@@ -12,10 +12,8 @@ namespace AdditivePlugin.Tests
 {
     /// <summary>
     /// The plug-in as the host runs it: created by class, initialised with the host stand-in's
-    /// services, and handed each command. The test plays the host where the stand-in has no
-    /// geometry: it writes the model file the host would export and creates the toolpath the host
-    /// would import. The plug-in's token is its GUID, so the stand-in routes the queued
-    /// "PLUGIN token ..." commands back to it.
+    /// services, and handed each command. The plug-in's token is its GUID, so the stand-in routes
+    /// the queued "PLUGIN token ..." commands back to it.
     /// </summary>
     public class AdditivePluginTests : IDisposable
     {
@@ -88,18 +86,10 @@ namespace AdditivePlugin.Tests
         [Fact]
         public void CalculateToolpathRunsThroughTheQueuedCommandsToAnImportedPathFile()
         {
-            _Services.Logged += text =>
-            {
-                Match export = Regex.Match(text, "^DoCommand: EXPORT LEVEL \"Part\" FILE \"(.+)\"$");
-                if (export.Success)
-                {
-                    WriteCube(export.Groups[1].Value, 10, 4);
-                }
-                if (text.StartsWith("DoCommand: IMPORT TOOLPATH FILE"))
-                {
-                    _Project.Toolpaths.Active = _Project.Toolpaths.Add("1");
-                }
-            };
+            // The level's model geometry, as the project file names it (level Part / stl = ...).
+            string model = Path.Combine(_Folder, "cube.stl");
+            WriteCube(model, 10, 4);
+            _Project.Levels["Part"].Attributes["stl"] = model;
 
             Command("SetLevel Part");
             Command("SetBuildstyle Ti64_DED_1mm");
@@ -117,6 +107,7 @@ namespace AdditivePlugin.Tests
             Assert.True(docalculation < import && import < postcalculation);
             Assert.Equal("EDIT TOOLPATH ; POINTPARAMETER 0 SINGLE \"laser_power\" \"Laser power (W)\" \"1000\"", log[postcalculation + 1]);
             Assert.Contains("GRAPHICS UNLOCK", log.Skip(postcalculation));
+            Assert.Equal("1", _Project.Toolpaths.Active.Name);
 
             // The path file: four 1 mm layers of the 10 x 10 x 4 cube, hatched 2.5 mm apart.
             string pathFile = Regex.Match(log[import], "FILE \"(.+?)\"").Groups[1].Value;
