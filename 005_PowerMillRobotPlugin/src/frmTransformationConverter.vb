@@ -61,9 +61,9 @@ Partial Public Class frmTransformationConverter
     ''' </summary>
     Private oTransitionMatrix As Matrix3x3
     ''' <summary>
-    ''' A Boolean field starts out False, so this flag is True only after code sets it. Handlers
-    ''' that test it get False until then.
+    ''' True from creation until Load ends, so the text the designer sets in the input boxes
+    ''' computes nothing before the convention lists are filled.
     ''' </summary>
-    Private IsFormLoading As Boolean
+    Private IsFormLoading As Boolean = True
 
 End Class
