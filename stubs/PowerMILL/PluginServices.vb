@@ -328,7 +328,9 @@ Partial Public Class PluginServices
     End Function
 
     Private Sub Activate(ByVal c As EntityCollection, ByVal e As Entity)
-        If c.Active IsNot Nothing AndAlso c.Active IsNot e Then Deactivate(c)
+        ' Activating the active entity again changes nothing and raises no event.
+        If c.Active Is e Then Return
+        If c.Active IsNot Nothing Then Deactivate(c)
         c.Active = e
         RaiseHostEvent("EntityActivated", "EntityType", EventTypeName(c), "Name", e.Name)
     End Sub

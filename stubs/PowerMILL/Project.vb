@@ -289,7 +289,8 @@ Partial Public Class Project
     End Function
 
     ''' <summary>
-    ''' Answers a parameter expression: entity('type','name').Attribute (an empty name is the
+    ''' Answers a parameter expression: entity('type','name').Attribute (the arguments parted by
+    ''' a comma or a semicolon; an empty name is the
     ''' active entity; Name is the entity's name), entity_exists('type','name') (or of an
     ''' entity(...)), active('type'), projectpath, project_pathname, the project file's parameter lines, else
     ''' an expression of user parameters (Macro.vb). Nothing when none answers.
@@ -299,7 +300,7 @@ Partial Public Class Project
         Dim v As String = Nothing
         If Parameters.TryGetValue(ex, v) Then Return v
 
-        Dim m As Match = Regex.Match(ex, "^entity\(\s*'(\w+)'\s*,\s*'([^']*)'\s*\)(?:\.(\w+))?$", RegexOptions.IgnoreCase)
+        Dim m As Match = Regex.Match(ex, "^entity\(\s*'(\w+)'\s*[,;]\s*'([^']*)'\s*\)(?:\.(\w+))?$", RegexOptions.IgnoreCase)
         If m.Success Then
             Dim e As Entity = FindEntity(m.Groups(1).Value, m.Groups(2).Value)
             If e Is Nothing Then Return Nothing
@@ -308,7 +309,7 @@ Partial Public Class Project
             If e.Attributes.TryGetValue(attr, v) Then Return v
             Return Nothing
         End If
-        m = Regex.Match(ex, "^entity_exists\(\s*(?:entity\(\s*)?'(\w+)'\s*,\s*'([^']*)'\s*\)?\s*\)$", RegexOptions.IgnoreCase)
+        m = Regex.Match(ex, "^entity_exists\(\s*(?:entity\(\s*)?'(\w+)'\s*[,;]\s*'([^']*)'\s*\)?\s*\)$", RegexOptions.IgnoreCase)
         If m.Success Then Return If(FindEntity(m.Groups(1).Value, m.Groups(2).Value) Is Nothing, "0", "1")
         m = Regex.Match(ex, "^active\(\s*'?(\w+)'?\s*\)$", RegexOptions.IgnoreCase)
         If m.Success Then

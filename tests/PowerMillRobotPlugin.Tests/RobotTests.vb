@@ -10,9 +10,8 @@ Public Class RobotTests
     ''' accepts) and raise no EntityActivated for the entity already active (the plug-in activates
     ''' its machine tool while loading it); until it does, these wait.
     ''' </summary>
-    Private Const NeedsHost As String = "host stand-in: entity('type';'name') and ACTIVATE of the active entity"
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub ActiveMachineToolLoadsTheRobot_MovementEventMovesItsAxes()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
@@ -29,7 +28,7 @@ Public Class RobotTests
                     End Sub, WithRobot:=True)
     End Sub
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub PositionIsSavedAndOpenedBack()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
@@ -47,7 +46,7 @@ Public Class RobotTests
                     End Sub, WithRobot:=True)
     End Sub
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub AxisValueTypedInTheControlJogsTheAxis()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
@@ -58,7 +57,7 @@ Public Class RobotTests
                     End Sub, WithRobot:=True)
     End Sub
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub ReplayBarStepsThroughARecordedSimulation()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
@@ -81,7 +80,7 @@ Public Class RobotTests
                     End Sub, WithRobot:=True)
     End Sub
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub UnloadButtonUnloadsTheRobot()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
