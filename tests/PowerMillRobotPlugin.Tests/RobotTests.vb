@@ -5,12 +5,6 @@ Imports PowerMillRobotPlugin
 ''' </summary>
 Public Class RobotTests
 
-    ''' <summary>
-    ''' The host stand-in must answer entity('type';'name') (the plug-in's spelling, which the host
-    ''' accepts) and raise no EntityActivated for the entity already active (the plug-in activates
-    ''' its machine tool while loading it); until it does, these wait.
-    ''' </summary>
-
     <Fact>
     Public Sub ActiveMachineToolLoadsTheRobot_MovementEventMovesItsAxes()
         HostRun.Run(Sub(r)
