@@ -56,6 +56,11 @@ Partial Friend Class frmOptions
         PublicFunctions.OpenHelpFolder()
     End Sub
 
+    Private Sub ButAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButAbout.Click
+        oAbout = New frmAbout
+        oAbout.Show(Me)
+    End Sub
+
     Private Sub ButOutputDirUserDefined_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOutputDirUserDefined.Click
         Dim oFolderBrowserDialog As New FolderBrowserDialog
 

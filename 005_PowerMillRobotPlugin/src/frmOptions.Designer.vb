@@ -189,5 +189,5 @@ Partial Class frmOptions
     Friend WithEvents RadJogHomeSpeed2 As RadioButton
     Friend WithEvents RadJogHomeSpeed1 As RadioButton
     Friend WithEvents LabJogHome As Label
-    Public oToolTip As ToolTip
+    Public oToolTip As New ToolTip
 End Class

@@ -684,6 +684,16 @@ Friend Class usrPRIRobotCell
         PublicFunctions.DisplayOptionsForm(Nothing)
     End Sub
 
+    Private Sub MenuAbout_Click(sender As Object, e As EventArgs) Handles MenuAbout.Click
+        oAbout = New frmAbout
+        oAbout.Show(Me)
+    End Sub
+
+    Private Sub MenuLicenseCheck_Click(sender As Object, e As EventArgs) Handles MenuLicenseCheck.Click
+        Dim oForm As New frmLicenseCheck
+        oForm.ShowDialog(Me)
+    End Sub
+
     Private Sub ButSimulationSafety_Click(sender As Object, e As EventArgs) Handles ButSimulationSafety.Click
         PublicFunctions.DisplaySimulationSafetyForm()
     End Sub

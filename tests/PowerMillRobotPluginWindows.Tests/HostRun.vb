@@ -1,0 +1,204 @@
+Imports System.Threading
+Imports PowerMILL
+Imports PowerMILLHost
+
+''' <summary>
+''' Starts the host stand-in with the robot plug-in, on its own UI thread, on a project made in a
+''' temp folder. The plug-in's user data (Application.cfg, ...) go to that folder too.
+''' </summary>
+Public Class HostRun
+    Public Property Folder As String
+    Public Property Services As PluginServices
+    Public Property Host As HostForm
+    Public Property Messages As New List(Of String)
+    ''' <summary>Exceptions thrown in the plug-in's event handlers (the host's message loop catches them).</summary>
+    Public Property Errors As New List(Of Exception)
+    ''' <summary>The file name the next file dialog of the plug-in is answered with.</summary>
+    Public Property FileAnswer As String
+    ''' <summary>What the user does in the next modal window the plug-in opens (instead of closing it).</summary>
+    Public Property OnModal As Action(Of Form)
+    Private Handled As Form
+
+    Public Shared ReadOnly PluginPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerMillRobotPlugin.dll")
+
+    ''' <summary>With WithRobot, the project's active machine tool is the library's sample six-axis
+    ''' robot (copied to the temp folder), and the project answers the axis and tool position
+    ''' parameters the host would compute.</summary>
+    Public Property WithRobot As Boolean
+
+    Public Shared Sub Run(ByVal Action As Action(Of HostRun), Optional ByVal WithRobot As Boolean = False)
+        Dim failure As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Dim r As New HostRun With {.WithRobot = WithRobot}
+                                Try
+                                    r.Start()
+                                    Action(r)
+                                Catch ex As Exception
+                                    failure = ex
+                                    For Each e As Exception In r.Errors
+                                        Console.WriteLine("Handler error: " & e.ToString())
+                                    Next
+                                Finally
+                                    r.Stop()
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        t.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
+    End Sub
+
+    Private Sub Start()
+        Folder = Path.Combine(Path.GetTempPath(), "robot-test-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(Folder, "project"))
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Folder, "data"))
+        File.WriteAllText(Path.Combine(Folder, "project.txt"),
+            "project " & Path.Combine(Folder, "project") & vbLf &
+            "parameter version = 2027.0.0" & vbLf &
+            "parameter codebase = 12000" & vbLf &
+            "parameter powermill.Status.Dialog.Message = 1" & vbLf &
+            "parameter powermill.Status.Dialog.Error = 1" & vbLf &
+            "information CollisionDetectionOn = 0" & vbLf &
+            "toolpath tp1 active" & vbLf)
+        If WithRobot Then
+            Directory.CreateDirectory(Path.Combine(Folder, "robot"))
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "Robots", "Generic", "SixAxis", "SixAxis.mtd"), Path.Combine(Folder, "robot", "SixAxis.mtd"))
+            Dim robot As New Text.StringBuilder
+            robot.Append("parameter Units = Metric" & vbLf)
+            robot.Append("machinetool SixAxis active" & vbLf)
+            robot.Append("  PathName = " & Path.Combine(Folder, "robot", "SixAxis.mtd") & vbLf)
+            robot.Append("  Post = SimPost.1" & vbLf)
+            For Each a As String In {"A", "B", "C", "D", "E", "F"}
+                robot.Append("parameter machine()." & a & " = 0" & vbLf)
+            Next
+            For Each v As KeyValuePair(Of String, Double()) In New Dictionary(Of String, Double()) From {
+                    {"tool_tip_position()", {1075, 0, 1250}}, {"gauge_face_position()", {1075, 0, 1250}},
+                    {"tool_axis_direction()", {1, 0, 0}}, {"orientation_vector_direction()", {0, 0, -1}}}
+                For i As Integer = 0 To 2
+                    robot.Append("parameter " & v.Key & "[" & i & "] = " & v.Value(i).ToString(Globalization.CultureInfo.InvariantCulture) & vbLf)
+                Next
+            Next
+            File.AppendAllText(Path.Combine(Folder, "project.txt"), robot.ToString())
+        End If
+        Services = New PluginServices(Project.Load(Path.Combine(Folder, "project.txt")))
+        AddHandler Application.ThreadException, Sub(sender, e) Errors.Add(e.Exception)
+        Host = New HostForm(Services, "en")
+        Host.Show()
+        ' Message boxes are answered: their text is kept.
+        Dim closer As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If f IsNot Host AndAlso f.Modal AndAlso f IsNot Handled Then
+                                            Messages.Add(f.Text)
+                                            If OnModal IsNot Nothing AndAlso Handled Is Nothing Then
+                                                ' The test works in the modal window, which then closes itself.
+                                                Handled = f
+                                                Dim act As Action(Of Form) = OnModal
+                                                OnModal = Nothing
+                                                Dim shownBy As DateTime = DateTime.Now.AddSeconds(3)
+                                                While Not f.Visible AndAlso DateTime.Now < shownBy
+                                                    Pump(50)
+                                                End While
+                                                act(f)
+                                                Handled = Nothing
+                                                Continue For
+                                            End If
+                                            If FileAnswer IsNot Nothing AndAlso f.GetType().Name = "frmGetFileSave" Then
+                                                ' The user types the name and saves.
+                                                f.Controls.Find("TxtName", True)(0).Text = FileAnswer
+                                                FileAnswer = Nothing
+                                                CType(f.Controls.Find("ButSave", True)(0), Button).PerformClick()
+                                            ElseIf FileAnswer IsNot Nothing AndAlso f.GetType().Name = "frmGetFileOpen" Then
+                                                ' The user picks the file in the list and opens it.
+                                                Dim list As ListView = CType(f.Controls.Find("ListFile", True)(0), ListView)
+                                                Dim item As ListViewItem = list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = FileAnswer)
+                                                item.Selected = True
+                                                FileAnswer = Nothing
+                                                CType(f.Controls.Find("ButOpen", True)(0), Button).PerformClick()
+                                            Else
+                                                f.Close()
+                                            End If
+                                        End If
+                                    Next
+                                End Sub
+        closer.Start()
+        Host.LoadPlugin(PluginPath, "PowerMillRobotPlugin.PowerMILLPlugIn")
+        Pump()
+    End Sub
+
+    Private Sub [Stop]()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Close()
+        Next
+        Try
+            Directory.Delete(Folder, True)
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>Lets queued window messages and host events run.</summary>
+    Public Sub Pump(Optional ByVal Milliseconds As Integer = 300)
+        Dim until As DateTime = DateTime.Now.AddMilliseconds(Milliseconds)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop While DateTime.Now < until
+    End Sub
+
+    ''' <summary>A line typed into the host's command box for the plug-in.</summary>
+    Public Sub Command(ByVal Line As String)
+        Services.Execute("PLUGIN * " & Line)
+        Pump()
+    End Sub
+
+    ''' <summary>Raises a control's event the way a user's action does (KeyDown, MouseDown, ...).</summary>
+    Public Sub Raise(ByVal Target As Control, ByVal EventName As String, ByVal Args As EventArgs)
+        Target.GetType().GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
+        Pump()
+    End Sub
+
+    ''' <summary>Types a value into a field the way the user does.</summary>
+    Public Sub Type(ByVal Field As Control, ByVal Text As String)
+        Field.Focus()
+        Field.Text = Text
+        Pump(50)
+    End Sub
+
+    ''' <summary>Clicks a button the way the user does: its tab page brought to the front first.</summary>
+    Public Sub Click(ByVal Target As Button)
+        Dim c As Control = Target
+        While c IsNot Nothing
+            If TypeOf c Is TabPage AndAlso TypeOf c.Parent Is TabControl Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        End While
+        Pump(100)
+        Target.PerformClick()
+        Pump()
+    End Sub
+
+    ''' <summary>The host's robot position event for the six axis values.</summary>
+    Public Sub MoveRobot(ByVal ParamArray Values As Double())
+        Dim fields As New List(Of String)
+        For i As Integer = 0 To 5
+            fields.AddRange({"ABCDEF".Substring(i, 1), Values(i).ToString(Globalization.CultureInfo.InvariantCulture)})
+        Next
+        fields.AddRange({"PosX", "1000", "PosY", "0", "PosZ", "1200", "DirI", "1", "DirJ", "0", "DirK", "0", "AuxI", "0", "AuxJ", "0", "AuxK", "-1",
+                         "Tool", "1", "Feed", "1000", "MoveType", "1", "ComponentType", "0", "PointGeometry", "0", "CollisionState", "0", "SpindleSpeed", "0", "Time", "0"})
+        Services.RaiseHostEvent("MachineToolMovement", fields.ToArray())
+        Pump(800)
+    End Sub
+
+    ''' <summary>The plug-in's controls shown in the host window, by their class name.</summary>
+    Public Function Shown(ByVal TypeName As String) As Control
+        Dim todo As New Stack(Of Control)
+        todo.Push(Host)
+        While todo.Count > 0
+            Dim c As Control = todo.Pop()
+            If c.GetType().Name = TypeName Then Return c
+            For Each child As Control In c.Controls
+                todo.Push(child)
+            Next
+        End While
+        Return Nothing
+    End Function
+End Class
