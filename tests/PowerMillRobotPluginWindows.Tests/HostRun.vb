@@ -25,11 +25,13 @@ Public Class HostRun
     ''' robot (copied to the temp folder), and the project answers the axis and tool position
     ''' parameters the host would compute.</summary>
     Public Property WithRobot As Boolean
+    ''' <summary>More lines of the host project file (entities, parameters) a test needs.</summary>
+    Public Property ProjectLines As String
 
-    Public Shared Sub Run(ByVal Action As Action(Of HostRun), Optional ByVal WithRobot As Boolean = False)
+    Public Shared Sub Run(ByVal Action As Action(Of HostRun), Optional ByVal WithRobot As Boolean = False, Optional ByVal ProjectLines As String = Nothing)
         Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
-                                Dim r As New HostRun With {.WithRobot = WithRobot}
+                                Dim r As New HostRun With {.WithRobot = WithRobot, .ProjectLines = ProjectLines}
                                 Try
                                     r.Start()
                                     Action(r)
@@ -80,6 +82,7 @@ Public Class HostRun
             Next
             File.AppendAllText(Path.Combine(Folder, "project.txt"), robot.ToString())
         End If
+        If ProjectLines IsNot Nothing Then File.AppendAllText(Path.Combine(Folder, "project.txt"), ProjectLines)
         Services = New PluginServices(Project.Load(Path.Combine(Folder, "project.txt")))
         AddHandler Application.ThreadException, Sub(sender, e) Errors.Add(e.Exception)
         Host = New HostForm(Services, "en")
