@@ -199,10 +199,15 @@ Partial Friend Class PowerMillRobot
         End Sub
 
         ''' <summary>
-        ''' The robot's home position as a point of type Home.
+        ''' The robot's home position as a point of type Home, with the tool position and axes that the
+        ''' host computes there (the transitions are linearized in space): the robot goes home, the
+        ''' position is read, and the robot goes back where it was.
         ''' </summary>
         Public Shared Function GetCurrentHomePoint() As PowerMILLSimuPoint
-            Dim oHome As New PowerMILLSimuPoint(New AxisSet(GlobalVariables.Robot.HomePosition).ToString, Nothing, Nothing, False)
+            Dim oPrevious As PowerMILLSimuPoint = PowerMILLFun.GetCurrentPowerMILLRobotPosition(True)
+            PowerMILLFun.GoToArticularPosition(GlobalVariables.Robot.HomePosition)
+            Dim oHome As PowerMILLSimuPoint = PowerMILLFun.GetCurrentPowerMILLRobotPosition(True)
+            PowerMILLFun.GoToArticularPosition(oPrevious)
             oHome.PointType = PowerMILLSimuPoint.enumPointType.Home
             Return oHome
         End Function

@@ -80,7 +80,9 @@ Public Class HostRun
         AddHandler closer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                         If f IsNot Host AndAlso f.Modal Then
-                                            Messages.Add(f.Text)
+                                            ' Mono's message box keeps its text in a field.
+                                            Dim text As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                            Messages.Add(f.Text & If(text Is Nothing, "", ": " & CStr(text.GetValue(f))))
                                             If FileAnswer IsNot Nothing AndAlso f.GetType().Name = "frmGetFileSave" Then
                                                 ' The user types the name and saves.
                                                 f.Controls.Find("TxtName", True)(0).Text = FileAnswer

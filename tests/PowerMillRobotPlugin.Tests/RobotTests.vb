@@ -82,6 +82,33 @@ Public Class RobotTests
     End Sub
 
     <Fact(Skip:=NeedsHost)>
+    Public Sub ProgramOfASimulationIsWrittenThroughThePostProcessor()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim sim As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, "tp1.RobSim")
+                        Directory.CreateDirectory(GlobalVariables.oAppConfig.LibraryOfSimulations)
+                        File.WriteAllLines(sim, {"(Software: test)",
+                                                 "A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                                 "A5 B10 C-10 D0 E20 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0.5",
+                                                 "(End)"})
+                        Dim post As usrPRIPost = GlobalVariables.oPRIPost
+                        post.MenuAddAllSimulations.PerformClick()
+                        r.Pump()
+                        ' The user clicks into the name box (its hint goes) and types the name.
+                        r.Raise(post.TxtName, "GotFocus", EventArgs.Empty)
+                        post.TxtName.Text = "prog1"
+                        r.Click(post.ButNCProgramWrite)
+                        r.Pump(1500)
+                        ' The sample post-processor writes the main program, which calls the toolpath's, in a
+                        ' subfolder named after the program.
+                        Dim written As String() = Directory.GetFiles(GlobalVariables.oAppConfig.LibraryOfOutputFiles, "*.src", SearchOption.AllDirectories)
+                        Assert.True(written.Length = 2, String.Join(" | ", r.Messages) & " / " & post.LabWarning.Text)
+                        Assert.Contains("tp1()", File.ReadAllText(written.Single(Function(f) f.EndsWith("prog1.src"))))
+                        Assert.Contains("LIN {X 1000.00,Y 50.00,Z 1200.00", File.ReadAllText(written.Single(Function(f) f.EndsWith("tp1.src"))))
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact(Skip:=NeedsHost)>
     Public Sub UnloadButtonUnloadsTheRobot()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
