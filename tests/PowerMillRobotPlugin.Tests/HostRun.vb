@@ -21,10 +21,16 @@ Public Class HostRun
     ''' parameters the host would compute.</summary>
     Public Property WithRobot As Boolean
 
-    Public Shared Sub Run(ByVal Action As Action(Of HostRun), Optional ByVal WithRobot As Boolean = False)
+    ''' <summary>With WithAnalysis, the simulation analysis plug-in (015) is loaded beside it, and the
+    ''' host lists it among its plug-ins.</summary>
+    Public Property WithAnalysis As Boolean
+
+    Public Shared ReadOnly AnalysisPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerMillSimulationAnalysisPlugIn.dll")
+
+    Public Shared Sub Run(ByVal Action As Action(Of HostRun), Optional ByVal WithRobot As Boolean = False, Optional ByVal WithAnalysis As Boolean = False)
         Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
-                                Dim r As New HostRun With {.WithRobot = WithRobot}
+                                Dim r As New HostRun With {.WithRobot = WithRobot, .WithAnalysis = WithAnalysis}
                                 Try
                                     r.Start()
                                     Action(r)
@@ -72,6 +78,11 @@ Public Class HostRun
             Next
             File.AppendAllText(Path.Combine(Folder, "project.txt"), robot.ToString())
         End If
+        If WithAnalysis Then
+            File.AppendAllText(Path.Combine(Folder, "project.txt"),
+                "information PluginInformation = <Plugins><Plugin><Guid>{6F69BD81-0AB0-4F66-AB2D-6291CC0BCCE0}</Guid><Name>Simulation Analysis</Name>" &
+                "<Version>2.2.12</Version><Status>Enabled</Status><Path>" & AnalysisPath & "</Path></Plugin></Plugins>" & vbLf)
+        End If
         Services = New PluginServices(Project.Load(Path.Combine(Folder, "project.txt")))
         Host = New HostForm(Services, "en")
         Host.Show()
@@ -103,6 +114,7 @@ Public Class HostRun
                                 End Sub
         closer.Start()
         Host.LoadPlugin(PluginPath, "PowerMillRobotPlugin.PowerMILLPlugIn")
+        If WithAnalysis Then Host.LoadPlugin(AnalysisPath, "PowerMillSimulationAnalysisPlugIn.PowerMILLPlugIn")
         Pump()
     End Sub
 

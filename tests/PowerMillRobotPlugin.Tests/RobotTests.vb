@@ -109,6 +109,28 @@ Public Class RobotTests
     End Sub
 
     <Fact(Skip:=NeedsHost)>
+    Public Sub ReplayedSimulationGoesToTheAnalysisPlugin()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim sim As String = Path.Combine(r.Folder, "tp1.RobSim")
+                        File.WriteAllLines(sim, {"(Software: test)",
+                                                 "A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                                 "A5 B10 C-10 D0 E20 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0.5",
+                                                 "(End)"})
+                        r.Services.Execute("ACTIVATE TOOLPATH " & Chr(34) & "tp1" & Chr(34))
+                        r.Pump()
+                        GlobalVariables.oReplayToolBarTP.RefreshToolPathSimulation(False, sim)
+                        r.Pump(1000)
+                        ' The host handed the file to the analysis plug-in, which loaded it.
+                        Dim analysis As Type = Type.GetType("PowerMillSimulationAnalysisPlugIn.VarPublic, PowerMillSimulationAnalysisPlugIn")
+                        Assert.Equal(sim, CStr(analysis.GetField("CurrentRobSimFileRecorded").GetValue(Nothing)))
+                        GlobalVariables.oReplayToolBarTP.TrackSimulation.Value = 1
+                        r.Pump()
+                        Assert.Contains(r.Services.CommandLog, Function(l) l.EndsWith(" GotoPosition=1"))
+                    End Sub, WithRobot:=True, WithAnalysis:=True)
+    End Sub
+
+    <Fact(Skip:=NeedsHost)>
     Public Sub UnloadButtonUnloadsTheRobot()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
