@@ -13,6 +13,8 @@ Public Class HostRun
     Public Property Messages As New List(Of String)
     ''' <summary>The file name the next file dialog of the plug-in is answered with.</summary>
     Public Property FileAnswer As String
+    ''' <summary>What the user does in the next modal window of the plug-in (instead of closing it).</summary>
+    Public Property DialogAnswer As Action(Of Form)
 
     Public Shared ReadOnly PluginPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerMillRobotPlugin.dll")
 
@@ -94,7 +96,11 @@ Public Class HostRun
                                             ' Mono's message box keeps its text in a field.
                                             Dim text As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                             Messages.Add(f.Text & If(text Is Nothing, "", ": " & CStr(text.GetValue(f))))
-                                            If FileAnswer IsNot Nothing AndAlso f.GetType().Name = "frmGetFileSave" Then
+                                            If DialogAnswer IsNot Nothing Then
+                                                Dim answer As Action(Of Form) = DialogAnswer
+                                                DialogAnswer = Nothing
+                                                answer(f)
+                                            ElseIf FileAnswer IsNot Nothing AndAlso f.GetType().Name = "frmGetFileSave" Then
                                                 ' The user types the name and saves.
                                                 f.Controls.Find("TxtName", True)(0).Text = FileAnswer
                                                 FileAnswer = Nothing
