@@ -59,7 +59,11 @@ Public Class HostRun
             "parameter powermill.Status.Dialog.Message = 1" & vbLf &
             "parameter powermill.Status.Dialog.Error = 1" & vbLf &
             "information CollisionDetectionOn = 0" & vbLf &
-            "toolpath tp1 active" & vbLf)
+            "toolpath tp1 active" & vbLf &
+            "  ID = 11" & vbLf &
+            "  simulation = " & Path.Combine(Folder, "tp1.points") & vbLf &
+            "parameter computed = 1" & vbLf &
+            "parameter size(simulation_issues()) = 0" & vbLf)
         If WithRobot Then
             Directory.CreateDirectory(Path.Combine(Folder, "robot"))
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "Robots", "Generic", "SixAxis", "SixAxis.mtd"), Path.Combine(Folder, "robot", "SixAxis.mtd"))

@@ -131,6 +131,28 @@ Public Class RobotTests
     End Sub
 
     <Fact(Skip:=NeedsHost)>
+    Public Sub AttachedToolpathIsPlayedRecordedAndSavedAsASimulation()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        ' What the host plays for the toolpath (its project file names this file).
+                        File.WriteAllLines(Path.Combine(r.Folder, "tp1.points"),
+                                           {"A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                            "A5 B10 C-10 D0 E20 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0.5"})
+                        r.Services.Execute("ACTIVATE TOOLPATH " & Chr(34) & "tp1" & Chr(34))
+                        r.Pump()
+                        Dim remote As usrPRIRemote = GlobalVariables.oRemote
+                        r.Click(remote.ButSimulationAttach)
+                        r.Click(remote.ButPlay)
+                        r.FileAnswer = "tp1"
+                        r.Click(remote.ButRecordPreviousMoves)
+                        Dim saved As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, "tp1.RobSim")
+                        Assert.True(File.Exists(saved), String.Join(" | ", r.Messages))
+                        Assert.Contains("A5 B10 C-10", File.ReadAllText(saved))
+                        Assert.Contains("tp1", GlobalVariables.oPRIProject.ToolpathSimulationMap.GetToolpathSimulationList("tp1"))
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact(Skip:=NeedsHost)>
     Public Sub UnloadButtonUnloadsTheRobot()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
