@@ -29,10 +29,13 @@ Public Class HostRun
 
     Public Shared ReadOnly AnalysisPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerMillSimulationAnalysisPlugIn.dll")
 
-    Public Shared Sub Run(ByVal Action As Action(Of HostRun), Optional ByVal WithRobot As Boolean = False, Optional ByVal WithAnalysis As Boolean = False)
+    ''' <summary>More lines of the host's project file (entities, parameters).</summary>
+    Public Property ProjectLines As String = ""
+
+    Public Shared Sub Run(ByVal Action As Action(Of HostRun), Optional ByVal WithRobot As Boolean = False, Optional ByVal WithAnalysis As Boolean = False, Optional ByVal ProjectLines As String = "")
         Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
-                                Dim r As New HostRun With {.WithRobot = WithRobot, .WithAnalysis = WithAnalysis}
+                                Dim r As New HostRun With {.WithRobot = WithRobot, .WithAnalysis = WithAnalysis, .ProjectLines = ProjectLines}
                                 Try
                                     r.Start()
                                     Action(r)
@@ -84,6 +87,7 @@ Public Class HostRun
             Next
             File.AppendAllText(Path.Combine(Folder, "project.txt"), robot.ToString())
         End If
+        File.AppendAllText(Path.Combine(Folder, "project.txt"), ProjectLines)
         If WithAnalysis Then
             File.AppendAllText(Path.Combine(Folder, "project.txt"),
                 "information PluginInformation = <Plugins><Plugin><Guid>{6F69BD81-0AB0-4F66-AB2D-6291CC0BCCE0}</Guid><Name>Simulation Analysis</Name>" &

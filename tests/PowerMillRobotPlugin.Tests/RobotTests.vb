@@ -153,6 +153,51 @@ Public Class RobotTests
     End Sub
 
     <Fact(Skip:=NeedsHost)>
+    Public Sub CellConfiguratorSavesANewCellInTheRobotsConfiguration()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.DialogAnswer = Sub(f)
+                                             CType(f.Controls.Find("RadNew", True)(0), RadioButton).Checked = True
+                                             f.Controls.Find("TxtRobotName", True)(0).Text = "Cell2"
+                                             CType(f.Controls.Find("ChkHeadAttachPoint", True)(0), CheckBox).Checked = True
+                                             f.Controls.Find("TxtHeadAttachPointX", True)(0).Text = "12,5"
+                                             CType(f.Controls.Find("ButSave", True)(0), Button).PerformClick()
+                                             f.Close()
+                                         End Sub
+                        r.Click(GlobalVariables.oRobotCell.ButOpenRobotCellConfig)
+                        r.Pump()
+                        Dim config As New Xml.XmlDocument
+                        config.Load(Path.Combine(r.Folder, "robot", "SixAxis.RobConfig"))
+                        Dim cell As Xml.XmlNode = config.SelectSingleNode("/Config/Setups/Setup[@Name='Cell2']")
+                        Assert.NotNull(cell)
+                        Assert.Equal("12.5", cell.SelectSingleNode("head_attach_point/@X").Value)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact(Skip:=NeedsHost)>
+    Public Sub CellOriginIsChosen_RTCPIsSwitchedOn()
+        ' The workplane wp1, 100 mm along X.
+        Dim workplane As New Text.StringBuilder("workplane wp1" & vbLf)
+        For Each v As String() In {({"Origin", "100", "0", "0"}), ({"XAxis", "1", "0", "0"}), ({"YAxis", "0", "1", "0"}), ({"ZAxis", "0", "0", "1"})}
+            For i As Integer = 0 To 2
+                workplane.Append("parameter entity('workplane';'wp1')." & v(0) & "." & "XYZ".Chars(i) & " = " & v(i + 1) & vbLf)
+            Next
+        Next
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim cell As usrPRIRobotCell = GlobalVariables.oRobotCell
+                        cell.RefreshCellOriginWorkplaneList()
+                        cell.CboRobotOrigin.SelectedItem = "wp1"
+                        r.Pump()
+                        Assert.Contains("ACTIVATE Workplane 'wp1'", r.Services.CommandLog)
+                        Assert.Equal(100.0, PowerMillRobot.GlobalProperties.CellOriginWorkplaneMatrix.Origin.X, 6)
+                        cell.ChkOnOffRTCP.Checked = True
+                        r.Pump()
+                        Assert.Equal("SIMULATE JOG RTCP FULL", r.Services.CommandLog.Last(Function(l) l.StartsWith("SIMULATE JOG RTCP")))
+                    End Sub, WithRobot:=True, ProjectLines:=workplane.ToString())
+    End Sub
+
+    <Fact(Skip:=NeedsHost)>
     Public Sub UnloadButtonUnloadsTheRobot()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
