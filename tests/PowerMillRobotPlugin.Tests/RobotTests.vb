@@ -5,14 +5,7 @@ Imports PowerMillRobotPlugin
 ''' </summary>
 Public Class RobotTests
 
-    ''' <summary>
-    ''' The host stand-in must answer entity('type';'name') (the plug-in's spelling, which the host
-    ''' accepts) and raise no EntityActivated for the entity already active (the plug-in activates
-    ''' its machine tool while loading it); until it does, these wait.
-    ''' </summary>
-    Private Const NeedsHost As String = "host stand-in: entity('type';'name') and ACTIVATE of the active entity"
-
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub ActiveMachineToolLoadsTheRobot_MovementEventMovesItsAxes()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
@@ -29,7 +22,7 @@ Public Class RobotTests
                     End Sub, WithRobot:=True)
     End Sub
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub PositionIsSavedAndOpenedBack()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
@@ -47,7 +40,7 @@ Public Class RobotTests
                     End Sub, WithRobot:=True)
     End Sub
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub AxisValueTypedInTheControlJogsTheAxis()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
@@ -58,7 +51,7 @@ Public Class RobotTests
                     End Sub, WithRobot:=True)
     End Sub
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub ReplayBarStepsThroughARecordedSimulation()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
@@ -81,7 +74,7 @@ Public Class RobotTests
                     End Sub, WithRobot:=True)
     End Sub
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub ProgramOfASimulationIsWrittenThroughThePostProcessor()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
@@ -108,7 +101,7 @@ Public Class RobotTests
                     End Sub, WithRobot:=True)
     End Sub
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub ReplayedSimulationGoesToTheAnalysisPlugin()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
@@ -130,7 +123,7 @@ Public Class RobotTests
                     End Sub, WithRobot:=True, WithAnalysis:=True)
     End Sub
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub AttachedToolpathIsPlayedRecordedAndSavedAsASimulation()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
@@ -152,7 +145,7 @@ Public Class RobotTests
                     End Sub, WithRobot:=True)
     End Sub
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub CellConfiguratorSavesANewCellInTheRobotsConfiguration()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
@@ -174,7 +167,7 @@ Public Class RobotTests
                     End Sub, WithRobot:=True)
     End Sub
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub CellOriginIsChosen_RTCPIsSwitchedOn()
         ' The workplane wp1, 100 mm along X.
         Dim workplane As New Text.StringBuilder("workplane wp1" & vbLf)
@@ -197,7 +190,7 @@ Public Class RobotTests
                     End Sub, WithRobot:=True, ProjectLines:=workplane.ToString())
     End Sub
 
-    <Fact(Skip:=NeedsHost)>
+    <Fact>
     Public Sub UnloadButtonUnloadsTheRobot()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
