@@ -199,10 +199,15 @@ Partial Friend Class PowerMillRobot
         End Sub
 
         ''' <summary>
-        ''' The robot's home position as a point of type Home.
+        ''' The robot's home position as a point of type Home. Its tool position is the host's: the
+        ''' robot is jogged to its home, read and jogged back.
         ''' </summary>
         Public Shared Function GetCurrentHomePoint() As PowerMILLSimuPoint
-            Dim oHome As New PowerMILLSimuPoint(New AxisSet(GlobalVariables.Robot.HomePosition).ToString, Nothing, Nothing, False)
+            Dim oCurrent As PowerMILLSimuPoint = PowerMILLFun.GetCurrentPowerMILLRobotPosition(True)
+            PowerMILLFun.GoToArticularPosition(GlobalVariables.Robot.HomePosition)
+            Dim sAtHome As String = PowerMILLFun.GetCurrentPowerMILLRobotPosition(True).TextLine
+            PowerMILLFun.GoToArticularPosition(oCurrent)
+            Dim oHome As New PowerMILLSimuPoint(New AxisSet(GlobalVariables.Robot.HomePosition).ToString & " " & sAtHome.Substring(sAtHome.IndexOf("("c)), Nothing, Nothing, False)
             oHome.PointType = PowerMILLSimuPoint.enumPointType.Home
             Return oHome
         End Function

@@ -300,7 +300,7 @@ Partial Public Class Project
         Dim v As String = Nothing
         If Parameters.TryGetValue(ex, v) Then Return v
 
-        Dim m As Match = Regex.Match(ex, "^entity\(\s*'(\w+)'\s*[,;]\s*'([^']*)'\s*\)(?:\.(\w+))?$", RegexOptions.IgnoreCase)
+        Dim m As Match = Regex.Match(ex, "^entity\(\s*'(\w+)'\s*[,;]\s*'([^']*)'\s*\)(?:\.([\w.]+))?$", RegexOptions.IgnoreCase)
         If m.Success Then
             Dim e As Entity = FindEntity(m.Groups(1).Value, m.Groups(2).Value)
             If e Is Nothing Then Return Nothing

@@ -1,0 +1,84 @@
+Imports PowerMillRobotPlugin
+
+''' <summary>
+''' The Robot Program pane: a program built from the host's toolpath simulations, home moves and
+''' user commands, written through the robot's post-processor.
+''' </summary>
+Public Class ProgramTests
+
+    ''' <summary>The robot's own post-processor (beside its .mtd): the library's sample, with user
+    ''' commands allowed and printed in the main program.</summary>
+    Private Shared Sub WriteRobotPostProcessor(ByVal r As HostRun)
+        Dim sample As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "PostProcessors", "Sample.PRIPost"))
+        File.WriteAllText(Path.Combine(r.Folder, "robot", "SixAxis.PRIPost"),
+                          sample.Replace("<UserDefinedAction Enabled=""False"" />", "<UserDefinedAction Enabled=""True"" />").Replace("Type=""Main""", "Type=""Main"" IncludeUserDefinedAction=""True""").
+                          Replace("</SubProgramCallSingle>", "</SubProgramCallSingle>" &
+                                  "<SubProgramCallFirst FileType=""Home"" Enabled=""True"">PTP !Program.Name!</SubProgramCallFirst>" &
+                                  "<SubProgramCallLast FileType=""Toolpath"" Enabled=""True"">!Program.Name!()</SubProgramCallLast>"))
+    End Sub
+
+    ''' <summary>The host's toolpath tp1 (its simulated points given in the project) simulated
+    ''' from the Robot Control pane and saved in the simulation library as tp1.RobSim.</summary>
+    Friend Shared Function RecordToolpathSimulation(ByVal r As HostRun) As String
+        Dim points As String = Path.Combine(r.Folder, "tp1.txt")
+        File.WriteAllLines(points, {"A0 B0 C0 D0 E30 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                    "A5 B10 C-10 D0 E35 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=0 FEED=1000 TIME=0.5",
+                                    "A10 B20 C-20 D0 E40 F0 (900,100,1100,1,0,0,0,0,-1) MOVETYPE=0 FEED=1000 TIME=1"})
+        Dim tp As PowerMILL.Entity = r.Services.Project.Toolpaths(CObj("tp1"))
+        tp.Attributes("simulation") = points
+        tp.Attributes("Tool.Number.Value") = "3"
+        tp.Attributes("SpindleSpeed.Value") = "12000"
+        tp.Attributes("ID") = "1"
+        r.Services.Project.Parameters("computed") = "1"
+        r.Services.Project.Parameters("size(simulation_issues())") = "0"
+        r.Services.Execute("ACTIVATE TOOLPATH ""tp1""")
+        r.Pump()
+        r.Click(GlobalVariables.oRemote.ButSimulationAttach)
+        r.Click(GlobalVariables.oRemote.ButPlay)
+        r.FileAnswer = "tp1"
+        r.Click(GlobalVariables.oRemote.ButRecordPreviousMoves)
+        Return Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, "tp1.RobSim")
+    End Function
+
+    ''' <summary>Right click in the program list, then the menu item.</summary>
+    Private Shared Sub AddFromMenu(ByVal r As HostRun, ByVal Item As ToolStripMenuItem)
+        Dim post As usrPRIPost = GlobalVariables.oPRIPost
+        post.MenuAddNCEntity.Show(post, 10, 10)
+        r.Pump()
+        Assert.True(Item.Enabled, Item.Name)
+        Item.PerformClick()
+        post.MenuAddNCEntity.Close()
+        r.Pump()
+    End Sub
+
+    <Fact>
+    Public Sub ProgramOfHomeToolpathAndCommandIsWrittenByThePostProcessor()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        ' The post-processor chosen in the robot's configuration, which then reloads it.
+                        WriteRobotPostProcessor(r)
+                        GlobalVariables.Robot.Configuration.PostProcessorName = "SixAxis"
+                        Dim message As String = ""
+                        Assert.True(GlobalVariables.oPRIPost.LoadPostProcessor(message), message)
+                        Assert.True(File.Exists(RecordToolpathSimulation(r)))
+                        Dim post As usrPRIPost = GlobalVariables.oPRIPost
+                        AddFromMenu(r, post.MenuAddNCHome)
+                        AddFromMenu(r, post.MenuActiveToolpathSimulation)
+                        AddFromMenu(r, post.MenuAddNCCommand)
+                        Assert.Equal(3, post.FlowLayoutPanelNC.Controls.Count)
+                        CType(post.FlowLayoutPanelNC.Controls(2), ncCustomAction).TxtAction.Text = "$OUT[1]=TRUE"
+                        r.Raise(post.TxtName, "GotFocus", EventArgs.Empty)
+                        post.TxtName.Text = "Part1"
+                        r.Click(post.ButNCProgramWrite)
+                        ' The main program calls the home move, the toolpath's program and the command, in the list's order.
+                        Dim folder As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfOutputFiles, "Part1")
+                        Assert.Equal({"DEF Part1()", "PTP Home", "tp1()", "$OUT[1]=TRUE", "END"}, File.ReadAllLines(Path.Combine(folder, "Part1.src")).Where(Function(l) l <> "").ToArray())
+                        ' The toolpath's program: its simulated points, as the robot's frames.
+                        Dim toolpath As String() = File.ReadAllLines(Path.Combine(folder, "tp1.src"))
+                        Assert.Equal("DEF tp1()", toolpath(0))
+                        Assert.StartsWith("N010 PTP {X 1075.00,Y 0.00,Z 1250.00", toolpath(1))
+                        Assert.StartsWith("N030 LIN {X 900.00,Y 100.00,Z 1100.00", toolpath(3))
+                    End Sub, WithRobot:=True)
+    End Sub
+
+End Class
