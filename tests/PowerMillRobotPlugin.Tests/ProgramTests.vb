@@ -14,6 +14,7 @@ Public Class ProgramTests
                           sample.Replace("<UserDefinedAction Enabled=""False"" />", "<UserDefinedAction Enabled=""True"" />").Replace("Type=""Main""", "Type=""Main"" IncludeUserDefinedAction=""True""").
                           Replace("</SubProgramCallSingle>", "</SubProgramCallSingle>" &
                                   "<SubProgramCallFirst FileType=""Home"" Enabled=""True"">PTP !Program.Name!</SubProgramCallFirst>" &
+                                  "<SubProgramCall FileType=""Transition"" Enabled=""True"">!Program.Name!()</SubProgramCall>" &
                                   "<SubProgramCallLast FileType=""Toolpath"" Enabled=""True"">!Program.Name!()</SubProgramCallLast>"))
     End Sub
 
@@ -40,19 +41,20 @@ Public Class ProgramTests
         Return Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, "tp1.RobSim")
     End Function
 
-    ''' <summary>Right click in the program list, then the menu item.</summary>
-    Private Shared Sub AddFromMenu(ByVal r As HostRun, ByVal Item As ToolStripMenuItem)
+    ''' <summary>Right click in the program list, then the menu item (or its item named Name).</summary>
+    Private Shared Sub AddFromMenu(ByVal r As HostRun, ByVal Item As ToolStripMenuItem, Optional ByVal Name As String = Nothing)
         Dim post As usrPRIPost = GlobalVariables.oPRIPost
         post.MenuAddNCEntity.Show(post, 10, 10)
         r.Pump()
         Assert.True(Item.Enabled, Item.Name)
+        If Name IsNot Nothing Then Item = CType(Item.DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text = Name), ToolStripMenuItem)
         Item.PerformClick()
         post.MenuAddNCEntity.Close()
         r.Pump()
     End Sub
 
     <Fact>
-    Public Sub ProgramOfHomeToolpathAndCommandIsWrittenByThePostProcessor()
+    Public Sub ProgramOfHomeTransitionToolpathAndCommandIsWrittenByThePostProcessor()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
                         ' The post-processor chosen in the robot's configuration, which then reloads it.
@@ -63,21 +65,26 @@ Public Class ProgramTests
                         Assert.True(File.Exists(RecordToolpathSimulation(r)))
                         Dim post As usrPRIPost = GlobalVariables.oPRIPost
                         AddFromMenu(r, post.MenuAddNCHome)
+                        File.WriteAllLines(Path.Combine(GlobalVariables.oAppConfig.LibraryOfTransitions, "approach.RobSim"),
+                                           {"A0 B0 C0 D0 E30 F0 (1100,0,1400,1,0,0,0,0,-1) MOVETYPE=0 TIME=0",
+                                            "A0 B0 C0 D0 E30 F0 (1075,0,1300,1,0,0,0,0,-1) MOVETYPE=0 TIME=1"})
+                        AddFromMenu(r, post.MenuAddNCTransition, "approach")
                         AddFromMenu(r, post.MenuActiveToolpathSimulation)
                         AddFromMenu(r, post.MenuAddNCCommand)
-                        Assert.Equal(3, post.FlowLayoutPanelNC.Controls.Count)
-                        CType(post.FlowLayoutPanelNC.Controls(2), ncCustomAction).TxtAction.Text = "$OUT[1]=TRUE"
+                        Assert.Equal(4, post.FlowLayoutPanelNC.Controls.Count)
+                        CType(post.FlowLayoutPanelNC.Controls(3), ncCustomAction).TxtAction.Text = "$OUT[1]=TRUE"
                         r.Raise(post.TxtName, "GotFocus", EventArgs.Empty)
                         post.TxtName.Text = "Part1"
                         r.Click(post.ButNCProgramWrite)
                         ' The main program calls the home move, the toolpath's program and the command, in the list's order.
                         Dim folder As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfOutputFiles, "Part1")
-                        Assert.Equal({"DEF Part1()", "PTP Home", "tp1()", "$OUT[1]=TRUE", "END"}, File.ReadAllLines(Path.Combine(folder, "Part1.src")).Where(Function(l) l <> "").ToArray())
+                        Assert.Equal({"DEF Part1()", "PTP Home", "approach()", "tp1()", "$OUT[1]=TRUE", "END"}, File.ReadAllLines(Path.Combine(folder, "Part1.src")).Where(Function(l) l <> "").ToArray())
                         ' The toolpath's program: its simulated points, as the robot's frames.
                         Dim toolpath As String() = File.ReadAllLines(Path.Combine(folder, "tp1.src"))
                         Assert.Equal("DEF tp1()", toolpath(0))
                         Assert.StartsWith("N010 PTP {X 1075.00,Y 0.00,Z 1250.00", toolpath(1))
                         Assert.StartsWith("N030 LIN {X 900.00,Y 100.00,Z 1100.00", toolpath(3))
+                        Assert.StartsWith("N020 LIN {X 1075.00,Y 0.00,Z 1300.00", File.ReadAllLines(Path.Combine(folder, "approach.src"))(2))
                     End Sub, WithRobot:=True)
     End Sub
 
