@@ -75,6 +75,122 @@ Public Class RobotTests
     End Sub
 
     <Fact>
+    Public Sub ProgramOfASimulationIsWrittenThroughThePostProcessor()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim sim As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, "tp1.RobSim")
+                        Directory.CreateDirectory(GlobalVariables.oAppConfig.LibraryOfSimulations)
+                        File.WriteAllLines(sim, {"(Software: test)",
+                                                 "A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                                 "A5 B10 C-10 D0 E20 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0.5",
+                                                 "(End)"})
+                        Dim post As usrPRIPost = GlobalVariables.oPRIPost
+                        post.MenuAddAllSimulations.PerformClick()
+                        r.Pump()
+                        ' The user clicks into the name box (its hint goes) and types the name.
+                        r.Raise(post.TxtName, "GotFocus", EventArgs.Empty)
+                        post.TxtName.Text = "prog1"
+                        r.Click(post.ButNCProgramWrite)
+                        r.Pump(1500)
+                        ' The sample post-processor writes the main program, which calls the toolpath's, in a
+                        ' subfolder named after the program.
+                        Dim written As String() = Directory.GetFiles(GlobalVariables.oAppConfig.LibraryOfOutputFiles, "*.src", SearchOption.AllDirectories)
+                        Assert.True(written.Length = 2, String.Join(" | ", r.Messages) & " / " & post.LabWarning.Text)
+                        Assert.Contains("tp1()", File.ReadAllText(written.Single(Function(f) f.EndsWith("prog1.src"))))
+                        Assert.Contains("LIN {X 1000.00,Y 50.00,Z 1200.00", File.ReadAllText(written.Single(Function(f) f.EndsWith("tp1.src"))))
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub ReplayedSimulationGoesToTheAnalysisPlugin()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim sim As String = Path.Combine(r.Folder, "tp1.RobSim")
+                        File.WriteAllLines(sim, {"(Software: test)",
+                                                 "A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                                 "A5 B10 C-10 D0 E20 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0.5",
+                                                 "(End)"})
+                        r.Services.Execute("ACTIVATE TOOLPATH " & Chr(34) & "tp1" & Chr(34))
+                        r.Pump()
+                        GlobalVariables.oReplayToolBarTP.RefreshToolPathSimulation(False, sim)
+                        r.Pump(1000)
+                        ' The host handed the file to the analysis plug-in, which loaded it.
+                        Dim analysis As Type = Type.GetType("PowerMillSimulationAnalysisPlugIn.VarPublic, PowerMillSimulationAnalysisPlugIn")
+                        Assert.Equal(sim, CStr(analysis.GetField("CurrentRobSimFileRecorded").GetValue(Nothing)))
+                        GlobalVariables.oReplayToolBarTP.TrackSimulation.Value = 1
+                        r.Pump()
+                        Assert.Contains(r.Services.CommandLog, Function(l) l.EndsWith(" GotoPosition=1"))
+                    End Sub, WithRobot:=True, WithAnalysis:=True)
+    End Sub
+
+    <Fact>
+    Public Sub AttachedToolpathIsPlayedRecordedAndSavedAsASimulation()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        ' What the host plays for the toolpath (its project file names this file).
+                        File.WriteAllLines(Path.Combine(r.Folder, "tp1.points"),
+                                           {"A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                            "A5 B10 C-10 D0 E20 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0.5"})
+                        r.Services.Execute("ACTIVATE TOOLPATH " & Chr(34) & "tp1" & Chr(34))
+                        r.Pump()
+                        Dim remote As usrPRIRemote = GlobalVariables.oRemote
+                        r.Click(remote.ButSimulationAttach)
+                        r.Click(remote.ButPlay)
+                        r.FileAnswer = "tp1"
+                        r.Click(remote.ButRecordPreviousMoves)
+                        Dim saved As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, "tp1.RobSim")
+                        Assert.True(File.Exists(saved), String.Join(" | ", r.Messages))
+                        Assert.Contains("A5 B10 C-10", File.ReadAllText(saved))
+                        Assert.Contains("tp1", GlobalVariables.oPRIProject.ToolpathSimulationMap.GetToolpathSimulationList("tp1"))
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub CellConfiguratorSavesANewCellInTheRobotsConfiguration()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.DialogAnswer = Sub(f)
+                                             CType(f.Controls.Find("RadNew", True)(0), RadioButton).Checked = True
+                                             f.Controls.Find("TxtRobotName", True)(0).Text = "Cell2"
+                                             CType(f.Controls.Find("ChkHeadAttachPoint", True)(0), CheckBox).Checked = True
+                                             f.Controls.Find("TxtHeadAttachPointX", True)(0).Text = "12,5"
+                                             CType(f.Controls.Find("ButSave", True)(0), Button).PerformClick()
+                                             f.Close()
+                                         End Sub
+                        r.Click(GlobalVariables.oRobotCell.ButOpenRobotCellConfig)
+                        r.Pump()
+                        Dim config As New Xml.XmlDocument
+                        config.Load(Path.Combine(r.Folder, "robot", "SixAxis.RobConfig"))
+                        Dim cell As Xml.XmlNode = config.SelectSingleNode("/Config/Setups/Setup[@Name='Cell2']")
+                        Assert.NotNull(cell)
+                        Assert.Equal("12.5", cell.SelectSingleNode("head_attach_point/@X").Value)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub CellOriginIsChosen_RTCPIsSwitchedOn()
+        ' The workplane wp1, 100 mm along X.
+        Dim workplane As New Text.StringBuilder("workplane wp1" & vbLf)
+        For Each v As String() In {({"Origin", "100", "0", "0"}), ({"XAxis", "1", "0", "0"}), ({"YAxis", "0", "1", "0"}), ({"ZAxis", "0", "0", "1"})}
+            For i As Integer = 0 To 2
+                workplane.Append("parameter entity('workplane';'wp1')." & v(0) & "." & "XYZ".Chars(i) & " = " & v(i + 1) & vbLf)
+            Next
+        Next
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim cell As usrPRIRobotCell = GlobalVariables.oRobotCell
+                        cell.RefreshCellOriginWorkplaneList()
+                        cell.CboRobotOrigin.SelectedItem = "wp1"
+                        r.Pump()
+                        Assert.Contains("ACTIVATE Workplane 'wp1'", r.Services.CommandLog)
+                        Assert.Equal(100.0, PowerMillRobot.GlobalProperties.CellOriginWorkplaneMatrix.Origin.X, 6)
+                        cell.ChkOnOffRTCP.Checked = True
+                        r.Pump()
+                        Assert.Equal("SIMULATE JOG RTCP FULL", r.Services.CommandLog.Last(Function(l) l.StartsWith("SIMULATE JOG RTCP")))
+                    End Sub, WithRobot:=True, ProjectLines:=workplane.ToString())
+    End Sub
+
+    <Fact>
     Public Sub UnloadButtonUnloadsTheRobot()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
