@@ -167,6 +167,17 @@ Public Class HostRun
         Pump(50)
     End Sub
 
+    ''' <summary>Presses a jog button and lets it go after Milliseconds, the way a user holds it.</summary>
+    Public Sub Hold(ByVal Target As Control, ByVal Milliseconds As Integer)
+        Dim release As New Windows.Forms.Timer With {.Interval = Milliseconds}
+        AddHandler release.Tick, Sub()
+                                     release.Stop()
+                                     Raise(Target, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                                 End Sub
+        release.Start()
+        Raise(Target, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+    End Sub
+
     ''' <summary>Clicks a button the way the user does: its tab page brought to the front first.</summary>
     Public Sub Click(ByVal Target As Button)
         Dim c As Control = Target

@@ -1,0 +1,42 @@
+Imports PowerMillRobotPlugin
+
+''' <summary>
+''' The teach pendant, opened from the Robot Cell pane: jogging in joint and Cartesian modes.
+''' </summary>
+Public Class TeachPendantTests
+
+    <Fact>
+    Public Sub JointAndCartesianJogsMoveTheRobot()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.Click(GlobalVariables.oRobotCell.ButTeachPendant)
+                        Dim f As frmTeachPendant = GlobalVariables.oTeachPendant
+                        Assert.True(f.Visible)
+                        Dim n As Integer = r.Services.CommandLog.Count
+                        r.Hold(f.ButA1Pos, 400)
+                        ' Held, axis A1 steps up by a degree from 0 until released.
+                        Dim jogs As List(Of String) = r.Services.CommandLog.Skip(n).ToList()
+                        Assert.Equal("SIMULATE JOG ABS A1", jogs(0))
+                        Assert.Equal("SIMULATE JOG ABS A2", jogs(1))
+                        ' Never past the axis limit.
+                        Assert.True(Double.Parse(jogs.Last().Substring("SIMULATE JOG ABS A".Length), Globalization.CultureInfo.InvariantCulture) <= GlobalVariables.Robot.A1.UserDefineMax, jogs.Last())
+                        n = r.Services.CommandLog.Count
+                        f.TxtA2.Text = "35"
+                        r.Raise(f.TxtA2, "KeyDown", New KeyEventArgs(Keys.Enter))
+                        ' A typed joint value: the robot moves there in steps, the other axes kept.
+                        Assert.Equal("SIMULATE JOG ABS A0 B35 C0 D0 E0 F0", r.Services.CommandLog.Skip(n).Last(Function(l) l.StartsWith("SIMULATE")))
+                        n = r.Services.CommandLog.Count
+                        f.TSJOGTypeWorld.PerformClick()
+                        r.Pump()
+                        Assert.Equal("World", f.LabCS.Text)
+                        n = r.Services.CommandLog.Count
+                        r.Hold(f.ButXPos, 400)
+                        ' In world coordinates, X+ moves the tool tip from (1075, 0, 1250) in 5 mm steps.
+                        jogs = r.Services.CommandLog.Skip(n).Where(Function(l) l.StartsWith("SIMULATE JOG")).ToList()
+                        Assert.Equal("SIMULATE JOG TOOLTIP X1080 Y0 Z1250", jogs(0))
+                        Assert.Equal("SIMULATE JOG TOOLTIP X1085 Y0 Z1250", jogs(1))
+                        Assert.Empty(r.Errors)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+End Class
