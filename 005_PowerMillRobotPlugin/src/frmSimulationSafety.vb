@@ -67,6 +67,8 @@ Public Class frmSimulationSafety
         ' SaveSettings blocks the UI thread.
         Me.Refresh()
         SaveSettings()
+        ' Enabled again first: under Mono a disabled modal form does not close.
+        Me.Enabled = True
         Me.Close()
     End Sub
 

@@ -29,4 +29,37 @@ Public Class SettingsTests
                     End Sub, WithRobot:=True)
     End Sub
 
+    <Fact>
+    Public Sub SafetySettingsAcceptedReachTheHostAndTheSimulation_DefaultsKept()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim loaded As String = Nothing
+                        r.OnModal = Sub(f)
+                                        Dim safety As frmSimulationSafety = CType(f, frmSimulationSafety)
+                                        loaded = safety.TxtMachineToolClearance.Text & " " & safety.TxtHolderClearance.Text
+                                        r.Type(safety.TxtMachineToolClearance, "2.5")
+                                        safety.ChkStopForSafetyReasons.Checked = True
+                                        safety.ChkStopOnSingularity.Checked = True
+                                        r.Type(safety.TxtStopOnSingularityAngle, "-12")
+                                        r.Raise(safety.ButSetDefault, "Click", EventArgs.Empty)
+                                        r.Raise(safety.ButAccept, "Click", EventArgs.Empty)
+                                    End Sub
+                        r.Click(GlobalVariables.oRobotCell.ButSimulationSafety)
+                        Assert.Empty(r.Errors)
+                        ' The host's clearances were shown; the new one is sent back to it.
+                        Assert.Equal("1 3", loaded)
+                        Assert.Contains(r.Services.CommandLog, Function(l) l.Contains("SimulationState.Issues.Collisions.Clearance") AndAlso l.Contains("2.5"))
+                        ' The simulation stops at singularities closer than 12 degrees (the sign dropped).
+                        Assert.True(PowerMillRobot.SimulationSafety.StopSimulationOnSingularity)
+                        Assert.Equal(12.0, PowerMillRobot.SimulationSafety.StopSimulationOnSingularityAngle)
+                        ' Set as default: kept in the user's settings for the next robot.
+                        Assert.True(GlobalVariables.oAppConfig.SimulationSafety_StopOnSingularity)
+                        Assert.Equal(-12.0, GlobalVariables.oAppConfig.SimulationSafety_StopOnSingularityAngle)
+                    End Sub, WithRobot:=True, ProjectLines:=
+                        "parameter SimulationState.Issues.Collisions.Clearance = 1" & vbLf &
+                        "parameter SimulationState.Issues.Collisions.CheckToolAndHolder = 1" & vbLf &
+                        "parameter SimulationState.Issues.Collisions.HolderClearance = 3" & vbLf &
+                        "parameter SimulationState.Issues.Collisions.ShankClearance = 0.5" & vbLf)
+    End Sub
+
 End Class
