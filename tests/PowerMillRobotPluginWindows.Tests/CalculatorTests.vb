@@ -48,4 +48,22 @@ Public Class CalculatorTests
                     End Sub, WithRobot:=True, ProjectLines:=Workplanes)
     End Sub
 
+    <Fact>
+    Public Sub CartesianPositionerSendsTheToolToTheTypedPosition()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        ' The Robot Cell pane's button (hidden in this version) opens it.
+                        r.Raise(GlobalVariables.oRobotCell.ButDisplayCartesianPositioner, "Click", EventArgs.Empty)
+                        Dim f As frmCartesianPositioner = GlobalVariables.oCartesianPositionner
+                        Assert.True(f.Visible)
+                        r.Type(f.TxtX, "900")
+                        r.Type(f.TxtY, "100")
+                        r.Type(f.TxtZ, "1000")
+                        Dim n As Integer = r.Services.CommandLog.Count
+                        r.Click(f.ButGoToPosition)
+                        Assert.Equal("SIMULATE JOG TOOLTIP X900 Y100 Z1000", r.Services.CommandLog.Last())
+                        Assert.Empty(r.Errors)
+                    End Sub, WithRobot:=True)
+    End Sub
+
 End Class

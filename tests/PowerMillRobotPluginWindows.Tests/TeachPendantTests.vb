@@ -39,4 +39,33 @@ Public Class TeachPendantTests
                     End Sub, WithRobot:=True)
     End Sub
 
+    <Fact>
+    Public Sub SpaceballMotionFromTheHostJogsThroughTheOpenPendant()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        ' The user's setting: a spaceball is used.
+                        r.OnModal = Sub(o)
+                                        Dim options As frmOptions = CType(o, frmOptions)
+                                        options.ChkSpaceballEnabled.Checked = True
+                                        r.Raise(options.ButAccept, "Click", EventArgs.Empty)
+                                    End Sub
+                        r.Click(GlobalVariables.oRobotCell.ButOption)
+                        Dim plugin As PowerMILL.IPowerMILLPluginSpaceball = CType(r.Services.Plugins.Values.First(), PowerMILL.IPowerMILLPluginSpaceball)
+                        ' Without the pendant open, the host's motion is not taken.
+                        Assert.False(plugin.SpaceballMotion(0, 0, 500, 0, 0, 0))
+                        r.Click(GlobalVariables.oRobotCell.ButTeachPendant)
+                        Dim f As frmTeachPendant = GlobalVariables.oTeachPendant
+                        f.TSSpaceBall.PerformClick()
+                        r.Pump()
+                        Dim settings As Form = GlobalVariables.oSpaceBallSettings
+                        Assert.True(settings.Visible)
+                        Dim n As Integer = r.Services.CommandLog.Count
+                        Assert.True(plugin.SpaceballMotion(0, 0, 500, 0, 0, 0))
+                        r.Pump()
+                        ' The pendant jogs the robot by the device's reading.
+                        Assert.Contains(r.Services.CommandLog.Skip(n), Function(l) l.StartsWith("SIMULATE JOG"))
+                        Assert.Empty(r.Errors)
+                    End Sub, WithRobot:=True)
+    End Sub
+
 End Class
