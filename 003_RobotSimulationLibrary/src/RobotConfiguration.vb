@@ -88,22 +88,22 @@ Public Class RobotConfiguration
             If Node.HasChildNodes Then
                 For Each xChildNode As XmlNode In Node.ChildNodes
                     If xChildNode.Name.ToUpper <> "#COMMENT" Then
-                        Dim sName As String = xChildNode.Attributes.Item("Name").InnerText
+                        Dim sName As String = xChildNode.Attributes("Name").InnerText
                         ' Commas are swapped for dots before parsing, so "12,5" and "12.5"
                         ' both read as 12.5.
-                        Dim dX As Double = Convert.ToDouble(xChildNode.Attributes.Item("X").InnerText.Replace(",", "."), _nfi)
-                        Dim dY As Double = Convert.ToDouble(xChildNode.Attributes.Item("Y").InnerText.Replace(",", "."), _nfi)
-                        Dim dZ As Double = Convert.ToDouble(xChildNode.Attributes.Item("Z").InnerText.Replace(",", "."), _nfi)
+                        Dim dX As Double = Convert.ToDouble(xChildNode.Attributes("X").InnerText.Replace(",", "."), _nfi)
+                        Dim dY As Double = Convert.ToDouble(xChildNode.Attributes("Y").InnerText.Replace(",", "."), _nfi)
+                        Dim dZ As Double = Convert.ToDouble(xChildNode.Attributes("Z").InnerText.Replace(",", "."), _nfi)
                         ' Rotations stay as strings until the AUTO check. Rz maps to R1, Ry to
                         ' R2 and Rx to R3, and SaveWorkplanes writes them back the same way.
-                        Dim sR1 As String = xChildNode.Attributes.Item("Rz").InnerText.Replace(",", ".")
-                        Dim sR2 As String = xChildNode.Attributes.Item("Ry").InnerText.Replace(",", ".")
-                        Dim sR3 As String = xChildNode.Attributes.Item("Rx").InnerText.Replace(",", ".")
+                        Dim sR1 As String = xChildNode.Attributes("Rz").InnerText.Replace(",", ".")
+                        Dim sR2 As String = xChildNode.Attributes("Ry").InnerText.Replace(",", ".")
+                        Dim sR3 As String = xChildNode.Attributes("Rx").InnerText.Replace(",", ".")
                         Dim sType As String
                         Try
                             ' A missing Type attribute gives "" here, which
                             ' GetWorkplaneTypeFromString maps to RobotWorld.
-                            sType = xChildNode.Attributes.Item("Type").InnerText
+                            sType = xChildNode.Attributes("Type").InnerText
                         Catch ex As Exception
                             sType = ""
                         End Try
@@ -169,29 +169,29 @@ Public Class RobotConfiguration
 
             ' A1 to E6 are required. A missing one throws and falls back to the default
             ' automatic position.
-            Dim sA1 As String = Node.Attributes.Item(Enumerators.Joint.A1.ToString).InnerText
-            Dim sA2 As String = Node.Attributes.Item(Enumerators.Joint.A2.ToString).InnerText
-            Dim sA3 As String = Node.Attributes.Item(Enumerators.Joint.A3.ToString).InnerText
-            Dim sA4 As String = Node.Attributes.Item(Enumerators.Joint.A4.ToString).InnerText
-            Dim sA5 As String = Node.Attributes.Item(Enumerators.Joint.A5.ToString).InnerText
-            Dim sA6 As String = Node.Attributes.Item(Enumerators.Joint.A6.ToString).InnerText
-            Dim sE1 As String = Node.Attributes.Item(Enumerators.Joint.E1.ToString).InnerText
-            Dim sE2 As String = Node.Attributes.Item(Enumerators.Joint.E2.ToString).InnerText
-            Dim sE3 As String = Node.Attributes.Item(Enumerators.Joint.E3.ToString).InnerText
-            Dim sE4 As String = Node.Attributes.Item(Enumerators.Joint.E4.ToString).InnerText
-            Dim sE5 As String = Node.Attributes.Item(Enumerators.Joint.E5.ToString).InnerText
-            Dim sE6 As String = Node.Attributes.Item(Enumerators.Joint.E6.ToString).InnerText
+            Dim sA1 As String = Node.Attributes(Enumerators.Joint.A1.ToString).InnerText
+            Dim sA2 As String = Node.Attributes(Enumerators.Joint.A2.ToString).InnerText
+            Dim sA3 As String = Node.Attributes(Enumerators.Joint.A3.ToString).InnerText
+            Dim sA4 As String = Node.Attributes(Enumerators.Joint.A4.ToString).InnerText
+            Dim sA5 As String = Node.Attributes(Enumerators.Joint.A5.ToString).InnerText
+            Dim sA6 As String = Node.Attributes(Enumerators.Joint.A6.ToString).InnerText
+            Dim sE1 As String = Node.Attributes(Enumerators.Joint.E1.ToString).InnerText
+            Dim sE2 As String = Node.Attributes(Enumerators.Joint.E2.ToString).InnerText
+            Dim sE3 As String = Node.Attributes(Enumerators.Joint.E3.ToString).InnerText
+            Dim sE4 As String = Node.Attributes(Enumerators.Joint.E4.ToString).InnerText
+            Dim sE5 As String = Node.Attributes(Enumerators.Joint.E5.ToString).InnerText
+            Dim sE6 As String = Node.Attributes(Enumerators.Joint.E6.ToString).InnerText
             Dim sE7, sE8, sE9, sE10, sE11, sE12 As String
             ' E7 to E12 are optional as a group. If any one of them is missing, all six become
             ' AUTO, which makes the whole position automatic below even when A1 to E6 hold
             ' numbers.
             Try
-                sE7 = Node.Attributes.Item(Enumerators.Joint.E7.ToString).InnerText
-                sE8 = Node.Attributes.Item(Enumerators.Joint.E8.ToString).InnerText
-                sE9 = Node.Attributes.Item(Enumerators.Joint.E9.ToString).InnerText
-                sE10 = Node.Attributes.Item(Enumerators.Joint.E10.ToString).InnerText
-                sE11 = Node.Attributes.Item(Enumerators.Joint.E11.ToString).InnerText
-                sE12 = Node.Attributes.Item(Enumerators.Joint.E12.ToString).InnerText
+                sE7 = Node.Attributes(Enumerators.Joint.E7.ToString).InnerText
+                sE8 = Node.Attributes(Enumerators.Joint.E8.ToString).InnerText
+                sE9 = Node.Attributes(Enumerators.Joint.E9.ToString).InnerText
+                sE10 = Node.Attributes(Enumerators.Joint.E10.ToString).InnerText
+                sE11 = Node.Attributes(Enumerators.Joint.E11.ToString).InnerText
+                sE12 = Node.Attributes(Enumerators.Joint.E12.ToString).InnerText
             Catch ex As Exception
                 sE7 = "AUTO"
                 sE8 = "AUTO"
@@ -899,70 +899,70 @@ Public Class RobotConfiguration
             If Node.HasChildNodes Then
                 For Each xChildNode As XmlNode In Node.ChildNodes
                     If xChildNode.Name.ToUpper <> "#COMMENT" Then
-                        Dim sName As String = xChildNode.Attributes.Item("Name").InnerText
+                        Dim sName As String = xChildNode.Attributes("Name").InnerText
                         Dim iNumber As Integer
                         ' Number is converted implicitly from its text. A missing or
                         ' non-numeric Number falls back to ID, then to 1.
                         Try
-                            iNumber = xChildNode.Attributes.Item("Number").InnerText
+                            iNumber = xChildNode.Attributes("Number").InnerText
                         Catch ex As Exception
                             Try
-                                iNumber = xChildNode.Attributes.Item("ID").InnerText
+                                iNumber = xChildNode.Attributes("ID").InnerText
                             Catch ex2 As Exception
                                 iNumber = 1
                             End Try
                         End Try
                         Dim dX As Double
                         Try
-                            dX = Convert.ToDouble(xChildNode.Attributes.Item("X").InnerText.Replace(",", "."), _nfi)
+                            dX = Convert.ToDouble(xChildNode.Attributes("X").InnerText.Replace(",", "."), _nfi)
                         Catch ex As Exception
                             dX = 0
                         End Try
                         Dim dY As Double
                         Try
-                            dY = Convert.ToDouble(xChildNode.Attributes.Item("Y").InnerText.Replace(",", "."), _nfi)
+                            dY = Convert.ToDouble(xChildNode.Attributes("Y").InnerText.Replace(",", "."), _nfi)
                         Catch ex As Exception
                             dY = 0
                         End Try
                         Dim dZ As Double
                         Try
-                            dZ = Convert.ToDouble(xChildNode.Attributes.Item("Z").InnerText.Replace(",", "."), _nfi)
+                            dZ = Convert.ToDouble(xChildNode.Attributes("Z").InnerText.Replace(",", "."), _nfi)
                         Catch ex As Exception
                             dZ = 0
                         End Try
                         Dim dR1 As Double
                         Try
-                            dR1 = Convert.ToDouble(xChildNode.Attributes.Item("R1").InnerText.Replace(",", "."), _nfi)
+                            dR1 = Convert.ToDouble(xChildNode.Attributes("R1").InnerText.Replace(",", "."), _nfi)
                         Catch ex As Exception
                             dR1 = 0
                         End Try
                         Dim dR2 As Double
                         Try
-                            dR2 = Convert.ToDouble(xChildNode.Attributes.Item("R2").InnerText.Replace(",", "."), _nfi)
+                            dR2 = Convert.ToDouble(xChildNode.Attributes("R2").InnerText.Replace(",", "."), _nfi)
                         Catch ex As Exception
                             dR2 = 0
                         End Try
                         Dim dR3 As Double
                         Try
-                            dR3 = Convert.ToDouble(xChildNode.Attributes.Item("R3").InnerText.Replace(",", "."), _nfi)
+                            dR3 = Convert.ToDouble(xChildNode.Attributes("R3").InnerText.Replace(",", "."), _nfi)
                         Catch ex As Exception
                             dR3 = 0
                         End Try
                         Dim dR4 As Double
                         Try
-                            dR4 = Convert.ToDouble(xChildNode.Attributes.Item("R4").InnerText.Replace(",", "."), _nfi)
+                            dR4 = Convert.ToDouble(xChildNode.Attributes("R4").InnerText.Replace(",", "."), _nfi)
                         Catch ex As Exception
                             dR4 = 0
                         End Try
                         Dim dDiameter As Double
                         Try
-                            dDiameter = Convert.ToDouble(xChildNode.Attributes.Item("Diameter").InnerText.Replace(",", "."), _nfi)
+                            dDiameter = Convert.ToDouble(xChildNode.Attributes("Diameter").InnerText.Replace(",", "."), _nfi)
                         Catch ex As Exception
                             dDiameter = 0
                         End Try
                         Dim dLength As Double
                         Try
-                            dLength = Convert.ToDouble(xChildNode.Attributes.Item("Length").InnerText.Replace(",", "."), _nfi)
+                            dLength = Convert.ToDouble(xChildNode.Attributes("Length").InnerText.Replace(",", "."), _nfi)
                         Catch ex As Exception
                             dLength = 0
                         End Try
@@ -1041,26 +1041,26 @@ Public Class RobotConfiguration
             If Node.HasChildNodes Then
                 For Each xChildNode As XmlNode In Node.ChildNodes
                     If xChildNode.Name.ToUpper <> "#COMMENT" Then
-                        Dim sName As String = xChildNode.Attributes.Item("Name").InnerText
-                        Dim sVar As String = xChildNode.Attributes.Item("Variable").InnerText
+                        Dim sName As String = xChildNode.Attributes("Name").InnerText
+                        Dim sVar As String = xChildNode.Attributes("Variable").InnerText
                         ' The inner text is passed through NcProgram.ReplaceCommonVariables
                         ' once here, and the result is what is stored.
                         Dim sValue As String = NcProgram.ReplaceCommonVariables(xChildNode.InnerText)
                         Dim oPrint As PointParameter.enumPrintPosition
                         ' Only AFTER maps to After. Any other text gives Before, so During is
                         ' never produced from the file.
-                        If xChildNode.Attributes.Item("PrintPosition").InnerText.ToUpper = "AFTER" Then
+                        If xChildNode.Attributes("PrintPosition").InnerText.ToUpper = "AFTER" Then
                             oPrint = PointParameter.enumPrintPosition.After
                         Else
                             oPrint = PointParameter.enumPrintPosition.Before
                         End If
                         Dim bEnabled As Boolean
                         ' Any text other than TRUE, in any case, disables the parameter.
-                        If xChildNode.Attributes.Item("Enabled").InnerText.ToUpper = "TRUE" Then bEnabled = True Else bEnabled = False
+                        If xChildNode.Attributes("Enabled").InnerText.ToUpper = "TRUE" Then bEnabled = True Else bEnabled = False
                         Dim bModal As Boolean
                         Try
                             ' Modal is optional and defaults to False.
-                            If xChildNode.Attributes.Item("Modal").InnerText.ToUpper = "TRUE" Then bModal = True Else bModal = False
+                            If xChildNode.Attributes("Modal").InnerText.ToUpper = "TRUE" Then bModal = True Else bModal = False
                         Catch ex As Exception
                             bModal = False
                         End Try
@@ -1093,14 +1093,14 @@ Public Class RobotConfiguration
             Try
                 ' The Default attribute is optional. When it is missing the value stays "",
                 ' and because blank names are skipped, no entry is then marked default.
-                sDefault = oXml.Xml.DocumentElement.SelectSingleNode("/Config/SpindleCalibrations").Attributes.Item("Default").InnerText
+                sDefault = oXml.Xml.DocumentElement.SelectSingleNode("/Config/SpindleCalibrations").Attributes("Default").InnerText
             Catch ex As Exception
             End Try
             If Node Is Nothing Then Return oList
             If Node.HasChildNodes Then
                 For Each xChildNode As XmlNode In Node.ChildNodes
                     If xChildNode.Name.ToUpper <> "#COMMENT" Then
-                        Dim sName As String = xChildNode.Attributes.Item("Name").InnerText
+                        Dim sName As String = xChildNode.Attributes("Name").InnerText
                         If sName.Trim <> "" Then
                             Dim oSpinnde As New SpindleCalibrationObj(sName, LoadCalibrationDataFromRobConfig)
                             ' Exact, case-sensitive comparison of the untrimmed name. Every
@@ -1507,11 +1507,11 @@ Public Class RobotConfiguration
                         ' attribute before its element name is checked. Name matching is exact
                         ' and case-sensitive. If several elements share a name, each one
                         ' overwrites the values in turn.
-                        If xChildNode.Name = "SpindleCalibration" And xChildNode.Attributes.Item("Name").InnerText = sName Then
+                        If xChildNode.Name = "SpindleCalibration" And xChildNode.Attributes("Name").InnerText = sName Then
                             For Each xChildChildNode As XmlNode In xChildNode.ChildNodes
                                 Select Case xChildChildNode.Name
                                     Case "ShortProbe"
-                                        ShortProbe.Length = Convert.ToDouble(xChildChildNode.Attributes.Item("Length").InnerText, _nfi)
+                                        ShortProbe.Length = Convert.ToDouble(xChildChildNode.Attributes("Length").InnerText, _nfi)
                                         ShortProbe.LengthUsed = True
                                         For Each xMeasureNode As XmlNode In xChildChildNode.ChildNodes
                                             Select Case xMeasureNode.Name
@@ -1520,57 +1520,57 @@ Public Class RobotConfiguration
                                                     ' and Meas3 carry their own Used attribute, which is
                                                     ' required.
                                                     ShortProbe.Measure1.Used = True
-                                                    ShortProbe.Measure1.X = Convert.ToDouble(xMeasureNode.Attributes.Item("X").InnerText, _nfi)
-                                                    ShortProbe.Measure1.Y = Convert.ToDouble(xMeasureNode.Attributes.Item("Y").InnerText, _nfi)
-                                                    ShortProbe.Measure1.Z = Convert.ToDouble(xMeasureNode.Attributes.Item("Z").InnerText, _nfi)
+                                                    ShortProbe.Measure1.X = Convert.ToDouble(xMeasureNode.Attributes("X").InnerText, _nfi)
+                                                    ShortProbe.Measure1.Y = Convert.ToDouble(xMeasureNode.Attributes("Y").InnerText, _nfi)
+                                                    ShortProbe.Measure1.Z = Convert.ToDouble(xMeasureNode.Attributes("Z").InnerText, _nfi)
                                                 Case "Meas2"
-                                                    ShortProbe.Measure2.Used = CBool(xMeasureNode.Attributes.Item("Used").InnerText)
-                                                    ShortProbe.Measure2.X = Convert.ToDouble(xMeasureNode.Attributes.Item("X").InnerText, _nfi)
-                                                    ShortProbe.Measure2.Y = Convert.ToDouble(xMeasureNode.Attributes.Item("Y").InnerText, _nfi)
-                                                    ShortProbe.Measure2.Z = Convert.ToDouble(xMeasureNode.Attributes.Item("Z").InnerText, _nfi)
+                                                    ShortProbe.Measure2.Used = CBool(xMeasureNode.Attributes("Used").InnerText)
+                                                    ShortProbe.Measure2.X = Convert.ToDouble(xMeasureNode.Attributes("X").InnerText, _nfi)
+                                                    ShortProbe.Measure2.Y = Convert.ToDouble(xMeasureNode.Attributes("Y").InnerText, _nfi)
+                                                    ShortProbe.Measure2.Z = Convert.ToDouble(xMeasureNode.Attributes("Z").InnerText, _nfi)
                                                 Case "Meas3"
-                                                    ShortProbe.Measure3.Used = CBool(xMeasureNode.Attributes.Item("Used").InnerText)
-                                                    ShortProbe.Measure3.X = Convert.ToDouble(xMeasureNode.Attributes.Item("X").InnerText, _nfi)
-                                                    ShortProbe.Measure3.Y = Convert.ToDouble(xMeasureNode.Attributes.Item("Y").InnerText, _nfi)
-                                                    ShortProbe.Measure3.Z = Convert.ToDouble(xMeasureNode.Attributes.Item("Z").InnerText, _nfi)
+                                                    ShortProbe.Measure3.Used = CBool(xMeasureNode.Attributes("Used").InnerText)
+                                                    ShortProbe.Measure3.X = Convert.ToDouble(xMeasureNode.Attributes("X").InnerText, _nfi)
+                                                    ShortProbe.Measure3.Y = Convert.ToDouble(xMeasureNode.Attributes("Y").InnerText, _nfi)
+                                                    ShortProbe.Measure3.Z = Convert.ToDouble(xMeasureNode.Attributes("Z").InnerText, _nfi)
                                             End Select
                                         Next
                                     Case "LongProbe"
-                                        LongProbe.Length = Convert.ToDouble(xChildChildNode.Attributes.Item("Length").InnerText, _nfi)
+                                        LongProbe.Length = Convert.ToDouble(xChildChildNode.Attributes("Length").InnerText, _nfi)
                                         ' Unlike the short probe, the long probe length only
                                         ' counts when LengthUsed is true. GetToolWorkplane
                                         ' then takes the midpoint of both tips as the spindle
                                         ' point.
-                                        LongProbe.LengthUsed = CBool(xChildChildNode.Attributes.Item("LengthUsed").InnerText)
+                                        LongProbe.LengthUsed = CBool(xChildChildNode.Attributes("LengthUsed").InnerText)
                                         For Each xMeasureNode As XmlNode In xChildChildNode.ChildNodes
                                             Select Case xMeasureNode.Name
                                                 Case "Meas1"
                                                     LongProbe.Measure1.Used = True
-                                                    LongProbe.Measure1.X = Convert.ToDouble(xMeasureNode.Attributes.Item("X").InnerText, _nfi)
-                                                    LongProbe.Measure1.Y = Convert.ToDouble(xMeasureNode.Attributes.Item("Y").InnerText, _nfi)
-                                                    LongProbe.Measure1.Z = Convert.ToDouble(xMeasureNode.Attributes.Item("Z").InnerText, _nfi)
+                                                    LongProbe.Measure1.X = Convert.ToDouble(xMeasureNode.Attributes("X").InnerText, _nfi)
+                                                    LongProbe.Measure1.Y = Convert.ToDouble(xMeasureNode.Attributes("Y").InnerText, _nfi)
+                                                    LongProbe.Measure1.Z = Convert.ToDouble(xMeasureNode.Attributes("Z").InnerText, _nfi)
                                                 Case "Meas2"
-                                                    LongProbe.Measure2.Used = CBool(xMeasureNode.Attributes.Item("Used").InnerText)
-                                                    LongProbe.Measure2.X = Convert.ToDouble(xMeasureNode.Attributes.Item("X").InnerText, _nfi)
-                                                    LongProbe.Measure2.Y = Convert.ToDouble(xMeasureNode.Attributes.Item("Y").InnerText, _nfi)
-                                                    LongProbe.Measure2.Z = Convert.ToDouble(xMeasureNode.Attributes.Item("Z").InnerText, _nfi)
+                                                    LongProbe.Measure2.Used = CBool(xMeasureNode.Attributes("Used").InnerText)
+                                                    LongProbe.Measure2.X = Convert.ToDouble(xMeasureNode.Attributes("X").InnerText, _nfi)
+                                                    LongProbe.Measure2.Y = Convert.ToDouble(xMeasureNode.Attributes("Y").InnerText, _nfi)
+                                                    LongProbe.Measure2.Z = Convert.ToDouble(xMeasureNode.Attributes("Z").InnerText, _nfi)
                                                 Case "Meas3"
-                                                    LongProbe.Measure3.Used = CBool(xMeasureNode.Attributes.Item("Used").InnerText)
-                                                    LongProbe.Measure3.X = Convert.ToDouble(xMeasureNode.Attributes.Item("X").InnerText, _nfi)
-                                                    LongProbe.Measure3.Y = Convert.ToDouble(xMeasureNode.Attributes.Item("Y").InnerText, _nfi)
-                                                    LongProbe.Measure3.Z = Convert.ToDouble(xMeasureNode.Attributes.Item("Z").InnerText, _nfi)
+                                                    LongProbe.Measure3.Used = CBool(xMeasureNode.Attributes("Used").InnerText)
+                                                    LongProbe.Measure3.X = Convert.ToDouble(xMeasureNode.Attributes("X").InnerText, _nfi)
+                                                    LongProbe.Measure3.Y = Convert.ToDouble(xMeasureNode.Attributes("Y").InnerText, _nfi)
+                                                    LongProbe.Measure3.Z = Convert.ToDouble(xMeasureNode.Attributes("Z").InnerText, _nfi)
                                             End Select
                                         Next
                                     Case "ToolWorkplane"
                                         ' AxisDefined selects which frame axis (I,J,K)
                                         ' constrains in GetToolWorkplane. Only the value "X"
                                         ' changes behaviour there.
-                                        ToolWorkplane.AxisDefined = xChildChildNode.Attributes.Item("AxisDefined").InnerText
-                                        ToolWorkplane.Reversed = CBool(xChildChildNode.Attributes.Item("Reverse").InnerText)
-                                        ToolWorkplane.Direction = xChildChildNode.Attributes.Item("Direction").InnerText
-                                        ToolWorkplane.I = Convert.ToDouble(xChildChildNode.Attributes.Item("I").InnerText, _nfi)
-                                        ToolWorkplane.J = Convert.ToDouble(xChildChildNode.Attributes.Item("J").InnerText, _nfi)
-                                        ToolWorkplane.K = Convert.ToDouble(xChildChildNode.Attributes.Item("K").InnerText, _nfi)
+                                        ToolWorkplane.AxisDefined = xChildChildNode.Attributes("AxisDefined").InnerText
+                                        ToolWorkplane.Reversed = CBool(xChildChildNode.Attributes("Reverse").InnerText)
+                                        ToolWorkplane.Direction = xChildChildNode.Attributes("Direction").InnerText
+                                        ToolWorkplane.I = Convert.ToDouble(xChildChildNode.Attributes("I").InnerText, _nfi)
+                                        ToolWorkplane.J = Convert.ToDouble(xChildChildNode.Attributes("J").InnerText, _nfi)
+                                        ToolWorkplane.K = Convert.ToDouble(xChildChildNode.Attributes("K").InnerText, _nfi)
                                     Case "Note"
                                         Note = xChildChildNode.InnerText
                                     Case "Spindle"
@@ -1579,16 +1579,16 @@ Public Class RobotConfiguration
                                             ' true. A missing or unparsable attribute clears the
                                             ' flag, but the attach point and vector values
                                             ' already read stay in place.
-                                            If CBool(xChildChildNode.Attributes.Item("Override").InnerText) Then
-                                                OverrideToolAttachPoint.X = Convert.ToDouble(xChildChildNode.Attributes.Item("X").InnerText, _nfi)
-                                                OverrideToolAttachPoint.Y = Convert.ToDouble(xChildChildNode.Attributes.Item("Y").InnerText, _nfi)
-                                                OverrideToolAttachPoint.Z = Convert.ToDouble(xChildChildNode.Attributes.Item("Z").InnerText, _nfi)
-                                                OverrideToolAxisVector.X = Convert.ToDouble(xChildChildNode.Attributes.Item("I").InnerText, _nfi)
-                                                OverrideToolAxisVector.Y = Convert.ToDouble(xChildChildNode.Attributes.Item("J").InnerText, _nfi)
-                                                OverrideToolAxisVector.Z = Convert.ToDouble(xChildChildNode.Attributes.Item("K").InnerText, _nfi)
-                                                OverrideOrientationVector.X = Convert.ToDouble(xChildChildNode.Attributes.Item("U").InnerText, _nfi)
-                                                OverrideOrientationVector.Y = Convert.ToDouble(xChildChildNode.Attributes.Item("V").InnerText, _nfi)
-                                                OverrideOrientationVector.Z = Convert.ToDouble(xChildChildNode.Attributes.Item("W").InnerText, _nfi)
+                                            If CBool(xChildChildNode.Attributes("Override").InnerText) Then
+                                                OverrideToolAttachPoint.X = Convert.ToDouble(xChildChildNode.Attributes("X").InnerText, _nfi)
+                                                OverrideToolAttachPoint.Y = Convert.ToDouble(xChildChildNode.Attributes("Y").InnerText, _nfi)
+                                                OverrideToolAttachPoint.Z = Convert.ToDouble(xChildChildNode.Attributes("Z").InnerText, _nfi)
+                                                OverrideToolAxisVector.X = Convert.ToDouble(xChildChildNode.Attributes("I").InnerText, _nfi)
+                                                OverrideToolAxisVector.Y = Convert.ToDouble(xChildChildNode.Attributes("J").InnerText, _nfi)
+                                                OverrideToolAxisVector.Z = Convert.ToDouble(xChildChildNode.Attributes("K").InnerText, _nfi)
+                                                OverrideOrientationVector.X = Convert.ToDouble(xChildChildNode.Attributes("U").InnerText, _nfi)
+                                                OverrideOrientationVector.Y = Convert.ToDouble(xChildChildNode.Attributes("V").InnerText, _nfi)
+                                                OverrideOrientationVector.Z = Convert.ToDouble(xChildChildNode.Attributes("W").InnerText, _nfi)
                                                 ' Set last, so the flag is true only when all nine
                                                 ' values have been read.
                                                 IsOverrideSpindleData = True
@@ -1723,20 +1723,20 @@ Public Class RobotConfiguration
             If Node.HasChildNodes Then
                 For Each xChildNode As XmlNode In Node.ChildNodes
                     If xChildNode.Name.ToUpper <> "#COMMENT" Then
-                        Dim sName As String = xChildNode.Attributes.Item("Name").InnerText
+                        Dim sName As String = xChildNode.Attributes("Name").InnerText
                         Dim iNumber As Integer
                         Try
-                            iNumber = xChildNode.Attributes.Item("Number").InnerText
+                            iNumber = xChildNode.Attributes("Number").InnerText
                         Catch ex As Exception
                             Try
-                                iNumber = xChildNode.Attributes.Item("ID").InnerText
+                                iNumber = xChildNode.Attributes("ID").InnerText
                             Catch ex2 As Exception
                                 iNumber = 1
                             End Try
                         End Try
                         Dim dMeasuredLength As Double
                         Try
-                            dMeasuredLength = Convert.ToDouble(xChildNode.Attributes.Item("MeasuredLength").InnerText.Replace(",", "."), _nfi)
+                            dMeasuredLength = Convert.ToDouble(xChildNode.Attributes("MeasuredLength").InnerText.Replace(",", "."), _nfi)
                         Catch ex As Exception
                             dMeasuredLength = 0
                         End Try
@@ -1860,7 +1860,7 @@ Public Class RobotConfiguration
 
             Dim sDefault As String = ""
             Try
-                sDefault = oXml.Xml.DocumentElement.SelectSingleNode("/Config/RotaryTableCalibrations").Attributes.Item("Default").InnerText
+                sDefault = oXml.Xml.DocumentElement.SelectSingleNode("/Config/RotaryTableCalibrations").Attributes("Default").InnerText
             Catch ex As Exception
             End Try
 
@@ -1868,7 +1868,7 @@ Public Class RobotConfiguration
             If Node.HasChildNodes Then
                 For Each xChildNode As XmlNode In Node.ChildNodes
                     If xChildNode.Name.ToUpper <> "#COMMENT" Then
-                        Dim sName As String = xChildNode.Attributes.Item("Name").InnerText
+                        Dim sName As String = xChildNode.Attributes("Name").InnerText
                         If sName.Trim <> "" Then
                             Dim oTable As New RotaryTableCalibrationObj(sName, LoadCalibrationDataFromRobConfig)
                             If oTable.Name = sDefault Then oTable.IsDefault = True
@@ -1947,30 +1947,30 @@ Public Class RobotConfiguration
                 If Node Is Nothing Then Exit Sub
                 If Node.HasChildNodes Then
                     For Each xChildNode As XmlNode In Node.ChildNodes
-                        If xChildNode.Name = "RotaryTableCalibration" And xChildNode.Attributes.Item("Name").InnerText = sName Then
+                        If xChildNode.Name = "RotaryTableCalibration" And xChildNode.Attributes("Name").InnerText = sName Then
                             For Each xChildChildNode As XmlNode In xChildNode.ChildNodes
                                 Select Case xChildChildNode.Name
                                     Case "Point1"
-                                        Point1.X = Convert.ToDouble(xChildChildNode.Attributes.Item("X").InnerText, _nfi)
-                                        Point1.Y = Convert.ToDouble(xChildChildNode.Attributes.Item("Y").InnerText, _nfi)
-                                        Point1.Z = Convert.ToDouble(xChildChildNode.Attributes.Item("Z").InnerText, _nfi)
+                                        Point1.X = Convert.ToDouble(xChildChildNode.Attributes("X").InnerText, _nfi)
+                                        Point1.Y = Convert.ToDouble(xChildChildNode.Attributes("Y").InnerText, _nfi)
+                                        Point1.Z = Convert.ToDouble(xChildChildNode.Attributes("Z").InnerText, _nfi)
                                     Case "Point2"
-                                        Point2.X = Convert.ToDouble(xChildChildNode.Attributes.Item("X").InnerText, _nfi)
-                                        Point2.Y = Convert.ToDouble(xChildChildNode.Attributes.Item("Y").InnerText, _nfi)
-                                        Point2.Z = Convert.ToDouble(xChildChildNode.Attributes.Item("Z").InnerText, _nfi)
+                                        Point2.X = Convert.ToDouble(xChildChildNode.Attributes("X").InnerText, _nfi)
+                                        Point2.Y = Convert.ToDouble(xChildChildNode.Attributes("Y").InnerText, _nfi)
+                                        Point2.Z = Convert.ToDouble(xChildChildNode.Attributes("Z").InnerText, _nfi)
                                     Case "Point3"
-                                        Point3.X = Convert.ToDouble(xChildChildNode.Attributes.Item("X").InnerText, _nfi)
-                                        Point3.Y = Convert.ToDouble(xChildChildNode.Attributes.Item("Y").InnerText, _nfi)
-                                        Point3.Z = Convert.ToDouble(xChildChildNode.Attributes.Item("Z").InnerText, _nfi)
+                                        Point3.X = Convert.ToDouble(xChildChildNode.Attributes("X").InnerText, _nfi)
+                                        Point3.Y = Convert.ToDouble(xChildChildNode.Attributes("Y").InnerText, _nfi)
+                                        Point3.Z = Convert.ToDouble(xChildChildNode.Attributes("Z").InnerText, _nfi)
                                     Case "Point4"
-                                        Point4.X = Convert.ToDouble(xChildChildNode.Attributes.Item("X").InnerText, _nfi)
-                                        Point4.Y = Convert.ToDouble(xChildChildNode.Attributes.Item("Y").InnerText, _nfi)
-                                        Point4.Z = Convert.ToDouble(xChildChildNode.Attributes.Item("Z").InnerText, _nfi)
+                                        Point4.X = Convert.ToDouble(xChildChildNode.Attributes("X").InnerText, _nfi)
+                                        Point4.Y = Convert.ToDouble(xChildChildNode.Attributes("Y").InnerText, _nfi)
+                                        Point4.Z = Convert.ToDouble(xChildChildNode.Attributes("Z").InnerText, _nfi)
                                     Case "ZDirection"
                                         ' Both attributes are required once ZDirection is
                                         ' present and must read as True or False.
-                                        AutomaticZAxisDirection = xChildChildNode.Attributes.Item("Auto").InnerText
-                                        ReverseZAxis = xChildChildNode.Attributes.Item("Reversed").InnerText
+                                        AutomaticZAxisDirection = xChildChildNode.Attributes("Auto").InnerText
+                                        ReverseZAxis = xChildChildNode.Attributes("Reversed").InnerText
                                     Case "Note"
                                         Note = xChildChildNode.InnerText
                                 End Select
