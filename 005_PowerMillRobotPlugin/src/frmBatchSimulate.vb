@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Batch simulation (Robot Control pane, "Simulate multiple toolpath"): each checked toolpath of
-''' the project is activated, simulated from its start the fast way and its simulation saved in the
-''' library, as the pane's Play Fast and Record buttons do for one toolpath. A simulation with an
+''' the project is activated, attached, simulated from its start the fast way and its simulation saved
+''' in the library under the toolpath's name, as the pane's Attach, Play Fast and Record buttons do
+''' for one toolpath. A simulation with an
 ''' issue is not saved; the list says which toolpaths were done.
 ''' </summary>
 Friend Class frmBatchSimulate
@@ -50,9 +51,12 @@ Friend Class frmBatchSimulate
             LabStatus.Text = sToolpath & "..."
             LabStatus.Refresh()
             PowerMILLFun.ActivateToolpath(sToolpath)
+            ' The host tells of the activation by its event: it is let in before the attach reads the
+            ' active toolpath.
+            System.Windows.Forms.Application.DoEvents()
+            GlobalVariables.oRemote.SimulateAttachStart()
             GlobalVariables.oRemote.PlaySimulation(PowerMillRobot.SimulationPlayer.EnumSimulationPlayMode.Fast, False)
-            If GlobalVariables.oRemote.SavePreviousSimulation(False) <> "" Then iDone += 1
-            If GlobalVariables.GlobalStop Then Exit For
+            If GlobalVariables.oRemote.SavePreviousSimulation(False, sToolpath) <> "" Then iDone += 1
         Next
         LabStatus.Text = iDone & " / " & oToolpaths.Count & " " & Translations.Translate("simulations saved")
         ButSimulate.Enabled = True

@@ -44,4 +44,25 @@ Public Class ControlTests
                     End Sub, WithRobot:=True, ProjectLines:="tool t1 active" & vbLf)
     End Sub
 
+    <Fact>
+    Public Sub BatchSimulationSavesASimulationOfEachCheckedToolpath()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        For Each tp As String In {"tp1", "tp2"}
+                            File.WriteAllLines(Path.Combine(r.Folder, tp & ".points"),
+                                               {"A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                                "A5 B10 C-10 D0 E20 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0.5"})
+                        Next
+                        r.Click(GlobalVariables.oRemote.ButBatchSimulate)
+                        Dim batch As frmBatchSimulate = GlobalVariables.oBatchSimulate
+                        CType(batch.Controls.Find("ChkAll", True)(0), CheckBox).Checked = True
+                        CType(batch.Controls.Find("ButSimulate", True)(0), Button).PerformClick()
+                        r.Pump()
+                        For Each tp As String In {"tp1", "tp2"}
+                            Assert.Contains("A5 B10 C-10", File.ReadAllText(Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, tp & ".RobSim")))
+                        Next
+                        Assert.StartsWith("2 / 2", batch.Controls.Find("LabStatus", True)(0).Text)
+                    End Sub, WithRobot:=True, ProjectLines:="toolpath tp2" & vbLf & "  ID = 12" & vbLf & "  simulation = {folder}/tp2.points" & vbLf)
+    End Sub
+
 End Class

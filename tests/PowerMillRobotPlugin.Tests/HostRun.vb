@@ -29,7 +29,7 @@ Public Class HostRun
 
     Public Shared ReadOnly AnalysisPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerMillSimulationAnalysisPlugIn.dll")
 
-    ''' <summary>More lines of the host's project file (entities, parameters).</summary>
+    ''' <summary>More lines of the host's project file (entities, parameters); {folder} stands for Folder.</summary>
     Public Property ProjectLines As String = ""
 
     Public Shared Sub Run(ByVal Action As Action(Of HostRun), Optional ByVal WithRobot As Boolean = False, Optional ByVal WithAnalysis As Boolean = False, Optional ByVal ProjectLines As String = "")
@@ -66,7 +66,8 @@ Public Class HostRun
             "  ID = 11" & vbLf &
             "  simulation = " & Path.Combine(Folder, "tp1.points") & vbLf &
             "parameter computed = 1" & vbLf &
-            "parameter size(simulation_issues()) = 0" & vbLf)
+            "parameter size(simulation_issues()) = 0" & vbLf &
+            "parameter Simulation.Speed = 1" & vbLf)
         If WithRobot Then
             Directory.CreateDirectory(Path.Combine(Folder, "robot"))
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "Robots", "Generic", "SixAxis", "SixAxis.mtd"), Path.Combine(Folder, "robot", "SixAxis.mtd"))
@@ -87,7 +88,7 @@ Public Class HostRun
             Next
             File.AppendAllText(Path.Combine(Folder, "project.txt"), robot.ToString())
         End If
-        File.AppendAllText(Path.Combine(Folder, "project.txt"), ProjectLines)
+        File.AppendAllText(Path.Combine(Folder, "project.txt"), ProjectLines.Replace("{folder}", Folder))
         If WithAnalysis Then
             File.AppendAllText(Path.Combine(Folder, "project.txt"),
                 "information PluginInformation = <Plugins><Plugin><Guid>{6F69BD81-0AB0-4F66-AB2D-6291CC0BCCE0}</Guid><Name>Simulation Analysis</Name>" &
