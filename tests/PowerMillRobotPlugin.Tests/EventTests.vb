@@ -1,0 +1,35 @@
+Imports PowerMillRobotPlugin
+
+''' <summary>
+''' The host's project events as the plug-in follows them.
+''' </summary>
+Public Class EventTests
+
+    <Fact>
+    Public Sub SavedAsProjectCarriesTheRobotData_ClosingUnloadsTheRobot_OpeningReadsThemBack()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim saved As String = Path.Combine(r.Folder, "project2")
+                        Directory.CreateDirectory(saved)
+                        r.Services.Execute("PROJECT SAVE AS '" & saved & "'")
+                        r.Pump()
+                        Dim data As String = Path.Combine(saved, "RobotInterfaceProject.xml")
+                        Assert.Contains("MachineTool=""SixAxis""", File.ReadAllText(data))
+
+                        r.Services.Execute("PROJECT CLOSE")
+                        r.Pump()
+                        Assert.Null(GlobalVariables.Robot)
+                        Assert.False(GlobalVariables.oRemote.Enabled)
+
+                        ' Another project, whose robot data name another machine tool.
+                        Dim other As String = Path.Combine(r.Folder, "project3")
+                        Directory.CreateDirectory(other)
+                        File.WriteAllText(Path.Combine(other, "RobotInterfaceProject.xml"), File.ReadAllText(data).Replace("SixAxis", "Other"))
+                        r.Services.Execute("PROJECT OPEN '" & other & "'")
+                        r.Pump()
+                        Assert.Equal(other, PowerMILLProject.Path)
+                        Assert.Contains("MachineTool=""Other""", GlobalVariables.oPRIProject.Xml.Xml.OuterXml)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+End Class
