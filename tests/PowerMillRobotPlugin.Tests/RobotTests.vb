@@ -124,7 +124,7 @@ Public Class RobotTests
     End Sub
 
     <Fact>
-    Public Sub AttachedToolpathIsPlayedRecordedAndSavedAsASimulation()
+    Public Sub AttachedToolpathIsPlayedRecordedAndSaved_ActivatedAgainItsSimulationIsReplayed()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
                         ' What the host plays for the toolpath (its project file names this file).
@@ -142,6 +142,13 @@ Public Class RobotTests
                         Assert.True(File.Exists(saved), String.Join(" | ", r.Messages))
                         Assert.Contains("A5 B10 C-10", File.ReadAllText(saved))
                         Assert.Contains("tp1", GlobalVariables.oPRIProject.ToolpathSimulationMap.GetToolpathSimulationList("tp1"))
+
+                        ' Activated again later, the toolpath brings its simulation into the replay bar.
+                        GlobalVariables.oReplayToolBarTP.FileToSimulate = ""
+                        r.Services.Execute("DEACTIVATE TOOLPATH")
+                        r.Services.Execute("ACTIVATE TOOLPATH " & Chr(34) & "tp1" & Chr(34))
+                        r.Pump()
+                        Assert.Equal(saved, GlobalVariables.oReplayToolBarTP.FileToSimulate)
                     End Sub, WithRobot:=True)
     End Sub
 
