@@ -31,4 +31,14 @@ Public Class StartTests
                     End Sub)
     End Sub
 
+    <Fact>
+    Public Sub DebugCommandOpensTheDebugWindow_WhichListsTheCommandsSent()
+        HostRun.Run(Sub(r)
+                        r.Command("DEBUG")
+                        Dim debugForm As frmDEBUG = Application.OpenForms.OfType(Of frmDEBUG)().Single()
+                        r.Command("DRAW TOOL ALL")
+                        Assert.Contains("DRAW TOOL ALL", debugForm.Controls.Find("TxtInfo", True)(0).Text)
+                    End Sub)
+    End Sub
+
 End Class
