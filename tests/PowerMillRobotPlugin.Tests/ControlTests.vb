@@ -45,6 +45,25 @@ Public Class ControlTests
     End Sub
 
     <Fact>
+    Public Sub OrientationVectorTypedInMachineSpaceConstrainsTheTool()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim remote As usrPRIRemote = GlobalVariables.oRemote
+                        remote.CboToolpathMachineSpace.SelectedIndex = 0
+                        remote.TxtToolWpAxisI.Text = "0"
+                        remote.TxtToolWpAxisJ.Text = "1"
+                        remote.TxtToolWpAxisK.Text = "0"
+                        r.Click(remote.ButToolWpVector)
+                        Dim log As List(Of String) = r.Services.CommandLog
+                        Assert.EndsWith("'fixed_vector'", log.Last(Function(l) l.Contains("OrientationVector.Mode")))
+                        Assert.EndsWith("'machine'", log.Last(Function(l) l.Contains("OrientationVector.Space")))
+                        For i As Integer = 0 To 2
+                            Assert.EndsWith("ReferenceVector[" & i & "]' " & "010".Chars(i), log.Last(Function(l) l.Contains("OrientationVector.ReferenceVector[" & i & "]")))
+                        Next
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
     Public Sub BatchSimulationSavesASimulationOfEachCheckedToolpath()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
