@@ -32,6 +32,20 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub WithoutARobotThePanesOfTheRobotAreOff_AndItsMovementEventsIgnored()
+        HostRun.Run(Sub(r)
+                        r.Pump(500)
+                        Assert.Null(GlobalVariables.Robot)
+                        Assert.False(GlobalVariables.oRemote.Enabled)
+                        Assert.False(GlobalVariables.oRobotCell.Enabled)
+                        Assert.False(GlobalVariables.oPRIPost.Enabled)
+                        Dim sent As Integer = r.Services.CommandLog.Count
+                        r.MoveRobot(10, 20, -30, 0, 45, 5)
+                        Assert.Equal(sent, r.Services.CommandLog.Count)
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub DebugCommandOpensTheDebugWindow_WhichListsTheCommandsSent()
         HostRun.Run(Sub(r)
                         r.Command("DEBUG")
