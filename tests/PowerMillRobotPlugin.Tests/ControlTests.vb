@@ -64,6 +64,22 @@ Public Class ControlTests
     End Sub
 
     <Fact>
+    Public Sub ShortClickOnAJogButtonJogsTheToolOnceByTheIncrement()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim remote As usrPRIRemote = GlobalVariables.oRemote
+                        remote.TxtJogIncrement.Text = "5"
+                        Dim button As Button = remote.ButJogXPos
+                        Dim args As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+                        ' The button is let go at once: the release waits in the message queue.
+                        button.BeginInvoke(Sub() button.GetType().GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(button, New Object() {args}))
+                        r.Raise(button, "MouseDown", args)
+                        ' The part is on the table: +X jogs the tool up.
+                        Assert.Equal(1, r.Services.CommandLog.Where(Function(l) l = "SIMULATE JOG UP 5").Count())
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
     Public Sub BatchSimulationSavesASimulationOfEachCheckedToolpath()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
