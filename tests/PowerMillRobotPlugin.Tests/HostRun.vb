@@ -128,6 +128,8 @@ Public Class HostRun
                                     Next
                                 End Sub
         closer.Start()
+        ' Each host run stands for a new host process: no robot is left from an earlier run.
+        PowerMillRobotPlugin.GlobalVariables.Robot = Nothing
         Host.LoadPlugin(PluginPath, "PowerMillRobotPlugin.PowerMILLPlugIn")
         If WithAnalysis Then Host.LoadPlugin(AnalysisPath, "PowerMillSimulationAnalysisPlugIn.PowerMILLPlugIn")
         Pump()
