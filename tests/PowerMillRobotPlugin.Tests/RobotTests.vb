@@ -198,6 +198,20 @@ Public Class RobotTests
     End Sub
 
     <Fact>
+    Public Sub RobotConfigurationSaved_APartOnTheRobotIsWrittenAndTheRobotReloaded()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.Click(GlobalVariables.oRobotCell.ButRobotConfiguration)
+                        Dim config As frmRobotConfiguration = GlobalVariables.oRobotConfiguration
+                        ' The robot holds the end effector | the part is on the robot.
+                        config.CboKinematic.SelectedIndex = 1
+                        r.Click(config.ButSave)
+                        Assert.Contains("PART=""HEAD""", File.ReadAllText(Path.Combine(r.Folder, "robot", "SixAxis.RobConfig")))
+                        Assert.Equal("IMPORT MACHINETOOL '" & Path.Combine(r.Folder, "robot", "SixAxis.mtd") & "'", r.Services.CommandLog.Last(Function(l) l.StartsWith("IMPORT MACHINETOOL")))
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
     Public Sub UnloadButtonUnloadsTheRobot()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
