@@ -212,6 +212,28 @@ Public Class RobotTests
     End Sub
 
     <Fact>
+    Public Sub MachineToolThatIsNoRobotIsRefused_UntilLoadAnyMachineToolIsOn()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        ' A machine tool whose .mtd names no robot solver.
+                        Dim mill As String = Path.Combine(r.Folder, "robot", "Mill.mtd")
+                        File.WriteAllText(mill, File.ReadAllText(Path.Combine(r.Folder, "robot", "SixAxis.mtd")).Replace("POST=""SIMPOST.1""", "POST=""MILL"""))
+                        r.Services.Execute("ACTIVATE MACHINETOOL ""Mill""")
+                        r.Pump(1000)
+                        Assert.Contains("The machine tool is not a robot", GlobalVariables.oRemote.LabWarning.Text)
+                        Try
+                            r.Command("LOADANYMACHINETOOL ON")
+                            r.Services.Execute("DEACTIVATE MACHINETOOL")
+                            r.Services.Execute("ACTIVATE MACHINETOOL ""Mill""")
+                            r.Pump(1500)
+                            Assert.Equal(mill, GlobalVariables.Robot.MTDFile.MTDFilePath)
+                        Finally
+                            r.Command("LOADANYMACHINETOOL OFF")
+                        End Try
+                    End Sub, WithRobot:=True, ProjectLines:="machinetool Mill" & vbLf & "  PathName = {folder}/robot/Mill.mtd" & vbLf)
+    End Sub
+
+    <Fact>
     Public Sub UnloadButtonUnloadsTheRobot()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
