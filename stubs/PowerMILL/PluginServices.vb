@@ -67,7 +67,7 @@ Partial Public Class PluginServices
 
     Public Function RequestInformation(ByVal Info As String) As String Implements IPluginServices.RequestInformation
         Dim v As String = Nothing
-        If Not oProject.Information.TryGetValue(Info, v) Then v = ""
+        If Not oProject.Information.TryGetValue(Info, v) Then v = If(Info = "PluginInformation", PluginInformation(), "")
         Log("RequestInformation(" & Info & ") = " & v)
         Return v
     End Function
