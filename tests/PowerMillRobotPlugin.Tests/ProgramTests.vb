@@ -42,7 +42,7 @@ Public Class ProgramTests
     End Function
 
     ''' <summary>Right click in the program list, then the menu item (or its item named Name).</summary>
-    Private Shared Sub AddFromMenu(ByVal r As HostRun, ByVal Item As ToolStripMenuItem, Optional ByVal Name As String = Nothing)
+    Friend Shared Sub AddFromMenu(ByVal r As HostRun, ByVal Item As ToolStripMenuItem, Optional ByVal Name As String = Nothing)
         Dim post As usrPRIPost = GlobalVariables.oPRIPost
         post.MenuAddNCEntity.Show(post, 10, 10)
         r.Pump()
@@ -85,6 +85,36 @@ Public Class ProgramTests
                         Assert.StartsWith("N010 PTP {X 1075.00,Y 0.00,Z 1250.00", toolpath(1))
                         Assert.StartsWith("N030 LIN {X 900.00,Y 100.00,Z 1100.00", toolpath(3))
                         Assert.StartsWith("N020 LIN {X 1075.00,Y 0.00,Z 1300.00", File.ReadAllLines(Path.Combine(folder, "approach.src"))(2))
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub WritingIsRefusedWithoutNameOrSimulationFile_UnloadedRobotClearsThePane()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim sim As String = RecordToolpathSimulation(r)
+                        Dim post As usrPRIPost = GlobalVariables.oPRIPost
+                        AddFromMenu(r, post.MenuActiveToolpathSimulation)
+                        Dim output As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfOutputFiles, "Part1")
+                        ' No program name typed: the user is told, nothing is written.
+                        Dim told As Integer = r.Messages.Count
+                        r.Click(post.ButNCProgramWrite)
+                        Assert.True(r.Messages.Count > told)
+                        Assert.Empty(Directory.GetFiles(GlobalVariables.oAppConfig.LibraryOfOutputFiles, "*.src", SearchOption.AllDirectories))
+                        ' The toolpath's simulation file deleted: the user is told, nothing is written.
+                        r.Raise(post.TxtName, "GotFocus", EventArgs.Empty)
+                        post.TxtName.Text = "Part1"
+                        File.Delete(sim)
+                        told = r.Messages.Count
+                        r.Click(post.ButNCProgramWrite)
+                        Assert.True(r.Messages.Count > told)
+                        Assert.False(File.Exists(Path.Combine(output, "Part1.src")), "written")
+                        Assert.True(post.ButNCProgramWrite.Enabled)
+                        ' The robot unloaded (its machine tool deactivated in the host): the pane is off, its program cleared.
+                        r.Services.Execute("DEACTIVATE MACHINETOOL ""SixAxis""")
+                        r.Pump()
+                        Assert.False(post.Enabled, "enabled")
+                        Assert.Equal(0, post.FlowLayoutPanelNC.Controls.Count)
                     End Sub, WithRobot:=True)
     End Sub
 
