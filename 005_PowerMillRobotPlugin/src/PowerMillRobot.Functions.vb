@@ -199,15 +199,15 @@ Partial Friend Class PowerMillRobot
         End Sub
 
         ''' <summary>
-        ''' The robot's home position as a point of type Home. Its tool position is the host's: the
-        ''' robot is jogged to its home, read and jogged back.
+        ''' The robot's home position as a point of type Home, with the tool position and axes that the
+        ''' host computes there (the transitions are linearized in space): the robot goes home, the
+        ''' position is read, and the robot goes back where it was.
         ''' </summary>
         Public Shared Function GetCurrentHomePoint() As PowerMILLSimuPoint
-            Dim oCurrent As PowerMILLSimuPoint = PowerMILLFun.GetCurrentPowerMILLRobotPosition(True)
+            Dim oPrevious As PowerMILLSimuPoint = PowerMILLFun.GetCurrentPowerMILLRobotPosition(True)
             PowerMILLFun.GoToArticularPosition(GlobalVariables.Robot.HomePosition)
-            Dim sAtHome As String = PowerMILLFun.GetCurrentPowerMILLRobotPosition(True).TextLine
-            PowerMILLFun.GoToArticularPosition(oCurrent)
-            Dim oHome As New PowerMILLSimuPoint(New AxisSet(GlobalVariables.Robot.HomePosition).ToString & " " & sAtHome.Substring(sAtHome.IndexOf("("c)), Nothing, Nothing, False)
+            Dim oHome As PowerMILLSimuPoint = PowerMILLFun.GetCurrentPowerMILLRobotPosition(True)
+            PowerMILLFun.GoToArticularPosition(oPrevious)
             oHome.PointType = PowerMILLSimuPoint.enumPointType.Home
             Return oHome
         End Function

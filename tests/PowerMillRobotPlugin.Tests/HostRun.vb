@@ -13,6 +13,8 @@ Public Class HostRun
     Public Property Messages As New List(Of String)
     ''' <summary>The file name the next file dialog of the plug-in is answered with.</summary>
     Public Property FileAnswer As String
+    ''' <summary>What the user does in the next modal window of the plug-in (instead of closing it).</summary>
+    Public Property DialogAnswer As Action(Of Form)
 
     Public Shared ReadOnly PluginPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerMillRobotPlugin.dll")
 
@@ -21,10 +23,19 @@ Public Class HostRun
     ''' parameters the host would compute.</summary>
     Public Property WithRobot As Boolean
 
-    Public Shared Sub Run(ByVal Action As Action(Of HostRun), Optional ByVal WithRobot As Boolean = False)
+    ''' <summary>With WithAnalysis, the simulation analysis plug-in (015) is loaded beside it, and the
+    ''' host lists it among its plug-ins.</summary>
+    Public Property WithAnalysis As Boolean
+
+    Public Shared ReadOnly AnalysisPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerMillSimulationAnalysisPlugIn.dll")
+
+    ''' <summary>More lines of the host's project file (entities, parameters).</summary>
+    Public Property ProjectLines As String = ""
+
+    Public Shared Sub Run(ByVal Action As Action(Of HostRun), Optional ByVal WithRobot As Boolean = False, Optional ByVal WithAnalysis As Boolean = False, Optional ByVal ProjectLines As String = "")
         Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
-                                Dim r As New HostRun With {.WithRobot = WithRobot}
+                                Dim r As New HostRun With {.WithRobot = WithRobot, .WithAnalysis = WithAnalysis, .ProjectLines = ProjectLines}
                                 Try
                                     r.Start()
                                     Action(r)
@@ -51,7 +62,11 @@ Public Class HostRun
             "parameter powermill.Status.Dialog.Message = 1" & vbLf &
             "parameter powermill.Status.Dialog.Error = 1" & vbLf &
             "information CollisionDetectionOn = 0" & vbLf &
-            "toolpath tp1 active" & vbLf)
+            "toolpath tp1 active" & vbLf &
+            "  ID = 11" & vbLf &
+            "  simulation = " & Path.Combine(Folder, "tp1.points") & vbLf &
+            "parameter computed = 1" & vbLf &
+            "parameter size(simulation_issues()) = 0" & vbLf)
         If WithRobot Then
             Directory.CreateDirectory(Path.Combine(Folder, "robot"))
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "Robots", "Generic", "SixAxis", "SixAxis.mtd"), Path.Combine(Folder, "robot", "SixAxis.mtd"))
@@ -72,6 +87,12 @@ Public Class HostRun
             Next
             File.AppendAllText(Path.Combine(Folder, "project.txt"), robot.ToString())
         End If
+        File.AppendAllText(Path.Combine(Folder, "project.txt"), ProjectLines)
+        If WithAnalysis Then
+            File.AppendAllText(Path.Combine(Folder, "project.txt"),
+                "information PluginInformation = <Plugins><Plugin><Guid>{6F69BD81-0AB0-4F66-AB2D-6291CC0BCCE0}</Guid><Name>Simulation Analysis</Name>" &
+                "<Version>2.2.12</Version><Status>Enabled</Status><Path>" & AnalysisPath & "</Path></Plugin></Plugins>" & vbLf)
+        End If
         Services = New PluginServices(Project.Load(Path.Combine(Folder, "project.txt")))
         Host = New HostForm(Services, "en")
         Host.Show()
@@ -80,8 +101,14 @@ Public Class HostRun
         AddHandler closer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                         If f IsNot Host AndAlso f.Modal Then
-                                            Messages.Add(f.Text)
-                                            If FileAnswer IsNot Nothing AndAlso f.GetType().Name = "frmGetFileSave" Then
+                                            ' Mono's message box keeps its text in a field.
+                                            Dim text As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                            Messages.Add(f.Text & If(text Is Nothing, "", ": " & CStr(text.GetValue(f))))
+                                            If DialogAnswer IsNot Nothing Then
+                                                Dim answer As Action(Of Form) = DialogAnswer
+                                                DialogAnswer = Nothing
+                                                answer(f)
+                                            ElseIf FileAnswer IsNot Nothing AndAlso f.GetType().Name = "frmGetFileSave" Then
                                                 ' The user types the name and saves.
                                                 f.Controls.Find("TxtName", True)(0).Text = FileAnswer
                                                 FileAnswer = Nothing
@@ -101,6 +128,7 @@ Public Class HostRun
                                 End Sub
         closer.Start()
         Host.LoadPlugin(PluginPath, "PowerMillRobotPlugin.PowerMILLPlugIn")
+        If WithAnalysis Then Host.LoadPlugin(AnalysisPath, "PowerMillSimulationAnalysisPlugIn.PowerMILLPlugIn")
         Pump()
     End Sub
 
