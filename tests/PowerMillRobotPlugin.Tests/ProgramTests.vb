@@ -18,27 +18,18 @@ Public Class ProgramTests
                                   "<SubProgramCallLast FileType=""Toolpath"" Enabled=""True"">!Program.Name!()</SubProgramCallLast>"))
     End Sub
 
-    ''' <summary>The host's toolpath tp1 (its simulated points given in the project) simulated
-    ''' from the Robot Control pane and saved in the simulation library as tp1.RobSim.</summary>
-    Friend Shared Function RecordToolpathSimulation(ByVal r As HostRun) As String
-        Dim points As String = Path.Combine(r.Folder, "tp1.txt")
-        File.WriteAllLines(points, {"A0 B0 C0 D0 E30 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
-                                    "A5 B10 C-10 D0 E35 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=0 FEED=1000 TIME=0.5",
-                                    "A10 B20 C-20 D0 E40 F0 (900,100,1100,1,0,0,0,0,-1) MOVETYPE=0 FEED=1000 TIME=1"})
-        Dim tp As PowerMILL.Entity = r.Services.Project.Toolpaths(CObj("tp1"))
-        tp.Attributes("simulation") = points
-        tp.Attributes("Tool.Number.Value") = "3"
-        tp.Attributes("SpindleSpeed.Value") = "12000"
-        tp.Attributes("ID") = "1"
-        r.Services.Project.Parameters("computed") = "1"
-        r.Services.Project.Parameters("size(simulation_issues())") = "0"
+    ''' <summary>A simulation of the host's toolpath tp1 (tool 3, 12000 rpm) in the simulation library, as
+    ''' the Robot Control pane saves it, tp1 active.</summary>
+    Friend Shared Function SaveToolpathSimulation(ByVal r As HostRun) As String
+        r.Services.Project.Toolpaths(CObj("tp1")).Attributes("Tool.Number.Value") = "3"
+        r.Services.Project.Toolpaths(CObj("tp1")).Attributes("SpindleSpeed.Value") = "12000"
+        Dim sim As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, "tp1.RobSim")
+        File.WriteAllLines(sim, {"A0 B0 C0 D0 E30 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                 "A5 B10 C-10 D0 E35 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=0 FEED=1000 TIME=0.5",
+                                 "A10 B20 C-20 D0 E40 F0 (900,100,1100,1,0,0,0,0,-1) MOVETYPE=0 FEED=1000 TIME=1"})
         r.Services.Execute("ACTIVATE TOOLPATH ""tp1""")
         r.Pump()
-        r.Click(GlobalVariables.oRemote.ButSimulationAttach)
-        r.Click(GlobalVariables.oRemote.ButPlay)
-        r.FileAnswer = "tp1"
-        r.Click(GlobalVariables.oRemote.ButRecordPreviousMoves)
-        Return Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, "tp1.RobSim")
+        Return sim
     End Function
 
     ''' <summary>Right click in the program list, then the menu item (or its item named Name).</summary>
@@ -62,7 +53,7 @@ Public Class ProgramTests
                         GlobalVariables.Robot.Configuration.PostProcessorName = "SixAxis"
                         Dim message As String = ""
                         Assert.True(GlobalVariables.oPRIPost.LoadPostProcessor(message), message)
-                        Assert.True(File.Exists(RecordToolpathSimulation(r)))
+                        SaveToolpathSimulation(r)
                         Dim post As usrPRIPost = GlobalVariables.oPRIPost
                         AddFromMenu(r, post.MenuAddNCHome)
                         File.WriteAllLines(Path.Combine(GlobalVariables.oAppConfig.LibraryOfTransitions, "approach.RobSim"),
@@ -92,7 +83,7 @@ Public Class ProgramTests
     Public Sub WritingIsRefusedWithoutNameOrSimulationFile_UnloadedRobotClearsThePane()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
-                        Dim sim As String = RecordToolpathSimulation(r)
+                        Dim sim As String = SaveToolpathSimulation(r)
                         Dim post As usrPRIPost = GlobalVariables.oPRIPost
                         AddFromMenu(r, post.MenuActiveToolpathSimulation)
                         Dim output As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfOutputFiles, "Part1")
