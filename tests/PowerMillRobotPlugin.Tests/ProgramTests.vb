@@ -7,8 +7,9 @@ Imports PowerMillRobotPlugin
 Public Class ProgramTests
 
     ''' <summary>The robot's own post-processor (beside its .mtd): the library's sample, with user
-    ''' commands allowed and printed in the main program.</summary>
-    Private Shared Sub WriteRobotPostProcessor(ByVal r As HostRun)
+    ''' commands allowed and printed in the main program, chosen in the robot's configuration, which
+    ''' then reloads it.</summary>
+    Private Shared Sub UseRobotPostProcessor(ByVal r As HostRun)
         Dim sample As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "PostProcessors", "Sample.PRIPost"))
         File.WriteAllText(Path.Combine(r.Folder, "robot", "SixAxis.PRIPost"),
                           sample.Replace("<UserDefinedAction Enabled=""False"" />", "<UserDefinedAction Enabled=""True"" />").Replace("Type=""Main""", "Type=""Main"" IncludeUserDefinedAction=""True""").
@@ -16,6 +17,9 @@ Public Class ProgramTests
                                   "<SubProgramCallFirst FileType=""Home"" Enabled=""True"">PTP !Program.Name!</SubProgramCallFirst>" &
                                   "<SubProgramCall FileType=""Transition"" Enabled=""True"">!Program.Name!()</SubProgramCall>" &
                                   "<SubProgramCallLast FileType=""Toolpath"" Enabled=""True"">!Program.Name!()</SubProgramCallLast>"))
+        GlobalVariables.Robot.Configuration.PostProcessorName = "SixAxis"
+        Dim message As String = ""
+        Assert.True(GlobalVariables.oPRIPost.LoadPostProcessor(message), message)
     End Sub
 
     ''' <summary>A simulation of the host's toolpath tp1 (tool 3, 12000 rpm) in the simulation library, as
@@ -48,11 +52,7 @@ Public Class ProgramTests
     Public Sub ProgramOfHomeTransitionToolpathAndCommandIsWrittenByThePostProcessor()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
-                        ' The post-processor chosen in the robot's configuration, which then reloads it.
-                        WriteRobotPostProcessor(r)
-                        GlobalVariables.Robot.Configuration.PostProcessorName = "SixAxis"
-                        Dim message As String = ""
-                        Assert.True(GlobalVariables.oPRIPost.LoadPostProcessor(message), message)
+                        UseRobotPostProcessor(r)
                         SaveToolpathSimulation(r)
                         Dim post As usrPRIPost = GlobalVariables.oPRIPost
                         AddFromMenu(r, post.MenuAddNCHome)
@@ -106,6 +106,37 @@ Public Class ProgramTests
                         r.Pump()
                         Assert.False(post.Enabled, "enabled")
                         Assert.Equal(0, post.FlowLayoutPanelNC.Controls.Count)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub ProgramIsSavedAndOpenedBack()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        UseRobotPostProcessor(r)
+                        SaveToolpathSimulation(r)
+                        Dim post As usrPRIPost = GlobalVariables.oPRIPost
+                        AddFromMenu(r, post.MenuAddNCHome)
+                        AddFromMenu(r, post.MenuActiveToolpathSimulation)
+                        AddFromMenu(r, post.MenuAddNCCommand)
+                        CType(post.FlowLayoutPanelNC.Controls(2), ncCustomAction).TxtAction.Text = "WAIT SEC 1" & vbCrLf & "$OUT[1]=TRUE"
+                        r.Raise(post.TxtName, "GotFocus", EventArgs.Empty)
+                        post.TxtName.Text = "Part1"
+                        r.FileAnswer = "Part1"
+                        r.Click(post.ButNcProgramSave)
+                        Dim saved As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfNCPrograms, "Part1.Robnc")
+                        Assert.True(File.Exists(saved), String.Join(" | ", r.Messages))
+                        r.Click(post.ButNcProgramNew)
+                        Assert.Equal(0, post.FlowLayoutPanelNC.Controls.Count)
+                        ' The Open menu's item for Part1 (its click loads that file).
+                        post.LoadNCProgram(saved)
+                        r.Pump()
+                        Assert.Equal("Part1", post.TxtName.Text)
+                        Assert.Equal({"ncToolpath", "ncToolpath", "ncCustomAction"}, post.FlowLayoutPanelNC.Controls.Cast(Of Control)().Select(Function(c) c.GetType().Name).ToArray())
+                        Assert.Equal(ncEntityContainer.enumNcEntityType.Home, CType(post.FlowLayoutPanelNC.Controls(0), ncToolpath).ToolpathType)
+                        Assert.Equal("tp1", CType(post.FlowLayoutPanelNC.Controls(1), ncToolpath).RobSimFileName)
+                        Assert.Equal(3, CType(post.FlowLayoutPanelNC.Controls(1), ncToolpath).ToolNumber)
+                        Assert.Equal({"WAIT SEC 1", "$OUT[1]=TRUE"}, CType(post.FlowLayoutPanelNC.Controls(2), ncCustomAction).TxtAction.Lines)
                     End Sub, WithRobot:=True)
     End Sub
 
