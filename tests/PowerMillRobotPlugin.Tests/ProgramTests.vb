@@ -110,7 +110,7 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub ProgramIsSavedAndOpenedBack()
+    Public Sub ProgramIsSavedAndOpenedBack_AnEntryIsDeleted()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
                         UseRobotPostProcessor(r)
@@ -137,6 +137,10 @@ Public Class ProgramTests
                         Assert.Equal("tp1", CType(post.FlowLayoutPanelNC.Controls(1), ncToolpath).RobSimFileName)
                         Assert.Equal(3, CType(post.FlowLayoutPanelNC.Controls(1), ncToolpath).ToolNumber)
                         Assert.Equal({"WAIT SEC 1", "$OUT[1]=TRUE"}, CType(post.FlowLayoutPanelNC.Controls(2), ncCustomAction).TxtAction.Lines)
+                        ' The home move's delete icon takes it out of the list.
+                        Dim home As Control = post.FlowLayoutPanelNC.Controls(0)
+                        r.Raise(home.Controls.Find("PicDelete", True)(0), "Click", EventArgs.Empty)
+                        Assert.Equal({"tp1", "Command"}, post.FlowLayoutPanelNC.Controls.Cast(Of Control)().Select(Function(c) If(TypeOf c Is ncToolpath, CType(c, ncToolpath).RobSimFileName, "Command")).ToArray())
                     End Sub, WithRobot:=True)
     End Sub
 
