@@ -7,8 +7,9 @@ Imports PowerMillRobotPlugin
 Public Class ProgramTests
 
     ''' <summary>The robot's own post-processor (beside its .mtd): the library's sample, with user
-    ''' commands allowed and printed in the main program.</summary>
-    Private Shared Sub WriteRobotPostProcessor(ByVal r As HostRun)
+    ''' commands allowed and printed in the main program, chosen in the robot's configuration, which
+    ''' then reloads it.</summary>
+    Private Shared Sub UseRobotPostProcessor(ByVal r As HostRun)
         Dim sample As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "PostProcessors", "Sample.PRIPost"))
         File.WriteAllText(Path.Combine(r.Folder, "robot", "SixAxis.PRIPost"),
                           sample.Replace("<UserDefinedAction Enabled=""False"" />", "<UserDefinedAction Enabled=""True"" />").Replace("Type=""Main""", "Type=""Main"" IncludeUserDefinedAction=""True""").
@@ -16,33 +17,27 @@ Public Class ProgramTests
                                   "<SubProgramCallFirst FileType=""Home"" Enabled=""True"">PTP !Program.Name!</SubProgramCallFirst>" &
                                   "<SubProgramCall FileType=""Transition"" Enabled=""True"">!Program.Name!()</SubProgramCall>" &
                                   "<SubProgramCallLast FileType=""Toolpath"" Enabled=""True"">!Program.Name!()</SubProgramCallLast>"))
+        GlobalVariables.Robot.Configuration.PostProcessorName = "SixAxis"
+        Dim message As String = ""
+        Assert.True(GlobalVariables.oPRIPost.LoadPostProcessor(message), message)
     End Sub
 
-    ''' <summary>The host's toolpath tp1 (its simulated points given in the project) simulated
-    ''' from the Robot Control pane and saved in the simulation library as tp1.RobSim.</summary>
-    Friend Shared Function RecordToolpathSimulation(ByVal r As HostRun) As String
-        Dim points As String = Path.Combine(r.Folder, "tp1.txt")
-        File.WriteAllLines(points, {"A0 B0 C0 D0 E30 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
-                                    "A5 B10 C-10 D0 E35 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=0 FEED=1000 TIME=0.5",
-                                    "A10 B20 C-20 D0 E40 F0 (900,100,1100,1,0,0,0,0,-1) MOVETYPE=0 FEED=1000 TIME=1"})
-        Dim tp As PowerMILL.Entity = r.Services.Project.Toolpaths(CObj("tp1"))
-        tp.Attributes("simulation") = points
-        tp.Attributes("Tool.Number.Value") = "3"
-        tp.Attributes("SpindleSpeed.Value") = "12000"
-        tp.Attributes("ID") = "1"
-        r.Services.Project.Parameters("computed") = "1"
-        r.Services.Project.Parameters("size(simulation_issues())") = "0"
+    ''' <summary>A simulation of the host's toolpath tp1 (tool 3, 12000 rpm) in the simulation library, as
+    ''' the Robot Control pane saves it, tp1 active.</summary>
+    Friend Shared Function SaveToolpathSimulation(ByVal r As HostRun) As String
+        r.Services.Project.Toolpaths(CObj("tp1")).Attributes("Tool.Number.Value") = "3"
+        r.Services.Project.Toolpaths(CObj("tp1")).Attributes("SpindleSpeed.Value") = "12000"
+        Dim sim As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, "tp1.RobSim")
+        File.WriteAllLines(sim, {"A0 B0 C0 D0 E30 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                 "A5 B10 C-10 D0 E35 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=0 FEED=1000 TIME=0.5",
+                                 "A10 B20 C-20 D0 E40 F0 (900,100,1100,1,0,0,0,0,-1) MOVETYPE=0 FEED=1000 TIME=1"})
         r.Services.Execute("ACTIVATE TOOLPATH ""tp1""")
         r.Pump()
-        r.Click(GlobalVariables.oRemote.ButSimulationAttach)
-        r.Click(GlobalVariables.oRemote.ButPlay)
-        r.FileAnswer = "tp1"
-        r.Click(GlobalVariables.oRemote.ButRecordPreviousMoves)
-        Return Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, "tp1.RobSim")
+        Return sim
     End Function
 
     ''' <summary>Right click in the program list, then the menu item (or its item named Name).</summary>
-    Private Shared Sub AddFromMenu(ByVal r As HostRun, ByVal Item As ToolStripMenuItem, Optional ByVal Name As String = Nothing)
+    Friend Shared Sub AddFromMenu(ByVal r As HostRun, ByVal Item As ToolStripMenuItem, Optional ByVal Name As String = Nothing)
         Dim post As usrPRIPost = GlobalVariables.oPRIPost
         post.MenuAddNCEntity.Show(post, 10, 10)
         r.Pump()
@@ -57,12 +52,8 @@ Public Class ProgramTests
     Public Sub ProgramOfHomeTransitionToolpathAndCommandIsWrittenByThePostProcessor()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
-                        ' The post-processor chosen in the robot's configuration, which then reloads it.
-                        WriteRobotPostProcessor(r)
-                        GlobalVariables.Robot.Configuration.PostProcessorName = "SixAxis"
-                        Dim message As String = ""
-                        Assert.True(GlobalVariables.oPRIPost.LoadPostProcessor(message), message)
-                        Assert.True(File.Exists(RecordToolpathSimulation(r)))
+                        UseRobotPostProcessor(r)
+                        SaveToolpathSimulation(r)
                         Dim post As usrPRIPost = GlobalVariables.oPRIPost
                         AddFromMenu(r, post.MenuAddNCHome)
                         File.WriteAllLines(Path.Combine(GlobalVariables.oAppConfig.LibraryOfTransitions, "approach.RobSim"),
@@ -85,6 +76,71 @@ Public Class ProgramTests
                         Assert.StartsWith("N010 PTP {X 1075.00,Y 0.00,Z 1250.00", toolpath(1))
                         Assert.StartsWith("N030 LIN {X 900.00,Y 100.00,Z 1100.00", toolpath(3))
                         Assert.StartsWith("N020 LIN {X 1075.00,Y 0.00,Z 1300.00", File.ReadAllLines(Path.Combine(folder, "approach.src"))(2))
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub WritingIsRefusedWithoutNameOrSimulationFile_UnloadedRobotClearsThePane()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim sim As String = SaveToolpathSimulation(r)
+                        Dim post As usrPRIPost = GlobalVariables.oPRIPost
+                        AddFromMenu(r, post.MenuActiveToolpathSimulation)
+                        Dim output As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfOutputFiles, "Part1")
+                        ' No program name typed: the user is told, nothing is written.
+                        Dim told As Integer = r.Messages.Count
+                        r.Click(post.ButNCProgramWrite)
+                        Assert.True(r.Messages.Count > told)
+                        Assert.Empty(Directory.GetFiles(GlobalVariables.oAppConfig.LibraryOfOutputFiles, "*.src", SearchOption.AllDirectories))
+                        ' The toolpath's simulation file deleted: the user is told, nothing is written.
+                        r.Raise(post.TxtName, "GotFocus", EventArgs.Empty)
+                        post.TxtName.Text = "Part1"
+                        File.Delete(sim)
+                        told = r.Messages.Count
+                        r.Click(post.ButNCProgramWrite)
+                        Assert.True(r.Messages.Count > told)
+                        Assert.False(File.Exists(Path.Combine(output, "Part1.src")), "written")
+                        Assert.True(post.ButNCProgramWrite.Enabled)
+                        ' The robot unloaded (its machine tool deactivated in the host): the pane is off, its program cleared.
+                        r.Services.Execute("DEACTIVATE MACHINETOOL ""SixAxis""")
+                        r.Pump()
+                        Assert.False(post.Enabled, "enabled")
+                        Assert.Equal(0, post.FlowLayoutPanelNC.Controls.Count)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub ProgramIsSavedAndOpenedBack_AnEntryIsDeleted()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        UseRobotPostProcessor(r)
+                        SaveToolpathSimulation(r)
+                        Dim post As usrPRIPost = GlobalVariables.oPRIPost
+                        AddFromMenu(r, post.MenuAddNCHome)
+                        AddFromMenu(r, post.MenuActiveToolpathSimulation)
+                        AddFromMenu(r, post.MenuAddNCCommand)
+                        CType(post.FlowLayoutPanelNC.Controls(2), ncCustomAction).TxtAction.Text = "WAIT SEC 1" & vbCrLf & "$OUT[1]=TRUE"
+                        r.Raise(post.TxtName, "GotFocus", EventArgs.Empty)
+                        post.TxtName.Text = "Part1"
+                        r.FileAnswer = "Part1"
+                        r.Click(post.ButNcProgramSave)
+                        Dim saved As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfNCPrograms, "Part1.Robnc")
+                        Assert.True(File.Exists(saved), String.Join(" | ", r.Messages))
+                        r.Click(post.ButNcProgramNew)
+                        Assert.Equal(0, post.FlowLayoutPanelNC.Controls.Count)
+                        ' The Open menu's item for Part1 (its click loads that file).
+                        post.LoadNCProgram(saved)
+                        r.Pump()
+                        Assert.Equal("Part1", post.TxtName.Text)
+                        Assert.Equal({"ncToolpath", "ncToolpath", "ncCustomAction"}, post.FlowLayoutPanelNC.Controls.Cast(Of Control)().Select(Function(c) c.GetType().Name).ToArray())
+                        Assert.Equal(ncEntityContainer.enumNcEntityType.Home, CType(post.FlowLayoutPanelNC.Controls(0), ncToolpath).ToolpathType)
+                        Assert.Equal("tp1", CType(post.FlowLayoutPanelNC.Controls(1), ncToolpath).RobSimFileName)
+                        Assert.Equal(3, CType(post.FlowLayoutPanelNC.Controls(1), ncToolpath).ToolNumber)
+                        Assert.Equal({"WAIT SEC 1", "$OUT[1]=TRUE"}, CType(post.FlowLayoutPanelNC.Controls(2), ncCustomAction).TxtAction.Lines)
+                        ' The home move's delete icon takes it out of the list.
+                        Dim home As Control = post.FlowLayoutPanelNC.Controls(0)
+                        r.Raise(home.Controls.Find("PicDelete", True)(0), "Click", EventArgs.Empty)
+                        Assert.Equal({"tp1", "Command"}, post.FlowLayoutPanelNC.Controls.Cast(Of Control)().Select(Function(c) If(TypeOf c Is ncToolpath, CType(c, ncToolpath).RobSimFileName, "Command")).ToArray())
                     End Sub, WithRobot:=True)
     End Sub
 
