@@ -255,7 +255,7 @@ Partial Public Class NcProgram
 
             ''' <summary>A toolpath read from a recorded .robsim file; a missing file throws.</summary>
             Public Sub New(ByVal Name As String, ByVal RobSimFilePath As String, ByVal Origin As MathObjects.WorkplaneMatrix, ByVal Tool As NCTool, ByVal FileType As enumFileType)
-                Me.New(Name, NcProgram.LoadPowerMILLPointList(RobSimFilePath, Nothing, False), Origin, Tool, FileType)
+                Me.New(Name, NcProgram.LoadPowerMILLPointList(RobSimFilePath, Origin, False), Origin, Tool, FileType)
                 If oPoints Is Nothing Then Throw New IO.FileNotFoundException("NCToolpath -> simulation file not found: " & RobSimFilePath, RobSimFilePath)
                 oRobSimFilePath = RobSimFilePath
             End Sub

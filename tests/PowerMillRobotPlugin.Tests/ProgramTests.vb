@@ -144,4 +144,29 @@ Public Class ProgramTests
                     End Sub, WithRobot:=True)
     End Sub
 
+    <Fact>
+    Public Sub ProgramIsWrittenInTheChosenOutputWorkplane()
+        ' The workplane wp1, 100 mm along X.
+        Dim workplane As String = "workplane wp1" & vbLf
+        For Each v As String In {"Origin.X = 100", "Origin.Y = 0", "Origin.Z = 0", "XAxis.X = 1", "XAxis.Y = 0", "XAxis.Z = 0",
+                                 "YAxis.X = 0", "YAxis.Y = 1", "YAxis.Z = 0", "ZAxis.X = 0", "ZAxis.Y = 0", "ZAxis.Z = 1"}
+            workplane &= "  " & v & vbLf
+        Next
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        SaveToolpathSimulation(r)
+                        Dim post As usrPRIPost = GlobalVariables.oPRIPost
+                        AddFromMenu(r, post.MenuActiveToolpathSimulation)
+                        post.RefreshOutputWorkplaneList()
+                        post.CboOrigin.SelectedItem = "wp1"
+                        r.Pump()
+                        r.Raise(post.TxtName, "GotFocus", EventArgs.Empty)
+                        post.TxtName.Text = "Part1"
+                        r.Click(post.ButNCProgramWrite)
+                        Dim toolpath As String() = File.ReadAllLines(Path.Combine(GlobalVariables.oAppConfig.LibraryOfOutputFiles, "Part1", "tp1.src"))
+                        Assert.StartsWith("N010 PTP {X 975.00,Y 0.00,Z 1250.00", toolpath(1))
+                        Assert.StartsWith("N030 LIN {X 800.00,Y 100.00,Z 1100.00", toolpath(3))
+                    End Sub, WithRobot:=True, ProjectLines:=workplane)
+    End Sub
+
 End Class
