@@ -44,4 +44,60 @@ Public Class ControlTests
                     End Sub, WithRobot:=True, ProjectLines:="tool t1 active" & vbLf)
     End Sub
 
+    <Fact>
+    Public Sub OrientationVectorTypedInMachineSpaceConstrainsTheTool()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim remote As usrPRIRemote = GlobalVariables.oRemote
+                        remote.CboToolpathMachineSpace.SelectedIndex = 0
+                        remote.TxtToolWpAxisI.Text = "0"
+                        remote.TxtToolWpAxisJ.Text = "1"
+                        remote.TxtToolWpAxisK.Text = "0"
+                        r.Click(remote.ButToolWpVector)
+                        Dim log As List(Of String) = r.Services.CommandLog
+                        Assert.EndsWith("'fixed_vector'", log.Last(Function(l) l.Contains("OrientationVector.Mode")))
+                        Assert.EndsWith("'machine'", log.Last(Function(l) l.Contains("OrientationVector.Space")))
+                        For i As Integer = 0 To 2
+                            Assert.EndsWith("ReferenceVector[" & i & "]' " & "010".Chars(i), log.Last(Function(l) l.Contains("OrientationVector.ReferenceVector[" & i & "]")))
+                        Next
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub ShortClickOnAJogButtonJogsTheToolOnceByTheIncrement()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim remote As usrPRIRemote = GlobalVariables.oRemote
+                        remote.TxtJogIncrement.Text = "5"
+                        Dim button As Button = remote.ButJogXPos
+                        Dim args As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+                        ' The button is let go at once: the release waits in the message queue.
+                        button.BeginInvoke(Sub() button.GetType().GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(button, New Object() {args}))
+                        r.Raise(button, "MouseDown", args)
+                        ' The part is on the table: +X jogs the tool up.
+                        Assert.Equal(1, r.Services.CommandLog.Where(Function(l) l = "SIMULATE JOG UP 5").Count())
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub BatchSimulationSavesASimulationOfEachCheckedToolpath()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        For Each tp As String In {"tp1", "tp2"}
+                            File.WriteAllLines(Path.Combine(r.Folder, tp & ".points"),
+                                               {"A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                                "A5 B10 C-10 D0 E20 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0.5"})
+                        Next
+                        r.Click(GlobalVariables.oRemote.ButBatchSimulate)
+                        Dim batch As frmBatchSimulate = GlobalVariables.oBatchSimulate
+                        CType(batch.Controls.Find("ChkAll", True)(0), CheckBox).Checked = True
+                        CType(batch.Controls.Find("ButSimulate", True)(0), Button).PerformClick()
+                        r.Pump()
+                        For Each tp As String In {"tp1", "tp2"}
+                            Assert.Contains("A5 B10 C-10", File.ReadAllText(Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, tp & ".RobSim")))
+                        Next
+                        Assert.StartsWith("2 / 2", batch.Controls.Find("LabStatus", True)(0).Text)
+                    End Sub, WithRobot:=True, ProjectLines:="toolpath tp2" & vbLf & "  ID = 12" & vbLf & "  simulation = {folder}/tp2.points" & vbLf)
+    End Sub
+
 End Class

@@ -124,7 +124,7 @@ Public Class RobotTests
     End Sub
 
     <Fact>
-    Public Sub AttachedToolpathIsPlayedRecordedAndSavedAsASimulation()
+    Public Sub AttachedToolpathIsPlayedRecordedAndSaved_ActivatedAgainItsSimulationIsReplayed()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
                         ' What the host plays for the toolpath (its project file names this file).
@@ -142,6 +142,13 @@ Public Class RobotTests
                         Assert.True(File.Exists(saved), String.Join(" | ", r.Messages))
                         Assert.Contains("A5 B10 C-10", File.ReadAllText(saved))
                         Assert.Contains("tp1", GlobalVariables.oPRIProject.ToolpathSimulationMap.GetToolpathSimulationList("tp1"))
+
+                        ' Activated again later, the toolpath brings its simulation into the replay bar.
+                        GlobalVariables.oReplayToolBarTP.FileToSimulate = ""
+                        r.Services.Execute("DEACTIVATE TOOLPATH")
+                        r.Services.Execute("ACTIVATE TOOLPATH " & Chr(34) & "tp1" & Chr(34))
+                        r.Pump()
+                        Assert.Equal(saved, GlobalVariables.oReplayToolBarTP.FileToSimulate)
                     End Sub, WithRobot:=True)
     End Sub
 
@@ -188,6 +195,42 @@ Public Class RobotTests
                         r.Pump()
                         Assert.Equal("SIMULATE JOG RTCP FULL", r.Services.CommandLog.Last(Function(l) l.StartsWith("SIMULATE JOG RTCP")))
                     End Sub, WithRobot:=True, ProjectLines:=workplane.ToString())
+    End Sub
+
+    <Fact>
+    Public Sub RobotConfigurationSaved_APartOnTheRobotIsWrittenAndTheRobotReloaded()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.Click(GlobalVariables.oRobotCell.ButRobotConfiguration)
+                        Dim config As frmRobotConfiguration = GlobalVariables.oRobotConfiguration
+                        ' The robot holds the end effector | the part is on the robot.
+                        config.CboKinematic.SelectedIndex = 1
+                        r.Click(config.ButSave)
+                        Assert.Contains("PART=""HEAD""", File.ReadAllText(Path.Combine(r.Folder, "robot", "SixAxis.RobConfig")))
+                        Assert.Equal("IMPORT MACHINETOOL '" & Path.Combine(r.Folder, "robot", "SixAxis.mtd") & "'", r.Services.CommandLog.Last(Function(l) l.StartsWith("IMPORT MACHINETOOL")))
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub MachineToolThatIsNoRobotIsRefused_UntilLoadAnyMachineToolIsOn()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        ' A machine tool whose .mtd names no robot solver.
+                        Dim mill As String = Path.Combine(r.Folder, "robot", "Mill.mtd")
+                        File.WriteAllText(mill, File.ReadAllText(Path.Combine(r.Folder, "robot", "SixAxis.mtd")).Replace("POST=""SIMPOST.1""", "POST=""MILL"""))
+                        r.Services.Execute("ACTIVATE MACHINETOOL ""Mill""")
+                        r.Pump(1000)
+                        Assert.Contains("The machine tool is not a robot", GlobalVariables.oRemote.LabWarning.Text)
+                        Try
+                            r.Command("LOADANYMACHINETOOL ON")
+                            r.Services.Execute("DEACTIVATE MACHINETOOL")
+                            r.Services.Execute("ACTIVATE MACHINETOOL ""Mill""")
+                            r.Pump(1500)
+                            Assert.Equal(mill, GlobalVariables.Robot.MTDFile.MTDFilePath)
+                        Finally
+                            r.Command("LOADANYMACHINETOOL OFF")
+                        End Try
+                    End Sub, WithRobot:=True, ProjectLines:="machinetool Mill" & vbLf & "  PathName = {folder}/robot/Mill.mtd" & vbLf)
     End Sub
 
     <Fact>
