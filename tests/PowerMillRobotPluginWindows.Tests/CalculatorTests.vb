@@ -66,4 +66,24 @@ Public Class CalculatorTests
                     End Sub, WithRobot:=True)
     End Sub
 
+    <Fact>
+    Public Sub SimulationInformationShowsTheToolTipInTheChosenWorkplane()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        ' The Robot Cell pane's button (hidden in this version) opens it.
+                        r.Raise(GlobalVariables.oRobotCell.ButDisplaySimulationInformation, "Click", EventArgs.Empty)
+                        Dim f As frmSimulationInfo = GlobalVariables.oSimulationInfo
+                        Assert.True(f.Visible)
+                        Dim shown As Func(Of String) = Function() Double.Parse(f.TxtToolTipX.Text, Globalization.NumberStyles.Any) & " " & Double.Parse(f.TxtToolTipY.Text, Globalization.NumberStyles.Any) & " " & Double.Parse(f.TxtToolTipZ.Text, Globalization.NumberStyles.Any)
+                        ' The host's tool tip, in world coordinates.
+                        Assert.Equal("1075 0 1250", shown())
+                        ' In a workplane 1000 mm along X (turned half a turn about Z).
+                        f.CboWorldWkp.SelectedItem = "Base"
+                        r.Pump()
+                        Assert.Equal("-75 0 1250", shown())
+                        Assert.Contains("Activate workplane 'Base'", r.Services.CommandLog)
+                        Assert.Empty(r.Errors)
+                    End Sub, WithRobot:=True, ProjectLines:="workplane Base" & vbLf & Frame("Base", {1000, 0, 0}, {-1, 0, 0}, {0, -1, 0}, {0, 0, 1}))
+    End Sub
+
 End Class
