@@ -62,4 +62,30 @@ Public Class SettingsTests
                         "parameter SimulationState.Issues.Collisions.ShankClearance = 0.5" & vbLf)
     End Sub
 
+    <Fact>
+    Public Sub LicenceCheckListsEachRobotLanguageAsUnlicensed()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim rows As New List(Of String)
+                        r.OnModal = Sub(f)
+                                        Dim list As ListView = CType(f.Controls.Find("ListLicense", True)(0), ListView)
+                                        ' The licences are checked in the background.
+                                        Dim by As DateTime = DateTime.Now.AddSeconds(10)
+                                        While Not (list.Enabled AndAlso list.Items.Count > 1) AndAlso DateTime.Now < by
+                                            r.Pump(100)
+                                        End While
+                                        rows.AddRange(list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & "|" & i.SubItems(1).Text & "|" & i.SubItems(2).Text))
+                                        f.Close()
+                                    End Sub
+                        ' The Robot Cell pane's tools menu (its entry hidden in this version).
+                        GlobalVariables.oRobotCell.MenuLicenseCheck.PerformClick()
+                        r.Pump()
+                        ' The licence back end refuses: every robot language is listed without a licence.
+                        Assert.Contains("KUKA|ROBOT--KUKA|No license available", rows)
+                        Assert.True(rows.Count > 10)
+                        Assert.All(rows, Sub(row) Assert.EndsWith("|No license available", row))
+                        Assert.Empty(r.Errors)
+                    End Sub, WithRobot:=True)
+    End Sub
+
 End Class
