@@ -25,7 +25,7 @@ Public Class HostRun
     ''' robot (copied to the temp folder), and the project answers the axis and tool position
     ''' parameters the host would compute.</summary>
     Public Property WithRobot As Boolean
-    ''' <summary>More lines of the host project file (entities, parameters) a test needs.</summary>
+    ''' <summary>More lines of the host project file (entities, parameters) a test needs; {folder} is the test's folder.</summary>
     Public Property ProjectLines As String
 
     Public Shared Sub Run(ByVal Action As Action(Of HostRun), Optional ByVal WithRobot As Boolean = False, Optional ByVal ProjectLines As String = Nothing)
@@ -82,7 +82,7 @@ Public Class HostRun
             Next
             File.AppendAllText(Path.Combine(Folder, "project.txt"), robot.ToString())
         End If
-        If ProjectLines IsNot Nothing Then File.AppendAllText(Path.Combine(Folder, "project.txt"), ProjectLines)
+        If ProjectLines IsNot Nothing Then File.AppendAllText(Path.Combine(Folder, "project.txt"), ProjectLines.Replace("{folder}", Folder))
         Services = New PluginServices(Project.Load(Path.Combine(Folder, "project.txt")))
         AddHandler Application.ThreadException, Sub(sender, e) Errors.Add(e.Exception)
         Host = New HostForm(Services, "en")
