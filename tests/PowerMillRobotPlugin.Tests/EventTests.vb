@@ -6,6 +6,20 @@ Imports PowerMillRobotPlugin
 Public Class EventTests
 
     <Fact>
+    Public Sub CollisionTypeChangedInTheHostSwitchesCollisionChecking()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.Services.RaiseHostEvent("MachineToolCollisionTypeChanged", "MachineToolCollisionType", "STATIC")
+                        r.Pump()
+                        Assert.Equal("Collision checking is ON", GlobalVariables.oRobotCell.LabCollisionStateMessage.Text)
+                        Assert.Equal("EDIT PAR 'SimulationState.Issues.Collisions.CheckCollisions' 1", r.Services.CommandLog.Last(Function(l) l.Contains("CheckCollisions")))
+                        r.Services.RaiseHostEvent("MachineToolCollisionTypeChanged", "MachineToolCollisionType", "none")
+                        r.Pump()
+                        Assert.Equal("Collision checking is OFF", GlobalVariables.oRobotCell.LabCollisionStateMessage.Text)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
     Public Sub SavedAsProjectCarriesTheRobotData_ClosingUnloadsTheRobot_OpeningReadsThemBack()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
