@@ -20,6 +20,21 @@ Public Class EventTests
     End Sub
 
     <Fact>
+    Public Sub ToolpathsCreatedAndRenamedInTheHostShowInTheBatchList()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.Click(GlobalVariables.oRemote.ButBatchSimulate)
+                        Dim list As CheckedListBox = CType(GlobalVariables.oBatchSimulate.Controls.Find("ListToolpaths", True)(0), CheckedListBox)
+                        r.Services.Execute("CREATE TOOLPATH ""tp3""")
+                        r.Pump()
+                        Assert.Equal({"tp1", "tp3"}, list.Items.Cast(Of String)().ToArray())
+                        r.Services.Execute("RENAME TOOLPATH ""tp3"" ""finish""")
+                        r.Pump()
+                        Assert.Equal({"tp1", "finish"}, list.Items.Cast(Of String)().ToArray())
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
     Public Sub SavedAsProjectCarriesTheRobotData_ClosingUnloadsTheRobot_OpeningReadsThemBack()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
