@@ -52,7 +52,7 @@ Public Class RobotTests
     End Sub
 
     <Fact>
-    Public Sub ReplayBarStepsThroughARecordedSimulation()
+    Public Sub ReplayBarStepsThroughARecordedSimulation_AndPlaysItFromTheStart()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
                         Dim sim As String = Path.Combine(r.Folder, "tp1.RobSim")
@@ -70,6 +70,16 @@ Public Class RobotTests
                         Assert.Equal(2, bar.Maximum)
                         bar.Value = 2
                         r.Pump()
+                        Assert.StartsWith("SIMULATE JOG ABS A10 B20 C-20", r.Services.CommandLog.Last(Function(l) l.StartsWith("SIMULATE JOG ABS")))
+                        ' Back to the start, then Play runs through to the last point.
+                        Dim tools As ToolStrip = GlobalVariables.oReplayToolBarTP.TSNCProgramSimulation
+                        tools.Items("TSSimulationStart").PerformClick()
+                        r.Pump()
+                        Assert.Equal(0, bar.Value)
+                        Assert.StartsWith("SIMULATE JOG ABS A0 B0 C0", r.Services.CommandLog.Last(Function(l) l.StartsWith("SIMULATE JOG ABS")))
+                        tools.Items("TSSimulationPlay").PerformClick()
+                        r.Pump()
+                        Assert.Equal(2, bar.Value)
                         Assert.StartsWith("SIMULATE JOG ABS A10 B20 C-20", r.Services.CommandLog.Last(Function(l) l.StartsWith("SIMULATE JOG ABS")))
                     End Sub, WithRobot:=True)
     End Sub
