@@ -147,8 +147,15 @@ Public Class RobotTests
                         r.Click(remote.ButSimulationAttach)
                         r.Click(remote.ButPlay)
                         r.FileAnswer = "tp1"
-                        r.Click(remote.ButRecordPreviousMoves)
+                        ' With the patching on, the saved simulation goes to the third-party macro.
+                        r.Command("ABRASIVEFINISHINGSIMULATIONPATCHING ON")
+                        Try
+                            r.Click(remote.ButRecordPreviousMoves)
+                        Finally
+                            r.Command("ABRASIVEFINISHINGSIMULATIONPATCHING OFF")
+                        End Try
                         Dim saved As String = Path.Combine(GlobalVariables.oAppConfig.LibraryOfSimulations, "tp1.RobSim")
+                        Assert.Contains("MACRO 'AbrasiveFinishingSimulationPatching.mac' ""tp1"" """ & saved & """", r.Services.CommandLog)
                         Assert.True(File.Exists(saved), String.Join(" | ", r.Messages))
                         Assert.Contains("A5 B10 C-10", File.ReadAllText(saved))
                         Assert.Contains("tp1", GlobalVariables.oPRIProject.ToolpathSimulationMap.GetToolpathSimulationList("tp1"))
