@@ -64,6 +64,14 @@ Public Class TeachPendantTests
                         r.Pump()
                         ' The pendant jogs the robot by the device's reading.
                         Assert.Contains(r.Services.CommandLog.Skip(n), Function(l) l.StartsWith("SIMULATE JOG"))
+                        ' The device's Z drives the first axis: locked in the settings, it moves nothing.
+                        Dim lock1 As CheckBox = CType(settings.Controls.Find("ChkLock1", True)(0), CheckBox)
+                        lock1.Checked = True
+                        n = r.Services.CommandLog.Count
+                        plugin.SpaceballMotion(0, 0, 500, 0, 0, 0)
+                        r.Pump()
+                        lock1.Checked = False
+                        Assert.DoesNotContain(r.Services.CommandLog.Skip(n), Function(l) l.StartsWith("SIMULATE JOG"))
                         Assert.Empty(r.Errors)
                     End Sub, WithRobot:=True)
     End Sub
