@@ -23,8 +23,7 @@ Public Class HostRun
     ''' parameters the host would compute.</summary>
     Public Property WithRobot As Boolean
 
-    ''' <summary>With WithAnalysis, the simulation analysis plug-in (015) is loaded beside it, and the
-    ''' host lists it among its plug-ins.</summary>
+    ''' <summary>With WithAnalysis, the simulation analysis plug-in (015) is loaded beside it.</summary>
     Public Property WithAnalysis As Boolean
 
     Public Shared ReadOnly AnalysisPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerMillSimulationAnalysisPlugIn.dll")
@@ -89,11 +88,6 @@ Public Class HostRun
             File.AppendAllText(Path.Combine(Folder, "project.txt"), robot.ToString())
         End If
         File.AppendAllText(Path.Combine(Folder, "project.txt"), ProjectLines.Replace("{folder}", Folder))
-        If WithAnalysis Then
-            File.AppendAllText(Path.Combine(Folder, "project.txt"),
-                "information PluginInformation = <Plugins><Plugin><Guid>{6F69BD81-0AB0-4F66-AB2D-6291CC0BCCE0}</Guid><Name>Simulation Analysis</Name>" &
-                "<Version>2.2.12</Version><Status>Enabled</Status><Path>" & AnalysisPath & "</Path></Plugin></Plugins>" & vbLf)
-        End If
         Services = New PluginServices(Project.Load(Path.Combine(Folder, "project.txt")))
         Host = New HostForm(Services, "en")
         Host.Show()
