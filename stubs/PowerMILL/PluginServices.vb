@@ -164,6 +164,7 @@ Partial Public Class PluginServices
     Private Function ExecuteLine(ByVal Line As String, ByVal Output As StringBuilder) As Boolean
         If Line = "" Then Return True
         CommandLog.Add(Line)
+        If ExecuteWorkplaneLine(Line) Then Return True
         Dim m As Match
 
         m = Regex.Match(Line, "^MACRO\s+(?:'([^']*)'|""([^""]*)""|(\S+))", RegexOptions.IgnoreCase)
