@@ -131,7 +131,7 @@ Public Class clsXmlDOM
         If Attribute.Trim = String.Empty Then Return Read(Value)
         Value = Value.Replace(" ", "")
         Try
-            Return oXml.DocumentElement.SelectSingleNode("/" & oXmlRootNodeName & "/" & Value).Attributes.Item(Attribute).InnerText
+            Return oXml.DocumentElement.SelectSingleNode("/" & oXmlRootNodeName & "/" & Value).Attributes(Attribute).InnerText
         Catch ex As Exception
             Return ""
         End Try
@@ -185,7 +185,7 @@ Public Class clsXmlDOM
         Key = Key.Replace(" ", "")
         Dim nKey As XmlNode = oXml.DocumentElement.SelectSingleNode("/" & oXmlRootNodeName & "/" & Key)
         If Not nKey Is Nothing Then
-            Dim nAttribute As XmlAttribute = nKey.Attributes.Item(Attribute)
+            Dim nAttribute As XmlAttribute = nKey.Attributes(Attribute)
             If Not nAttribute Is Nothing Then
                 nKey.Attributes.Remove(nAttribute)
                 SaveMe()

@@ -210,6 +210,12 @@ Public Class SimulationAnalysisJobTests
                                 r.Find(Of Button)("ButOK", f).PerformClick()
                                 Dim cfg As String = Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Application.cfg", SearchOption.AllDirectories).First(Function(p) p.Contains("PowerMillSimulationAnalysis"))
                                 Assert.Contains("ToleranceRotary=""7.5""", File.ReadAllText(cfg))
+                                ' Opened again, the form shows the stored value.
+                                PowerMILL.PluginServices.CallMember(plugin, "DisplayOptions")
+                                r.Pump()
+                                Dim again As Form = Application.OpenForms.Cast(Of Form)().First(Function(x) x.GetType().Name = "frmOptions")
+                                Assert.Equal(7.5, Double.Parse(r.Find(Of TextBox)("TxtAxisLimitTolRotary", again).Text.Replace(",", "."), Globalization.CultureInfo.InvariantCulture))
+                                again.Close()
                             Finally
                                 File.WriteAllText(Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Application.cfg", SearchOption.AllDirectories).First(Function(p) p.Contains("PowerMillSimulationAnalysis")),
                                                   File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Config", "Application.cfg")))
