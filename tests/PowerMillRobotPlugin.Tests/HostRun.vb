@@ -6,7 +6,7 @@ Imports PowerMILLHost
 ''' Starts the host stand-in with the robot plug-in, on its own UI thread, on a project made in a
 ''' temp folder. The plug-in's user data (Application.cfg, ...) go to that folder too.
 ''' </summary>
-Public Class HostRun
+Partial Public Class HostRun
     Public Property Folder As String
     Public Property Services As PluginServices
     Public Property Host As HostForm
@@ -67,26 +67,7 @@ Public Class HostRun
             "parameter computed = 1" & vbLf &
             "parameter size(simulation_issues()) = 0" & vbLf &
             "parameter Simulation.Speed = 1" & vbLf)
-        If WithRobot Then
-            Directory.CreateDirectory(Path.Combine(Folder, "robot"))
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "Robots", "Generic", "SixAxis", "SixAxis.mtd"), Path.Combine(Folder, "robot", "SixAxis.mtd"))
-            Dim robot As New Text.StringBuilder
-            robot.Append("parameter Units = Metric" & vbLf)
-            robot.Append("machinetool SixAxis active" & vbLf)
-            robot.Append("  PathName = " & Path.Combine(Folder, "robot", "SixAxis.mtd") & vbLf)
-            robot.Append("  Post = SimPost.1" & vbLf)
-            For Each a As String In {"A", "B", "C", "D", "E", "F"}
-                robot.Append("parameter machine()." & a & " = 0" & vbLf)
-            Next
-            For Each v As KeyValuePair(Of String, Double()) In New Dictionary(Of String, Double()) From {
-                    {"tool_tip_position()", {1075, 0, 1250}}, {"gauge_face_position()", {1075, 0, 1250}},
-                    {"tool_axis_direction()", {1, 0, 0}}, {"orientation_vector_direction()", {0, 0, -1}}}
-                For i As Integer = 0 To 2
-                    robot.Append("parameter " & v.Key & "[" & i & "] = " & v.Value(i).ToString(Globalization.CultureInfo.InvariantCulture) & vbLf)
-                Next
-            Next
-            File.AppendAllText(Path.Combine(Folder, "project.txt"), robot.ToString())
-        End If
+        If WithRobot Then AddRobot()
         File.AppendAllText(Path.Combine(Folder, "project.txt"), ProjectLines.Replace("{folder}", Folder))
         Services = New PluginServices(Project.Load(Path.Combine(Folder, "project.txt")))
         Host = New HostForm(Services, "en")
@@ -128,73 +109,4 @@ Public Class HostRun
         If WithAnalysis Then Host.LoadPlugin(AnalysisPath, "PowerMillSimulationAnalysisPlugIn.PowerMILLPlugIn")
         Pump()
     End Sub
-
-    Private Sub [Stop]()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Close()
-        Next
-        Try
-            Directory.Delete(Folder, True)
-        Catch
-        End Try
-    End Sub
-
-    ''' <summary>Lets queued window messages and host events run.</summary>
-    Public Sub Pump(Optional ByVal Milliseconds As Integer = 300)
-        Dim until As DateTime = DateTime.Now.AddMilliseconds(Milliseconds)
-        Do
-            Application.DoEvents()
-            Thread.Sleep(10)
-        Loop While DateTime.Now < until
-    End Sub
-
-    ''' <summary>A line typed into the host's command box for the plug-in.</summary>
-    Public Sub Command(ByVal Line As String)
-        Services.Execute("PLUGIN * " & Line)
-        Pump()
-    End Sub
-
-    ''' <summary>Raises a control's event the way a user's action does (KeyDown, MouseDown, ...).</summary>
-    Public Sub Raise(ByVal Target As Control, ByVal EventName As String, ByVal Args As EventArgs)
-        Target.GetType().GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
-        Pump()
-    End Sub
-
-    ''' <summary>Clicks a button the way the user does: its tab page brought to the front first.</summary>
-    Public Sub Click(ByVal Target As Button)
-        Dim c As Control = Target
-        While c IsNot Nothing
-            If TypeOf c Is TabPage AndAlso TypeOf c.Parent Is TabControl Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
-            c = c.Parent
-        End While
-        Pump(100)
-        Target.PerformClick()
-        Pump()
-    End Sub
-
-    ''' <summary>The host's robot position event for the six axis values.</summary>
-    Public Sub MoveRobot(ByVal ParamArray Values As Double())
-        Dim fields As New List(Of String)
-        For i As Integer = 0 To 5
-            fields.AddRange({"ABCDEF".Substring(i, 1), Values(i).ToString(Globalization.CultureInfo.InvariantCulture)})
-        Next
-        fields.AddRange({"PosX", "1000", "PosY", "0", "PosZ", "1200", "DirI", "1", "DirJ", "0", "DirK", "0", "AuxI", "0", "AuxJ", "0", "AuxK", "-1",
-                         "Tool", "1", "Feed", "1000", "MoveType", "1", "ComponentType", "0", "PointGeometry", "0", "CollisionState", "0", "SpindleSpeed", "0", "Time", "0"})
-        Services.RaiseHostEvent("MachineToolMovement", fields.ToArray())
-        Pump(800)
-    End Sub
-
-    ''' <summary>The plug-in's controls shown in the host window, by their class name.</summary>
-    Public Function Shown(ByVal TypeName As String) As Control
-        Dim todo As New Stack(Of Control)
-        todo.Push(Host)
-        While todo.Count > 0
-            Dim c As Control = todo.Pop()
-            If c.GetType().Name = TypeName Then Return c
-            For Each child As Control In c.Controls
-                todo.Push(child)
-            Next
-        End While
-        Return Nothing
-    End Function
 End Class
