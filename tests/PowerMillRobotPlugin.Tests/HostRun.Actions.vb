@@ -29,6 +29,28 @@ Partial Public Class HostRun
         File.AppendAllText(Path.Combine(Folder, "project.txt"), robot.ToString())
     End Sub
 
+    ''' <summary>Answers the plug-in's own file window with FileAnswer the way the user does; False when
+    ''' there is no answer for it.</summary>
+    Private Function AnswerFileDialog(ByVal f As Form) As Boolean
+        If FileAnswer Is Nothing Then Return False
+        Dim name As String = FileAnswer
+        If f.GetType().Name = "frmGetFileSave" Then
+            ' The user types the name and saves.
+            f.Controls.Find("TxtName", True)(0).Text = name
+            FileAnswer = Nothing
+            CType(f.Controls.Find("ButSave", True)(0), Button).PerformClick()
+        ElseIf f.GetType().Name = "frmGetFileOpen" Then
+            ' The user picks the file in the list and opens it.
+            Dim list As ListView = CType(f.Controls.Find("ListFile", True)(0), ListView)
+            list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = name).Selected = True
+            FileAnswer = Nothing
+            CType(f.Controls.Find("ButOpen", True)(0), Button).PerformClick()
+        Else
+            Return False
+        End If
+        Return True
+    End Function
+
     Private Sub [Stop]()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Close()

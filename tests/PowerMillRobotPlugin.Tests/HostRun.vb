@@ -84,19 +84,7 @@ Partial Public Class HostRun
                                                 Dim answer As Action(Of Form) = DialogAnswer
                                                 DialogAnswer = Nothing
                                                 answer(f)
-                                            ElseIf FileAnswer IsNot Nothing AndAlso f.GetType().Name = "frmGetFileSave" Then
-                                                ' The user types the name and saves.
-                                                f.Controls.Find("TxtName", True)(0).Text = FileAnswer
-                                                FileAnswer = Nothing
-                                                CType(f.Controls.Find("ButSave", True)(0), Button).PerformClick()
-                                            ElseIf FileAnswer IsNot Nothing AndAlso f.GetType().Name = "frmGetFileOpen" Then
-                                                ' The user picks the file in the list and opens it.
-                                                Dim list As ListView = CType(f.Controls.Find("ListFile", True)(0), ListView)
-                                                Dim item As ListViewItem = list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = FileAnswer)
-                                                item.Selected = True
-                                                FileAnswer = Nothing
-                                                CType(f.Controls.Find("ButOpen", True)(0), Button).PerformClick()
-                                            Else
+                                            ElseIf Not AnswerFileDialog(f) Then
                                                 f.Close()
                                             End If
                                         End If

@@ -87,21 +87,7 @@ Partial Public Class HostRun
                                                 Handled = Nothing
                                                 Continue For
                                             End If
-                                            If FileAnswer IsNot Nothing AndAlso f.GetType().Name = "frmGetFileSave" Then
-                                                ' The user types the name and saves.
-                                                f.Controls.Find("TxtName", True)(0).Text = FileAnswer
-                                                FileAnswer = Nothing
-                                                CType(f.Controls.Find("ButSave", True)(0), Button).PerformClick()
-                                            ElseIf FileAnswer IsNot Nothing AndAlso f.GetType().Name = "frmGetFileOpen" Then
-                                                ' The user picks the file in the list and opens it.
-                                                Dim list As ListView = CType(f.Controls.Find("ListFile", True)(0), ListView)
-                                                Dim item As ListViewItem = list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = FileAnswer)
-                                                item.Selected = True
-                                                FileAnswer = Nothing
-                                                CType(f.Controls.Find("ButOpen", True)(0), Button).PerformClick()
-                                            Else
-                                                f.Close()
-                                            End If
+                                            If Not AnswerFileDialog(f) Then f.Close()
                                         End If
                                     Next
                                 End Sub
