@@ -74,10 +74,10 @@ Partial Friend Class frmCellConfigurator
     End Sub
 
     ''' <summary>
-    ''' Swaps Vector and Fixed so the mode matches the new space. For example, Vector with World
-    ''' chosen becomes Fixed. No image changes because both modes share the Vector icon. Follow
+    ''' Swaps Vector and Fixed so the mode matches the new space. For example, Vector with
+    ''' MachineTool chosen becomes Fixed. No image changes because both modes share the Vector icon. Follow
     ''' and the other modes stay as they are. Any index other than 0, including -1, counts as
-    ''' Machine.
+    ''' Toolpath.
     ''' </summary>
     Private Sub CboToolpathMachineSpace_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CboToolpathMachineSpace.SelectedIndexChanged
         If CboToolpathMachineSpace.SelectedIndex = 0 Then
@@ -86,7 +86,7 @@ Partial Friend Class frmCellConfigurator
                 ToolConstraintSelected = Enumerators.ToolConstraint.Fixed
             End If
         Else
-            SpaceConstraintSelected = Enumerators.SpaceConstraint.MachineTool
+            SpaceConstraintSelected = Enumerators.SpaceConstraint.Toolpath
             If ToolConstraintSelected = Enumerators.ToolConstraint.Fixed Then
                 ToolConstraintSelected = Enumerators.ToolConstraint.Vector
             End If
