@@ -539,10 +539,10 @@ Friend Class frmWorkplaneCalculation
                 End If
 
                 Select Case GlobalVariables.Robot.Configuration.RobotManufacturer
-                    ' The Euler order sent differs by manufacturer. For these three, R1 goes to
+                    ' The Euler order sent differs by manufacturer. For these two, R1 goes to
                     ' the X rotation tag and R3 to the Z rotation tag. For ABB and all others, R1
                     ' goes to the Z rotation tag and R3 to the X rotation tag.
-                    Case RobotSimulation.emunRobotManufacturer.MOTOMAN, RobotSimulation.emunRobotManufacturer.ABB, RobotSimulation.emunRobotManufacturer.KUKA
+                    Case RobotSimulation.emunRobotManufacturer.MOTOMAN, RobotSimulation.emunRobotManufacturer.KUKA
                         If ChkTransferTool.Checked Then
                             oList.Add("WkpToolRx", TxtToolR1.Text)
                             oList.Add("WkpToolRy", TxtToolR2.Text)
