@@ -294,10 +294,10 @@ Partial Friend Class usrPRIPost
                                 ElseIf GlobalVariables.oPRIProject.FixtureOffsets.Type = Enums.FixtureOffsetType.SingleFixtureOffset Then
                                     '  Add fixturenaffect = fixture number
                                     Dim FO As FixtureOffsets.FixtureOffset = GlobalVariables.oPRIProject.FixtureOffsets.GetFixtureOffset(CboOrigin.SelectedIndex + 1)
-                                    ' A listed fixture offset whose own Type is NoFixtureOffset
-                                    ' still gets an entry, built from its workplane and number
-                                    ' through GetFixtureOffset.
-                                    If FO.Type = Enums.FixtureOffsetType.PowerMILLWorkplane Then
+                                    ' A listed fixture offset whose own Type is Automatic
+                                    ' gets its entry built from its workplane and number through
+                                    ' GetFixtureOffset; a Manual one from its own values.
+                                    If FO.Type = Enums.ManualAutoType.Automatic Then
                                         'Add a fixture offset with no values
                                         NcProgramToolpath.FixtureOffset = GetFixtureOffset(FO.Workplane, FO.Number, ofixtureOffsetMatrix, OutputWorkplaneMatrix)
                                     Else
