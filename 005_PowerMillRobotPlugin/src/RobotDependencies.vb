@@ -81,16 +81,6 @@ Class RobotDependencies
                   Else : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXn
                   End If
                End If
-            Case RobotSimulation.emunRobotManufacturer.MOTOMAN
-               If PartPosition = Enumerators.PartPosition.Table Then
-                  If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A1
-                  Else : Return My.Resources.resToolBaseFrames.Tool_ZpXn
-                  End If
-               Else
-                  If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_PoR_ZpXn
-                  Else : Return My.Resources.resToolBaseFrames.Tool_PoR_A1
-                  End If
-               End If
             Case RobotSimulation.emunRobotManufacturer.KAWASAKI
                If PartPosition = Enumerators.PartPosition.Table Then
                   If FrameType = Enumerators.FrameType.Base Then : Return My.Resources.resToolBaseFrames.Base_A2
