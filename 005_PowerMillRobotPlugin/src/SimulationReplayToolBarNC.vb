@@ -12,8 +12,6 @@ Friend Class SimulationReplayToolBarNC
     Private oListofPowerMILLPointList As List(Of PowerMILLSimuPointList)
     Private oPoints As New List(Of PowerMILLSimuPoint)
     Private oKeyPoints As New List(Of Integer)
-    Private IsPlaying As Boolean = False
-    Private IsTraceOn As Boolean = False
 
     ''' <summary>
     ''' The point lists replayed, in order. Nothing or empty leaves the bar disabled.
@@ -36,13 +34,13 @@ Friend Class SimulationReplayToolBarNC
             TrackSimulation.Value = 0
             TrackSimulation.Maximum = Math.Max(0, oPoints.Count - 1)
             TrackSimulation.TickFrequency = Math.Max(1, oPoints.Count \ 20)
-            InitialiseNCProgramTools(oPoints.Count > 0)
+            InitialiseNCProgramTools(True)
             DisplayPositionInfo(0)
         End Set
     End Property
 
     ''' <summary>
-    ''' Enables or disables the replay tools.
+    ''' Enables the replay tools (only while there are points to replay) or disables them.
     ''' </summary>
     Public Sub InitialiseNCProgramTools(ByVal Enable As Boolean)
         Dim HasPoints As Boolean = Enable AndAlso oPoints.Count > 0
@@ -74,7 +72,6 @@ Friend Class SimulationReplayToolBarNC
 
     Public Sub StopSimulation()
         GlobalVariables.GlobalStop = True
-        IsPlaying = False
     End Sub
 
     Private Sub TrackSimulation_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackSimulation.ValueChanged
@@ -91,7 +88,6 @@ Friend Class SimulationReplayToolBarNC
         TSSimulationStop.Visible = True
         TSNCProgramSimulation.Refresh()
         GlobalVariables.oAppConfig.IsGraphicsON = True
-        IsPlaying = True
         GlobalVariables.GlobalStop = False
         PowerMillRobot.GlobalProperties.RTCP = False
         Do
@@ -108,7 +104,6 @@ Friend Class SimulationReplayToolBarNC
             If TrackSpeed.Value < 95 Then Thread.Sleep(100 - TrackSpeed.Value)
             Application.DoEvents()
         Loop
-        IsPlaying = False
         TSSimulationStop.Visible = False
         TSSimulationPlay.Visible = True
         TSNCProgramSimulation.Refresh()
@@ -152,9 +147,8 @@ Friend Class SimulationReplayToolBarNC
     End Sub
 
     Private Sub TSTrace_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSTrace.Click
-        IsTraceOn = Not IsTraceOn
-        TSTrace.Checked = IsTraceOn
-        If IsTraceOn Then
+        TSTrace.Checked = Not TSTrace.Checked
+        If TSTrace.Checked Then
             PowerMILLFun.SimulateTrace(PowerMILLFun.enumONOFF.StatusON)
         Else
             PowerMILLFun.SimulateTrace(PowerMILLFun.enumONOFF.StatusOFF)
