@@ -106,8 +106,8 @@ Partial Class PowerMILLFun
 
             Case Enumerators.JogDirection.JogRollNeg
 
-                ' XMinus sends a roll of the negated angle. YMinus and ZMinus do the same for
-                ' pitch and yaw.
+                ' JogRollNeg sends a roll of the negated angle. JogPitchNeg and JogYawNeg do the
+                ' same for pitch and yaw.
                 GlobalVariables.Pmill.Execute("SIMULATE JOG ROLL " & -DistanceOrAngle)
 
             Case Enumerators.JogDirection.JogPitchPos

@@ -7,7 +7,7 @@ Partial Class PowerMILLFun
         If GlobalVariables.Robot Is Nothing Then Exit Sub
         If GlobalVariables.Robot.Axis(Joint).Exists = False Then Exit Sub
         ' Limits are not applied when there is no robot, the joint is absent, or the solver is
-        ' NoIK.
+        ' Unknown.
         If GlobalVariables.Robot.Configuration.Solver = RobotSimulationLibrary.Enumerators.Solver.Unknown Then Exit Sub
 #Region " Update User Interface "
         For Each ctrl As System.Windows.Forms.Control In GlobalVariables.oRemote.PnlSimulation.Controls
@@ -224,7 +224,7 @@ Partial Class PowerMILLFun
     Public Shared Sub SetRobotAxisPriority(ByVal Joint As RobotSimulationLibrary.Enumerators.Joint, ByVal Priority As RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority)
         If GlobalVariables.Robot Is Nothing Then Exit Sub
         If GlobalVariables.Robot.Axis(Joint).Exists = False Then Exit Sub
-        ' NotDefined and the NoIK solver leave the priority untouched.
+        ' NotDefine and the Unknown solver leave the priority untouched.
         If Priority = RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.NotDefine Then Exit Sub
         If GlobalVariables.Robot.Configuration.Solver = RobotSimulationLibrary.Enumerators.Solver.Unknown Then Exit Sub
 
@@ -243,7 +243,7 @@ Partial Class PowerMILLFun
             Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.IsSTATIC
                 PriorityString = "static_priority"
             Case RobotSimulationLibrary.MachineToolDefinition.enumRobotAxisPriority.AsMTD
-                ' Re-enters with the axis's stored Priority. If that is NotDefined it returns at
+                ' Re-enters with the axis's stored Priority. If that is NotDefine it returns at
                 ' the guard; any value without a case changes nothing.
                 SetRobotAxisPriority(Joint, GlobalVariables.Robot.Axis(Joint).Priority)
                 Exit Sub
@@ -460,8 +460,8 @@ Partial Class PowerMILLFun
             Case RobotSimulationLibrary.Enumerators.Solver.Pieper
                 GlobalVariables.Pmill.EditParameter(PowerMILLAutomation.enumEntityType.MachineTool, "Post", "Pieper.")
             Case Else
-                ' Only the three solvers with a post string can be set; NoIK and any other value
-                ' throw.
+                ' Only the three solvers with a post string can be set; Unknown and any other
+                ' value throw.
                 Throw New Exception("Unsupported solver: " & Solver.ToString)
         End Select
     End Sub
@@ -469,7 +469,7 @@ Partial Class PowerMILLFun
     Public Shared Function GetSimulationSolver() As RobotSimulationLibrary.Enumerators.Solver
         Dim Stringa As String = GlobalVariables.Pmill.GetEntityParameterValueTerse(PowerMILLAutomation.enumEntityType.MachineTool, "", "Post")
         ' SIMPOST.2 and PIEPER are tested before the bare SIMPOST match, which would otherwise
-        ' catch them too. Any other SIMPOST post is read as PowerMILLSolver. The match is
+        ' catch them too. Any other SIMPOST post is read as Simpost1. The match is
         ' case-insensitive.
         If Stringa.ToUpper(GlobalVariables._InvariantCulture).Contains("SIMPOST.2") Then
             Return RobotSimulationLibrary.Enumerators.Solver.Simpost2
@@ -480,7 +480,7 @@ Partial Class PowerMILLFun
         ElseIf Stringa.ToUpper(GlobalVariables._InvariantCulture).Contains("SIMPOST") Then
             Return RobotSimulationLibrary.Enumerators.Solver.Simpost1
         Else
-            ' NoIK is never returned; a post that matches none of these throws.
+            ' Unknown is never returned; a post that matches none of these throws.
             Throw New Exception("Unknown solver: " & Stringa)
         End If
     End Function

@@ -28,7 +28,7 @@ Class SimulationStrategy
    ''' <summary>
    ''' Builds all 18 axis constraints up front, and each one reads its address from
    ''' GlobalVariables.Robot. The global robot must therefore be loaded, with every joint from
-   ''' Joint_1 to Joint_18 available, before a strategy is created.
+   ''' A1 to E12 available, before a strategy is created.
    ''' </summary>
    Public Sub New(ByVal oName As String, ByVal oRobot As RobotSimulation)
       Me.Name = oName
@@ -44,8 +44,8 @@ Class SimulationStrategy
       A4 = New AxisConstraint(Joint.A4)
       A5 = New AxisConstraint(Joint.A5)
       A6 = New AxisConstraint(Joint.A6)
-      ' External axis En maps to Joint_(n+6); for example, E1 is Joint_7 and E12 is Joint_18. The
-      ' Axis property relies on the same offset.
+      ' External axis En is Joint.En, joint number n+6; for example, E1 is 7 and E12 is 18. The
+      ' Axis property relies on the same mapping.
       E1 = New AxisConstraint(Joint.E1)
       E2 = New AxisConstraint(Joint.E2)
       E3 = New AxisConstraint(Joint.E3)
@@ -86,7 +86,7 @@ Class SimulationStrategy
 
 
    ''' <summary>
-   ''' Default indexer, so strategy(Joint.Joint_3) reaches A3. The getter and setter must keep the
+   ''' Default indexer, so strategy(Joint.A3) reaches A3. The getter and setter must keep the
    ''' same joint-to-field mapping as the constructor.
    ''' </summary>
    Default Public Property Axis(ByVal oAxis As Joint) As AxisConstraint
@@ -110,7 +110,7 @@ Class SimulationStrategy
             Case Joint.E10 : Return Me.E10
             Case Joint.E11 : Return Me.E11
             Case Joint.E12 : Return Me.E12
-            ' Joints outside Joint_1 to Joint_18 raise an Exception rather than returning Nothing.
+            ' Joints outside A1 to E12 raise an Exception rather than returning Nothing.
             Case Else : Throw New Exception("SimulationStrategy.Axis -> Axis not supported: " + oAxis.ToString)
          End Select
       End Get
