@@ -2,6 +2,7 @@ using AdditivePlugin.ViewModel.Command;
 using PowerMILLInterface;
 using PowerMILLInterface.PowerMILLTypes;
 using ProcessControl;
+using ProcessControl.Process.Implementation;
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -23,7 +24,7 @@ namespace AdditivePlugin.ViewModels
         private readonly IPowerMILLServices _PowerMILLServices;
         private readonly IProcessControlModel _ProcessControlModel;
         private string _OutputFile = "";
-        private string _DepositionProcess;
+        private SimpleToolpathProcess _DepositionProcess;
         private RelayCommand _ExportCommand;
         private RelayCommand _CloseCommand;
 
@@ -32,7 +33,7 @@ namespace AdditivePlugin.ViewModels
             _PowerMILLEntities = powerMILLEntities;
             _PowerMILLServices = powerMILLServices;
             _ProcessControlModel = processControlModel;
-            _DepositionProcess = DepositionProcesses.FirstOrDefault();
+            _DepositionProcess = processControlModel.Processes.FirstOrDefault();
         }
 
         public event EventHandler OnRequestClose;
@@ -53,9 +54,9 @@ namespace AdditivePlugin.ViewModels
             }
         }
 
-        public IList<string> DepositionProcesses => _ProcessControlModel.Processes.Select(process => process.Name).ToList();
+        public IList<SimpleToolpathProcess> DepositionProcesses => _ProcessControlModel.Processes;
 
-        public string DepositionProcess
+        public SimpleToolpathProcess DepositionProcess
         {
             get => _DepositionProcess;
             set
@@ -97,7 +98,7 @@ namespace AdditivePlugin.ViewModels
         /// </summary>
         public bool TrySetDepositionProcess(string processName)
         {
-            string process = DepositionProcesses.FirstOrDefault(name => name == processName);
+            SimpleToolpathProcess process = DepositionProcesses.FirstOrDefault(p => p.Name == processName);
             if (process == null)
             {
                 return false;
@@ -111,18 +112,18 @@ namespace AdditivePlugin.ViewModels
         /// </summary>
         public void Export()
         {
-            if (SelectedToolpath == null || string.IsNullOrWhiteSpace(OutputFile) || DepositionProcess == null)
+            Toolpath toolpath = SelectedToolpath;
+            if (toolpath == null || string.IsNullOrWhiteSpace(OutputFile) || DepositionProcess == null)
             {
                 System.Windows.Forms.MessageBox.Show(Translate("Select a toolpath, a deposition process and an output file to export"),
                     Translate("Simulation export"), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Asterisk);
                 return;
             }
-            DoCommand($"ACTIVATE TOOLPATH \"{SelectedToolpath.Name}\"");
-            foreach (AdditiveTypes.Parameter.IParameter parameter in _ProcessControlModel.Processes.First(process => process.Name == DepositionProcess).GeneralProcessParameters.Parameters)
+            foreach (AdditiveTypes.Parameter.IParameter parameter in DepositionProcess.GeneralProcessParameters.Parameters)
             {
                 DoCommand($"EDIT ADDITIVE SIMULATION PARAMETER \"{parameter.ID}\" \"{parameter.Value}\"");
             }
-            DoCommand($"EXPORT ADDITIVE SIMULATION TOOLPATH \"{SelectedToolpath.Name}\" FILE \"{OutputFile}\"");
+            DoCommand($"EXPORT ADDITIVE SIMULATION TOOLPATH \"{toolpath.Name}\" FILE \"{OutputFile}\"");
         }
 
         public void Close()
