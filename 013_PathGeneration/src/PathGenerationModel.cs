@@ -63,43 +63,43 @@ namespace PathGeneration
         public IParameter StepoverParameter
         {
             get => _StepoverParameter;
-            set { if (_StepoverParameter != value) { _StepoverParameter = value; RaisePropertyChanged(nameof(StepoverParameter)); } }
+            set => Set(ref _StepoverParameter, value);
         }
 
         public IParameter StepdownParameter
         {
             get => _StepdownParameter;
-            set { if (_StepdownParameter != value) { _StepdownParameter = value; RaisePropertyChanged(nameof(StepdownParameter)); } }
+            set => Set(ref _StepdownParameter, value);
         }
 
         public IParameter LayerTolerance
         {
             get => _LayerTolerance;
-            set { if (_LayerTolerance != value) { _LayerTolerance = value; RaisePropertyChanged(nameof(LayerTolerance)); } }
+            set => Set(ref _LayerTolerance, value);
         }
 
         public bool IsFirstLayerHeightsCustom
         {
             get => _IsFirstLayerHeightsCustom;
-            set { if (_IsFirstLayerHeightsCustom != value) { _IsFirstLayerHeightsCustom = value; RaisePropertyChanged(nameof(IsFirstLayerHeightsCustom)); } }
+            set => Set(ref _IsFirstLayerHeightsCustom, value);
         }
 
         public IList<IParameter> ExposureParameters
         {
             get => _ExposureParameters;
-            set { if (_ExposureParameters != value) { _ExposureParameters = value; RaisePropertyChanged(nameof(ExposureParameters)); } }
+            set => Set(ref _ExposureParameters, value);
         }
 
         public IList<IParameter> LayerControlParameters
         {
             get => _LayerControlParameters;
-            set { if (_LayerControlParameters != value) { _LayerControlParameters = value; RaisePropertyChanged(nameof(LayerControlParameters)); } }
+            set => Set(ref _LayerControlParameters, value);
         }
 
         public IVectorControl VectorControl
         {
             get => _VectorControl;
-            set { if (_VectorControl != value) { _VectorControl = value; RaisePropertyChanged(nameof(VectorControl)); } }
+            set => Set(ref _VectorControl, value);
         }
 
         public string CreateTempFolders()

@@ -1,6 +1,6 @@
+using PathGeneration;
 using ProcessControl.Process.Implementation;
 using System.Collections.Generic;
-using System.ComponentModel;
 using System.IO;
 using System.Linq;
 
@@ -9,7 +9,7 @@ namespace ProcessControl
     /// <summary>
     /// Reads one process from each process template file that exists; the first is selected.
     /// </summary>
-    public class ProcessControlModel : IProcessControlModel
+    public class ProcessControlModel : NotifyPropertyChanged, IProcessControlModel
     {
         private SimpleToolpathProcess _SelectedProcess;
 
@@ -19,21 +19,12 @@ namespace ProcessControl
             _SelectedProcess = Processes.FirstOrDefault();
         }
 
-        public event PropertyChangedEventHandler PropertyChanged;
-
         public IList<SimpleToolpathProcess> Processes { get; }
 
         public SimpleToolpathProcess SelectedProcess
         {
             get => _SelectedProcess;
-            set
-            {
-                if (_SelectedProcess != value)
-                {
-                    _SelectedProcess = value;
-                    PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(nameof(SelectedProcess)));
-                }
-            }
+            set => Set(ref _SelectedProcess, value);
         }
     }
 }

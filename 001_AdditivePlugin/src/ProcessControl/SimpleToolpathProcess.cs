@@ -1,6 +1,6 @@
 using AdditiveTypes.Parameter;
+using PathGeneration;
 using System.Collections.Generic;
-using System.ComponentModel;
 using System.IO;
 using System.Linq;
 
@@ -49,7 +49,7 @@ namespace ProcessControl.Process.Implementation
         public IList<IParameter> Parameters { get; }
     }
 
-    public class ProcessParameter : IParameter
+    public class ProcessParameter : NotifyPropertyChanged, IParameter
     {
         private string _Value;
 
@@ -60,8 +60,6 @@ namespace ProcessControl.Process.Implementation
             _Value = value;
         }
 
-        public event PropertyChangedEventHandler PropertyChanged;
-
         public string Name { get; }
 
         public string ID { get; }
@@ -69,14 +67,7 @@ namespace ProcessControl.Process.Implementation
         public string Value
         {
             get => _Value;
-            set
-            {
-                if (_Value != value)
-                {
-                    _Value = value;
-                    PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(nameof(Value)));
-                }
-            }
+            set => Set(ref _Value, value);
         }
     }
 }

@@ -1,7 +1,7 @@
+using PathGeneration;
 using PowerMILLInterface.PowerMILLTypes;
 using System;
 using System.Collections.Generic;
-using System.ComponentModel;
 using System.Linq;
 using System.Runtime.CompilerServices;
 
@@ -12,7 +12,7 @@ namespace PowerMILLInterface
     /// object stands for each name. The selected toolpath, tool, NC program and workplane are the
     /// host's active ones (selecting one activates it in the host); the level is chosen here.
     /// </summary>
-    public class PowerMILLEntities : IPowerMILLEntities
+    public class PowerMILLEntities : NotifyPropertyChanged, IPowerMILLEntities
     {
         private readonly IPowerMILLServices _Services;
         private readonly Dictionary<string, Toolpath> _Toolpaths = new Dictionary<string, Toolpath>();
@@ -28,8 +28,6 @@ namespace PowerMILLInterface
         {
             _Services = services;
         }
-
-        public event PropertyChangedEventHandler PropertyChanged;
 
         private PowerMILL.Project Project => _Services.PluginServices.Project;
 
@@ -77,16 +75,7 @@ namespace PowerMILLInterface
         private void Activate(string entityType, string name, [CallerMemberName] string propertyName = "")
         {
             _Services.PluginServices.DoCommand(_Services.Token, name == null ? $"DEACTIVATE {entityType}" : $"ACTIVATE {entityType} \"{name}\"");
-            PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(propertyName));
-        }
-
-        private void Set<T>(ref T field, T value, [CallerMemberName] string propertyName = "")
-        {
-            if (!EqualityComparer<T>.Default.Equals(field, value))
-            {
-                field = value;
-                PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(propertyName));
-            }
+            RaisePropertyChanged(propertyName);
         }
     }
 }

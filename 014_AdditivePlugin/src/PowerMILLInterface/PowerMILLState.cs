@@ -1,24 +1,15 @@
-using System.ComponentModel;
+using PathGeneration;
 
 namespace PowerMILLInterface
 {
-    public class PowerMILLState : IPowerMILLState
+    public class PowerMILLState : NotifyPropertyChanged, IPowerMILLState
     {
         private bool _IsCalculating;
-
-        public event PropertyChangedEventHandler PropertyChanged;
 
         public bool IsCalculating
         {
             get => _IsCalculating;
-            set
-            {
-                if (_IsCalculating != value)
-                {
-                    _IsCalculating = value;
-                    PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(nameof(IsCalculating)));
-                }
-            }
+            set => Set(ref _IsCalculating, value);
         }
     }
 }

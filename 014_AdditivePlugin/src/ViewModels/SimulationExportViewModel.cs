@@ -1,13 +1,12 @@
 using AdditivePlugin.ViewModel.Command;
+using PathGeneration;
 using PowerMILLInterface;
 using PowerMILLInterface.PowerMILLTypes;
 using ProcessControl;
 using ProcessControl.Process.Implementation;
 using System;
 using System.Collections.Generic;
-using System.ComponentModel;
 using System.Linq;
-using System.Runtime.CompilerServices;
 using System.Windows.Input;
 
 namespace AdditivePlugin.ViewModels
@@ -18,7 +17,7 @@ namespace AdditivePlugin.ViewModels
     /// file. The commands RaiseExportWindow, SetOutputFilename, SetDepositionProcess,
     /// ExportToNetfabbSim and CloseExportWindow reach it.
     /// </summary>
-    public class SimulationExportViewModel : INotifyPropertyChanged
+    public class SimulationExportViewModel : NotifyPropertyChanged
     {
         private readonly IPowerMILLEntities _PowerMILLEntities;
         private readonly IPowerMILLServices _PowerMILLServices;
@@ -37,7 +36,6 @@ namespace AdditivePlugin.ViewModels
         }
 
         public event EventHandler OnRequestClose;
-        public event PropertyChangedEventHandler PropertyChanged;
 
         public IList<Toolpath> Toolpaths => _PowerMILLEntities.Toolpaths;
 
@@ -49,7 +47,7 @@ namespace AdditivePlugin.ViewModels
                 if (_PowerMILLEntities.SelectedToolpath != value)
                 {
                     _PowerMILLEntities.SelectedToolpath = value;
-                    OnPropertyChanged();
+                    RaisePropertyChanged(nameof(SelectedToolpath));
                 }
             }
         }
@@ -59,27 +57,13 @@ namespace AdditivePlugin.ViewModels
         public SimpleToolpathProcess DepositionProcess
         {
             get => _DepositionProcess;
-            set
-            {
-                if (_DepositionProcess != value)
-                {
-                    _DepositionProcess = value;
-                    OnPropertyChanged();
-                }
-            }
+            set => Set(ref _DepositionProcess, value);
         }
 
         public string OutputFile
         {
             get => _OutputFile;
-            set
-            {
-                if (_OutputFile != value)
-                {
-                    _OutputFile = value;
-                    OnPropertyChanged();
-                }
-            }
+            set => Set(ref _OutputFile, value);
         }
 
         public ICommand ExportCommand => _ExportCommand ?? (_ExportCommand = new RelayCommand(obj => QueueCommand("ExportToNetfabbSim")));
@@ -144,11 +128,6 @@ namespace AdditivePlugin.ViewModels
         private string Translate(string text)
         {
             return _PowerMILLServices.PluginServices.Translate(text);
-        }
-
-        private void OnPropertyChanged([CallerMemberName] string propertyName = "")
-        {
-            PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(propertyName));
         }
     }
 }
