@@ -28,7 +28,6 @@ namespace PathGeneration
 
         private readonly IPathGenerationFactory _Factory;
         private readonly IPowerMILLServices _PowerMILLServices;
-        private IBuildStyleLibrary _BuildStyleLibrary;
         private IParameter _StepoverParameter;
         private IParameter _StepdownParameter;
         private IParameter _LayerTolerance;
@@ -36,29 +35,18 @@ namespace PathGeneration
         private IList<IParameter> _ExposureParameters = new List<IParameter>();
         private IList<IParameter> _LayerControlParameters = new List<IParameter>();
         private IVectorControl _VectorControl;
+        private List<ViewableBuildStyleParameter> _Viewable = new List<ViewableBuildStyleParameter>();
 
         public PathGenerationModel(IPathGenerationFactory factory, string buildStyleFolder, IPowerMILLServices powerMILLServices)
         {
             _Factory = factory;
             _PowerMILLServices = powerMILLServices;
             BuildStyleLibrary = factory.GetBuildStyleLibraryInstance(buildStyleFolder);
+            BuildStyleLibrary.PropertyChanged += BuildStyleLibrary_PropertyChanged;
+            ReadSelectedBuildStyle();
         }
 
-        public IBuildStyleLibrary BuildStyleLibrary
-        {
-            get => _BuildStyleLibrary;
-            private set
-            {
-                if (_BuildStyleLibrary != null)
-                {
-                    _BuildStyleLibrary.PropertyChanged -= BuildStyleLibrary_PropertyChanged;
-                }
-                _BuildStyleLibrary = value;
-                _BuildStyleLibrary.PropertyChanged += BuildStyleLibrary_PropertyChanged;
-                ReadSelectedBuildStyle();
-                RaisePropertyChanged(nameof(BuildStyleLibrary));
-            }
-        }
+        public IBuildStyleLibrary BuildStyleLibrary { get; }
 
         public IParameter StepoverParameter
         {
@@ -184,12 +172,17 @@ namespace PathGeneration
             }
         }
 
+        /// <summary>
+        /// Wraps the selected build style's parameters; the wrappers of the style shown before stop
+        /// listening to their parameters, which the library keeps.
+        /// </summary>
         private void ReadSelectedBuildStyle()
         {
-            IList<IBuildStyleParameter> parameters = _BuildStyleLibrary.SelectedBuildStyle?.Parameters ?? new List<IBuildStyleParameter>();
-            List<ViewableBuildStyleParameter> viewable = parameters.Select(p => new ViewableBuildStyleParameter(p)).ToList();
-            List<IParameter> exposure = viewable.Where((p, i) => parameters[i].GroupID == ExposureGroupID).Cast<IParameter>().ToList();
-            List<IParameter> layerControl = viewable.Where((p, i) => parameters[i].GroupID == LayerControlGroupID).OrderBy(p => p.ID).Cast<IParameter>().ToList();
+            _Viewable.ForEach(p => p.Detach());
+            IList<IBuildStyleParameter> parameters = BuildStyleLibrary.SelectedBuildStyle?.Parameters ?? new List<IBuildStyleParameter>();
+            _Viewable = parameters.Select(p => new ViewableBuildStyleParameter(p)).ToList();
+            List<IParameter> exposure = _Viewable.Where(p => p.GroupID == ExposureGroupID).Cast<IParameter>().ToList();
+            List<IParameter> layerControl = _Viewable.Where(p => p.GroupID == LayerControlGroupID).OrderBy(p => p.ID).Cast<IParameter>().ToList();
 
             ExposureParameters = exposure;
             LayerControlParameters = layerControl;
@@ -197,7 +190,7 @@ namespace PathGeneration
             LayerTolerance = layerControl.FirstOrDefault();
             StepdownParameter = layerControl.LastOrDefault();
 
-            Dictionary<string, IParameter> vector = viewable.Where(p => VectorControlIDs.Contains(p.ID)).ToDictionary(p => p.ID, p => (IParameter)p);
+            Dictionary<string, IParameter> vector = _Viewable.Where(p => VectorControlIDs.Contains(p.ID)).ToDictionary(p => p.ID, p => (IParameter)p);
             if (vector.Count != VectorControlIDs.Length)
             {
                 vector.Clear();

@@ -22,10 +22,20 @@ namespace PathGeneration.BRAVIRIXPathGeneration
 
         public string ID => _Parameter.ParameterID;
 
+        public string GroupID => _Parameter.GroupID;
+
         public string Value
         {
             get => _Parameter.ParameterValue;
             set => _Parameter.ParameterValue = value;
+        }
+
+        /// <summary>
+        /// Stops following the parameter's changes (the wrapper is no longer shown).
+        /// </summary>
+        public void Detach()
+        {
+            _Parameter.PropertyChanged -= Parameter_PropertyChanged;
         }
 
         private void Parameter_PropertyChanged(object sender, PropertyChangedEventArgs e)
