@@ -2,6 +2,7 @@ using System;
 using System.Globalization;
 using System.IO;
 using System.Linq;
+using System.Threading;
 using PMProjectServer.Localisation;
 using PMProjectServer.Properties;
 using PMProjectServer.ViewModels;
@@ -147,6 +148,21 @@ public class ProjectServerTests : IDisposable
 
         Assert.Equal("Processed", Run("/proj=" + project).Status);
         Assert.Contains("MACRO \"" + Path.Combine(macros, "calc.mac") + "\"", Log(project));
+    }
+
+    [Fact]
+    public void ProjectQueuedDuringARun_IsProcessedInThatRun()
+    {
+        string first = MakeProject("first", "Rough:");
+        string second = MakeProject("second", "Rough:");
+        var main = new MainViewModel();
+        main.Start(new[] { "/proj=" + first });
+        SpinWait.SpinUntil(() => main.Projects[0].Status != "Queued");
+        main.Queue(second, null);
+        main.Processing.Wait();
+
+        Assert.Equal(new[] { "Processed", "Processed" }, main.Projects.Select(p => p.Status));
+        Assert.Equal("", Settings.Default.Projects);
     }
 
     [Fact]

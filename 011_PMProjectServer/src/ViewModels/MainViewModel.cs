@@ -5,6 +5,7 @@ using PMProjectServer.Localisation;
 using PMProjectServer.Models;
 using PMProjectServer.Properties;
 using System;
+using System.Collections.Generic;
 using System.Collections.ObjectModel;
 using System.Globalization;
 using System.Linq;
@@ -132,11 +133,19 @@ namespace PMProjectServer.ViewModels
             Processing = Task.Run(() => ProcessAll());
         }
 
-        /// <summary>Processes, in order, each queued project not yet processed.</summary>
+        /// <summary>
+        /// Processes, in order, each queued project not yet processed, once in a run; a project
+        /// queued while the run goes on is taken too.
+        /// </summary>
         public void ProcessAll()
         {
-            foreach (QueuedProject project in Projects.Where(p => !p.Processed).ToList())
+            HashSet<QueuedProject> tried = new HashSet<QueuedProject>();
+            QueuedProject? project;
+            while ((project = Projects.FirstOrDefault(p => !p.Processed && !tried.Contains(p))) != null)
+            {
+                tried.Add(project);
                 Process(project);
+            }
             SaveQueue();
         }
 
