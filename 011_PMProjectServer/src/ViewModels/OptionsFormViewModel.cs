@@ -11,7 +11,7 @@ namespace PMProjectServer.ViewModels
     /// <summary>
     /// The options: the macros folder and the default macro in it, and how a processed project is
     /// validated (DEFAULT checks, a validation MACRO, or NONE). Save keeps them in the settings;
-    /// Load (or Cancel) takes the saved ones back.
+    /// Load takes the saved ones back (the options form loads them each time it opens).
     /// </summary>
     public class OptionsFormViewModel : ViewModelBase
     {
@@ -24,12 +24,10 @@ namespace PMProjectServer.ViewModels
         {
             Macros = new ObservableCollection<string>();
             SaveCommand = new RelayCommand(Save);
-            CancelCommand = new RelayCommand(Load);
             Load();
         }
 
         public RelayCommand SaveCommand { get; private set; }
-        public RelayCommand CancelCommand { get; private set; }
 
         public IList<string> ValidationTypes { get; } = new[] { "DEFAULT", "MACRO", "NONE" };
 

@@ -9,6 +9,9 @@ namespace PMProjectServer.Views
         public OptionsForm()
         {
             InitializeComponent();
+            // The view model is one for the application: edits left unsaved (Cancel, Esc or the
+            // title bar's close) are dropped by loading the saved options as the form opens.
+            Loaded += (sender, e) => ViewModel.Load();
         }
 
         private OptionsFormViewModel ViewModel => (OptionsFormViewModel)DataContext;
