@@ -120,14 +120,8 @@ namespace MachineDna
       }
       catch (Exception ex)
       {
-        ShowLoadError(ex);
+        Utils.ShowMessage("Error loading file:\n\n" + ex.ToString());
       }
-    }
-
-    // The WPF message box, in its own method so that loading runs where WPF cannot.
-    private static void ShowLoadError(Exception ex)
-    {
-      System.Windows.MessageBox.Show("Error loading file:\n\n" + ex.ToString());
     }
 
     private static void LoadDocument(XmlDocument doc)

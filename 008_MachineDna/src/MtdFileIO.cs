@@ -904,14 +904,8 @@ namespace MachineDna
       }
       catch (Exception)
       {
-        ShowWriteError(tm);
+        Utils.ShowMessage(tm.Translate("An error occured whilst writing the .mtd file."));
       }
-    }
-
-    // The WPF message box, in its own method so that the export runs where WPF cannot.
-    private static void ShowWriteError(TranslationManager tm)
-    {
-      System.Windows.MessageBox.Show(tm.Translate("An error occured whilst writing the .mtd file."));
     }
 
     /// <summary>

@@ -24,13 +24,7 @@ namespace MachineDna
 			if (CommunicationUtils.PluginCommunications.ConnectedToPowerMILL)
 				throw new System.Exception("Plugin test failure:- " + reason);
 			else
-				ShowFailure(reason);
-		}
-
-		// The WPF message box, in its own method so that fail_test runs where WPF cannot.
-		private static void ShowFailure(string reason)
-		{
-			MessageBox.Show(reason);
+				Utils.ShowMessage(reason);
 		}
 	}
 }
