@@ -136,10 +136,10 @@ namespace MachineDna
 
 		private void backButton_Click(object sender, RoutedEventArgs e)
 		{
-			// Backing up goes one enum value at a time, over any step that does not exist.
+			// Backing up goes one enum value at a time, passing over the steps this wizard lacks
+			// (Step3, Step4).
 			int next = (int)currentStep;
 			--next;
-			// Steps this wizard lacks (Step3, Step4) are passed over.
 			while (next > 0 && !s_steps.ContainsKey((WizardSteps)next))
 				--next;
 			if (next < 0)
