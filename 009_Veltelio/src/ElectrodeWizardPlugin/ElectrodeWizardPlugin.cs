@@ -67,7 +67,7 @@ namespace Veltelio.ElectrodeWizardPlugin
             {
                 if (m_strategyDirs == null)
                 {
-                    string root = Path.Combine(Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location), "Strategies");
+                    string root = Path.Combine(PluginInstallPath, "Strategies");
                     m_strategyDirs = Directory.Exists(root) ? Directory.GetDirectories(root).OrderBy(d => d).ToList() : new List<string>();
                 }
                 return m_strategyDirs;
