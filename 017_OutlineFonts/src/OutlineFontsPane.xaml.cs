@@ -151,15 +151,7 @@ namespace OutlineFonts
                 return;
             }
             double rotation = 0;
-            Geometry g;
-            if (EngraveButton.IsChecked == true)
-            {
-                g = m_font_creation_utils.BuildEngravingGeometry(TheTextBox.Text, Settings, out rotation);
-            }
-            else
-            {
-                g = m_font_creation_utils.BuildOutlineGeometry(TheTextBox.Text, Settings, out rotation);
-            }
+            Geometry g = m_font_creation_utils.BuildGeometry(TheTextBox.Text, Settings, out rotation);
             if (g == null)
             {
                 return;

@@ -29,6 +29,15 @@ namespace OutlineFonts.FontUtils
         }
 
         /// <summary>
+        /// The text's geometry in the engraving font when the settings engrave, else in the outline
+        /// font.
+        /// </summary>
+        public Geometry BuildGeometry(string text, FontSettings settings, out double baseline_offset)
+        {
+            return settings.Engrave ? BuildEngravingGeometry(text, settings, out baseline_offset) : BuildOutlineGeometry(text, settings, out baseline_offset);
+        }
+
+        /// <summary>
         /// Outline text in a TrueType font: each character is laid out on its own, so the
         /// horizontal factor scales the advance from one character to the next, and the vertical
         /// factor the distance between baselines. Size is the em size. Null when there is nothing

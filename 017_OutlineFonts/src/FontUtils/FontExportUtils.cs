@@ -25,15 +25,7 @@ namespace OutlineFonts.FontUtils
         public void Export(string text, FontSettings settings, bool toolpath, string tool_name, double depth, double tolerance)
         {
             double baseline_offset;
-            Geometry geom;
-            if (settings.Engrave)
-            {
-                geom = m_font_creation_utils.BuildEngravingGeometry(text, settings, out baseline_offset);
-            }
-            else
-            {
-                geom = m_font_creation_utils.BuildOutlineGeometry(text, settings, out baseline_offset);
-            }
+            Geometry geom = m_font_creation_utils.BuildGeometry(text, settings, out baseline_offset);
             if (geom == null)
             {
                 return;
