@@ -467,7 +467,7 @@ Public Class MachineToolDefinition
 
         Default Public ReadOnly Property Item(ByVal Index As Integer) As MachineAxis
             Get
-                Return oAxesList(Index)
+                Return Axis(Index)
             End Get
         End Property
     End Class
