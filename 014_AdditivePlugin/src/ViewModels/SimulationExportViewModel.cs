@@ -1,12 +1,12 @@
 using AdditivePlugin.ViewModel.Command;
+using PathGeneration;
 using PowerMILLInterface;
 using PowerMILLInterface.PowerMILLTypes;
 using ProcessControl;
+using ProcessControl.Process.Implementation;
 using System;
 using System.Collections.Generic;
-using System.ComponentModel;
 using System.Linq;
-using System.Runtime.CompilerServices;
 using System.Windows.Input;
 
 namespace AdditivePlugin.ViewModels
@@ -17,13 +17,13 @@ namespace AdditivePlugin.ViewModels
     /// file. The commands RaiseExportWindow, SetOutputFilename, SetDepositionProcess,
     /// ExportToNetfabbSim and CloseExportWindow reach it.
     /// </summary>
-    public class SimulationExportViewModel : INotifyPropertyChanged
+    public class SimulationExportViewModel : NotifyPropertyChanged
     {
         private readonly IPowerMILLEntities _PowerMILLEntities;
         private readonly IPowerMILLServices _PowerMILLServices;
         private readonly IProcessControlModel _ProcessControlModel;
         private string _OutputFile = "";
-        private string _DepositionProcess;
+        private SimpleToolpathProcess _DepositionProcess;
         private RelayCommand _ExportCommand;
         private RelayCommand _CloseCommand;
 
@@ -32,11 +32,10 @@ namespace AdditivePlugin.ViewModels
             _PowerMILLEntities = powerMILLEntities;
             _PowerMILLServices = powerMILLServices;
             _ProcessControlModel = processControlModel;
-            _DepositionProcess = DepositionProcesses.FirstOrDefault();
+            _DepositionProcess = processControlModel.Processes.FirstOrDefault();
         }
 
         public event EventHandler OnRequestClose;
-        public event PropertyChangedEventHandler PropertyChanged;
 
         public IList<Toolpath> Toolpaths => _PowerMILLEntities.Toolpaths;
 
@@ -48,37 +47,23 @@ namespace AdditivePlugin.ViewModels
                 if (_PowerMILLEntities.SelectedToolpath != value)
                 {
                     _PowerMILLEntities.SelectedToolpath = value;
-                    OnPropertyChanged();
+                    RaisePropertyChanged(nameof(SelectedToolpath));
                 }
             }
         }
 
-        public IList<string> DepositionProcesses => _ProcessControlModel.Processes.Select(process => process.Name).ToList();
+        public IList<SimpleToolpathProcess> DepositionProcesses => _ProcessControlModel.Processes;
 
-        public string DepositionProcess
+        public SimpleToolpathProcess DepositionProcess
         {
             get => _DepositionProcess;
-            set
-            {
-                if (_DepositionProcess != value)
-                {
-                    _DepositionProcess = value;
-                    OnPropertyChanged();
-                }
-            }
+            set => Set(ref _DepositionProcess, value);
         }
 
         public string OutputFile
         {
             get => _OutputFile;
-            set
-            {
-                if (_OutputFile != value)
-                {
-                    _OutputFile = value;
-                    OnPropertyChanged();
-                }
-            }
+            set => Set(ref _OutputFile, value);
         }
 
         public ICommand ExportCommand => _ExportCommand ?? (_ExportCommand = new RelayCommand(obj => QueueCommand("ExportToNetfabbSim")));
@@ -97,7 +82,7 @@ namespace AdditivePlugin.ViewModels
         /// </summary>
         public bool TrySetDepositionProcess(string processName)
         {
-            string process = DepositionProcesses.FirstOrDefault(name => name == processName);
+            SimpleToolpathProcess process = DepositionProcesses.FirstOrDefault(p => p.Name == processName);
             if (process == null)
             {
                 return false;
@@ -111,18 +96,18 @@ namespace AdditivePlugin.ViewModels
         /// </summary>
         public void Export()
         {
-            if (SelectedToolpath == null || string.IsNullOrWhiteSpace(OutputFile) || DepositionProcess == null)
+            Toolpath toolpath = SelectedToolpath;
+            if (toolpath == null || string.IsNullOrWhiteSpace(OutputFile) || DepositionProcess == null)
             {
                 System.Windows.Forms.MessageBox.Show(Translate("Select a toolpath, a deposition process and an output file to export"),
                     Translate("Simulation export"), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Asterisk);
                 return;
             }
-            DoCommand($"ACTIVATE TOOLPATH \"{SelectedToolpath.Name}\"");
-            foreach (AdditiveTypes.Parameter.IParameter parameter in _ProcessControlModel.Processes.First(process => process.Name == DepositionProcess).GeneralProcessParameters.Parameters)
+            foreach (AdditiveTypes.Parameter.IParameter parameter in DepositionProcess.GeneralProcessParameters.Parameters)
             {
                 DoCommand($"EDIT ADDITIVE SIMULATION PARAMETER \"{parameter.ID}\" \"{parameter.Value}\"");
             }
-            DoCommand($"EXPORT ADDITIVE SIMULATION TOOLPATH \"{SelectedToolpath.Name}\" FILE \"{OutputFile}\"");
+            DoCommand($"EXPORT ADDITIVE SIMULATION TOOLPATH \"{toolpath.Name}\" FILE \"{OutputFile}\"");
         }
 
         public void Close()
@@ -143,11 +128,6 @@ namespace AdditivePlugin.ViewModels
         private string Translate(string text)
         {
             return _PowerMILLServices.PluginServices.Translate(text);
-        }
-
-        private void OnPropertyChanged([CallerMemberName] string propertyName = "")
-        {
-            PropertyChanged?.Invoke(this, new PropertyChangedEventArgs(propertyName));
         }
     }
 }
