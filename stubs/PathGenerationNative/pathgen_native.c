@@ -138,12 +138,23 @@ int fsrLayerStackCreateModel(int64_t stack, int64_t *model, const char *name)
     return fsrOk;
 }
 
-static void free_layer(layer_t *l)
+static void clear_paths(layer_t *l)
 {
     int i;
-    for (i = 0; i < l->nloops; i++) free(l->loops[i].p);
     for (i = 0; i < l->npaths; i++) free(l->paths[i].p);
-    free(l->loops); free(l->parent); free(l->paths);
+    free(l->paths); l->paths = NULL; l->npaths = 0;
+}
+
+static void free_layers(model_t *m)
+{
+    int k, i;
+    for (k = 0; k < m->nlayers; k++) {
+        layer_t *l = &m->layers[k];
+        for (i = 0; i < l->nloops; i++) free(l->loops[i].p);
+        free(l->loops); free(l->parent);
+        clear_paths(l);
+    }
+    free(m->layers);
 }
 
 static int same(pt a, pt b) { return fabs(a.x - b.x) < 1e-7 && fabs(a.y - b.y) < 1e-7; }
@@ -219,8 +230,7 @@ int fsrSliceTriangleMesh(int64_t model, const float *v, int nv, const int32_t *t
     (void)nv; (void)solid;
     if (!m) return fsrInvalidHandle;
     if (thickness <= 0 || n < 0) return fsrInvalidArgument;
-    for (k = 0; k < m->nlayers; k++) free_layer(&m->layers[k]);
-    free(m->layers);
+    free_layers(m);
     m->layers = calloc(n + 1, sizeof(layer_t));
     m->nlayers = n;
     for (k = 0; k < n; k++) {
@@ -308,12 +318,8 @@ int fsrLayerStackReleaseModelHandle(int64_t model) { return model ? fsrOk : fsrI
 int fsrLayerStackDestroy(int64_t stack)
 {
     stack_t *s = (stack_t *)(intptr_t)stack;
-    int k;
     if (!s) return fsrInvalidHandle;
-    if (s->model) {
-        for (k = 0; k < s->model->nlayers; k++) free_layer(&s->model->layers[k]);
-        free(s->model->layers); free(s->model);
-    }
+    if (s->model) { free_layers(s->model); free(s->model); }
     free(s);
     return fsrOk;
 }
@@ -537,13 +543,12 @@ static int cmp_double(const void *a, const void *b)
     return x < y ? -1 : x > y;
 }
 
-/* Contours of every loop, then hatch lines along x at the stepover, inside by the even-odd rule. */
+/* Contours of every loop, then hatch lines along x at the stepover, inside by the even-odd rule;
+ * added to the layer's paths, which the caller has cleared. */
 static void expose_layer(layer_t *l, double stepover, int contours)
 {
     double ymin = INFINITY, ymax = -INFINITY, y, *xs;
     int i, j, c, nx;
-    for (i = 0; i < l->npaths; i++) free(l->paths[i].p);
-    free(l->paths); l->paths = NULL; l->npaths = 0;
     for (c = 0; c < contours; c++)
         for (i = 0; i < l->nloops; i++) add_path(l, 1, l->loops[i].p, l->loops[i].n);
     if (stepover <= 0 || l->nloops == 0) return;
@@ -591,7 +596,7 @@ int bdsp_create_exposure_data(int64_t stack, int64_t model, int64_t bs, int64_t 
     for (k = 0; k < m->nlayers; k++) {
         layer_t *l = &m->layers[k];
         double z_mm = (l->z + s->thickness) * s->unit; /* the layer's top */
-        free(l->paths); l->paths = NULL; l->npaths = 0;
+        clear_paths(l);
         if (l->z < z_start || l->z > z_end) continue;
         if (next_mm > 0) {
             if (z_mm < next_mm - s->thickness * s->unit / 2) continue;
