@@ -15,7 +15,7 @@
  *    a file that is not a plain build style fails to load. Exposure turns the islands of each
  *    deposition layer (heights from the layer_control group: _lc_thickness_1..3, then
  *    _lc_thickness_step) into contour and hatch paths (hatch spacing nf_stepover, contour passes
- *    nf_contours) and export writes them as XML, one file or one file per layer.
+ *    nf_contours) and export writes them as XML in one file.
  */
 #include <stdio.h>
 #include <stdlib.h>
@@ -637,14 +637,14 @@ static void write_layer(FILE *f, const layer_t *l, int64_t thickness, double uni
 }
 
 /* The caller passes the path's UTF-8 bytes without a terminator, so the path is read up to the
- * file name this filter writes (one file) or up to the trailing backslash (one file per layer). */
+ * file name this filter writes. */
 int bdsp_export(int64_t stack, int64_t bs, const char *filter, const char *path_bytes, int64_t *models, int nmodels,
                 progress_cb cb, void *data)
 {
     stack_t *s = (stack_t *)(intptr_t)stack;
     char path[4096], name[64], *e;
-    int n = 0, k, multi;
-    FILE *f = NULL;
+    int n = 0, k;
+    FILE *f;
     if (!bs) return bsInvalidBuildstyleHandle;
     if (!s) return bsInvalidLayerStackHandle;
     if (!filter || strcmp(filter, filter_id) != 0) return bsInvalidExportFilter;
@@ -652,27 +652,15 @@ int bdsp_export(int64_t stack, int64_t bs, const char *filter, const char *path_
     while (n < (int)sizeof path - 1 && (unsigned char)path_bytes[n] >= 0x20) { path[n] = path_bytes[n]; n++; }
     path[n] = 0;
     if ((e = strstr(path, name)) != NULL) e[strlen(name)] = 0;
-    else if ((e = strchr(path, '\\')) != NULL) e[1] = 0;
-    multi = path[strlen(path) - 1] == '\\' || path[strlen(path) - 1] == '/';
-    if (multi) path[strlen(path) - 1] = 0;
     if (nmodels < 1 || !models || models[0] != (int64_t)(intptr_t)s->model) return bsInvalidLayerModelHandle;
-    if (!multi) {
-        if (!(f = fopen(path, "w"))) return bsInvalidPathArgument;
-        fprintf(f, "<?xml version=\"1.0\" encoding=\"utf-8\"?>\n<Toolpath>\n");
-    }
+    if (!(f = fopen(path, "w"))) return bsInvalidPathArgument;
+    fprintf(f, "<?xml version=\"1.0\" encoding=\"utf-8\"?>\n<Toolpath>\n");
     for (k = 0; k < s->model->nlayers; k++) {
         const layer_t *l = &s->model->layers[k];
         if (l->npaths == 0) continue;
-        if (multi) {
-            char file[4200];
-            snprintf(file, sizeof file, "%s/layer%d.%s", path, k + 1, filter_ext);
-            if (!(f = fopen(file, "w"))) return bsInvalidPathArgument;
-            fprintf(f, "<?xml version=\"1.0\" encoding=\"utf-8\"?>\n<Toolpath>\n");
-        }
         write_layer(f, l, s->thickness, s->unit);
-        if (multi) { fprintf(f, "</Toolpath>\n"); fclose(f); }
     }
-    if (!multi) { fprintf(f, "</Toolpath>\n"); fclose(f); }
+    fprintf(f, "</Toolpath>\n"); fclose(f);
     if (cb && !cb(100, &data)) return bsCancelledByUser;
     return bsOk;
 }
