@@ -261,19 +261,26 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         ''' <summary>The axis value at a pixel of the chart (X for the X axis, Y for the Y axis).</summary>
         Public Function PixelPositionToValue(ByVal Position As Double) As Double
-            Dim r As RectangleF = Area.PlotRectangle()
             Dim min As Double, max As Double
             GetRange(min, max)
-            If IsX Then Return min + (Position - r.Left) / r.Width * (max - min)
-            Return min + (r.Bottom - Position) / r.Height * (max - min)
+            Return PixelPositionToValue(Position, Area.PlotRectangle(), min, max)
         End Function
 
         Public Function ValueToPixelPosition(ByVal Value As Double) As Double
-            Dim r As RectangleF = Area.PlotRectangle()
             Dim min As Double, max As Double
             GetRange(min, max)
-            If IsX Then Return r.Left + (Value - min) / (max - min) * r.Width
-            Return r.Bottom - (Value - min) / (max - min) * r.Height
+            Return ValueToPixelPosition(Value, Area.PlotRectangle(), min, max)
+        End Function
+
+        ''' <summary>The same mappings with the plot rectangle and range the caller holds.</summary>
+        Friend Function PixelPositionToValue(ByVal Position As Double, ByVal R As RectangleF, ByVal Min As Double, ByVal Max As Double) As Double
+            If IsX Then Return Min + (Position - R.Left) / R.Width * (Max - Min)
+            Return Min + (R.Bottom - Position) / R.Height * (Max - Min)
+        End Function
+
+        Friend Function ValueToPixelPosition(ByVal Value As Double, ByVal R As RectangleF, ByVal Min As Double, ByVal Max As Double) As Double
+            If IsX Then Return R.Left + (Value - Min) / (Max - Min) * R.Width
+            Return R.Bottom - (Value - Min) / (Max - Min) * R.Height
         End Function
     End Class
 
@@ -471,8 +478,8 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                 For Each s As Series In a.SeriesOfArea()
                     For i As Integer = 0 To s.Points.Count - 1
                         Dim p As DataPoint = s.Points(i)
-                        Dim px As Double = r.Left + (p.XValue - xMin) / (xMax - xMin) * r.Width
-                        Dim py As Double = r.Bottom - (p.YValues(0) - yMin) / (yMax - yMin) * r.Height
+                        Dim px As Double = a.AxisX.ValueToPixelPosition(p.XValue, r, xMin, xMax)
+                        Dim py As Double = a.AxisY.ValueToPixelPosition(p.YValues(0), r, yMin, yMax)
                         Dim d As Double = (px - X) ^ 2 + (py - Y) ^ 2
                         If d < best Then
                             best = d
@@ -502,8 +509,8 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             Dim xMin As Double, xMax As Double, yMin As Double, yMax As Double
             a.AxisX.GetRange(xMin, xMax)
             a.AxisY.GetRange(yMin, yMax)
-            Dim toX As Func(Of Double, Single) = Function(v) CSng(r.Left + (v - xMin) / (xMax - xMin) * r.Width)
-            Dim toY As Func(Of Double, Single) = Function(v) CSng(r.Bottom - (v - yMin) / (yMax - yMin) * r.Height)
+            Dim toX As Func(Of Double, Single) = Function(v) CSng(a.AxisX.ValueToPixelPosition(v, r, xMin, xMax))
+            Dim toY As Func(Of Double, Single) = Function(v) CSng(a.AxisY.ValueToPixelPosition(v, r, yMin, yMax))
 
             If Not a.BackColor.IsEmpty Then
                 Using b As New SolidBrush(a.BackColor)
@@ -624,7 +631,9 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                     Next
                     Using pen As New Pen(c, Math.Max(1, s.BorderWidth))
                         If pts.Count = 1 Then
-                            g.FillRectangle(New SolidBrush(c), pts(0).X - 1, pts(0).Y - 1, 2, 2)
+                            Using b As New SolidBrush(c)
+                                g.FillRectangle(b, pts(0).X - 1, pts(0).Y - 1, 2, 2)
+                            End Using
                         Else
                             g.DrawLines(pen, pts.ToArray())
                         End If
