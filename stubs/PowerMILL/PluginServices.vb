@@ -242,7 +242,8 @@ Partial Public Class PluginServices
                     Deactivate(c)
                 Case "CREATE"
                     If c(CObj(name)) Is Nothing Then
-                        c.Add(name)
+                        Dim e As Entity = c.Add(name)
+                        If c Is oProject.Workplanes Then SetWorkplaneFrame(e, WorkplaneFrame(c.Active))
                         RaiseHostEvent("EntityCreated", "EntityType", EventTypeName(c), "Name", name)
                     End If
                 Case "DELETE"

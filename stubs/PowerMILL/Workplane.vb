@@ -1,7 +1,8 @@
 ' Stand-in for the host CAM system's workplane commands (not the real host), the ones the robot
 ' plug-in (005) sends to create a workplane (PowerMILLFun.CreateWorkplane, used by part
-' positioning): CREATE WORKPLANE 'name' (a copy of the active workplane, the world one when none
-' is active), MODE NOGUI WORKPLANE_EDIT START 'name', MODE POSITION WORKSPACE RELATIVE,
+' positioning): CREATE WORKPLANE 'name' (the generic CREATE of PluginServices.vb, which gives the new
+' workplane the frame of the active one, the world's when none is active),
+' MODE NOGUI WORKPLANE_EDIT START 'name', MODE POSITION WORKSPACE RELATIVE,
 ' MODE NOGUI COORDINPUT COORDINATES x y z (relative: the origin moves along the workplane's own
 ' axes; else it is put at x y z of the world), MODE NOGUI WORKPLANE_EDIT TWIST X|Y|Z then
 ' TWIST 'degrees' (about that axis of the edited workplane, right hand), and
@@ -42,20 +43,9 @@ Partial Public Class PluginServices
         Next
     End Sub
 
-    ''' <summary>Runs a workplane creation or edit command; False for any other line.</summary>
+    ''' <summary>Runs a workplane edit command; False for any other line.</summary>
     Private Function ExecuteWorkplaneLine(ByVal Line As String) As Boolean
-        Dim m As Match = Regex.Match(Line, "^CREATE\s+WORKPLANE\s+(""[^""]*""|'[^']*'|\S+)\s*$", RegexOptions.IgnoreCase)
-        If m.Success Then
-            Dim name As String = Project.Unquote(m.Groups(1).Value)
-            If oProject.Workplanes(CObj(name)) Is Nothing Then
-                Dim frame As Double()() = WorkplaneFrame(oProject.Workplanes.Active)
-                SetWorkplaneFrame(oProject.Workplanes.Add(name), frame)
-                RaiseHostEvent("EntityCreated", "EntityType", "Workplane", "Name", name)
-            End If
-            Return True
-        End If
-
-        m = Regex.Match(Line, "^MODE\s+NOGUI\s+WORKPLANE_EDIT\s+START\s+(""[^""]*""|'[^']*'|\S+)\s*$", RegexOptions.IgnoreCase)
+        Dim m As Match = Regex.Match(Line, "^MODE\s+NOGUI\s+WORKPLANE_EDIT\s+START\s+(""[^""]*""|'[^']*'|\S+)\s*$", RegexOptions.IgnoreCase)
         If m.Success Then
             oEditedWorkplane = oProject.Workplanes(CObj(Project.Unquote(m.Groups(1).Value)))
             If oEditedWorkplane Is Nothing Then Log("no workplane " & m.Groups(1).Value)
