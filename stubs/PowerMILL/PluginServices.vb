@@ -161,15 +161,19 @@ Partial Public Class PluginServices
         Return output.ToString()
     End Function
 
+    ''' <summary>One argument of a command line, as a group: "text", 'text' or a word (Project.Unquote
+    ''' takes the quotes off).</summary>
+    Private Const ArgumentPattern As String = "(""[^""]*""|'[^']*'|\S+)"
+
     Private Function ExecuteLine(ByVal Line As String, ByVal Output As StringBuilder) As Boolean
         If Line = "" Then Return True
         CommandLog.Add(Line)
         If ExecuteWorkplaneLine(Line) Then Return True
         Dim m As Match
 
-        m = Regex.Match(Line, "^MACRO\s+(?:'([^']*)'|""([^""]*)""|(\S+))", RegexOptions.IgnoreCase)
+        m = Regex.Match(Line, "^MACRO\s+" & ArgumentPattern, RegexOptions.IgnoreCase)
         If m.Success Then
-            Dim f As String = m.Groups(1).Value & m.Groups(2).Value & m.Groups(3).Value
+            Dim f As String = Project.Unquote(m.Groups(1).Value)
             If Not File.Exists(f) Then
                 Log("macro not found: " & f)
                 Return False
@@ -226,7 +230,7 @@ Partial Public Class PluginServices
             Return True
         End If
 
-        m = Regex.Match(Line, "^(ACTIVATE|DEACTIVATE|DELETE|CREATE|RENAME)\s+(\w+)\s*(""[^""]*""|'[^']*'|\S+)?\s*(""[^""]*""|'[^']*'|\S+)?", RegexOptions.IgnoreCase)
+        m = Regex.Match(Line, "^(ACTIVATE|DEACTIVATE|DELETE|CREATE|RENAME)\s+(\w+)\s*" & ArgumentPattern & "?\s*" & ArgumentPattern & "?", RegexOptions.IgnoreCase)
         If m.Success AndAlso oProject.Collection(m.Groups(2).Value) IsNot Nothing Then
             Dim c As EntityCollection = oProject.Collection(m.Groups(2).Value)
             Dim name As String = Project.Unquote(m.Groups(3).Value)
@@ -258,13 +262,13 @@ Partial Public Class PluginServices
             Return True
         End If
 
-        m = Regex.Match(Line, "^EXPORT\s+LEVEL\s+(""[^""]*""|'[^']*'|\S+)\s+FILE\s+(""[^""]*""|'[^']*'|\S+)", RegexOptions.IgnoreCase)
+        m = Regex.Match(Line, "^EXPORT\s+LEVEL\s+" & ArgumentPattern & "\s+FILE\s+" & ArgumentPattern, RegexOptions.IgnoreCase)
         If m.Success Then Return ExportLevel(Project.Unquote(m.Groups(1).Value), Project.Unquote(m.Groups(2).Value))
 
-        m = Regex.Match(Line, "^IMPORT\s+TOOLPATH\s+FILE\s+(""[^""]*""|'[^']*'|\S+)\s+NAME\s+(""[^""]*""|'[^']*'|\S+)", RegexOptions.IgnoreCase)
+        m = Regex.Match(Line, "^IMPORT\s+TOOLPATH\s+FILE\s+" & ArgumentPattern & "\s+NAME\s+" & ArgumentPattern, RegexOptions.IgnoreCase)
         If m.Success Then Return ImportToolpath(Project.Unquote(m.Groups(1).Value), Project.Unquote(m.Groups(2).Value))
 
-        m = Regex.Match(Line, "^PROJECT\s+(SAVE|CLOSE|OPEN)(?:\s+AS)?\s*(""[^""]*""|'[^']*'|\S+)?", RegexOptions.IgnoreCase)
+        m = Regex.Match(Line, "^PROJECT\s+(SAVE|CLOSE|OPEN)(?:\s+AS)?\s*" & ArgumentPattern & "?", RegexOptions.IgnoreCase)
         If m.Success Then
             Dim path As String = Project.Unquote(m.Groups(2).Value)
             Select Case m.Groups(1).Value.ToUpperInvariant()

@@ -45,7 +45,7 @@ Partial Public Class PluginServices
 
     ''' <summary>Runs a workplane edit command; False for any other line.</summary>
     Private Function ExecuteWorkplaneLine(ByVal Line As String) As Boolean
-        Dim m As Match = Regex.Match(Line, "^MODE\s+NOGUI\s+WORKPLANE_EDIT\s+START\s+(""[^""]*""|'[^']*'|\S+)\s*$", RegexOptions.IgnoreCase)
+        Dim m As Match = Regex.Match(Line, "^MODE\s+NOGUI\s+WORKPLANE_EDIT\s+START\s+" & ArgumentPattern & "\s*$", RegexOptions.IgnoreCase)
         If m.Success Then
             oEditedWorkplane = oProject.Workplanes(CObj(Project.Unquote(m.Groups(1).Value)))
             If oEditedWorkplane Is Nothing Then Log("no workplane " & m.Groups(1).Value)
