@@ -172,22 +172,24 @@ Public Class HostForm
                 box.Controls.Add(holder)
                 oPaneArea.Controls.Add(box)
                 oPaneArea.Width = Math.Max(oPaneArea.Width, box.Width + 25)
-                Dim index As Integer = i
-                PluginServices.CallMember(o, "InitialisePane", i, holder.Handle.ToInt32(), holder.Width, holder.Height)
-                Dock(holder)
-                AddHandler holder.Resize, Sub() CallPlugin(Sub() PluginServices.CallMember(o, "PaneResized", index, holder.Width, holder.Height))
+                Attach(o, "Pane", i, holder)
             Next
         End If
         If Has(t, "NumberOfTabs") Then
             For i As Integer = 0 To CInt(PluginServices.CallMember(o, "NumberOfTabs")) - 1
                 Dim page As New TabPage(CStr(PluginServices.CallMember(o, "TabTitle", i)))
                 oTabs.TabPages.Add(page)
-                Dim index As Integer = i
-                PluginServices.CallMember(o, "InitialiseTab", i, page.Handle.ToInt32(), page.Width, page.Height)
-                Dock(page)
-                AddHandler page.Resize, Sub() CallPlugin(Sub() PluginServices.CallMember(o, "TabResized", index, page.Width, page.Height))
+                Attach(o, "Tab", i, page)
             Next
         End If
+    End Sub
+
+    ''' <summary>Hands the plug-in its pane or tab (Kind "Pane" or "Tab") by InitialisePane or
+    ''' InitialiseTab, docks the window it gives back, and passes each resize by PaneResized or TabResized.</summary>
+    Private Sub Attach(ByVal o As Object, ByVal Kind As String, ByVal Index As Integer, ByVal Holder As Control)
+        PluginServices.CallMember(o, "Initialise" & Kind, Index, Holder.Handle.ToInt32(), Holder.Width, Holder.Height)
+        Dock(Holder)
+        AddHandler Holder.Resize, Sub() CallPlugin(Sub() PluginServices.CallMember(o, Kind & "Resized", Index, Holder.Width, Holder.Height))
     End Sub
 
     Private Shared Function Has(ByVal t As Type, ByVal Member As String) As Boolean
