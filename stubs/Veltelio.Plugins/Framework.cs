@@ -150,15 +150,17 @@ namespace Veltelio.Plugins.Framework
 
         public void Version(out int pMajor, out int pMinor, out int pIssue)
         {
-            Version v = PluginVersion;
-            pMajor = v.Major;
-            pMinor = v.Minor;
-            pIssue = Math.Max(v.Build, 0);
+            VersionParts(PluginVersion, out pMajor, out pMinor, out pIssue);
         }
 
         public void MinPowerMILLVersion(out int pMajor, out int pMinor, out int pIssue)
         {
-            Version v = PowerMILLVersion;
+            VersionParts(PowerMILLVersion, out pMajor, out pMinor, out pIssue);
+        }
+
+        /// <summary>Major, minor and issue (the build number, 0 when unset) of a version.</summary>
+        private static void VersionParts(Version v, out int pMajor, out int pMinor, out int pIssue)
+        {
             pMajor = v.Major;
             pMinor = v.Minor;
             pIssue = Math.Max(v.Build, 0);

@@ -13,7 +13,7 @@ namespace Veltelio.Plugins.Installation
 
         public static void Install(string plugin_guid, string assembly_path)
         {
-            using (RegistryKey key = Registry.CurrentUser.CreateSubKey(PluginsKey + "\\" + NormaliseGuid(plugin_guid)))
+            using (RegistryKey key = Registry.CurrentUser.CreateSubKey(PluginKey(new Guid(plugin_guid))))
             {
                 key.SetValue("Path", assembly_path);
             }
@@ -21,7 +21,7 @@ namespace Veltelio.Plugins.Installation
 
         public static void Uninstall(string plugin_guid, string assembly_path)
         {
-            string sub = PluginsKey + "\\" + NormaliseGuid(plugin_guid);
+            string sub = PluginKey(new Guid(plugin_guid));
             using (RegistryKey key = Registry.CurrentUser.OpenSubKey(sub))
             {
                 if (key == null) return;
@@ -35,15 +35,16 @@ namespace Veltelio.Plugins.Installation
         /// <summary>The assembly path registered for the plug-in, or null when it is not installed.</summary>
         internal static string InstalledAssemblyPath(Guid plugin_guid)
         {
-            using (RegistryKey key = Registry.CurrentUser.OpenSubKey(PluginsKey + "\\" + plugin_guid.ToString("B").ToUpperInvariant()))
+            using (RegistryKey key = Registry.CurrentUser.OpenSubKey(PluginKey(plugin_guid)))
             {
                 return key == null ? null : key.GetValue("Path") as string;
             }
         }
 
-        private static string NormaliseGuid(string plugin_guid)
+        /// <summary>The plug-in's subkey: its GUID in braces, upper case, under PluginsKey.</summary>
+        private static string PluginKey(Guid plugin_guid)
         {
-            return new Guid(plugin_guid).ToString("B").ToUpperInvariant();
+            return PluginsKey + "\\" + plugin_guid.ToString("B").ToUpperInvariant();
         }
     }
 }
