@@ -44,10 +44,9 @@ Partial Public Class Project
         Return True
     End Function
 
-    ''' <summary>A value as the host prints it: numbers in invariant culture.</summary>
+    ''' <summary>A value of EvaluateExpression as the host prints it: numbers in invariant culture.</summary>
     Public Shared Function FormatValue(ByVal Value As Object) As String
         If TypeOf Value Is Double Then Return CDbl(Value).ToString("R", CultureInfo.InvariantCulture)
-        If TypeOf Value Is Integer Then Return CInt(Value).ToString(CultureInfo.InvariantCulture)
         Return CStr(Value)
     End Function
 
