@@ -15,7 +15,7 @@
  *    a file that is not a plain build style fails to load. Exposure turns the islands of each
  *    deposition layer (heights from the layer_control group: _lc_thickness_1..3, then
  *    _lc_thickness_step) into contour and hatch paths (hatch spacing nf_stepover, contour passes
- *    nf_contours) and export writes them as XML, one file or one file per layer.
+ *    nf_contours) and export writes them as XML in one file.
  */
 #include <stdio.h>
 #include <stdlib.h>
@@ -138,12 +138,23 @@ int fsrLayerStackCreateModel(int64_t stack, int64_t *model, const char *name)
     return fsrOk;
 }
 
-static void free_layer(layer_t *l)
+static void clear_paths(layer_t *l)
 {
     int i;
-    for (i = 0; i < l->nloops; i++) free(l->loops[i].p);
     for (i = 0; i < l->npaths; i++) free(l->paths[i].p);
-    free(l->loops); free(l->parent); free(l->paths);
+    free(l->paths); l->paths = NULL; l->npaths = 0;
+}
+
+static void free_layers(model_t *m)
+{
+    int k, i;
+    for (k = 0; k < m->nlayers; k++) {
+        layer_t *l = &m->layers[k];
+        for (i = 0; i < l->nloops; i++) free(l->loops[i].p);
+        free(l->loops); free(l->parent);
+        clear_paths(l);
+    }
+    free(m->layers);
 }
 
 static int same(pt a, pt b) { return fabs(a.x - b.x) < 1e-7 && fabs(a.y - b.y) < 1e-7; }
@@ -219,8 +230,7 @@ int fsrSliceTriangleMesh(int64_t model, const float *v, int nv, const int32_t *t
     (void)nv; (void)solid;
     if (!m) return fsrInvalidHandle;
     if (thickness <= 0 || n < 0) return fsrInvalidArgument;
-    for (k = 0; k < m->nlayers; k++) free_layer(&m->layers[k]);
-    free(m->layers);
+    free_layers(m);
     m->layers = calloc(n + 1, sizeof(layer_t));
     m->nlayers = n;
     for (k = 0; k < n; k++) {
@@ -308,12 +318,8 @@ int fsrLayerStackReleaseModelHandle(int64_t model) { return model ? fsrOk : fsrI
 int fsrLayerStackDestroy(int64_t stack)
 {
     stack_t *s = (stack_t *)(intptr_t)stack;
-    int k;
     if (!s) return fsrInvalidHandle;
-    if (s->model) {
-        for (k = 0; k < s->model->nlayers; k++) free_layer(&s->model->layers[k]);
-        free(s->model->layers); free(s->model);
-    }
+    if (s->model) { free_layers(s->model); free(s->model); }
     free(s);
     return fsrOk;
 }
@@ -537,13 +543,12 @@ static int cmp_double(const void *a, const void *b)
     return x < y ? -1 : x > y;
 }
 
-/* Contours of every loop, then hatch lines along x at the stepover, inside by the even-odd rule. */
+/* Contours of every loop, then hatch lines along x at the stepover, inside by the even-odd rule;
+ * added to the layer's paths, which the caller has cleared. */
 static void expose_layer(layer_t *l, double stepover, int contours)
 {
     double ymin = INFINITY, ymax = -INFINITY, y, *xs;
     int i, j, c, nx;
-    for (i = 0; i < l->npaths; i++) free(l->paths[i].p);
-    free(l->paths); l->paths = NULL; l->npaths = 0;
     for (c = 0; c < contours; c++)
         for (i = 0; i < l->nloops; i++) add_path(l, 1, l->loops[i].p, l->loops[i].n);
     if (stepover <= 0 || l->nloops == 0) return;
@@ -591,7 +596,7 @@ int bdsp_create_exposure_data(int64_t stack, int64_t model, int64_t bs, int64_t 
     for (k = 0; k < m->nlayers; k++) {
         layer_t *l = &m->layers[k];
         double z_mm = (l->z + s->thickness) * s->unit; /* the layer's top */
-        free(l->paths); l->paths = NULL; l->npaths = 0;
+        clear_paths(l);
         if (l->z < z_start || l->z > z_end) continue;
         if (next_mm > 0) {
             if (z_mm < next_mm - s->thickness * s->unit / 2) continue;
@@ -632,14 +637,14 @@ static void write_layer(FILE *f, const layer_t *l, int64_t thickness, double uni
 }
 
 /* The caller passes the path's UTF-8 bytes without a terminator, so the path is read up to the
- * file name this filter writes (one file) or up to the trailing backslash (one file per layer). */
+ * file name this filter writes. */
 int bdsp_export(int64_t stack, int64_t bs, const char *filter, const char *path_bytes, int64_t *models, int nmodels,
                 progress_cb cb, void *data)
 {
     stack_t *s = (stack_t *)(intptr_t)stack;
     char path[4096], name[64], *e;
-    int n = 0, k, multi;
-    FILE *f = NULL;
+    int n = 0, k;
+    FILE *f;
     if (!bs) return bsInvalidBuildstyleHandle;
     if (!s) return bsInvalidLayerStackHandle;
     if (!filter || strcmp(filter, filter_id) != 0) return bsInvalidExportFilter;
@@ -647,27 +652,15 @@ int bdsp_export(int64_t stack, int64_t bs, const char *filter, const char *path_
     while (n < (int)sizeof path - 1 && (unsigned char)path_bytes[n] >= 0x20) { path[n] = path_bytes[n]; n++; }
     path[n] = 0;
     if ((e = strstr(path, name)) != NULL) e[strlen(name)] = 0;
-    else if ((e = strchr(path, '\\')) != NULL) e[1] = 0;
-    multi = path[strlen(path) - 1] == '\\' || path[strlen(path) - 1] == '/';
-    if (multi) path[strlen(path) - 1] = 0;
     if (nmodels < 1 || !models || models[0] != (int64_t)(intptr_t)s->model) return bsInvalidLayerModelHandle;
-    if (!multi) {
-        if (!(f = fopen(path, "w"))) return bsInvalidPathArgument;
-        fprintf(f, "<?xml version=\"1.0\" encoding=\"utf-8\"?>\n<Toolpath>\n");
-    }
+    if (!(f = fopen(path, "w"))) return bsInvalidPathArgument;
+    fprintf(f, "<?xml version=\"1.0\" encoding=\"utf-8\"?>\n<Toolpath>\n");
     for (k = 0; k < s->model->nlayers; k++) {
         const layer_t *l = &s->model->layers[k];
         if (l->npaths == 0) continue;
-        if (multi) {
-            char file[4200];
-            snprintf(file, sizeof file, "%s/layer%d.%s", path, k + 1, filter_ext);
-            if (!(f = fopen(file, "w"))) return bsInvalidPathArgument;
-            fprintf(f, "<?xml version=\"1.0\" encoding=\"utf-8\"?>\n<Toolpath>\n");
-        }
         write_layer(f, l, s->thickness, s->unit);
-        if (multi) { fprintf(f, "</Toolpath>\n"); fclose(f); }
     }
-    if (!multi) { fprintf(f, "</Toolpath>\n"); fclose(f); }
+    fprintf(f, "</Toolpath>\n"); fclose(f);
     if (cb && !cb(100, &data)) return bsCancelledByUser;
     return bsOk;
 }
