@@ -13,7 +13,6 @@ Namespace Robots.AUTODESK
             oRotaryNames = {"RZ", "RY", "RX", "R4"}
             sBaseWorkplaneName = "Workplane" : sToolWorkplaneName = "Tool"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToAutodeskPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As AUTODESKPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             Return New AUTODESKPoint With {.X = oPoint.X(FromTransformMatrix), .Y = oPoint.Y(FromTransformMatrix), .Z = oPoint.Z(FromTransformMatrix),
@@ -35,7 +34,6 @@ Namespace Robots.PANASONIC
             oRotaryNames = {"RZ", "RY", "RX", "R4"}
             sBaseWorkplaneName = "USER" : sToolWorkplaneName = "TOOL"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToPANASONICPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As PANASONICPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             Return New PANASONICPoint With {.X = oPoint.X(FromTransformMatrix), .Y = oPoint.Y(FromTransformMatrix), .Z = oPoint.Z(FromTransformMatrix),
@@ -58,7 +56,6 @@ Namespace Robots.KUKA
             oRotaryNames = {"A", "B", "C", ""}
             oCalibrationPosition.A2 = -90 : oCalibrationPosition.A3 = 90
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToKukaPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As KUKAPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             Dim p As New KUKAPoint With {.X = oPoint.X(FromTransformMatrix), .Y = oPoint.Y(FromTransformMatrix), .Z = oPoint.Z(FromTransformMatrix), .A = e.R1, .B = e.R2, .C = e.R3}
@@ -104,7 +101,6 @@ Namespace Robots.REIS
             MyBase.New(XmlPath)
             oRotaryNames = {"A", "B", "C", ""}
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToReisPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As REISPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             Return New REISPoint With {.X = oPoint.X(FromTransformMatrix), .Y = oPoint.Y(FromTransformMatrix), .Z = oPoint.Z(FromTransformMatrix), .A = e.R1, .B = e.R2, .C = e.R3}
@@ -128,7 +124,6 @@ Namespace Robots.ABB
             oEulerConvention = enumEulerConvention.X_Y_Z_EXTRINSIC
             sBaseWorkplaneName = "wobjdata" : sToolWorkplaneName = "tooldata"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
 
         ''' <summary>Quaternion of the frame (X, Y, Z axes); d receives its Euler angles in degrees.</summary>
         Public Overloads Function GetBaseWorkplaneAngles(ByVal vX As Vector, ByVal vY As Vector, ByVal vZ As Vector, ByRef d As EulerAngle) As Quaternion
@@ -171,7 +166,6 @@ Namespace Robots.FANUC
             oEulerConvention = enumEulerConvention.X_Y_Z_EXTRINSIC
             sBaseWorkplaneName = "UFRAME" : sToolWorkplaneName = "UTOOL"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToFanucPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As FANUCPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             Return New FANUCPoint With {.X = oPoint.X(FromTransformMatrix), .Y = oPoint.Y(FromTransformMatrix), .Z = oPoint.Z(FromTransformMatrix), .W = e.R1, .P = e.R2, .R = e.R3,
@@ -197,7 +191,6 @@ Namespace Robots.MOTOMAN
             oEulerConvention = enumEulerConvention.X_Y_Z_EXTRINSIC
             sBaseWorkplaneName = "USER FRAME" : sToolWorkplaneName = "TOOL"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToMotomanPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As MOTOMANPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             ' RCONF: flip, lower arm, back, R >= 180, T >= 180, S >= 180 (1 when true).
@@ -235,7 +228,6 @@ Namespace Robots.STAUBLI
             oEulerConvention = enumEulerConvention.XYZ
             sBaseWorkplaneName = "frame" : sToolWorkplaneName = "tool"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToStaubliPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As STAUBLIPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             Return New STAUBLIPoint With {.X = oPoint.X(FromTransformMatrix), .Y = oPoint.Y(FromTransformMatrix), .Z = oPoint.Z(FromTransformMatrix), .Rx = e.R1, .Ry = e.R2, .Rz = e.R3,
@@ -275,7 +267,6 @@ Namespace Robots.KAWASAKI
             oEulerConvention = enumEulerConvention.RzRyRz
             sBaseWorkplaneName = "BASE" : sToolWorkplaneName = "TOOL"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToKAWASAKIPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As KAWASAKIPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             Return New KAWASAKIPoint With {.X = oPoint.X(FromTransformMatrix), .Y = oPoint.Y(FromTransformMatrix), .Z = oPoint.Z(FromTransformMatrix), .R1 = e.R1, .R2 = e.R2, .R3 = e.R3,
@@ -303,7 +294,6 @@ Namespace Robots.HYUNDAI
             oEulerConvention = enumEulerConvention.X_Y_Z_EXTRINSIC
             sBaseWorkplaneName = "USER COORD" : sToolWorkplaneName = "TOOL"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToHYUNDAIPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As HYUNDAIPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             Return New HYUNDAIPoint With {.X = oPoint.X(FromTransformMatrix), .Y = oPoint.Y(FromTransformMatrix), .Z = oPoint.Z(FromTransformMatrix), .Rx = e.R1, .Ry = e.R2, .Rz = e.R3,
@@ -334,7 +324,6 @@ Namespace Robots.COMAU
             oEulerConvention = enumEulerConvention.RzRyRz
             sBaseWorkplaneName = "$UFRAME" : sToolWorkplaneName = "$TOOL"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToCOMAUPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As COMAUPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             Dim sAltitude As String = (If(IsFront(oPoint, FromTransformMatrix), "", "S ") & If(IsElbowUp(oPoint), "", "E ") & If(IsWristFlipped(oPoint), "W", "")).Trim()
@@ -363,7 +352,6 @@ Namespace Robots.NACHI
             oEulerConvention = enumEulerConvention.ZYX
             sBaseWorkplaneName = "USER COORD" : sToolWorkplaneName = "TOOL"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToNACHIPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As NACHIPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             Dim iConfig As Integer = If(IsFront(oPoint, FromTransformMatrix), 0, 1) + If(IsElbowUp(oPoint), 0, 2) + If(IsWristFlipped(oPoint), 4, 0)
@@ -389,7 +377,6 @@ Namespace Robots.UNIVERSAL
             oEulerConvention = enumEulerConvention.X_Y_Z_EXTRINSIC
             sBaseWorkplaneName = "Feature" : sToolWorkplaneName = "TCP"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function GetBaseWorkplaneAxisAngles(ByVal vX As Vector, ByVal vZ As Vector) As AxisAngle4
             Return MathTools.AxisAngles.GetAxisAngle4FromMatrix3x3(GetFrame(vX, vZ))
         End Function
@@ -420,7 +407,6 @@ Namespace Robots.EPSON
             oEulerConvention = enumEulerConvention.ZYX
             sBaseWorkplaneName = "Local" : sToolWorkplaneName = "TLSet"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToEPSONPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As EPSONPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             Dim p As New EPSONPoint(oPoint.X(FromTransformMatrix), oPoint.Y(FromTransformMatrix), oPoint.Z(FromTransformMatrix), e.R1, e.R2, e.R3)
@@ -489,7 +475,6 @@ Namespace Robots.HIWIN
             oEulerConvention = enumEulerConvention.X_Y_Z_EXTRINSIC
             sBaseWorkplaneName = "BASE" : sToolWorkplaneName = "TOOL"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToHIWINPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As HIWINPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             Return New HIWINPoint With {.X = oPoint.X(FromTransformMatrix), .Y = oPoint.Y(FromTransformMatrix), .Z = oPoint.Z(FromTransformMatrix), .A = e.R1, .B = e.R2, .C = e.R3}
@@ -511,7 +496,6 @@ Namespace Robots.MITSUBISHI
             oEulerConvention = enumEulerConvention.X_Y_Z_EXTRINSIC
             sBaseWorkplaneName = "BASE" : sToolWorkplaneName = "TOOL"
         End Sub
-        Public Shared ReadOnly Property ConfigurationCompability As Enumerators.ConfigurationCompatibility = Enumerators.ConfigurationCompatibility.PartOnRobotAndOnTable
         Public Function ConvertPowerMILLPointToMITSUBISHIPoint(ByVal oPoint As PowerMILLSimuPoint, ByVal FromTransformMatrix As Boolean) As MITSUBISHIPoint
             Dim e As EulerAngle = GetPointAngles(oPoint, FromTransformMatrix)
             ' FL1: bit 2 right (front), bit 1 above (elbow up), bit 0 no flip.
