@@ -193,14 +193,15 @@ Public Module MathTools
         Return New Point(oFrame.Origin.X + v.X, oFrame.Origin.Y + v.Y, oFrame.Origin.Z + v.Z)
     End Function
 
-    Private Function FromWorld(ByVal oPoint As Point, ByVal oFrame As WorkplaneMatrix) As Point
-        Dim v As Vector = Matrix.Multiply(Matrix.GetInvertMatrix(oFrame.Matrix3x3), New Vector(oPoint.X - oFrame.Origin.X, oPoint.Y - oFrame.Origin.Y, oPoint.Z - oFrame.Origin.Z))
+    ''' <summary>A world point expressed in oFrame, given the inverse of oFrame's axes.</summary>
+    Private Function FromWorld(ByVal oPoint As Point, ByVal oFrame As WorkplaneMatrix, ByVal oInvertedAxes As Matrix3x3) As Point
+        Dim v As Vector = Matrix.Multiply(oInvertedAxes, New Vector(oPoint.X - oFrame.Origin.X, oPoint.Y - oFrame.Origin.Y, oPoint.Z - oFrame.Origin.Z))
         Return New Point(v.X, v.Y, v.Z)
     End Function
 
     ''' <summary>A point given in OldCoordinateSystem, expressed in NewCoordinateSystem.</summary>
     Public Function GetPointInNewCoordinateSystem(ByVal oPoint As Point, ByVal NewCoordinateSystem As WorkplaneMatrix, ByVal OldCoordinateSystem As WorkplaneMatrix) As Point
-        Return FromWorld(ToWorld(oPoint, OldCoordinateSystem), NewCoordinateSystem)
+        Return FromWorld(ToWorld(oPoint, OldCoordinateSystem), NewCoordinateSystem, Matrix.GetInvertMatrix(NewCoordinateSystem.Matrix3x3))
     End Function
 
     ''' <summary>A direction given in OldCoordinateSystem, expressed in NewCoordinateSystem.</summary>
@@ -209,17 +210,16 @@ Public Module MathTools
         Return Matrix.Multiply(Matrix.GetInvertMatrix(NewCoordinateSystem.Matrix3x3), oWorld)
     End Function
 
-    ''' <summary>An orientation given in OldCoordinateSystem, expressed in NewCoordinateSystem.</summary>
+    ''' <summary>An orientation given in OldCoordinateSystem, expressed in NewCoordinateSystem (each axis turned as GetVectorInNewCoordinateSystem turns a direction).</summary>
     Public Function GetMatrixInNewCoordinateSystem(ByVal oMatrix As Matrix3x3, ByVal NewCoordinateSystem As WorkplaneMatrix, ByVal OldCoordinateSystem As WorkplaneMatrix) As Matrix3x3
-        Return New Matrix3x3(GetVectorInNewCoordinateSystem(oMatrix.VectorX, NewCoordinateSystem, OldCoordinateSystem),
-                             GetVectorInNewCoordinateSystem(oMatrix.VectorY, NewCoordinateSystem, OldCoordinateSystem),
-                             GetVectorInNewCoordinateSystem(oMatrix.VectorZ, NewCoordinateSystem, OldCoordinateSystem))
+        Return Matrix.Multiply(Matrix.GetInvertMatrix(NewCoordinateSystem.Matrix3x3), Matrix.Multiply(OldCoordinateSystem.Matrix3x3, oMatrix))
     End Function
 
     ''' <summary>A workplane given in OldCoordinateSystem, expressed in NewCoordinateSystem.</summary>
     Public Function GetWorkplaneMatrixInNewCoordinateSystem(ByVal oWorkplane As WorkplaneMatrix, ByVal NewCoordinateSystem As WorkplaneMatrix, ByVal OldCoordinateSystem As WorkplaneMatrix) As WorkplaneMatrix
-        Return New WorkplaneMatrix(GetPointInNewCoordinateSystem(oWorkplane.Origin, NewCoordinateSystem, OldCoordinateSystem),
-                                   GetMatrixInNewCoordinateSystem(oWorkplane.Matrix3x3, NewCoordinateSystem, OldCoordinateSystem))
+        Dim oInvertedAxes As Matrix3x3 = Matrix.GetInvertMatrix(NewCoordinateSystem.Matrix3x3)
+        Return New WorkplaneMatrix(FromWorld(ToWorld(oWorkplane.Origin, OldCoordinateSystem), NewCoordinateSystem, oInvertedAxes),
+                                   Matrix.Multiply(oInvertedAxes, Matrix.Multiply(OldCoordinateSystem.Matrix3x3, oWorkplane.Matrix3x3)))
     End Function
 
     ''' <summary>The workplane turned by Angle degrees about the line (oOrigin, oVector).</summary>
