@@ -129,9 +129,9 @@ Public Module MathTools
 
     ''' <summary>The vector turned by Angle degrees about the line (oAxisOrigin, oAxisVector), its tip taken as a point.</summary>
     Public Function RotateAroundAxis(ByVal oVector As Vector, ByVal oAxisOrigin As Point, ByVal oAxisVector As Vector, ByVal Angle As Double) As Vector
-        Dim oTip As New Point(oVector.X, oVector.Y, oVector.Z)
-        RotatePointAndVector(oTip, New Vector(0, 0, 1), New Vector(1, 0, 0), oAxisOrigin, oAxisVector, Angle)
-        Return New Vector(oTip.X, oTip.Y, oTip.Z)
+        Dim oRotation As Matrix3x3 = AxisAngles.GetMatrix3x3FromAxisAngle(New AxisAngle4(Angle * Math.PI / 180.0, oAxisVector))
+        Dim oTurned As Vector = Matrix.Multiply(oRotation, New Vector(oVector.X - oAxisOrigin.X, oVector.Y - oAxisOrigin.Y, oVector.Z - oAxisOrigin.Z))
+        Return New Vector(oAxisOrigin.X + oTurned.X, oAxisOrigin.Y + oTurned.Y, oAxisOrigin.Z + oTurned.Z)
     End Function
 
     ''' <summary>The point turned by Angle degrees about the X, Y or Z axis of its frame (through the origin).</summary>
