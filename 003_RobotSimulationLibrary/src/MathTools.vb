@@ -366,7 +366,6 @@ Public Module MathTools
         Return New EulerAngle(a, b, c)
     End Function
 
-    ''' <summary>Convention names and their rotation sequences.</summary>
     ''' <summary>The Euler convention of that name (as listed by [Enum].GetNames); an unknown name throws.</summary>
     Public Function GetEulerConventionfromString(ByVal Name As String) As EulerAngles.enumEulerConvention
         Return CType([Enum].Parse(GetType(EulerAngles.enumEulerConvention), Name), EulerAngles.enumEulerConvention)
