@@ -267,7 +267,7 @@ Partial Public Class NcProgram
                                                                    New MathObjects.Point(oArcMidPoint.X(True), oArcMidPoint.Y(True), oArcMidPoint.Z(True)),
                                                                    New MathObjects.Point(oArcEndPoint.X(True), oArcEndPoint.Y(True), oArcEndPoint.Z(True)))
 
-                    ' When the fitted arc reports any plane other than none, every point collected
+                    ' When the fitted arc lies in a main plane (XY, YZ or ZX), every point collected
                     ' since the arc start, including the start and end, is set back to Point. The
                     ' points are changed in place, so the returned list is the same object that
                     ' was passed in.
