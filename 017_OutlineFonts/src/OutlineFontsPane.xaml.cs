@@ -532,6 +532,8 @@ namespace OutlineFonts
             {
                 return;
             }
+            // Scale the content by the zoom (a layout transform, so the scroll extent grows too)
+            ZoomedContent.LayoutTransform = new ScaleTransform(ZoomControl.Value/100, ZoomControl.Value/100);
             foreach (FrameworkElement s in ZoomedContent.Children) 
             {
                 // Keep the stroke the same no matter the zoom level

@@ -140,6 +140,9 @@ namespace OutlineFonts
                 return;
             }
 
+            // The pane is scaled by the zoom as a layout transform, so the scroll extent grows with it.
+            ZoomedContent.LayoutTransform = new System.Windows.Media.ScaleTransform(ZoomControl.Value / 100, ZoomControl.Value / 100);
+
             // Every child must be a FrameworkElement or this cast throws; only Path children are
             // changed.
             foreach (FrameworkElement element in ZoomedContent.Children)
