@@ -15,7 +15,8 @@
  *    a file that is not a plain build style fails to load. Exposure turns the islands of each
  *    deposition layer (heights from the layer_control group: _lc_thickness_1..3, then
  *    _lc_thickness_step) into contour and hatch paths (hatch spacing nf_stepover, contour passes
- *    nf_contours) and export writes them as XML in one file.
+ *    nf_contours) and export writes them as XML in one file, headed by the build style's exposure
+ *    values and the slicing tolerance (nf_slicing_tolerance, mm) as the toolpath's user parameters.
  */
 #include <stdio.h>
 #include <stdlib.h>
@@ -636,6 +637,23 @@ static void write_layer(FILE *f, const layer_t *l, int64_t thickness, double uni
     fprintf(f, " </Layer>\n");
 }
 
+/* The exposure group's values and the slicing tolerance, as <UserParameter name= value=/> lines. */
+static void write_user_parameters(FILE *f, const buildstyle_t *b, double tolerance)
+{
+    int i, j;
+    for (i = 0; i < b->ngroups; i++)
+        for (j = 0; strcmp(b->g[i].id, "exposure") == 0 && j < b->g[i].n; j++) {
+            const param_t *p = &b->g[i].p[j];
+            fprintf(f, " <UserParameter name=\"%s\" value=\"", p->id);
+            if (p->type == ptReal) fprintf(f, "%.15g", p->real);
+            else if (p->type == ptInt) fprintf(f, "%d", p->ival);
+            else if (p->type == ptBool) fprintf(f, "%s", p->ival ? "true" : "false");
+            else fprintf(f, "%s", p->str);
+            fprintf(f, "\"/>\n");
+        }
+    fprintf(f, " <UserParameter name=\"nf_slicing_tolerance\" value=\"%.15g\"/>\n", tolerance);
+}
+
 /* The caller passes the path's UTF-8 bytes without a terminator, so the path is read up to the
  * file name this filter writes. */
 int bdsp_export(int64_t stack, int64_t bs, const char *filter, const char *path_bytes, int64_t *models, int nmodels,
@@ -655,6 +673,7 @@ int bdsp_export(int64_t stack, int64_t bs, const char *filter, const char *path_
     if (nmodels < 1 || !models || models[0] != (int64_t)(intptr_t)s->model) return bsInvalidLayerModelHandle;
     if (!(f = fopen(path, "w"))) return bsInvalidPathArgument;
     fprintf(f, "<?xml version=\"1.0\" encoding=\"utf-8\"?>\n<Toolpath>\n");
+    write_user_parameters(f, (buildstyle_t *)(intptr_t)bs, s->thickness * s->unit);
     for (k = 0; k < s->model->nlayers; k++) {
         const layer_t *l = &s->model->layers[k];
         if (l->npaths == 0) continue;

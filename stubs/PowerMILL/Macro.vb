@@ -44,6 +44,16 @@ Partial Public Class Project
         Return True
     End Function
 
+    ''' <summary>An entity's user parameters (its attributes UserParameters.name) as the host prints
+    ''' them: a heading line, then "name: (real|string) value" a line.</summary>
+    Public Shared Function UserParameterList(ByVal Entity As Entity) As String
+        Dim list As String = "UserParameters"
+        For Each a As KeyValuePair(Of String, String) In Entity.Attributes.Where(Function(p) p.Key.StartsWith("UserParameters.", StringComparison.OrdinalIgnoreCase))
+            list &= vbCrLf & a.Key.Substring(15) & ": (" & If(Double.TryParse(a.Value, NumberStyles.Float, CultureInfo.InvariantCulture, Nothing), "real", "string") & ") " & a.Value
+        Next
+        Return list
+    End Function
+
     ''' <summary>A value of EvaluateExpression as the host prints it: numbers in invariant culture.</summary>
     Public Shared Function FormatValue(ByVal Value As Object) As String
         If TypeOf Value Is Double Then Return CDbl(Value).ToString("R", CultureInfo.InvariantCulture)

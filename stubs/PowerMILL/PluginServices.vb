@@ -150,7 +150,8 @@ Partial Public Class PluginServices
     ''' CREATE TYPE "name", RENAME TYPE "old" "new", PROJECT SAVE [AS "path"], PROJECT CLOSE,
     ''' PROJECT OPEN "path", EXPORT LEVEL "name" FILE "file", IMPORT TOOLPATH FILE "file" NAME "name",
     ''' SIMULATE TOOLPATH name|; / RECORD ON "file" / RECORD OFF / PLAY, PLUGIN {guid} text (the plug-in's ProcessCommand gets " text"; "*": the first plug-in),
-    ''' EDIT PAR CREATE INT|REAL|STRING 'name', $name = expr (user parameters, Macro.vb).
+    ''' EDIT PAR CREATE INT|REAL|STRING 'name', $name = expr (user parameters, Macro.vb), EDIT PAR "name" value
+    ''' (an attribute of the active toolpath).
     ''' Anything else is only recorded. A macro stops at its first line that fails (a missing
     ''' macro, an unknown parameter, a bad expression). Returns what the command prints.
     ''' </summary>
@@ -193,6 +194,12 @@ Partial Public Class PluginServices
             If oProject.CreateUserParameter(m.Groups(1).Value, m.Groups(2).Value & m.Groups(3).Value & m.Groups(4).Value) Then Return True
             Log("unknown parameter type: " & m.Groups(1).Value)
             Return False
+        End If
+
+        m = Regex.Match(Line, "^EDIT\s+PAR\s+" & ArgumentPattern & "\s+" & ArgumentPattern & "\s*$", RegexOptions.IgnoreCase)
+        If m.Success AndAlso oProject.Toolpaths.Active IsNot Nothing Then
+            oProject.Toolpaths.Active.Attributes(Project.Unquote(m.Groups(1).Value)) = Project.Unquote(m.Groups(2).Value)
+            Return True
         End If
 
         m = Regex.Match(Line, "^\$(\w+)\s*=\s*(.+)$")
@@ -362,7 +369,8 @@ Partial Public Class PluginServices
     ''' <summary>
     ''' IMPORT TOOLPATH FILE "file" NAME "name": the file becomes a new toolpath of that name (a
     ''' name already taken gets the first free suffix: name_1, name_2, ...), which is activated.
-    ''' The stand-in draws nothing.
+    ''' The file's &lt;UserParameter name="..." value="..."/&gt; are the toolpath's user parameters
+    ''' (attributes UserParameters.name). The stand-in draws nothing.
     ''' </summary>
     Private Function ImportToolpath(ByVal FileName As String, ByVal Name As String) As Boolean
         If Not File.Exists(FileName) Then
@@ -376,7 +384,10 @@ Partial Public Class PluginServices
             i += 1
             unique = Name & "_" & i
         End While
-        c.Add(unique)
+        Dim toolpath As Entity = c.Add(unique)
+        For Each p As Match In Regex.Matches(File.ReadAllText(FileName), "<UserParameter name=""([^""]*)"" value=""([^""]*)""")
+            toolpath.Attributes("UserParameters." & p.Groups(1).Value) = p.Groups(2).Value
+        Next
         RaiseHostEvent("EntityCreated", "EntityType", EventTypeName(c), "Name", unique)
         Activate(c, c(CObj(unique)))
         Return True

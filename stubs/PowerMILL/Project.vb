@@ -291,7 +291,8 @@ Partial Public Class Project
     ''' <summary>
     ''' Answers a parameter expression: entity('type','name').Attribute (the arguments parted by
     ''' a comma or a semicolon; an empty name is the
-    ''' active entity; Name is the entity's name), entity_exists('type','name') (or of an
+    ''' active entity; Name is the entity's name; UserParameters lists its UserParameters.name
+    ''' attributes), entity_exists('type','name') (or of an
     ''' entity(...)), active('type'), projectpath, project_pathname, the project file's parameter lines, else
     ''' an expression of user parameters (Macro.vb). Nothing when none answers.
     ''' </summary>
@@ -300,12 +301,13 @@ Partial Public Class Project
         Dim v As String = Nothing
         If Parameters.TryGetValue(ex, v) Then Return v
 
-        Dim m As Match = Regex.Match(ex, "^entity\(\s*'(\w+)'\s*[,;]\s*'([^']*)'\s*\)(?:\.([\w.]+))?$", RegexOptions.IgnoreCase)
+        Dim m As Match = Regex.Match(ex, "^entity\(\s*'(\w+)'\s*[,;]\s*'([^']*)'\s*\)(?:\.([\w.\[\]]+))?$", RegexOptions.IgnoreCase)
         If m.Success Then
             Dim e As Entity = FindEntity(m.Groups(1).Value, m.Groups(2).Value)
             If e Is Nothing Then Return Nothing
             Dim attr As String = If(m.Groups(3).Success, m.Groups(3).Value, "Name")
             If attr.Equals("Name", StringComparison.OrdinalIgnoreCase) Then Return e.Name
+            If attr.Equals("UserParameters", StringComparison.OrdinalIgnoreCase) Then Return UserParameterList(e)
             If e.Attributes.TryGetValue(attr, v) Then Return v
             Return Nothing
         End If
