@@ -562,14 +562,15 @@ namespace AdditivePlugin.ViewModel
 		{
 			try
 			{
-				_PathGenerationModel.GenerateAndImportPathToPowerMILL(Name, SelectedBuildStylePar, temp_location, SelectedWorkplane);
-
 				// The toolpath name is captured here and consumed and cleared in PostCalculation.
-				// SelectedToolpath must be non-null when the source is an existing toolpath.
+				// SelectedToolpath must be non-null when the source is an existing toolpath. It is
+				// the host's active toolpath, so it is read before the import activates the new one.
 				if (ProcessParType == ProcessParameterType.FromExistingToolpath)
 				{
 					ProcessToolpath = SelectedToolpath.Name;
 				}
+
+				_PathGenerationModel.GenerateAndImportPathToPowerMILL(Name, SelectedBuildStylePar, temp_location, SelectedWorkplane);
 
 				_PowerMILLServices.PluginServices.InsertCommand(_PowerMILLServices.Token,
 					$"plugin {_PowerMILLServices.Token} postcalculation");
