@@ -3,7 +3,10 @@ using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Text.RegularExpressions;
+using AdditivePlugin.ViewModel;
+using AdditivePlugin.ViewModel.Enum;
 using System.Xml.Linq;
 using Xunit;
 using Forms = System.Windows.Forms;
@@ -60,6 +63,10 @@ namespace AdditivePlugin.Tests
             }
         }
 
+        /// <summary>The strategy window's view model, which the window binds (WPF does not run here).</summary>
+        private AdditiveStrategyWindowViewModel Strategy => (AdditiveStrategyWindowViewModel)typeof(AdditivePlugin)
+            .GetField("_additiveStrategyWindowViewModel", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(_Plugin);
+
         private static void WriteCube(string file, double size, double height)
         {
             double[][] c = Enumerable.Range(0, 8).Select(i => new[] { (i & 1) * size, ((i >> 1) & 1) * size, ((i >> 2) & 1) * height }).ToArray();
@@ -83,8 +90,8 @@ namespace AdditivePlugin.Tests
             }
         }
 
-        [Fact]
-        public void CalculateToolpathRunsThroughTheQueuedCommandsToAnImportedPathFile()
+        /// <summary>Sets the parameters by command and calculates a toolpath on a 10 x 10 x 4 cube.</summary>
+        private void CalculateOnACube(string stepover, string tolerance, string thickness)
         {
             // The level's model geometry, as the project file names it (level Part / stl = ...).
             string model = Path.Combine(_Folder, "cube.stl");
@@ -93,10 +100,16 @@ namespace AdditivePlugin.Tests
 
             Command("SetLevel Part");
             Command("SetBuildstyle Ti64_DED_1mm");
-            Command("SetStepover 2.5");
-            Command("SetLayerSlicingTolerance 0.5");
-            Command("SetDefaultLayerThickness 1");
+            Command("SetStepover " + stepover);
+            Command("SetLayerSlicingTolerance " + tolerance);
+            Command("SetDefaultLayerThickness " + thickness);
             Command("CalculateToolpath");
+        }
+
+        [Fact]
+        public void CalculateToolpathRunsThroughTheQueuedCommandsToAnImportedPathFile()
+        {
+            CalculateOnACube("2.5", "0.5", "1");
 
             Assert.Empty(_Messages);
             List<string> log = _Services.CommandLog;
@@ -115,6 +128,54 @@ namespace AdditivePlugin.Tests
             Assert.Equal(4, layers.Count);
             Assert.All(layers, l => Assert.Equal(4, l.Elements("Path").Count(p => (string)p.Attribute("type") == "hatch")));
             Directory.Delete(Path.GetDirectoryName(pathFile), true);
+        }
+
+        [Fact]
+        public void ACalculatedToolpathIsSelectedAsTheSourceOfTheNextOne()
+        {
+            CalculateOnACube("2.5", "0.25", "0.5");
+
+            // "1" is listed and selected; chosen as the process source, its user parameters and
+            // layering give back the values it was made with.
+            Assert.Equal(new[] { "1" }, Strategy.BuildStyleCompatibleToolpaths.Select(t => t.Name));
+            Assert.Same(Strategy.BuildStyleCompatibleToolpaths[0], Strategy.SelectedBuildStyleCompatibleToolpath);
+            Command("SetStepover 3");
+            Strategy.SelectedBuildStyleCompatibleToolpath = Strategy.BuildStyleCompatibleToolpaths[0];
+            Assert.Equal(ProcessParameterType.FromExistingToolpath, Strategy.ProcessParType);
+            Assert.Equal(new[] { "2.5", "0.25", "0.5" }, new[] { Strategy.StepoverPar, Strategy.LayerTolerancePar, Strategy.LayerHeightPar });
+
+            Command("CalculateToolpath");
+            Assert.Empty(_Messages);
+            Assert.Contains("EDIT TOOLPATH ; POINTPARAMETERS COPY \"1\"", _Services.CommandLog);
+            Assert.Equal("1_1", Strategy.SelectedBuildStyleCompatibleToolpath.Name);
+            foreach (string import in _Services.CommandLog.Where(c => c.StartsWith("IMPORT TOOLPATH FILE")))
+            {
+                Directory.Delete(Path.GetDirectoryName(Regex.Match(import, "FILE \"(.+?)\"").Groups[1].Value), true);
+            }
+        }
+
+        [Fact]
+        public void AToolpathWithoutTheBuildStylesExposureValuesIsNotCompatible()
+        {
+            // As the project file gives them: "Made" carries the build style's exposure values and
+            // three initial steps, "Plain" nothing, "Wrong" a contour count that is no whole number.
+            string buildStyle = Path.Combine(Path.GetDirectoryName(typeof(AdditivePlugin).Assembly.Location), "BuildStyles", "Ti64_DED_1mm.ebpa");
+            foreach (string name in new[] { "Made", "Plain", "Wrong" })
+            {
+                PowerMILL.Entity toolpath = _Project.Toolpaths.Add(name);
+                for (int index = 0; index < 3 && name != "Plain"; index++)
+                {
+                    toolpath.Attributes[$"Layering.InitialSteps[{index}]"] = "1";
+                }
+                foreach (string[] item in File.ReadLines(buildStyle).Where(l => name != "Plain" && l.StartsWith("nf_")).Select(l => l.Split('|')))
+                {
+                    toolpath.Attributes["UserParameters." + item[0]] = item[3];
+                }
+            }
+            _Project.Toolpaths["Wrong"].Attributes["UserParameters.nf_contours"] = "1.5";
+
+            Command("RaiseAdditiveWindow");
+            Assert.Equal(new[] { "Made" }, Strategy.BuildStyleCompatibleToolpaths.Select(t => t.Name));
         }
 
         [Fact]

@@ -571,6 +571,7 @@ namespace AdditivePlugin.ViewModel
 				}
 
 				_PathGenerationModel.GenerateAndImportPathToPowerMILL(Name, SelectedBuildStylePar, temp_location, SelectedWorkplane);
+				SetPMLayeringPars();
 
 				_PowerMILLServices.PluginServices.InsertCommand(_PowerMILLServices.Token,
 					$"plugin {_PowerMILLServices.Token} postcalculation");
@@ -619,6 +620,7 @@ namespace AdditivePlugin.ViewModel
 
 			IsCalculating = false;
 			_PowerMILLFunctions.LockGraphics(false);
+			RequestLoadingOfBuildStyles();
 		}
 		#endregion
 
@@ -960,21 +962,21 @@ namespace AdditivePlugin.ViewModel
 		}
 
 		/// <summary>
-		/// RunSynchronously blocks until the build styles are loaded. It throws
-		/// InvalidOperationException if the task was already started.
+		/// This blocks until the build styles are loaded (LoadBuildStyles returns a started task),
+		/// then recalculates the compatible toolpaths, which now hold the last calculated one.
 		/// </summary>
 		private void RequestLoadingOfBuildStyles()
 		{
 			IsCalculating = true;
 			IsCalculatingBuildStyleCompatibleToolpaths = true;
 
-			_PathGenerationModel.BuildStyleLibrary.LoadBuildStyles().RunSynchronously();
+			_PathGenerationModel.BuildStyleLibrary.LoadBuildStyles().Wait();
+			CalculateCompatibleToolpathsWithBuildStyle();
 
 			if (!string.IsNullOrEmpty(_LastCalculatedBuildStyleName))
 			{
 				// SingleOrDefault throws if the name appears more than once, which the per-style
-				// concatenation above allows. BuildStyleCompatibleToolpaths must already be set,
-				// or this line throws on null.
+				// concatenation of CalculateCompatibleToolpathsWithBuildStyle allows.
 				Toolpath selectedCalculatedToolpath =
 					BuildStyleCompatibleToolpaths.SingleOrDefault((Toolpath toolpath) => { return toolpath.Name == _LastCalculatedBuildStyleName; });
 
