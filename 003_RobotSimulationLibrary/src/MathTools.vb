@@ -3,7 +3,10 @@ Imports RobotSimulationLibrary.MathObjects
 ''' <summary>
 ''' Vector, matrix and angle tools used by the library and the robot plug-in.
 ''' A Matrix3x3 holds a frame's axes as its columns: VectorX, VectorY and VectorZ are the X, Y and Z
-''' axes expressed in the parent frame. Angles passed to the GetMatrix3x3From... functions are in
+''' axes expressed in the parent frame. Matrix.GetMatrix3x3FromEulerAngles and GetMatrix3x3FromQuaternion
+''' give the transition matrix, the inverse of that frame (its axes as rows), which the callers
+''' invert to get the frame; GetEulerAngles reads that form unless MatrixIsInverted (a frame).
+''' AxisAngles and GetQuaternionFromMatrix3x3 work on the frame. Euler angles passed in are in
 ''' degrees; GetEulerAngles returns radians.
 ''' </summary>
 Public Module MathTools
@@ -46,7 +49,13 @@ Public Module MathTools
         Return V1.X * V2.X + V1.Y * V2.Y + V1.Z * V2.Z
     End Function
 
+    ''' <summary>The unit vector normal to V1 and V2 (right hand, V1 to V2); parallel vectors give a zero vector.</summary>
     Public Function VectorProduct(ByVal V1 As Vector, ByVal V2 As Vector) As Vector
+        Return NormalizeVector(CrossProduct(V1, V2))
+    End Function
+
+    ''' <summary>The cross product itself: its length is |V1| |V2| sin of the angle between them.</summary>
+    Private Function CrossProduct(ByVal V1 As Vector, ByVal V2 As Vector) As Vector
         Return New Vector(V1.Y * V2.Z - V1.Z * V2.Y, V1.Z * V2.X - V1.X * V2.Z, V1.X * V2.Y - V1.Y * V2.X)
     End Function
 
@@ -82,7 +91,7 @@ Public Module MathTools
     Public Function VectorsAreParallel(ByVal V1 As Vector, ByVal V2 As Vector) As Boolean
         Dim dNorm As Double = GetNormOfVector(V1) * GetNormOfVector(V2)
         If dNorm = 0 Then Return False
-        Return GetNormOfVector(VectorProduct(V1, V2)) / dNorm < 0.000001
+        Return GetNormOfVector(CrossProduct(V1, V2)) / dNorm < 0.000001
     End Function
 
     ''' <summary>True when the two lines (origin, vector) are one and the same line.</summary>
@@ -173,14 +182,14 @@ Public Module MathTools
     Public Function GetArcFromThreePoints(ByVal oStart As Point, ByVal oMid As Point, ByVal oEnd As Point) As ArcInfo
         Dim a As New Vector(oStart, oMid)
         Dim b As New Vector(oStart, oEnd)
-        Dim n As Vector = VectorProduct(a, b)
+        Dim n As Vector = CrossProduct(a, b)
         Dim dN2 As Double = ScalarProduct(n, n)
         If dN2 < 0.0000000001 Then Return New ArcInfo()
         ' Centre = start + ((|a|² b - |b|² a) × n) / (2 |n|²)
         Dim dA2 As Double = ScalarProduct(a, a)
         Dim dB2 As Double = ScalarProduct(b, b)
         Dim t As New Vector(dA2 * b.X - dB2 * a.X, dA2 * b.Y - dB2 * a.Y, dA2 * b.Z - dB2 * a.Z)
-        Dim c As Vector = VectorProduct(t, n)
+        Dim c As Vector = CrossProduct(t, n)
         Dim oCenter As New Point(oStart.X + c.X / (2 * dN2), oStart.Y + c.Y / (2 * dN2), oStart.Z + c.Z / (2 * dN2))
         Dim dRadius As Double = GetDistanceBetween2Points(oStart.X, oStart.Y, oStart.Z, oCenter.X, oCenter.Y, oCenter.Z)
         Return New ArcInfo(oStart, oMid, oEnd, oCenter, dRadius)
@@ -247,7 +256,7 @@ Public Module MathTools
     ''' </summary>
     Public Function GetWorkplaneMatrixFromPLPAlignment(ByVal P1 As Point, ByVal P2 As Point, ByVal P3 As Point, ByVal PlaneType As Enumerators.Plane, ByVal ReversePlane As Boolean,
                                                        ByVal P4 As Point, ByVal P5 As Point, ByVal LineAxis As Enumerators.XYZ, ByVal ReverseAxis As Boolean, ByVal P6 As Point) As WorkplaneMatrix
-        Dim oNormal As Vector = NormalizeVector(VectorProduct(New Vector(P1, P2), New Vector(P1, P3)))
+        Dim oNormal As Vector = VectorProduct(New Vector(P1, P2), New Vector(P1, P3))
         If GetNormOfVector(oNormal) = 0 Then Throw New Exception("GetWorkplaneMatrixFromPLPAlignment -> the three plane points are aligned")
         If ReversePlane Then oNormal = New Vector(-oNormal.X, -oNormal.Y, -oNormal.Z)
         Dim oLine As New Vector(P4, P5)
@@ -325,12 +334,12 @@ Public Module MathTools
     End Function
 
     ''' <summary>
-    ''' Euler angles (radians) of the rotation matrix in the given convention. With
-    ''' MatrixIsInverted the matrix holds the inverse rotation (its vectors are the rows), and it is
-    ''' inverted first.
+    ''' Euler angles (radians) in the given convention of a transition matrix, as
+    ''' Matrix.GetMatrix3x3FromEulerAngles gives it (the frame's axes as rows): the angles it was
+    ''' built from. With MatrixIsInverted the matrix is the frame itself (its axes as columns).
     ''' </summary>
     Public Function GetEulerAngles(ByVal Convention As EulerAngles.enumEulerConvention, ByVal oMatrix As Matrix3x3, Optional ByVal MatrixIsInverted As Boolean = False) As EulerAngle
-        Dim m As Matrix3x3 = If(MatrixIsInverted, Matrix.GetInvertMatrix(oMatrix), oMatrix)
+        Dim m As Matrix3x3 = If(MatrixIsInverted, oMatrix, Matrix.GetInvertMatrix(oMatrix))
         Dim a, b, c As Double
         Select Case EulerAngles.GetSequence(Convention)
             Case "XYZ"
@@ -449,9 +458,9 @@ Public Module MathTools
         ''' <summary>Inverse of a 3x3 matrix; a singular matrix throws.</summary>
         Public Shared Function GetInvertMatrix(ByVal m As Matrix3x3) As Matrix3x3
             ' The rows of the inverse are the cross products of the columns, divided by the determinant.
-            Dim r0 As Vector = VectorProduct(m.VectorY, m.VectorZ)
-            Dim r1 As Vector = VectorProduct(m.VectorZ, m.VectorX)
-            Dim r2 As Vector = VectorProduct(m.VectorX, m.VectorY)
+            Dim r0 As Vector = CrossProduct(m.VectorY, m.VectorZ)
+            Dim r1 As Vector = CrossProduct(m.VectorZ, m.VectorX)
+            Dim r2 As Vector = CrossProduct(m.VectorX, m.VectorY)
             Dim dDet As Double = ScalarProduct(m.VectorX, r0)
             If Math.Abs(dDet) < Epsilon Then Throw New Exception("GetInvertMatrix -> the matrix cannot be inverted")
             Return FromRows(r0.X / dDet, r0.Y / dDet, r0.Z / dDet, r1.X / dDet, r1.Y / dDet, r1.Z / dDet, r2.X / dDet, r2.Y / dDet, r2.Z / dDet)
@@ -473,26 +482,26 @@ Public Module MathTools
             End Select
         End Function
 
-        ''' <summary>Rotation matrix of three Euler angles in degrees in the given convention.</summary>
+        ''' <summary>Transition matrix of three Euler angles in degrees in the given convention: the inverse of the turned frame.</summary>
         Public Shared Function GetMatrix3x3FromEulerAngles(ByVal R1 As Double, ByVal R2 As Double, ByVal R3 As Double, ByVal Convention As EulerAngles.enumEulerConvention) As Matrix3x3
             Dim sSequence As String = EulerAngles.GetSequence(Convention)
             If EulerAngles.IsReversed(Convention) Then
                 Dim dTemp As Double = R1 : R1 = R3 : R3 = dTemp
             End If
-            Return Multiply(Multiply(Rotation(sSequence(0), R1), Rotation(sSequence(1), R2)), Rotation(sSequence(2), R3))
+            Return GetInvertMatrix(Multiply(Multiply(Rotation(sSequence(0), R1), Rotation(sSequence(1), R2)), Rotation(sSequence(2), R3)))
         End Function
 
         Public Shared Function GetMatrix3x3FromEulerAngles(ByVal oEuler As EulerAngle, ByVal Convention As EulerAngles.enumEulerConvention) As Matrix3x3
             Return GetMatrix3x3FromEulerAngles(oEuler.R1, oEuler.R2, oEuler.R3, Convention)
         End Function
 
-        ''' <summary>Rotation matrix of a quaternion (Q1 = scalar part).</summary>
+        ''' <summary>Transition matrix of a quaternion (Q1 = scalar part): the inverse of the turned frame.</summary>
         Public Shared Function GetMatrix3x3FromQuaternion(ByVal oQuaternion As Quaternion) As Matrix3x3
             Dim q As Quaternion = NormalizeQuaternion(oQuaternion)
             Dim w As Double = q.Q1, x As Double = q.Q2, y As Double = q.Q3, z As Double = q.Q4
-            Return FromRows(1 - 2 * (y * y + z * z), 2 * (x * y - z * w), 2 * (x * z + y * w),
+            Return GetInvertMatrix(FromRows(1 - 2 * (y * y + z * z), 2 * (x * y - z * w), 2 * (x * z + y * w),
                             2 * (x * y + z * w), 1 - 2 * (x * x + z * z), 2 * (y * z - x * w),
-                            2 * (x * z - y * w), 2 * (y * z + x * w), 1 - 2 * (x * x + y * y))
+                            2 * (x * z - y * w), 2 * (y * z + x * w), 1 - 2 * (x * x + y * y)))
         End Function
     End Class
 #End Region

@@ -620,7 +620,7 @@ Partial Friend Class PowerMILLFun
         Workplan.Normalize()
 
         ' Get ZYX angles
-        Dim ZYXr As EulerAngle = MathTools.GetEulerAngles(MathTools.EulerAngles.enumEulerConvention.ZYXr, Workplan, False)
+        Dim ZYXr As EulerAngle = MathTools.GetEulerAngles(MathTools.EulerAngles.enumEulerConvention.ZYXr, Workplan, True)
 
         ' Create the workplane
         Return CreateWorkplane(ReferenceWorkplane, Name, _

@@ -219,25 +219,29 @@ Partial Friend Class PowerMillRobot
         End Sub
 
         ''' <summary>
-        ''' The rotation of a tool or base given in the robot's own convention (quaternion, or three
-        ''' angles with R4 unused).
+        ''' The frame (axes as columns) of a tool or base rotation given in the robot's own
+        ''' convention (quaternion, or three angles with R4 unused).
         ''' </summary>
         Public Shared Function GetMatrix3x3UsingCurrentRobotConvention(ByVal R1 As Double, ByVal R2 As Double, ByVal R3 As Double, Optional ByVal R4 As Double = 0) As MathObjects.Matrix3x3
+            If GlobalVariables.Robot.BaseDataConventionType = Enumerators.RotaryConventionType.AxisAngle Then
+                Return MathTools.AxisAngles.GetMatrix3x3FromAxisAngle(New MathObjects.AxisAngle3(R1, R2, R3))
+            End If
+            Return MathTools.Matrix.GetInvertMatrix(GetMatrix3x3UsingCurrentRobotConvention2017(R1, R2, R3, R4))
+        End Function
+
+        ''' <summary>
+        ''' The same rotation as part positioning reads it: the transition matrix, as
+        ''' Matrix.GetMatrix3x3FromEulerAngles gives it, which the form inverts.
+        ''' </summary>
+        Public Shared Function GetMatrix3x3UsingCurrentRobotConvention2017(ByVal R1 As Double, ByVal R2 As Double, ByVal R3 As Double, ByVal R4 As Double) As MathObjects.Matrix3x3
             Select Case GlobalVariables.Robot.BaseDataConventionType
                 Case Enumerators.RotaryConventionType.Quaternion
                     Return MathTools.Matrix.GetMatrix3x3FromQuaternion(New MathObjects.Quaternion(R1, R2, R3, R4))
                 Case Enumerators.RotaryConventionType.AxisAngle
-                    Return MathTools.AxisAngles.GetMatrix3x3FromAxisAngle(New MathObjects.AxisAngle3(R1, R2, R3))
+                    Return MathTools.Matrix.GetInvertMatrix(MathTools.AxisAngles.GetMatrix3x3FromAxisAngle(New MathObjects.AxisAngle3(R1, R2, R3)))
                 Case Else
                     Return MathTools.EulerAngles.GetMatrix3x3FromEulerAngles(New MathObjects.EulerAngle2 With {.EulerConvention = GlobalVariables.Robot.BaseDataEulerConvention, .R1 = R1, .R2 = R2, .R3 = R3})
             End Select
-        End Function
-
-        ''' <summary>
-        ''' The same rotation, as part positioning reads it.
-        ''' </summary>
-        Public Shared Function GetMatrix3x3UsingCurrentRobotConvention2017(ByVal R1 As Double, ByVal R2 As Double, ByVal R3 As Double, ByVal R4 As Double) As MathObjects.Matrix3x3
-            Return GetMatrix3x3UsingCurrentRobotConvention(R1, R2, R3, R4)
         End Function
 
         ''' <summary>

@@ -38,9 +38,16 @@ Public Class ToolWindowTests
                         f.Controls.Find("TxtQ3In", True)(0).Text = "0"
                         f.Controls.Find("TxtQ4In", True)(0).Text = "0.70710678"
                         r.Pump()
-                        Assert.Equal("90", f.Controls.Find("TxtAxisAngleDegOut", True)(0).Text)
-                        Assert.Equal("0", f.Controls.Find("TxtAxisAngleIOut", True)(0).Text)
-                        Assert.Equal("1", f.Controls.Find("TxtAxisAngleKOut", True)(0).Text.TrimStart("-"c))
+                        Dim shown As Func(Of String, String) = Function(Names) String.Join(" ", Names.Split(" "c).Select(Function(n) f.Controls.Find("Txt" & n & "Out", True)(0).Text))
+                        ' Every output says the same turn: +90 about Z.
+                        Assert.Equal("90 0 0 1", shown("AxisAngleDeg AxisAngleI AxisAngleJ AxisAngleK"))
+                        Assert.Equal("0.70710678 0 0 0.70710678 | 0 1 0 | 90 0 0", shown("Q1 Q2 Q3 Q4") & " | " & shown("Xi Xj Xk") & " | " & shown("R1 R2 R3"))
+                        ' Z, Y', X'' angles (30, 20, 10) in: the same quaternion and X axis.
+                        For Each a As String() In {({"R1", "30"}), ({"R2", "20"}), ({"R3", "10"})}
+                            f.Controls.Find("Txt" & a(0) & "In", True)(0).Text = a(1)
+                        Next
+                        r.Pump()
+                        Assert.Equal("0.95154852 0.03813458 0.18930786 0.23929834 | 0.813798 0.469846 -0.34202", shown("Q1 Q2 Q3 Q4") & " | " & shown("Xi Xj Xk"))
                     End Sub)
     End Sub
 

@@ -15,17 +15,17 @@ Public Class TableCalibrationTests
                         Assert.True(f.Visible)
                         r.Click(f.ButAdd)
                         ' Three points of a circle of radius 100 about (500, 200, 50) in a level plane, then
-                        ' a point along the table's X.
-                        Dim points As Double()() = {New Double() {600, 200, 50}, New Double() {500, 300, 50}, New Double() {500, 100, 50}, New Double() {700, 200, 50}}
+                        ' a point towards the table's X, 25 mm above the plane.
+                        Dim points As Double()() = {New Double() {600, 200, 50}, New Double() {500, 300, 50}, New Double() {500, 100, 50}, New Double() {600, 300, 75}}
                         Dim boxes As TextBoxEx()() = {New TextBoxEx() {f.TxtPt1X, f.TxtPt1Y, f.TxtPt1Z}, New TextBoxEx() {f.TxtPt2X, f.TxtPt2Y, f.TxtPt2Z}, New TextBoxEx() {f.TxtPt3X, f.TxtPt3Y, f.TxtPt3Z}, New TextBoxEx() {f.TxtPt4X, f.TxtPt4Y, f.TxtPt4Z}}
                         For i As Integer = 0 To 3
                             For j As Integer = 0 To 2
                                 r.Type(boxes(i)(j), points(i)(j).ToString(Globalization.CultureInfo.InvariantCulture))
                             Next
                         Next
-                        ' The centre of the circle, Z normal to its plane, X towards the fourth point.
+                        ' The centre of the circle, Z normal to its plane, X towards the fourth point in the plane.
                         Dim result As String = String.Join(" ", {f.TxtTableX, f.TxtTableY, f.TxtTableZ, f.TxtTableXi, f.TxtTableXj, f.TxtTableXk, f.TxtTableYi, f.TxtTableYj, f.TxtTableYk, f.TxtTableZi, f.TxtTableZj, f.TxtTableZk}.Select(Function(t) t.Text))
-                        Assert.Equal("500 200 50 1 0 0 0 1 0 0 0 1", result)
+                        Assert.Equal("500 200 50 0.707 0.707 0 -0.707 0.707 0 0 0 1", result)
                         ' A calibration without a name is refused.
                         Dim messages As Integer = r.Messages.Count
                         r.Click(f.ButSave)

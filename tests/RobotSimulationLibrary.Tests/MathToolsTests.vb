@@ -22,11 +22,12 @@ Public Class MathToolsTests
         Dim eZYX As EulerAngle = MathTools.GetEulerAngles(MathTools.EulerAngles.enumEulerConvention.ZYX, mFixed)
         Assert.Equal(30.0, eZYX.R1 * 180 / Math.PI, 6)
         Assert.Equal(10.0, eZYX.R3 * 180 / Math.PI, 6)
-        ' Quaternion and rotation vector give back the same matrix.
-        Dim mBack As Matrix3x3 = MathTools.Matrix.GetMatrix3x3FromQuaternion(MathTools.GetQuaternionFromMatrix3x3(mFixed))
+        ' The quaternion of the frame gives back the transition matrix, as the Euler angles do; the rotation vector the frame.
+        Dim mFrame As Matrix3x3 = MathTools.Matrix.GetInvertMatrix(mFixed)
+        Dim mBack As Matrix3x3 = MathTools.Matrix.GetMatrix3x3FromQuaternion(MathTools.GetQuaternionFromMatrix3x3(mFrame))
         Assert.Equal(mFixed.VectorY.Z, mBack.VectorY.Z, 9)
-        mBack = MathTools.AxisAngles.GetMatrix3x3FromAxisAngle(MathTools.AxisAngles.GetAxisAngle3FromMatrix3x3(mFixed))
-        Assert.Equal(mFixed.VectorX.Y, mBack.VectorX.Y, 9)
+        mBack = MathTools.AxisAngles.GetMatrix3x3FromAxisAngle(MathTools.AxisAngles.GetAxisAngle3FromMatrix3x3(mFrame))
+        Assert.Equal(mFrame.VectorX.Y, mBack.VectorX.Y, 9)
     End Sub
 
     <Fact>

@@ -128,7 +128,7 @@ Namespace Robots.ABB
         ''' <summary>Quaternion of the frame (X, Y, Z axes); d receives its Euler angles in degrees.</summary>
         Public Overloads Function GetBaseWorkplaneAngles(ByVal vX As Vector, ByVal vY As Vector, ByVal vZ As Vector, ByRef d As EulerAngle) As Quaternion
             Dim oFrame As Matrix3x3 = GetFrame(vX, vZ)
-            d = ToUnit(GetEulerAngles(BaseDataEulerConvention, oFrame), MathTools.enumAngleUnit.Degree)
+            d = ToUnit(GetEulerAngles(BaseDataEulerConvention, oFrame, True), MathTools.enumAngleUnit.Degree)
             Return GetQuaternionFromMatrix3x3(oFrame)
         End Function
         Public Overloads Function GetToolWorkplaneAngles(ByVal vX As Vector, ByVal vY As Vector, ByVal vZ As Vector, ByRef d As EulerAngle) As Quaternion
