@@ -2314,7 +2314,7 @@ Public Class PRIPostProcessor
                 ' Tranform toolpath world points to the table attach point matrix
                 Dim oPointMatrix As New MathObjects.WorkplaneMatrix
                 Dim oNewPoint As New MathObjects.Point
-                oNewPoint = MathTools.GetPointInNewCoordinateSystem(oPoint, oPointMatrix, oTableAttachPointWorkplaneMatrix)
+                oNewPoint = MathTools.GetPointInNewCoordinateSystem(oPoint, oTableAttachPointWorkplaneMatrix, oPointMatrix)
                 Return oNewPoint
             End If
         End Function
@@ -2335,7 +2335,7 @@ Public Class PRIPostProcessor
                 ' Tranform toolpath world points to the table attach point matrix
                 Dim oVectMatrix As New MathObjects.WorkplaneMatrix
                 Dim oNewVect As New MathObjects.Vector
-                oNewVect = MathTools.GetVectorInNewCoordinateSystem(oVect, oVectMatrix, oTableAttachPointWorkplaneMatrix)
+                oNewVect = MathTools.GetVectorInNewCoordinateSystem(oVect, oTableAttachPointWorkplaneMatrix, oVectMatrix)
                 Return oNewVect
             End If
         End Function

@@ -64,9 +64,9 @@ Partial Friend Class PowerMILLFun
     ''' </summary>
     Public Shared Function GetWorkplanesOffsetMatrix(ByVal CoordinateSystemReference As MathObjects.WorkplaneMatrix, ByVal CoordinateSystemSelected As MathObjects.WorkplaneMatrix) As MathObjects.WorkplaneMatrix
         Dim o As MathObjects.Point, V As MathObjects.Vector, W As MathObjects.Vector
-        o = MathTools.GetPointInNewCoordinateSystem(New MathObjects.Point, CoordinateSystemSelected, CoordinateSystemReference)
-        V = MathTools.GetVectorInNewCoordinateSystem(New MathObjects.Vector(1, 0, 0), CoordinateSystemSelected, CoordinateSystemReference)
-        W = MathTools.GetVectorInNewCoordinateSystem(New MathObjects.Vector(0, 0, 1), CoordinateSystemSelected, CoordinateSystemReference)
+        o = MathTools.GetPointInNewCoordinateSystem(New MathObjects.Point, CoordinateSystemReference, CoordinateSystemSelected)
+        V = MathTools.GetVectorInNewCoordinateSystem(New MathObjects.Vector(1, 0, 0), CoordinateSystemReference, CoordinateSystemSelected)
+        W = MathTools.GetVectorInNewCoordinateSystem(New MathObjects.Vector(0, 0, 1), CoordinateSystemReference, CoordinateSystemSelected)
         Dim OrientationMatrix As New MathObjects.Matrix3x3(V, New MathObjects.Vector, W)
         OrientationMatrix.Normalize()
         GetWorkplanesOffsetMatrix = New MathObjects.WorkplaneMatrix(o, OrientationMatrix)

@@ -83,17 +83,17 @@ Friend Class frmCartesianPositioner
 
         Dim oWorldWorkplane As WorkplaneMatrix = PowerMILLFun.GetPowerMILLWorkplaneMatrix(CboWorldWkp.Text)
         Dim oRobotWorkplane As WorkplaneMatrix = PowerMILLFun.GetPowerMILLWorkplaneMatrix("")
-        Dim oPos As MathObjects.Point = MathTools.GetPointInNewCoordinateSystem(New MathObjects.Point(TxtX.Value, TxtY.Value, TxtZ.Value), oWorldWorkplane, oRobotWorkplane)
+        Dim oPos As MathObjects.Point = MathTools.GetPointInNewCoordinateSystem(New MathObjects.Point(TxtX.Value, TxtY.Value, TxtZ.Value), oRobotWorkplane, oWorldWorkplane)
         dX = oPos.X
         dY = oPos.Y
         dZ = oPos.Z
 
-        Dim oIJK As Vector = MathTools.GetVectorInNewCoordinateSystem(New Vector(dI, dJ, dK), oWorldWorkplane, oRobotWorkplane)
+        Dim oIJK As Vector = MathTools.GetVectorInNewCoordinateSystem(New Vector(dI, dJ, dK), oRobotWorkplane, oWorldWorkplane)
         dI = oIJK.X
         dJ = oIJK.Y
         dK = oIJK.Z
 
-        Dim oUVW As Vector = MathTools.GetVectorInNewCoordinateSystem(New Vector(dU, dV, dW), oWorldWorkplane, oRobotWorkplane)
+        Dim oUVW As Vector = MathTools.GetVectorInNewCoordinateSystem(New Vector(dU, dV, dW), oRobotWorkplane, oWorldWorkplane)
         dU = oUVW.X
         dV = oUVW.Y
         dW = oUVW.Z

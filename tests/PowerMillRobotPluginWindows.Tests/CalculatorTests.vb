@@ -5,19 +5,20 @@ Imports PowerMillRobotPlugin
 ''' </summary>
 Public Class CalculatorTests
 
-    ''' <summary>Two host workplanes: the flange at the origin, and the tool frame 100 mm along its X, turned half a turn about Z.</summary>
+    ''' <summary>Two host workplanes: the flange of the robot reaching forward, and the tool frame
+    ''' 40, 30, 180 mm from it, turned Rz 30, Ry' -15, Rx'' 10 from it.</summary>
     Private Shared ReadOnly Workplanes As String =
         "workplane Flange" & vbLf & "workplane ToolFrame" & vbLf &
-        Frame("Flange", {0, 0, 0}, {1, 0, 0}, {0, 1, 0}, {0, 0, 1}) &
-        Frame("ToolFrame", {100, 0, 0}, {-1, 0, 0}, {0, -1, 0}, {0, 0, 1})
+        Frame("Flange", {1075, 0, 1250}, {0, 0, -1}, {0, 1, 0}, {1, 0, 0}) &
+        Frame("ToolFrame", {1255, 30, 1210}, {0.258819, 0.482963, -0.836516}, {0.167731, 0.830397, 0.531326}, {0.951251, -0.277827, 0.133915})
 
     ''' <summary>The host's answers for a workplane's origin and axes.</summary>
-    Private Shared Function Frame(ByVal Name As String, ByVal ParamArray Values As Integer()()) As String
+    Private Shared Function Frame(ByVal Name As String, ByVal ParamArray Values As Double()()) As String
         Dim lines As New Text.StringBuilder
         Dim names As String() = {"Origin", "XAxis", "YAxis", "ZAxis"}
         For i As Integer = 0 To 3
             For j As Integer = 0 To 2
-                lines.Append("parameter entity('workplane';'" & Name & "')." & names(i) & "." & "XYZ".Substring(j, 1) & " = " & Values(i)(j) & vbLf)
+                lines.Append("parameter entity('workplane';'" & Name & "')." & names(i) & "." & "XYZ".Substring(j, 1) & " = " & Values(i)(j).ToString(Globalization.CultureInfo.InvariantCulture) & vbLf)
             Next
         Next
         Return lines.ToString()
@@ -37,13 +38,9 @@ Public Class CalculatorTests
                         f.CboToolFrame.SelectedItem = "ToolFrame"
                         r.Pump()
                         Assert.Empty(r.Errors)
-                        ' The tool frame's origin seen from the flange.
-                        Assert.Equal("100", f.TxtToolX.Text)
-                        Assert.Equal("0", f.TxtToolY.Text)
-                        Assert.Equal("0", f.TxtToolZ.Text)
-                        ' Half a turn about Z, whatever the robot's angle convention.
-                        Dim angles As Double() = {f.TxtToolR1.Value, f.TxtToolR2.Value, f.TxtToolR3.Value}
-                        Assert.Equal(180.0, angles.Sum(Function(a) Math.Abs(a)), 3)
+                        ' The tool frame seen from the flange, in the robot's Z, Y', X'' angles.
+                        Dim shown As Double() = {f.TxtToolX.Value, f.TxtToolY.Value, f.TxtToolZ.Value, f.TxtToolR1.Value, f.TxtToolR2.Value, f.TxtToolR3.Value}
+                        Assert.Equal("40 30 180 30 -15 10", String.Join(" ", shown.Select(Function(v) Math.Round(v, 2) + 0.0)))
                         Assert.Contains("ACTIVATE WORKPLANE 'ToolFrame'", r.Services.CommandLog)
                     End Sub, WithRobot:=True, ProjectLines:=Workplanes)
     End Sub
@@ -62,8 +59,14 @@ Public Class CalculatorTests
                         Dim n As Integer = r.Services.CommandLog.Count
                         r.Click(f.ButGoToPosition)
                         Assert.Equal("SIMULATE JOG TOOLTIP X900 Y100 Z1000", r.Services.CommandLog.Last())
+                        ' The host's tool tip (1075, 0, 1250) loaded in a fixture turned a quarter turn about Z, then sent back.
+                        f.CboWorldWkp.SelectedItem = "Fixture"
+                        r.Click(f.ButLoadCurrentPosition)
+                        Assert.Equal("-250 325 950", f.TxtX.Text & " " & f.TxtY.Text & " " & f.TxtZ.Text)
+                        r.Click(f.ButGoToPosition)
+                        Assert.Equal("SIMULATE JOG TOOLTIP X1075 Y0 Z1250", r.Services.CommandLog.Last())
                         Assert.Empty(r.Errors)
-                    End Sub, WithRobot:=True)
+                    End Sub, WithRobot:=True, ProjectLines:="workplane Fixture" & vbLf & Frame("Fixture", {1400, 250, 300}, {0, 1, 0}, {-1, 0, 0}, {0, 0, 1}))
     End Sub
 
     <Fact>

@@ -59,15 +59,23 @@ Public Class CheckingTests
         Assert.Equal(-90.0 + 4.0 / 11, oResult.Points(1).A2, 5)
     End Sub
 
-    <Fact>
-    Public Sub PRIPostTransform_TurnsThePointWithTheRotaryTable()
+    ''' <summary>The sample cell with a rotary table axis (along +Z through AxisXY) on the table
+    ''' attach point at X 2000 (its X axis along AttachUVW), and the post-processor's automatic
+    ''' transform about it.</summary>
+    Private Shared Function TableCell(ByVal AxisXY As String, ByVal AttachUVW As String) As RobotSimulation
         Dim sCell As String = RobotCellTests.MakeCell("KUKA",
-            Function(mtd) mtd.Replace("<machine_part NAME=""table"" />", "<machine_part NAME=""table""><axis><control_info ADDRESS=""T"" MIN=""-360"" MAX=""360"" HOME=""0"" PRIORITY=""AUTO"" /><simple_rotary X=""2000"" Y=""0"" Z=""0"" I=""0"" J=""0"" K=""1"" /></axis></machine_part>") _
-                             .Replace("<table_attach_point PART=""table"" X=""0""", "<table_attach_point PART=""table"" X=""2000"""),
+            Function(mtd) mtd.Replace("<machine_part NAME=""table"" />", "<machine_part NAME=""table""><axis><control_info ADDRESS=""T"" MIN=""-360"" MAX=""360"" HOME=""0"" PRIORITY=""AUTO"" /><simple_rotary " & AxisXY & " Z=""0"" I=""0"" J=""0"" K=""1"" /></axis></machine_part>") _
+                             .Replace("<table_attach_point PART=""table"" X=""0"" Y=""0"" Z=""0"" I=""0"" J=""0"" K=""1"" U=""1"" V=""0"" W=""0""", "<table_attach_point PART=""table"" X=""2000"" Y=""0"" Z=""0"" I=""0"" J=""0"" K=""1"" " & AttachUVW),
             Function(post) post.Replace("<Arcs Enabled=""False"" />", "<Arcs Enabled=""False"" /><CoordinateTransform Enabled=""True"" TransformOrder=""E1""><E1 Enabled=""True"" Direction=""Positive"" Coord=""Auto"" /></CoordinateTransform>"))
         Dim oRobot As RobotSimulation = RobotCellTests.LoadCell(sCell)
         Assert.True(oRobot.E1.Exists)
         oRobot.PostProcessor.MultiaxisCoordinateTransform = New PRIPostProcessor.CoordinateTransform(New MathObjects.WorkplaneMatrix)
+        Return oRobot
+    End Function
+
+    <Fact>
+    Public Sub PRIPostTransform_TurnsThePointWithTheRotaryTable()
+        Dim oRobot As RobotSimulation = TableCell("X=""2000"" Y=""0""", "U=""1"" V=""0"" W=""0""")
         Dim oPoint As PowerMILLSimuPoint = Point("A0 B-90 C90 D0 E30 F0 T90 (100,0,0,0,0,-1,1,0,0)")
         Dim oTurned As PowerMILLSimuPoint = PowerMILLSimuPointTransform.TransformPowerMILLPointUsingPRIPostSettings(oRobot, oPoint, False)
         ' 90 degrees about the table axis (through the table attach point, along +Z).
@@ -81,6 +89,10 @@ Public Class CheckingTests
         Dim oBack As PowerMILLSimuPoint = PowerMILLSimuPointTransform.TransformPowerMILLPointUsingPRIPostSettings(oRobot, New PowerMILLSimuPoint("A0 B-90 C90 D0 E30 F0 T90 (0,100,0,0,0,-1,0,1,0)", Nothing, Nothing), True)
         Assert.Equal(100.0, oBack.X(False), 6)
         Assert.Equal(0.0, oBack.Y(False), 6)
+        ' With the attach frame turned 90 degrees about Z, an axis 500, 200 mm from it in world
+        ' directions lies 200, -500 mm from it in its own.
+        Dim oTransform As PRIPostProcessor.CoordinateTransform = TableCell("X=""2500"" Y=""200""", "U=""0"" V=""1"" W=""0""").PostProcessor.MultiaxisCoordinateTransform
+        Assert.Equal("200 -500 0 0 0 1", String.Join(" ", {oTransform.E1Origin.X, oTransform.E1Origin.Y, oTransform.E1Origin.Z, oTransform.E1Vector.X, oTransform.E1Vector.Y, oTransform.E1Vector.Z}.Select(Function(v) Math.Round(v, 6) + 0.0)))
     End Sub
 
     <Fact>
