@@ -170,6 +170,7 @@ Partial Public Class PluginServices
         If Line = "" Then Return True
         CommandLog.Add(Line)
         If ExecuteWorkplaneLine(Line) Then Return True
+        If ExecuteMachineToolLine(Line) Then Return True
         Dim m As Match
 
         m = Regex.Match(Line, "^MACRO\s+" & ArgumentPattern, RegexOptions.IgnoreCase)
@@ -370,12 +371,7 @@ Partial Public Class PluginServices
             Return False
         End If
         Dim c As EntityCollection = oProject.Toolpaths
-        Dim unique As String = Name
-        Dim i As Integer = 0
-        While c(CObj(unique)) IsNot Nothing
-            i += 1
-            unique = Name & "_" & i
-        End While
+        Dim unique As String = UniqueName(c, Name)
         c.Add(unique)
         RaiseHostEvent("EntityCreated", "EntityType", EventTypeName(c), "Name", unique)
         Activate(c, c(CObj(unique)))

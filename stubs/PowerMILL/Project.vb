@@ -293,7 +293,7 @@ Partial Public Class Project
     ''' a comma or a semicolon; an empty name is the
     ''' active entity; Name is the entity's name), entity_exists('type','name') (or of an
     ''' entity(...)), active('type'), projectpath, project_pathname, the project file's parameter lines, else
-    ''' an expression of user parameters (Macro.vb). Nothing when none answers.
+    ''' an expression of user parameters (Macro.vb), also given as evaluate('expr'). Nothing when none answers.
     ''' </summary>
     Public Function Evaluate(ByVal Expression As String) As String
         Dim ex As String = Unquote(Expression.Trim())
@@ -321,6 +321,8 @@ Partial Public Class Project
         If Regex.IsMatch(ex, "^project_pathname\(\s*\d\s*\)$", RegexOptions.IgnoreCase) Then
             Return If(ex.Replace(" ", "").ToLowerInvariant().EndsWith("(1)"), Name, Path)
         End If
+        m = Regex.Match(ex, "^evaluate\(\s*'(.*)'\s*\)$", RegexOptions.IgnoreCase)
+        If m.Success Then ex = m.Groups(1).Value
         ' "$a + 1" is read unquoted, 'a' + 'b' as given.
         Dim value As Object = If(EvaluateExpression(ex), EvaluateExpression(Expression))
         Return If(value Is Nothing, Nothing, FormatValue(value))

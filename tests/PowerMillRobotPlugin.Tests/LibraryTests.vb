@@ -35,6 +35,14 @@ Public Class LibraryTests
                         Dim mtdNode As TreeNode = robot.Nodes(0)
                         r.Raise(pane.TreeRobot, "NodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(mtdNode, MouseButtons.Left, 2, 0, 0))
                         Assert.Contains("IMPORT MACHINETOOL '" & mtd & "'", r.Services.CommandLog)
+                        ' The host made it the active machine tool, and the plug-in loaded it as its robot.
+                        Assert.Equal(mtd, r.Services.Project.Evaluate("entity('machinetool';'R1').PathName"))
+                        Assert.Equal("R1", GlobalVariables.Robot.FileName)
+                        ' Unloaded, it is deleted from the host.
+                        r.Click(pane.ButUnloadCurrentRobot)
+                        Assert.Contains("DELETE MACHINETOOL ALL", r.Services.CommandLog, StringComparer.OrdinalIgnoreCase)
+                        Assert.Equal(0, r.Services.Project.MachineTools.Count)
+                        Assert.Null(GlobalVariables.Robot)
 
                         IO.File.Delete(mtd)
                         r.Raise(pane.TreeRobot, "NodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(mtdNode, MouseButtons.Left, 2, 0, 0))

@@ -45,9 +45,10 @@ Public Class RobotTests
         HostRun.Run(Sub(r)
                         r.Pump(1500)
                         Dim box As TextBox = CType(GlobalVariables.oRemote.RobotAxisA2.Controls.Find("TxtValue", True)(0), TextBox)
-                        box.Text = "35"
+                        ' An expression is evaluated by the host.
+                        box.Text = "10*2+1.5"
                         r.Raise(box, "KeyDown", New KeyEventArgs(Keys.Enter))
-                        Assert.Contains("SIMULATE JOG ABS B35", r.Services.CommandLog)
+                        Assert.Contains("SIMULATE JOG ABS B21.5", r.Services.CommandLog)
                     End Sub, WithRobot:=True)
     End Sub
 
