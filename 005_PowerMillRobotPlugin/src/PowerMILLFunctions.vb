@@ -25,8 +25,8 @@ Partial Class PowerMILLFun
                         Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.Max
                             CType(ctrl, RobotAxisControl).Maximum = CInt(Value)
                             Value = CType(ctrl, RobotAxisControl).Maximum
-                        Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.AsMTD
-                            ' A reset (AsMTD) restores both bounds of the control to the axis Min
+                        Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.AsMTD, RobotSimulationLibrary.Enumerators.RobotAxisLimit.UnSet
+                            ' A reset (AsMTD or UnSet) restores both bounds of the control to the axis Min
                             ' and Max.
                             CType(ctrl, RobotAxisControl).Minimum = CInt(GlobalVariables.Robot.Axis(Joint).Min)
                             CType(ctrl, RobotAxisControl).Maximum = CInt(GlobalVariables.Robot.Axis(Joint).Max)
@@ -61,9 +61,9 @@ Partial Class PowerMILLFun
                 GlobalVariables.Pmill.EditMachineAxisParameter(GlobalVariables.Robot.Axis(Joint).Address, "ControlInformation.Max", dValue)
                 GlobalVariables.Robot.Axis(Joint).UserDefineMax = Value
 
-            ' A reset (AsMTD) writes both Min and Max back to the host and the user
+            ' A reset (AsMTD or UnSet) writes both Min and Max back to the host and the user
             ' fields.
-            Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.AsMTD
+            Case RobotSimulationLibrary.Enumerators.RobotAxisLimit.AsMTD, RobotSimulationLibrary.Enumerators.RobotAxisLimit.UnSet
                 GlobalVariables.Pmill.EditMachineAxisParameter(GlobalVariables.Robot.Axis(Joint).Address, "ControlInformation.Min", GlobalVariables.Robot.Axis(Joint).Min)
                 GlobalVariables.Robot.Axis(Joint).UserDefineMin = GlobalVariables.Robot.Axis(Joint).Min
                 GlobalVariables.Pmill.EditMachineAxisParameter(GlobalVariables.Robot.Axis(Joint).Address, "ControlInformation.Max", GlobalVariables.Robot.Axis(Joint).Max)
@@ -80,7 +80,7 @@ Partial Class PowerMILLFun
                     CType(ctrl, RobotAxisControl).Maximum = CInt(GlobalVariables.Robot.Axis(Joint).UserDefineMax)
                     ' Grey marks limits equal to the axis defaults; Firebrick marks user limits
                     ' that differ from them. A reset is always grey.
-                    If LimitType = RobotSimulationLibrary.Enumerators.RobotAxisLimit.AsMTD Then
+                    If LimitType = RobotSimulationLibrary.Enumerators.RobotAxisLimit.AsMTD OrElse LimitType = RobotSimulationLibrary.Enumerators.RobotAxisLimit.UnSet Then
                         CType(ctrl, RobotAxisControl).LabLimits.ForeColor = System.Drawing.Color.Gray
                     Else
                         If GlobalVariables.Robot.Axis(Joint).UserDefineMin = GlobalVariables.Robot.Axis(Joint).Min AndAlso

@@ -53,6 +53,19 @@ Public Class RobotTests
     End Sub
 
     <Fact>
+    Public Sub AxisLimitSetByTheUserIsResetWhenTheRobotSetupChanges()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim axis As Func(Of RobotSimulationLibrary.MachineToolDefinition.MachineAxis) = Function() GlobalVariables.Robot.A1
+                        PowerMILLFun.SetRobotAxisLimit(RobotSimulationLibrary.Enumerators.Joint.A1, RobotSimulationLibrary.Enumerators.RobotAxisLimit.Max, axis().Max - 10)
+                        Assert.Equal(axis().Max - 10, axis().UserDefineMax)
+                        r.Raise(GlobalVariables.oRobotCell.CboRobotSetup, "SelectedIndexChanged", EventArgs.Empty)
+                        Assert.Equal(axis().Max, axis().UserDefineMax)
+                        Assert.Equal(Drawing.Color.Gray, GlobalVariables.oRemote.RobotAxisA1.LabLimits.ForeColor)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
     Public Sub ReplayBarStepsThroughARecordedSimulation_AndPlaysItFromTheStart()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
