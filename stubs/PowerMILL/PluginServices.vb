@@ -171,6 +171,7 @@ Partial Public Class PluginServices
         If Line = "" Then Return True
         CommandLog.Add(Line)
         If ExecuteWorkplaneLine(Line) Then Return True
+        If ExecuteMachineToolLine(Line) Then Return True
         Dim m As Match
 
         m = Regex.Match(Line, "^MACRO\s+" & ArgumentPattern, RegexOptions.IgnoreCase)
@@ -378,12 +379,7 @@ Partial Public Class PluginServices
             Return False
         End If
         Dim c As EntityCollection = oProject.Toolpaths
-        Dim unique As String = Name
-        Dim i As Integer = 0
-        While c(CObj(unique)) IsNot Nothing
-            i += 1
-            unique = Name & "_" & i
-        End While
+        Dim unique As String = UniqueName(c, Name)
         Dim toolpath As Entity = c.Add(unique)
         For Each p As Match In Regex.Matches(File.ReadAllText(FileName), "<UserParameter name=""([^""]*)"" value=""([^""]*)""")
             toolpath.Attributes("UserParameters." & p.Groups(1).Value) = p.Groups(2).Value

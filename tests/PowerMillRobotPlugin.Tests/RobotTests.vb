@@ -45,9 +45,23 @@ Public Class RobotTests
         HostRun.Run(Sub(r)
                         r.Pump(1500)
                         Dim box As TextBox = CType(GlobalVariables.oRemote.RobotAxisA2.Controls.Find("TxtValue", True)(0), TextBox)
-                        box.Text = "35"
+                        ' An expression is evaluated by the host.
+                        box.Text = "10*2+1.5"
                         r.Raise(box, "KeyDown", New KeyEventArgs(Keys.Enter))
-                        Assert.Contains("SIMULATE JOG ABS B35", r.Services.CommandLog)
+                        Assert.Contains("SIMULATE JOG ABS B21.5", r.Services.CommandLog)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub AxisLimitSetByTheUserIsResetWhenTheRobotSetupChanges()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim axis As Func(Of RobotSimulationLibrary.MachineToolDefinition.MachineAxis) = Function() GlobalVariables.Robot.A1
+                        PowerMILLFun.SetRobotAxisLimit(RobotSimulationLibrary.Enumerators.Joint.A1, RobotSimulationLibrary.Enumerators.RobotAxisLimit.Max, axis().Max - 10)
+                        Assert.Equal(axis().Max - 10, axis().UserDefineMax)
+                        r.Raise(GlobalVariables.oRobotCell.CboRobotSetup, "SelectedIndexChanged", EventArgs.Empty)
+                        Assert.Equal(axis().Max, axis().UserDefineMax)
+                        Assert.Equal(Drawing.Color.Gray, GlobalVariables.oRemote.RobotAxisA1.LabLimits.ForeColor)
                     End Sub, WithRobot:=True)
     End Sub
 
