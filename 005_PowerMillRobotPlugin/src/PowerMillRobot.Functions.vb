@@ -223,9 +223,6 @@ Partial Friend Class PowerMillRobot
         ''' convention (quaternion, or three angles with R4 unused).
         ''' </summary>
         Public Shared Function GetMatrix3x3UsingCurrentRobotConvention(ByVal R1 As Double, ByVal R2 As Double, ByVal R3 As Double, Optional ByVal R4 As Double = 0) As MathObjects.Matrix3x3
-            If GlobalVariables.Robot.BaseDataConventionType = Enumerators.RotaryConventionType.AxisAngle Then
-                Return MathTools.AxisAngles.GetMatrix3x3FromAxisAngle(New MathObjects.AxisAngle3(R1, R2, R3))
-            End If
             Return MathTools.Matrix.GetInvertMatrix(GetMatrix3x3UsingCurrentRobotConvention2017(R1, R2, R3, R4))
         End Function
 

@@ -641,8 +641,9 @@ static void write_layer(FILE *f, const layer_t *l, int64_t thickness, double uni
 static void write_user_parameters(FILE *f, const buildstyle_t *b, double tolerance)
 {
     int i, j;
-    for (i = 0; i < b->ngroups; i++)
-        for (j = 0; strcmp(b->g[i].id, "exposure") == 0 && j < b->g[i].n; j++) {
+    for (i = 0; i < b->ngroups; i++) {
+        if (strcmp(b->g[i].id, "exposure") != 0) continue;
+        for (j = 0; j < b->g[i].n; j++) {
             const param_t *p = &b->g[i].p[j];
             fprintf(f, " <UserParameter name=\"%s\" value=\"", p->id);
             if (p->type == ptReal) fprintf(f, "%.15g", p->real);
@@ -651,6 +652,7 @@ static void write_user_parameters(FILE *f, const buildstyle_t *b, double toleran
             else fprintf(f, "%s", p->str);
             fprintf(f, "\"/>\n");
         }
+    }
     fprintf(f, " <UserParameter name=\"nf_slicing_tolerance\" value=\"%.15g\"/>\n", tolerance);
 }
 

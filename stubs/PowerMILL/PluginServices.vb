@@ -146,7 +146,7 @@ Partial Public Class PluginServices
     ''' <summary>
     ''' The stand-in's macro interpreter. It keeps every line; it acts on: MACRO 'file' (runs its
     ''' lines), PRINT PAR [TERSE] "expr" / PRINT VALUE expr (prints the value), ACTIVATE TYPE "name"
-    ''' (raises EntityDeactivated/EntityActivated), DEACTIVATE TYPE, DELETE TYPE "name",
+    ''' (raises EntityDeactivated/EntityActivated), DEACTIVATE TYPE, DELETE TYPE "name"|ALL,
     ''' CREATE TYPE "name", RENAME TYPE "old" "new", PROJECT SAVE [AS "path"], PROJECT CLOSE,
     ''' PROJECT OPEN "path", EXPORT LEVEL "name" FILE "file", IMPORT TOOLPATH FILE "file" NAME "name",
     ''' SIMULATE TOOLPATH name|; / RECORD ON "file" / RECORD OFF / PLAY, PLUGIN {guid} text (the plug-in's ProcessCommand gets " text"; "*": the first plug-in),
@@ -260,7 +260,15 @@ Partial Public Class PluginServices
                         RaiseHostEvent("EntityCreated", "EntityType", EventTypeName(c), "Name", name)
                     End If
                 Case "DELETE"
-                    If c.Remove(name) Then RaiseHostEvent("EntityDeleted", "EntityType", EventTypeName(c), "Name", name)
+                    ' ALL: every entity of the type, the active one deactivated first.
+                    Dim names As New List(Of String) From {name}
+                    If name.Equals("ALL", StringComparison.OrdinalIgnoreCase) Then
+                        Deactivate(c)
+                        names = c.Cast(Of Entity)().Select(Function(e) e.Name).ToList()
+                    End If
+                    For Each n As String In names
+                        If c.Remove(n) Then RaiseHostEvent("EntityDeleted", "EntityType", EventTypeName(c), "Name", n)
+                    Next
                 Case "RENAME"
                     Dim e As Entity = c(CObj(name))
                     If e IsNot Nothing AndAlso m.Groups(4).Success Then
@@ -387,6 +395,17 @@ Partial Public Class PluginServices
         RaiseHostEvent("EntityCreated", "EntityType", EventTypeName(c), "Name", unique)
         Activate(c, c(CObj(unique)))
         Return True
+    End Function
+
+    ''' <summary>The name, or the first of name_1, name_2, ... that no entity of the collection has.</summary>
+    Private Shared Function UniqueName(ByVal c As EntityCollection, ByVal Name As String) As String
+        Dim unique As String = Name
+        Dim i As Integer = 0
+        While c(CObj(unique)) IsNot Nothing
+            i += 1
+            unique = Name & "_" & i
+        End While
+        Return unique
     End Function
 
     Private Sub Deactivate(ByVal c As EntityCollection)
