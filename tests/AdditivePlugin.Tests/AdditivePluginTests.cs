@@ -155,6 +155,31 @@ namespace AdditivePlugin.Tests
         }
 
         [Fact]
+        public void AfterACalculationTheProcessTableCanBeChosenAgain()
+        {
+            CalculateOnACube("2.5", "0.5", "1");
+
+            // The window's "From defined process" and its Process box, after the reselection of "1".
+            Strategy.ProcessParType = ProcessParameterType.FromProcessTable;
+            Strategy.SelectedProcess = Strategy.Processes.Single(p => p.Name == "WAAM");
+            int calculated = _Services.CommandLog.Count;
+            Command("CalculateToolpath");
+
+            List<string> log = _Services.CommandLog.Skip(calculated).ToList();
+            Assert.Empty(_Messages);
+            Assert.Equal("1_1", _Project.Toolpaths.Active.Name);
+            // WAAM's parameters, one by one, and no POINTPARAMETERS COPY from "1".
+            Assert.Equal(new[] { "EDIT TOOLPATH ; POINTPARAMETER 0 SINGLE \"arc_current\" \"Arc current (A)\" \"180\"",
+                "EDIT TOOLPATH ; POINTPARAMETER 1 SINGLE \"wire_feed\" \"Wire feed rate (m/min)\" \"6\"",
+                "EDIT TOOLPATH ; POINTPARAMETER 2 SINGLE \"shield_gas\" \"Shielding gas flow (l/min)\" \"15\"" },
+                log.Where(c => c.StartsWith("EDIT TOOLPATH ; POINTPARAMETER")));
+            foreach (string import in _Services.CommandLog.Where(c => c.StartsWith("IMPORT TOOLPATH FILE")))
+            {
+                Directory.Delete(Path.GetDirectoryName(Regex.Match(import, "FILE \"(.+?)\"").Groups[1].Value), true);
+            }
+        }
+
+        [Fact]
         public void AToolpathWithoutTheBuildStylesExposureValuesIsNotCompatible()
         {
             // As the project file gives them: "Made" carries the build style's exposure values and
