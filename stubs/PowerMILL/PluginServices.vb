@@ -151,7 +151,8 @@ Partial Public Class PluginServices
     ''' PROJECT OPEN "path", EXPORT LEVEL "name" FILE "file", IMPORT TOOLPATH FILE "file" NAME "name",
     ''' SIMULATE TOOLPATH name|; / RECORD ON "file" / RECORD OFF / PLAY, PLUGIN {guid} text (the plug-in's ProcessCommand gets " text"; "*": the first plug-in),
     ''' EDIT PAR CREATE INT|REAL|STRING 'name', $name = expr (user parameters, Macro.vb), EDIT PAR "name" value
-    ''' (an attribute of the active toolpath).
+    ''' (an attribute of the active toolpath), EDIT PAR "entity('type','name').attr" value (that attribute
+    ''' of the entity, the active one when the name is empty, as PRINT PAR reads it).
     ''' Anything else is only recorded. A macro stops at its first line that fails (a missing
     ''' macro, an unknown parameter, a bad expression). Returns what the command prints.
     ''' </summary>
@@ -198,9 +199,15 @@ Partial Public Class PluginServices
         End If
 
         m = Regex.Match(Line, "^EDIT\s+PAR\s+" & ArgumentPattern & "\s+" & ArgumentPattern & "\s*$", RegexOptions.IgnoreCase)
-        If m.Success AndAlso oProject.Toolpaths.Active IsNot Nothing Then
-            oProject.Toolpaths.Active.Attributes(Project.Unquote(m.Groups(1).Value)) = Project.Unquote(m.Groups(2).Value)
-            Return True
+        If m.Success Then
+            Dim attribute As String = Project.Unquote(m.Groups(1).Value)
+            Dim em As Match = Regex.Match(attribute, Project.EntityPattern, RegexOptions.IgnoreCase)
+            Dim target As Entity = If(em.Success, oProject.FindEntity(em.Groups(1).Value, em.Groups(2).Value), oProject.Toolpaths.Active)
+            If em.Success Then attribute = em.Groups(3).Value
+            If target IsNot Nothing Then
+                target.Attributes(attribute) = Project.Unquote(m.Groups(2).Value)
+                Return True
+            End If
         End If
 
         m = Regex.Match(Line, "^\$(\w+)\s*=\s*(.+)$")

@@ -288,6 +288,9 @@ Partial Public Class Project
         Return Text
     End Function
 
+    ''' <summary>entity('type','name').Attribute (groups: type, name, attribute), as Evaluate and EDIT PAR read it.</summary>
+    Friend Const EntityPattern As String = "^entity\(\s*'(\w+)'\s*[,;]\s*'([^']*)'\s*\)(?:\.([\w.\[\]]+))?$"
+
     ''' <summary>
     ''' Answers a parameter expression: entity('type','name').Attribute (the arguments parted by
     ''' a comma or a semicolon; an empty name is the
@@ -301,7 +304,7 @@ Partial Public Class Project
         Dim v As String = Nothing
         If Parameters.TryGetValue(ex, v) Then Return v
 
-        Dim m As Match = Regex.Match(ex, "^entity\(\s*'(\w+)'\s*[,;]\s*'([^']*)'\s*\)(?:\.([\w.\[\]]+))?$", RegexOptions.IgnoreCase)
+        Dim m As Match = Regex.Match(ex, EntityPattern, RegexOptions.IgnoreCase)
         If m.Success Then
             Dim e As Entity = FindEntity(m.Groups(1).Value, m.Groups(2).Value)
             If e Is Nothing Then Return Nothing

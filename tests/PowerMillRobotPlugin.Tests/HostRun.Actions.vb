@@ -16,6 +16,13 @@ Partial Public Class HostRun
         robot.Append("machinetool SixAxis active" & vbLf)
         robot.Append("  PathName = " & Path.Combine(Folder, "robot", "SixAxis.mtd") & vbLf)
         robot.Append("  Post = SimPost.1" & vbLf)
+        File.AppendAllText(Path.Combine(Folder, "project.txt"), robot.ToString() & RobotPositionLines())
+    End Sub
+
+    ''' <summary>The project lines of the axis and tool position parameters the host would compute for
+    ''' the sample robot at home.</summary>
+    Public Shared Function RobotPositionLines() As String
+        Dim robot As New Text.StringBuilder
         For Each a As String In {"A", "B", "C", "D", "E", "F"}
             robot.Append("parameter machine()." & a & " = 0" & vbLf)
         Next
@@ -26,8 +33,8 @@ Partial Public Class HostRun
                 robot.Append("parameter " & v.Key & "[" & i & "] = " & v.Value(i).ToString(Globalization.CultureInfo.InvariantCulture) & vbLf)
             Next
         Next
-        File.AppendAllText(Path.Combine(Folder, "project.txt"), robot.ToString())
-    End Sub
+        Return robot.ToString()
+    End Function
 
     ''' <summary>Answers the plug-in's own file window with FileAnswer the way the user does; False when
     ''' there is no answer for it.</summary>
