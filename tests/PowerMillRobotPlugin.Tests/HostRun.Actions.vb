@@ -1,5 +1,3 @@
-Imports System.Threading
-
 ''' <summary>
 ''' What the two robot plug-in test projects share of their HostRun: the robot project lines, and
 ''' what a test does in the host window. Each project's HostRun.vb starts the host its own way.
@@ -57,31 +55,6 @@ Partial Public Class HostRun
         End If
         Return True
     End Function
-
-    Private Sub [Stop]()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Close()
-        Next
-        Try
-            Directory.Delete(Folder, True)
-        Catch
-        End Try
-    End Sub
-
-    ''' <summary>Lets queued window messages and host events run.</summary>
-    Public Sub Pump(Optional ByVal Milliseconds As Integer = 300)
-        Dim until As DateTime = DateTime.Now.AddMilliseconds(Milliseconds)
-        Do
-            Application.DoEvents()
-            Thread.Sleep(10)
-        Loop While DateTime.Now < until
-    End Sub
-
-    ''' <summary>A line typed into the host's command box for the plug-in.</summary>
-    Public Sub Command(ByVal Line As String)
-        Services.Execute("PLUGIN * " & Line)
-        Pump()
-    End Sub
 
     ''' <summary>Raises a control's event the way a user's action does (KeyDown, MouseDown, ...).</summary>
     Public Sub Raise(ByVal Target As Control, ByVal EventName As String, ByVal Args As EventArgs)

@@ -7,7 +7,7 @@ Imports PowerMILLHost
 ''' Starts the host stand-in with the plug-in, on its own UI thread, on a project made in a temp
 ''' folder: a six-axis robot (.mtd) and a toolpath whose simulation has the given point lines.
 ''' </summary>
-Public Class HostRun
+Partial Public Class HostRun
     Public Property Folder As String
     Public Property Services As PluginServices
     Public Property Host As HostForm
@@ -89,31 +89,6 @@ Public Class HostRun
                                 End Sub
         closer.Start()
         Host.LoadPlugin(PluginPath, "PowerMillSimulationAnalysisPlugIn.PowerMILLPlugIn")
-        Pump()
-    End Sub
-
-    Private Sub [Stop]()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Close()
-        Next
-        Try
-            Directory.Delete(Folder, True)
-        Catch
-        End Try
-    End Sub
-
-    ''' <summary>Lets queued window messages and host events run.</summary>
-    Public Sub Pump(Optional ByVal Milliseconds As Integer = 300)
-        Dim until As DateTime = DateTime.Now.AddMilliseconds(Milliseconds)
-        Do
-            Application.DoEvents()
-            Thread.Sleep(10)
-        Loop While DateTime.Now < until
-    End Sub
-
-    ''' <summary>A line typed into the host's command box for the plug-in.</summary>
-    Public Sub Command(ByVal Line As String)
-        Services.Execute("PLUGIN * " & Line)
         Pump()
     End Sub
 
