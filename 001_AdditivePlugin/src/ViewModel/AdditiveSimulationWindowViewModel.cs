@@ -139,7 +139,7 @@ namespace AdditivePlugin.ViewModel
                         {
                             //  Only call when the to PowerMILL if the selected Simulatable has changed.
 
-                            if (_SelectedSimulatable.Name != SelectedNCProgram.Name)
+                            if (_SelectedSimulatable.Name != SelectedNCProgram?.Name)
                             {
                                 //  This will automatically update the selected Simulatable.
                                 _PowerMILLFunctions.ActivatePowerMILLSimulatable(_SelectedSimulatable, SimulatableType);
@@ -147,7 +147,7 @@ namespace AdditivePlugin.ViewModel
                         }
                         else if (SimulatableType == SimulatableType.Toolpath)
                         {
-                            if (_SelectedSimulatable.Name != SelectedToolpath.Name)
+                            if (_SelectedSimulatable.Name != SelectedToolpath?.Name)
                             {
                                 //  This will automatically update the selected Simulatable.
                                 _PowerMILLFunctions.ActivatePowerMILLSimulatable(_SelectedSimulatable, SimulatableType);
