@@ -60,12 +60,16 @@ namespace Veltelio.Electrode
             try
             {
                 // FileMode.Open throws when the file is absent rather than creating it.
-                using (System.IO.FileStream mapStream = new System.IO.FileStream(mapPath, System.IO.FileMode.Open))
+                using (System.IO.FileStream mapStream = new System.IO.FileStream(mapPath, System.IO.FileMode.Open, System.IO.FileAccess.Read))
                 {
                     document.Load(mapStream);
                 }
 
                 var machinesElement = document.SelectSingleNode("Machines/PowerMill");
+                if (machinesElement == null)
+                {
+                    throw new MPPMachineMapException("The MPP machine list file does not have the expected format");
+                }
 
                 var groupList = machinesElement.SelectNodes("MachineGroup");
                 foreach (var machineGroupNode in groupList)
