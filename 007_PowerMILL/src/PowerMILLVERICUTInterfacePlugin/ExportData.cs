@@ -34,7 +34,7 @@ namespace PowerMILLVERICUTInterfacePlugin
                 }
                 else
                 {
-                    xDoc = XDocument.Load(proj_data.proj_template);
+                    xDoc = XDocument.Load(setup_info.template);
                 }
 
                 //Step 3.1 SetNCPrograms info
@@ -396,7 +396,7 @@ namespace PowerMILLVERICUTInterfacePlugin
                     }
                 }
 
-                for (int i = 2; i <= 9; ++i)
+                for (int i = wp_count; i <= 9 && nc_prog_infos != null && nc_prog_infos.Count > 0; ++i)
                 {
                     strb.AppendFormat("offline_origin_x_{0}=0.000\r\n", i);
                     strb.AppendFormat("offline_origin_y_{0}=0.000\r\n", i);
