@@ -970,6 +970,12 @@ namespace MachineDna
             {
               // The attribute is rewritten only after a successful copy, so a missing source file
               // keeps its old reference.
+              int name_index = 1;
+              while (File.Exists(new_file_path))
+              {
+                file_name = Path.GetFileNameWithoutExtension(old_file_path) + "_" + name_index++ + Path.GetExtension(old_file_path);
+                new_file_path = Path.Combine(new_data_path, file_name);
+              }
               File.Copy(old_file_path, new_file_path);
 
               // Make attribute text to point to the new file
