@@ -95,7 +95,8 @@ namespace Veltelio.Electrode
 
 			private int getCount(string type)
 			{
-				string value = m_node.SelectSingleNode(string.Format("undersize[@type='{0}']/@number", type)).Value;
+				XmlNode number = m_node.SelectSingleNode(string.Format("undersize[@type='{0}']/@number", type));
+				string value = number == null ? "" : number.Value;
 				if (value == "")
 					return int.MinValue;
 				else
