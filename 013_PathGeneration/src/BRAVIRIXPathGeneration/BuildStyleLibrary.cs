@@ -73,12 +73,9 @@ namespace PathGeneration.BRAVIRIXPathGeneration
             {
                 lock (_buildStylesLock)
                 {
-                    // Old styles are disposed before the new list is built, releasing their native
-                    // handles. The old list stays assigned until it is replaced below.
-                    foreach (IBuildStyle bs in _buildStyleList)
-                    {
-                        bs.Dispose();
-                    }
+                    // Old styles are disposed once the new list and selection are published, releasing
+                    // their native handles. The old list stays assigned until it is replaced below.
+                    IList<IBuildStyle> oldList = _buildStyleList;
 
                     List<IBuildStyle> tmpList = new List<IBuildStyle>();
 
@@ -111,6 +108,11 @@ namespace PathGeneration.BRAVIRIXPathGeneration
                     else
                     {
                         SelectedBuildStyle = null;
+                    }
+
+                    foreach (IBuildStyle bs in oldList)
+                    {
+                        bs.Dispose();
                     }
                 }
             });
