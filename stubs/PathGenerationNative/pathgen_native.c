@@ -656,24 +656,18 @@ static void write_user_parameters(FILE *f, const buildstyle_t *b, double toleran
     fprintf(f, " <UserParameter name=\"nf_slicing_tolerance\" value=\"%.15g\"/>\n", tolerance);
 }
 
-/* The caller passes the path's UTF-8 bytes without a terminator, so the path is read up to the
- * file name this filter writes. */
-int bdsp_export(int64_t stack, int64_t bs, const char *filter, const char *path_bytes, int64_t *models, int nmodels,
+/* The caller passes the path's UTF-8 bytes with a terminating zero. */
+int bdsp_export(int64_t stack, int64_t bs, const char *filter, const char *path, int64_t *models, int nmodels,
                 progress_cb cb, void *data)
 {
     stack_t *s = (stack_t *)(intptr_t)stack;
-    char path[4096], name[64], *e;
-    int n = 0, k;
+    int k;
     FILE *f;
     if (!bs) return bsInvalidBuildstyleHandle;
     if (!s) return bsInvalidLayerStackHandle;
     if (!filter || strcmp(filter, filter_id) != 0) return bsInvalidExportFilter;
-    snprintf(name, sizeof name, "xmlToolpath.%s", filter_ext);
-    while (n < (int)sizeof path - 1 && (unsigned char)path_bytes[n] >= 0x20) { path[n] = path_bytes[n]; n++; }
-    path[n] = 0;
-    if ((e = strstr(path, name)) != NULL) e[strlen(name)] = 0;
     if (nmodels < 1 || !models || models[0] != (int64_t)(intptr_t)s->model) return bsInvalidLayerModelHandle;
-    if (!(f = fopen(path, "w"))) return bsInvalidPathArgument;
+    if (!path || !(f = fopen(path, "w"))) return bsInvalidPathArgument;
     fprintf(f, "<?xml version=\"1.0\" encoding=\"utf-8\"?>\n<Toolpath>\n");
     write_user_parameters(f, (buildstyle_t *)(intptr_t)bs, s->thickness * s->unit);
     for (k = 0; k < s->model->nlayers; k++) {

@@ -32,7 +32,9 @@ namespace PathGeneration.BRAVIRIXPathGeneration.Native
             {
                 // The Win32 error code is appended as a number so the load failure can be
                 // diagnosed from the message.
-                throw new System.ApplicationException(string.Format(_Services.Translate("Unable to load library {0} error: {1}"), _pathDll, Marshal.GetLastWin32Error().ToString()));
+                string loadError = Marshal.GetLastWin32Error().ToString();
+                GC.SuppressFinalize(this);
+                throw new System.ApplicationException(string.Format(_Services.Translate("Unable to load library {0} error: {1}"), _pathDll, loadError));
             }
 
             // Only a return of 0 counts as success. Any other value throws, and the two header
@@ -40,6 +42,8 @@ namespace PathGeneration.BRAVIRIXPathGeneration.Native
             int retVal = bdsp_init(dll_header_ver, types_header_ver);
             if (retVal != 0)
             {
+                NativeMethods.FreeLibrary(_pDll);
+                GC.SuppressFinalize(this);
                 throw new System.ApplicationException(string.Format(_Services.Translate("Unable to initialise buildstyle processor with header version {0} and types header version {1}"), dll_header_ver, types_header_ver));
             }
         }
@@ -604,9 +608,9 @@ namespace PathGeneration.BRAVIRIXPathGeneration.Native
             bdsp_export_delegate function = getDelegateInstance<bdsp_export_delegate>("bdsp_export");
 
             // Use UTF-8 on the string that is pointing into DLL
-            byte[] pathByteArray = System.Text.Encoding.UTF8.GetBytes(path);
-            // pathByteArray holds exactly the UTF-8 bytes of path, with no terminator appended by
-            // GetBytes. For example, "a/b" becomes the three bytes 0x61 0x2F 0x62.
+            byte[] pathByteArray = System.Text.Encoding.UTF8.GetBytes(path + "\0");
+            // pathByteArray holds the UTF-8 bytes of path followed by a terminating zero.
+            // For example, "a/b" becomes the four bytes 0x61 0x2F 0x62 0x00.
             return function(stack, buildstyle, filter, pathByteArray, models, model_count, callback, callback_data);
         }
         #endregion
@@ -678,21 +682,21 @@ namespace PathGeneration.BRAVIRIXPathGeneration.Native
                 // bdsp_exit must run before FreeLibrary, because once the module is unloaded its
                 // exports are no longer mapped and the delegate would call into unloaded code.
                 int retVal = bdsp_exit();
-                if (retVal != 0)
+                if (retVal != 0 && disposing)
                 {
                     throw new System.ApplicationException(_Services.Translate("Unable to exit buildstyle processor."));
                 }
 
                 // After a successful FreeLibrary, every delegate obtained from this module is
                 // invalid, including any the caller has kept.
-                if (!NativeMethods.FreeLibrary(_pDll))
+                if (!NativeMethods.FreeLibrary(_pDll) && disposing)
                 {
                     throw new System.ApplicationException(string.Format(_Services.Translate("Unable to free native library {0}"), _pathDll));
                 }
 
-                // The flag is set only after both steps succeed. If either step throws, it stays
-                // false, so a later Dispose call or the finalizer will attempt the whole shutdown
-                // again.
+                // In the Dispose path the flag is set only after both steps succeed. If either step
+                // throws, it stays false, so a later Dispose call or the finalizer will attempt the
+                // whole shutdown again. The finalizer throws nothing.
                 disposedValue = true;
             }
         }
