@@ -167,12 +167,16 @@ namespace PathGeneration.BRAVIRIXPathGeneration.Native
 		/// <param name="disposing"></param>
 		protected virtual void Dispose(bool disposing)
 		{
-			if (!disposedValue)
+			if (!disposedValue && _pDll != IntPtr.Zero)
 			{
 				// Runs on both Dispose and finalizer paths. disposedValue is set only after a
 				// successful free, so a failure leaves a retry possible.
 				if (!NativeWrapper.NativeMethods.FreeLibrary(_pDll))
 				{
+					if (!disposing)
+					{
+						return;
+					}
 					throw new ApplicationException(
 						string.Format(_Services.Translate("Unable to free native library {0}"), _pathDll));
 				}
