@@ -468,7 +468,7 @@ namespace PathGeneration.BRAVIRIXPathGeneration.Native
             {
                 // Runs on both the Dispose and finalizer paths, because the module handle is
                 // unmanaged whatever the disposing flag says.
-                if (!NativeWrapper.NativeMethods.FreeLibrary(_pDll))
+                if (_pDll != IntPtr.Zero && !NativeWrapper.NativeMethods.FreeLibrary(_pDll))
                 {
                     throw new ApplicationException(
                         string.Format(_Services.Translate("Unable to free native library {0}"), _pathDll));
