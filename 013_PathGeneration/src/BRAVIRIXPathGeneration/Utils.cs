@@ -95,16 +95,15 @@ namespace PathGeneration.BRAVIRIXPathGeneration
 			string[] x_num_list = Regex.Split(x.Name, @"\D+");
 			string[] y_num_list = Regex.Split(y.Name, @"\D+");
 
-			int number_x = 0;
-			int number_y = 0;
+			long number_x = 0;
+			long number_y = 0;
 
 			for (int i = x_num_list.Length - 1; i >= 0; i--)
 			{
 				if (x_num_list[i] != string.Empty)
 				{
-					// Int16.Parse throws for numbers above 32767, as well as for digit runs that
-					// are too long.
-					number_x = Int16.Parse(x_num_list[i]);
+					// Int64.Parse throws for digit runs that are too long for a 64-bit number.
+					number_x = Int64.Parse(x_num_list[i]);
 					break;
 				}
 			}
@@ -113,7 +112,7 @@ namespace PathGeneration.BRAVIRIXPathGeneration
 			{
 				if (y_num_list[i] != string.Empty)
 				{
-					number_y = Int16.Parse(y_num_list[i]);
+					number_y = Int64.Parse(y_num_list[i]);
 					break;
 				}
 			}
