@@ -206,15 +206,13 @@ namespace OutlineFonts
         private void ResetFont()
         {
             // Set default value on font selector
-            int i = 0;
             foreach (FontFamily f in Fonts.SystemFontFamilies)
             {
                 if (f.Source == "Tahoma")
                 {
-                    TheFontSelector.SelectedIndex = i;
+                    TheFontSelector.SelectedItem = f;
                     break;
                 }
-                i++;
             }
         }
 
@@ -746,15 +744,13 @@ namespace OutlineFonts
                 }
                 else
                 {
-                    int i = 0;
                     foreach (FontFamily f in Fonts.SystemFontFamilies)
                     {
                         if (f.Source.ToLower() == value.ToLower())
                         {
-                            TheFontSelector.SelectedIndex = i;
+                            TheFontSelector.SelectedItem = f;
                             break;
                         }
-                        i++;
                     }
                 }
                 UpdatePreview();
