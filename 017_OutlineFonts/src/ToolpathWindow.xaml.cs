@@ -239,7 +239,7 @@ namespace OutlineFonts
         /// </summary>
         private bool parse_text(TextBox tb, out double result)
         {
-            bool ok = Double.TryParse(tb.Text, out result);
+            bool ok = Double.TryParse(tb.Text, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.CurrentCulture, out result);
             if (!ok)
             {
                 ok = Double.TryParse(tb.Text, System.Globalization.NumberStyles.AllowDecimalPoint, System.Globalization.CultureInfo.InvariantCulture, out result);
