@@ -776,7 +776,7 @@ namespace OutlineFonts
                 {
                     // If the current culture cannot parse the text, the invariant-culture retry
                     // accepts a point as the decimal separator. If neither parses, 4.0 is used.
-                    if (Double.TryParse(tmp, out tmpval))
+                    if (Double.TryParse(tmp, NumberStyles.Float, CultureInfo.CurrentCulture, out tmpval))
                     {
                         val = tmpval;
                     }
