@@ -244,6 +244,19 @@ namespace AdditivePlugin.Tests
         }
 
         [Fact]
+        public void AToolpathPickedInTheSimulationWindowWhileNoneIsActiveIsActivatedInTheHost()
+        {
+            _Project.Toolpaths.Add("Wall");
+            Command("RaiseAdditiveSimWindow");
+            var simulation = (AdditiveSimulationWindowViewModel)typeof(AdditivePlugin)
+                .GetField("_additiveSimulationWindowViewModel", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(_Plugin);
+
+            simulation.SelectedSimulatable = simulation.Toolpaths.Single();
+
+            Assert.Equal("ACTIVATE TOOLPATH \"Wall\"", _Services.CommandLog.Last());
+        }
+
+        [Fact]
         public void TheSimulationExportTakesTheDepositionProcessByName()
         {
             _Project.Toolpaths.Active = _Project.Toolpaths.Add("Wall");

@@ -56,6 +56,11 @@ public class MachineMapTests : IDisposable
 
         Assert.Equal("MPP machine list file not found",
                      Assert.Throws<MPPMachineMapException>(() => new MPPMachineMap(Path.Combine(files.Folder, "none.xml"))).Message);
+
+        string noPowerMill = Path.Combine(files.Folder, "other.xml");
+        File.WriteAllText(noPowerMill, "<Machines><Other/></Machines>");
+        Assert.Equal("The MPP machine list file does not have the expected format",
+                     Assert.Throws<MPPMachineMapException>(() => new MPPMachineMap(noPowerMill)).Message);
     }
 
     [Fact]

@@ -183,10 +183,13 @@ namespace MachineDna.Tests
             string old_mtd = Path.Combine(m_dir, "mill.mtd");
             Directory.CreateDirectory(Path.Combine(m_dir, "data"));
             File.WriteAllText(Path.Combine(m_dir, "data", "table.dmt"), "solid");
+            Directory.CreateDirectory(Path.Combine(m_dir, "data", "rotary"));
+            File.WriteAllText(Path.Combine(m_dir, "data", "rotary", "table.dmt"), "rotary solid");
             File.WriteAllText(old_mtd,
                 "<?xml version=\"1.0\"?>\n<machine xmlns=\"x-schema:PowermillMachineTool\">\n" +
                 "  <head_attach_point PART=\"head\" X=\"0\" Y=\"0\" Z=\"100\" />\n" +
-                "  <machine_part NAME=\"table\">\n    <path FILE=\"data/table.dmt\" />\n  </machine_part>\n</machine>\n");
+                "  <machine_part NAME=\"table\">\n    <path FILE=\"data/table.dmt\" />\n  </machine_part>\n" +
+                "  <machine_part NAME=\"rotary\">\n    <path FILE=\"data/rotary/table.dmt\" />\n  </machine_part>\n</machine>\n");
             WritePerformanceTest(old_mtd);
             WriteResults(MachineConfigurationUtils.GetConfigurationInfo(MachineConfigParameter.UniqueID));
             Test2Analysis.AnalyseTest2ResultsFile(MachineDir);
@@ -206,6 +209,9 @@ namespace MachineDna.Tests
             // the data the .mtd points at is copied beside the new file
             Assert.True(File.Exists(Path.Combine(m_dir, "profiled", "table.dmt")));
             Assert.Equal("profiled/table.dmt", XmlNodeUtils.GetXmlNodeAttributeText(XmlNodeUtils.GetChildXmlNode(doc.DocumentElement, "machine_part.path"), "FILE"));
+            // a second file of the same name gets its own copy
+            Assert.Equal("profiled/table_1.dmt", XmlNodeUtils.GetXmlNodeAttributeText(doc.GetElementsByTagName("path")[1], "FILE"));
+            Assert.Equal("rotary solid", File.ReadAllText(Path.Combine(m_dir, "profiled", "table_1.dmt")));
         }
 
         [Fact]
