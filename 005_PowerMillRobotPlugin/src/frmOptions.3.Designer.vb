@@ -1,4 +1,0 @@
-Partial Class frmOptions
-    Inherits System.Windows.Forms.Form
-
-End Class
