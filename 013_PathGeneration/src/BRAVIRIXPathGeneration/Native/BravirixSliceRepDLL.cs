@@ -468,14 +468,14 @@ namespace PathGeneration.BRAVIRIXPathGeneration.Native
             {
                 // Runs on both the Dispose and finalizer paths, because the module handle is
                 // unmanaged whatever the disposing flag says.
-                if (_pDll != IntPtr.Zero && !NativeWrapper.NativeMethods.FreeLibrary(_pDll))
+                if (_pDll != IntPtr.Zero && !NativeWrapper.NativeMethods.FreeLibrary(_pDll) && disposing)
                 {
                     throw new ApplicationException(
                         string.Format(_Services.Translate("Unable to free native library {0}"), _pathDll));
                 }
 
-                // Set only after a successful free. If FreeLibrary fails, the flag stays false and
-                // a later call tries again.
+                // In Dispose, set only after a successful free. If FreeLibrary fails, the flag stays
+                // false and a later call tries again. The finalizer throws nothing.
                 disposedValue = true;
             }
         }
