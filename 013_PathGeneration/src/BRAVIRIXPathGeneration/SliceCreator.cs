@@ -161,19 +161,19 @@ namespace PathGeneration.BRAVIRIXPathGeneration
 						fsrRet = _bravirixSliceRepDLL.fsrLayerStackCreate(out layer_stack_handle, SlicingThickness_um, 0L, 0.001);
 						if (BravirixSliceRepDLL.FsrReturnCode.e_fsrOk != fsrRet)
 						{
-							throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: fsrLayerStackCreatel() failed. Code = {0}"), (object)fsrRet));
+							throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: fsrLayerStackCreatel() failed. Code = {0}"), fsrRet));
 						}
 						if (layer_stack_handle != 0)
 						{
 							fsrRet = _bravirixSliceRepDLL.fsrLayerStackCreateModel(layer_stack_handle, out model_handle, string.Empty);
 							if (BravirixSliceRepDLL.FsrReturnCode.e_fsrOk != fsrRet)
 							{
-								throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: fsrLayerStackCreateModel() failed. Code = {0}"), (object)fsrRet));
+								throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: fsrLayerStackCreateModel() failed. Code = {0}"), fsrRet));
 							}
 							fsrRet = _bravirixSliceRepDLL.fsrSliceTriangleMesh(model_handle, vertices, vertex_count, triangles, triangle_count, negOffset, SlicingThickness_um, slices_count, true);
 							if (BravirixSliceRepDLL.FsrReturnCode.e_fsrOk != fsrRet)
 							{
-								throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: fsrSliceTriangleMesh() failed. Code = {0}"), (object)fsrRet));
+								throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: fsrSliceTriangleMesh() failed. Code = {0}"), fsrRet));
 							}									
 						}
 					}
@@ -193,7 +193,7 @@ namespace PathGeneration.BRAVIRIXPathGeneration
 				fsrRet = _bravirixSliceRepDLL.fsrModelCreateIslandsFromRawPolygons(model_handle, min_z_ref, max_z_ref);
 				if (BravirixSliceRepDLL.FsrReturnCode.e_fsrOk != fsrRet)
 				{
-					throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: modelCreateIslandsFromRawPolygons() failed. Code = {0}"), (object)fsrRet));
+					throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: modelCreateIslandsFromRawPolygons() failed. Code = {0}"), fsrRet));
 				}
 				long processed_layer_stack = 0L;
 				// Unused variable; the stack chosen for exposure is picked below.
@@ -203,7 +203,7 @@ namespace PathGeneration.BRAVIRIXPathGeneration
 					fsrRet = _bravirixSliceRepDLL.fsrLayerStackCreate(out processed_layer_stack, SlicingThickness_um, 0L, 0.001);
 					if (BravirixSliceRepDLL.FsrReturnCode.e_fsrOk != fsrRet)
 					{
-						throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: layerStackCreate() failed. Code = {0}"), (object)fsrRet));
+						throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: layerStackCreate() failed. Code = {0}"), fsrRet));
 					}
 					long[] model_handles2 = new long[1]
 					{
@@ -212,7 +212,7 @@ namespace PathGeneration.BRAVIRIXPathGeneration
 					bsRet = _bravirixBuildstyleProcessorDLL.bdsp_preprocess_layer_stack(layer_stack_handle, buildstyle_handle, model_handles2, model_handles2.Length, processed_layer_stack, dummy_cb, IntPtr.Zero);
 					if (BravirixBuildstyleProcessorDLL.BsReturnCode.e_bsOk != bsRet)
 					{
-						throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: bdsp_preprocess_layer_stack() failed. Code = {0}"), (object)bsRet));
+						throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: bdsp_preprocess_layer_stack() failed. Code = {0}"), bsRet));
 					}
 				}
 				// The raw model handle is released before exposure, so the loop below only sees
@@ -220,7 +220,7 @@ namespace PathGeneration.BRAVIRIXPathGeneration
 				fsrRet = _bravirixSliceRepDLL.fsrLayerStackReleaseModelHandle(model_handle);
 				if (BravirixSliceRepDLL.FsrReturnCode.e_fsrOk != fsrRet)
 				{
-					throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: fsrLayerStackReleaseModelHandle() failed. Code = {0}"), (object)fsrRet));
+					throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: fsrLayerStackReleaseModelHandle() failed. Code = {0}"), fsrRet));
 				}
 				model_handle = 0L;
 				// When the buildstyle preprocessed the stack, exposure and export use the
@@ -235,7 +235,7 @@ namespace PathGeneration.BRAVIRIXPathGeneration
 				fsrRet = _bravirixSliceRepDLL.fsrLayerStackGetFirstModelHandle(layer_stack_handle2, 2, ref model_handle2);
 				if (BravirixSliceRepDLL.FsrReturnCode.e_fsrOk != fsrRet)
 				{
-					throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: layerStackGetFirstModelHandle() failed. Code = {0}"), (object)fsrRet));
+					throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: layerStackGetFirstModelHandle() failed. Code = {0}"), fsrRet));
 				}
 				while (model_handle2 != 0L)
 				{
@@ -256,7 +256,7 @@ namespace PathGeneration.BRAVIRIXPathGeneration
 							fsrRet = _bravirixSliceRepDLL.fsrLayerStackGetNextModelHandle(ref model_handle2, 2);
 							if (BravirixSliceRepDLL.FsrReturnCode.e_fsrOk != fsrRet)
 							{
-								throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: layerStackGetNextModelHandle() failed: Code = {0}"), (object)fsrRet));
+								throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: layerStackGetNextModelHandle() failed: Code = {0}"), fsrRet));
 							}
 							break;
 						default:
@@ -274,7 +274,7 @@ namespace PathGeneration.BRAVIRIXPathGeneration
 					bsRet = _bravirixBuildstyleProcessorDLL.bdsp_export(layer_stack_handle2, buildstyle_handle, export_id, export_file_name, exposed_model_handle.ToArray(), num_models_exposed, dummy_cb, IntPtr.Zero);
 					if (BravirixBuildstyleProcessorDLL.BsReturnCode.e_bsOk != bsRet)
 					{
-						throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: bdsp_export() failed. Code = {0}"), (object)bsRet));
+						throw new ApplicationException(string.Format(_Services.Translate("BRAVIRIX_SliceCreator: bdsp_export() failed. Code = {0}"), bsRet));
 					}
 				}
 				// Release codes are ignored here, so cleanup still reaches both stacks even if one
