@@ -273,8 +273,7 @@ namespace AdditivePlugin.ViewModel
 			{
 				if (SelectedBuildStylePar != null)
 				{
-					var x = SelectedBuildStylePar.Parameters;
-					return x;
+					return SelectedBuildStylePar.Parameters;
 				}
 				else
 				{
