@@ -207,8 +207,8 @@ namespace MachineDna
 
             // A false result here also covers a value that fails Utils.ValidateInputBox, not only
             // an all-zero set.
-            bool zero_output = ValidateAnalysis();
-            if (zero_output == false)
+            bool valid_output = ValidateAnalysis();
+            if (valid_output == false)
             {
                 // Zero values in there, so add an error message
                 TranslationManager tm = CommunicationUtils.PluginCommunications.TranslationUtils;
