@@ -271,13 +271,13 @@ namespace MachineDna
                     case "CHECK_VALUE":
                         {
                             string type = CommandUtils.GetDoubleQuotedStringToken(ref tokens);
-                            int? plane = CommandUtils.GetIntToken(ref tokens);
+                            int? column = CommandUtils.GetIntToken(ref tokens);
                             string value = CommandUtils.GetDoubleQuotedStringToken(ref tokens);
                             // All three arguments are read before the check, so a bad one still
                             // consumes the rest of the command's arguments.
-                            if (!string.IsNullOrEmpty(type) && plane != null && !string.IsNullOrEmpty(value))
+                            if (!string.IsNullOrEmpty(type) && column != null && !string.IsNullOrEmpty(value))
                             {
-                                Test2AnalysisResults.CheckExtractedValue(type, (int)plane, value);
+                                Test2AnalysisResults.CheckExtractedValue(type, (int)column, value);
                             }
                             break;
                         }
