@@ -247,7 +247,7 @@ namespace PathGeneration.BRAVIRIXPathGeneration
                                 // Only the 16-bit range is accepted. For example, "-5" is written
                                 // as -5, while "40000" or "1.5" fails to parse and is reported as
                                 // invalid.
-                                valint = (short)Int16.Parse(param.ParameterValue);
+                                valint = Int16.Parse(param.ParameterValue);
                                 _bravirixBuildstyleProcessorDLL.bdsp_param_item_set_value_int(param_handle, valint);
                             }
                             catch
