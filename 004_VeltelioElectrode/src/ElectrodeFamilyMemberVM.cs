@@ -34,7 +34,7 @@ namespace Veltelio.Electrode
         {
             // The text is formatted with the current culture. Example: undersize 0.1 gives
             // "(0.1)", and file "E1_(0_1)" becomes "E1.(0.1)" after the replace, so it matches.
-            String undersizeAppendage = "(" + Convert.ToDouble(undersize).ToString() + ")";
+            String undersizeAppendage = "(" + undersize.ToString() + ")";
             return ncFileName.Replace('_', '.').EndsWith(undersizeAppendage);
         }
 
