@@ -119,9 +119,9 @@ Public Class PowerMILLPlugIn
     Sub MinPowerMILLVersion(ByRef pMajor As Integer, ByRef pMinor As Integer, ByRef pIssue As Integer) _
         Implements PowerMILL.IPowerMILLPlugin.MinPowerMILLVersion
 
-        pMajor = 21
-        pMinor = 0
-        pIssue = 30
+        pMajor = clsApplication._PowerMILL_MinVersion_Major
+        pMinor = clsApplication._PowerMILL_MinVersion_Minor
+        pIssue = clsApplication._PowerMILL_MinVersion_Issue
 
     End Sub
 
@@ -270,9 +270,9 @@ Public Class PowerMILLPlugIn
         'PowerMILL will use this to display the version of your plugin in the 
         'GUI and in any DPR project files you create
 
-        pMajor = CInt("2")
-        pMinor = CInt("2")
-        pIssue = CInt("12")
+        pMajor = CInt(clsApplication.ApplicationVersionMajor)
+        pMinor = CInt(clsApplication.ApplicationVersionMinor)
+        pIssue = CInt(clsApplication.ApplicationVersionRevision)
 
     End Sub
 
