@@ -210,15 +210,15 @@ Partial Friend Class PowerMILLFun
             End If
         End If
 
-        ' Only codes 7 and 1 get this extra retry. Those are the values set by
+        ' Only Vector and Fixed get this extra retry. Those are the values set by
         ' SetToolWorkplaneVector and SetToolWorkplaneFixed. Failures under any other orientation
         ' mode are kept as they are.
         If sResult.Trim <> "" Then 'An error occured, try with the next tool axis constraint mode
-            If GlobalVariables.oCurrentToolOrientationVectorConstraint = 7 Or _
-                 GlobalVariables.oCurrentToolOrientationVectorConstraint = 1 Then
-                If GlobalVariables.oCurrentToolOrientationVectorConstraint = 7 Then
+            If GlobalVariables.oCurrentToolOrientationVectorConstraint = RobotSimulationLibrary.Enumerators.ToolConstraint.Vector Or _
+                 GlobalVariables.oCurrentToolOrientationVectorConstraint = RobotSimulationLibrary.Enumerators.ToolConstraint.Fixed Then
+                If GlobalVariables.oCurrentToolOrientationVectorConstraint = RobotSimulationLibrary.Enumerators.ToolConstraint.Vector Then
                     GlobalVariables.oRemote.OnToolWpVector_Click()
-                ElseIf GlobalVariables.oCurrentToolOrientationVectorConstraint = 1 Then
+                ElseIf GlobalVariables.oCurrentToolOrientationVectorConstraint = RobotSimulationLibrary.Enumerators.ToolConstraint.Fixed Then
                     GlobalVariables.oRemote.OnToolWpFixed_Click()
                 End If
                 ' TrackBar.Value cannot be set above Maximum without an exception, so the
@@ -406,9 +406,9 @@ Partial Friend Class PowerMILLFun
         GlobalVariables.oRemote.TxtToolWpAxisK.Enabled = False
         GlobalVariables.oRemote.TxtToolWpYawAngle.Enabled = False
         GlobalVariables.oRemote.TrackAuxVarTol.Enabled = False
-        ' The code 3 is stored for free mode. SimulateToolPathAttach retries only for codes 7 and
-        ' 1, so free mode gets no tolerance retry, and its tolerance bar is disabled.
-        GlobalVariables.oCurrentToolOrientationVectorConstraint = 3
+        ' Free is stored for free mode. SimulateToolPathAttach retries only for Vector and
+        ' Fixed, so free mode gets no tolerance retry, and its tolerance bar is disabled.
+        GlobalVariables.oCurrentToolOrientationVectorConstraint = RobotSimulationLibrary.Enumerators.ToolConstraint.Free
     End Sub
 
     Public Shared Sub SetToolWorkplaneGiven()
@@ -423,8 +423,8 @@ Partial Friend Class PowerMILLFun
         GlobalVariables.oRemote.TxtToolWpAxisK.Enabled = False
         GlobalVariables.oRemote.TxtToolWpYawAngle.Enabled = False
         GlobalVariables.oRemote.TrackAuxVarTol.Enabled = True
-        ' Code 4 is stored for the as-set-on-toolpath mode, and its tolerance bar stays enabled.
-        GlobalVariables.oCurrentToolOrientationVectorConstraint = 4
+        ' Given is stored for the as-set-on-toolpath mode, and its tolerance bar stays enabled.
+        GlobalVariables.oCurrentToolOrientationVectorConstraint = RobotSimulationLibrary.Enumerators.ToolConstraint.Given
     End Sub
 
     Public Shared Sub SetToolWorkplaneFollow(ByVal Angle As Double)
@@ -442,12 +442,12 @@ Partial Friend Class PowerMILLFun
         GlobalVariables.oRemote.TxtToolWpAxisK.Enabled = False
         GlobalVariables.oRemote.TxtToolWpYawAngle.Enabled = True
         GlobalVariables.oRemote.TrackAuxVarTol.Enabled = True
-        GlobalVariables.oCurrentToolOrientationVectorConstraint = 2
+        GlobalVariables.oCurrentToolOrientationVectorConstraint = RobotSimulationLibrary.Enumerators.ToolConstraint.Follow
     End Sub
 
     Public Shared Sub SetToolWorkplaneVector(ByVal VectorI As Double, ByVal VectorJ As Double, ByVal VectorK As Double)
         ' Space and reference vector are written before the mode, so fixed_vector starts with its
-        ' new reference in place. Code 7 marks toolpath space.
+        ' new reference in place. Vector marks toolpath space.
         SetSimulationStateToolControlOrientationVectorSpace(SimulationStateToolControlOrientationVectorSpace.toolpath)
         SetSimulationStateToolControlOrientationVectorReferenceVector(New Vector(VectorI, VectorJ, VectorK))
         SetSimulationStateToolControlOrientationVectorMode(SimulationStateToolControlOrientationVectorMode.fixed_vector)
@@ -461,7 +461,7 @@ Partial Friend Class PowerMILLFun
         GlobalVariables.oRemote.TxtToolWpAxisK.Enabled = True
         GlobalVariables.oRemote.TxtToolWpYawAngle.Enabled = False
         GlobalVariables.oRemote.TrackAuxVarTol.Enabled = True
-        GlobalVariables.oCurrentToolOrientationVectorConstraint = 7
+        GlobalVariables.oCurrentToolOrientationVectorConstraint = RobotSimulationLibrary.Enumerators.ToolConstraint.Vector
     End Sub
 
     Public Shared Sub SetToolWorkplaneFixed(ByVal VectorI As Double, ByVal VectorJ As Double, ByVal VectorK As Double)
@@ -479,13 +479,13 @@ Partial Friend Class PowerMILLFun
         GlobalVariables.oRemote.TxtToolWpAxisK.Enabled = True
         GlobalVariables.oRemote.TxtToolWpYawAngle.Enabled = False
         GlobalVariables.oRemote.TrackAuxVarTol.Enabled = True
-        GlobalVariables.oCurrentToolOrientationVectorConstraint = 1
+        GlobalVariables.oCurrentToolOrientationVectorConstraint = RobotSimulationLibrary.Enumerators.ToolConstraint.Fixed
     End Sub
     ''' <summary>
     ''' For speed of code execution, assumes that current constraint was not toolaxis
     ''' </summary>
     Public Shared Sub SimulateToolDirectionNone()
-        ' The code 0 is stored for the unconstrained tool axis. All plane radio buttons and axis
+        ' None is stored for the unconstrained tool axis. All plane radio buttons and axis
         ' boxes are disabled, since this mode uses no reference.
         SetSimulationStateToolControlToolAxisConstraintMode(SimulationStateToolControlToolAxisConstraintMode.unconstrained)
         GlobalVariables.oRemote.ButToolAxisFree.Image = My.Resources.resIcon.Free32x40ON_1
@@ -498,12 +498,12 @@ Partial Friend Class PowerMILLFun
         GlobalVariables.oRemote.TxtToolAxisAxisI.Enabled = False
         GlobalVariables.oRemote.TxtToolAxisAxisJ.Enabled = False
         GlobalVariables.oRemote.TxtToolAxisAxisK.Enabled = False
-        GlobalVariables.oCurrentToolAxisConstraint = 0
+        GlobalVariables.oCurrentToolAxisConstraint = RobotSimulationLibrary.Enumerators.ToolAxisConstraint.None
     End Sub
 
     Public Shared Sub SimulateToolDirectionVector(ByVal I As Double, ByVal J As Double, ByVal K As Double)
         ' The reference vector is written before the direction mode is switched on. The stored
-        ' code 1 marks the vector constraint, and 0 marks the unconstrained one.
+        ' Direction marks the vector constraint, and None marks the unconstrained one.
         SetSimulationStateToolControlToolAxisConstraintReferenceVector(New Vector(I, J, K))
         SetSimulationStateToolControlToolAxisConstraintMode(SimulationStateToolControlToolAxisConstraintMode.direction)
         GlobalVariables.oRemote.ButToolAxisFree.Image = My.Resources.resIcon.Free32x40OFF_2
@@ -516,6 +516,6 @@ Partial Friend Class PowerMILLFun
         GlobalVariables.oRemote.TxtToolAxisAxisI.Enabled = True
         GlobalVariables.oRemote.TxtToolAxisAxisJ.Enabled = True
         GlobalVariables.oRemote.TxtToolAxisAxisK.Enabled = True
-        GlobalVariables.oCurrentToolAxisConstraint = 1
+        GlobalVariables.oCurrentToolAxisConstraint = RobotSimulationLibrary.Enumerators.ToolAxisConstraint.Direction
     End Sub
 End Class
