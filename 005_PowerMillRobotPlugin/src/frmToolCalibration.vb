@@ -127,10 +127,10 @@ Friend Class frmToolCalibration
             End If
 
             Select Case Robot.Configuration.RobotManufacturer
-                ' Manufacturer values 3 to 5 send R1, R2 and R3 as Rx, Ry and Rz. Every other
+                ' Manufacturers STAUBLI to FANUC send R1, R2 and R3 as Rx, Ry and Rz. Every other
                 ' value sends them in reverse, with R1 as Rz and R3 as Rx. The text boxes are the
                 ' same in both cases; only the parameter tag each one goes to changes.
-                Case CType(3, RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer) To CType(5, RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer)
+                Case RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.STAUBLI To RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.FANUC
                     If RadCopyTool.Checked = True Then
                         ListOfParameters.Add("WkpToolRx", TxtToolR1.Text.ToString)
                         ListOfParameters.Add("WkpToolRy", TxtToolR2.Text.ToString)
