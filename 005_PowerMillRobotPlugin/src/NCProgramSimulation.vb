@@ -257,16 +257,15 @@ Class NCProgramSimulation
 
             ' The previous toolpath's end markers are written again here. Its points may have been
             ' handled while its neighbours' transitions were built.
-            If oPreviousToolpath IsNot Nothing AndAlso oPreviousToolpath.ToolpathType = 0 Then
+            If oPreviousToolpath IsNot Nothing AndAlso oPreviousToolpath.ToolpathType = ncEntityContainer.enumNcEntityType.Toolpath Then
 
                 oPreviousToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointFirst
                 oPreviousToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointLast
 
             End If
 
-            ' ToolpathType 0 is the enumeration member with value 0. Only those entities get
-            ' ToolpathStart and ToolpathEnd markers.
-            If oToolpath.ToolpathType = 0 Then
+            ' Only toolpath entities get ToolpathStart and ToolpathEnd markers.
+            If oToolpath.ToolpathType = ncEntityContainer.enumNcEntityType.Toolpath Then
 
                 oToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointFirst
                 oToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointLast
@@ -407,14 +406,14 @@ Class NCProgramSimulation
 
             End If
 
-            If oPreviousToolpath IsNot Nothing AndAlso oPreviousToolpath.ToolpathType = 0 Then
+            If oPreviousToolpath IsNot Nothing AndAlso oPreviousToolpath.ToolpathType = ncEntityContainer.enumNcEntityType.Toolpath Then
 
                 oPreviousToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointFirst
                 oPreviousToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointLast
 
             End If
 
-            If oToolpath.ToolpathType = 0 Then
+            If oToolpath.ToolpathType = ncEntityContainer.enumNcEntityType.Toolpath Then
 
                 oToolpath.FirstPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointFirst
                 oToolpath.LastPoint.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPointLast
