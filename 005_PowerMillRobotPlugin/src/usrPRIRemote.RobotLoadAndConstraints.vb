@@ -241,7 +241,7 @@ Partial Friend Class usrPRIRemote
 
         'Display current machine or robot current cinematic config
         If Robot.IsARobot Then
-            TxtRobotCurrentConfig.Text = Robot.GetRobotConfigurationInformation(oPoint, 0)
+            TxtRobotCurrentConfig.Text = Robot.GetRobotConfigurationInformation(oPoint, RobotSimulationLibrary.RobotSimulation.emunRobotManufacturer.AUTODESK)
 
             DisplaySingularityState(oPoint)
 
@@ -296,8 +296,8 @@ Partial Friend Class usrPRIRemote
         TxtToolWpAxisI.Text = Vector.X.ToString
         TxtToolWpAxisJ.Text = Vector.Y.ToString
         TxtToolWpAxisK.Text = Vector.Z.ToString
-        ' Space 0 selects the first entry; any other value selects the second.
-        If Space = 0 Then
+        ' MachineTool selects the first entry; any other value selects the second.
+        If Space = Enumerators.SpaceConstraint.MachineTool Then
             CboToolpathMachineSpace.SelectedIndex = 0
         Else
             CboToolpathMachineSpace.SelectedIndex = 1
@@ -342,9 +342,9 @@ Partial Friend Class usrPRIRemote
                 oRemote.OnToolWpOrientationVector_Click()
             Case Enumerators.ToolConstraint.Fixed
                 oRemote.OnToolWpFixed_Click()
-            ' Values 0, 5 and 6 that no named case above matched leave the current constraint
+            ' Away, Point and Towards leave the current constraint
             ' untouched. Every other unmatched value falls back to Free.
-            Case 0, 5, 6
+            Case Enumerators.ToolConstraint.Away, Enumerators.ToolConstraint.Point, Enumerators.ToolConstraint.Towards
             Case Else
                 oRemote.OnToolWpFree_Click()
         End Select
