@@ -402,8 +402,8 @@ Public Class frmFixtureOffsetDatabase
 
             ListFixtureOffset.Items(i - 1).SubItems(1).Text = FixtureOffset.Workplane
 
-            ' Type 0 means Automatic; any other value loads as Manual.
-            If FixtureOffset.Type = 0 Then
+            ' Any type other than Automatic loads as Manual.
+            If FixtureOffset.Type = Enums.ManualAutoType.Automatic Then
                 ListFixtureOffset.Items(i - 1).SubItems(2).Text = Translate("Automatic")
                 SetColor(Enums.ManualAutoType.Automatic, ListFixtureOffset.Items(i - 1).Index)
             Else
