@@ -133,9 +133,9 @@ Friend Class frmPartPositioning
                 '<<<<<< Robot Convention: Axis Angle: Ax,Ay,Az>>>>>>
                 PnlQuat.Visible = False
                 PnlEuler.Visible = True
-                LabR1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(0)
-                LabR2.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(1)
-                LabR3.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(2)
+                LabR1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.R1)
+                LabR2.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.R2)
+                LabR3.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.R3)
 
             Else
 
@@ -144,9 +144,9 @@ Friend Class frmPartPositioning
                 PnlEuler.Visible = True
                 ' Names come from the robot definition. For robot Euler angles GetWorkplaneName
                 ' uses them as they stand in the workplane name.
-                LabR1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(0)
-                LabR2.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(1)
-                LabR3.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(2)
+                LabR1.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.R1)
+                LabR2.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.R2)
+                LabR3.Text = GlobalVariables.Robot.RotaryConventionNameInRobotConvention(RobotSimulationLibrary.Enumerators.Rotations.R3)
 
             End If
             LabInfo.Text = Translations.Translate("The convention is: Move first on X, then Y, then Z (X,Y,Z), then rotate using the robot convention.")
