@@ -32,7 +32,7 @@ Friend Class frmAbout
 
     Private Sub frmConfiguration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TranslateMe()
-        LabProductName.Text = "PowerMill Robot " & 2027 & " " & " " & Environment.NewLine & "Version " & clsApplication._ApplicationVersion
+        LabProductName.Text = "PowerMill Robot " & clsApplication._ApplicationVersionMajor & " " & " " & Environment.NewLine & "Version " & clsApplication._ApplicationVersion
         ' Built from LabProductName.Text, so the label must be filled first.
         TxtInfo.Text = LabProductName.Text & _
         Environment.NewLine & Environment.NewLine & _
