@@ -333,9 +333,8 @@ Partial Friend Class frmCellConfigurator
         'AXES
         For Each oAxisItem As ListViewItem In ListAxes.Items
             Dim oAxisNode As XmlNode
-            ' Axes are keyed by the address in column 1. The columns are 2 = MIN, 3 = MAX, 4 =
-            ' PRIORITY, 5 = HOME.
-            oAxisNode = GetSetupNode(sSaveConfigName, "AXIS", oAxisItem.SubItems(1).Text)
+            ' Axes are keyed by the address in column ConstColAddress.
+            oAxisNode = GetSetupNode(sSaveConfigName, "AXIS", oAxisItem.SubItems(ConstColAddress).Text)
 
             'Add if not present
             If oAxisNode Is Nothing Then
@@ -348,26 +347,26 @@ Partial Friend Class frmCellConfigurator
                 ' ADDRESS is set only when the Axis element is created. An existing axis keeps its
                 ' address, and only its values are overwritten.
                 Dim oAxisID As XmlAttribute = oSetup.Xml.CreateAttribute("ADDRESS")
-                oAxisID.Value = oAxisItem.SubItems(1).Text
+                oAxisID.Value = oAxisItem.SubItems(ConstColAddress).Text
                 oAxisNode.Attributes.Append(oAxisID)
             End If
 
             Dim oMin As XmlAttribute = oSetup.Xml.CreateAttribute("MIN")
-            oMin.Value = oAxisItem.SubItems(2).Text.Replace(",", ".")
+            oMin.Value = oAxisItem.SubItems(ConstColMin).Text.Replace(",", ".")
             oAxisNode.Attributes.Append(oMin)
 
             Dim oMax As XmlAttribute = oSetup.Xml.CreateAttribute("MAX")
-            oMax.Value = oAxisItem.SubItems(3).Text.Replace(",", ".")
+            oMax.Value = oAxisItem.SubItems(ConstColMax).Text.Replace(",", ".")
             oAxisNode.Attributes.Append(oMax)
 
             Dim oPriority As XmlAttribute = oSetup.Xml.CreateAttribute("PRIORITY")
             ' Priority is stored as the text shown in the list, which comes from the priority
             ' combo.
-            oPriority.Value = oAxisItem.SubItems(4).Text.Replace(",", ".")
+            oPriority.Value = oAxisItem.SubItems(ConstColPriority).Text.Replace(",", ".")
             oAxisNode.Attributes.Append(oPriority)
 
             Dim oHome As XmlAttribute = oSetup.Xml.CreateAttribute("HOME")
-            oHome.Value = oAxisItem.SubItems(5).Text.Replace(",", ".")
+            oHome.Value = oAxisItem.SubItems(ConstColHome).Text.Replace(",", ".")
             oAxisNode.Attributes.Append(oHome)
 
         Next
@@ -417,24 +416,24 @@ Partial Friend Class frmCellConfigurator
     Private Sub ButLoadCurrentCellConfig_Click(sender As Object, e As EventArgs) Handles ButLoadCurrentCellConfig.Click
         For Each Elem As ListViewItem In ListAxes.Items
             Dim oJointID As Enumerators.Joint
-            oJointID = RobotSimulationLibrary.PublicFunctions.GetJointFromAddress(Elem.SubItems(1).Text)
+            oJointID = RobotSimulationLibrary.PublicFunctions.GetJointFromAddress(Elem.SubItems(ConstColAddress).Text)
 
             'Priority
-            If Elem.SubItems(4).Text <> GetStringFromPriority(Robot.Axis(oJointID).UserDefinedPriority) Then
-                Elem.SubItems(4).ForeColor = Color.Red
-                Elem.SubItems(4).Text = GetStringFromPriority(Robot.Axis(oJointID).UserDefinedPriority)
+            If Elem.SubItems(ConstColPriority).Text <> GetStringFromPriority(Robot.Axis(oJointID).UserDefinedPriority) Then
+                Elem.SubItems(ConstColPriority).ForeColor = Color.Red
+                Elem.SubItems(ConstColPriority).Text = GetStringFromPriority(Robot.Axis(oJointID).UserDefinedPriority)
             End If
 
             'Min
-            If Elem.SubItems(2).Text <> Robot.Axis(oJointID).UserDefineMin.ToString Then
-                Elem.SubItems(2).ForeColor = Color.Red
-                Elem.SubItems(2).Text = Robot.Axis(oJointID).UserDefineMin.ToString
+            If Elem.SubItems(ConstColMin).Text <> Robot.Axis(oJointID).UserDefineMin.ToString Then
+                Elem.SubItems(ConstColMin).ForeColor = Color.Red
+                Elem.SubItems(ConstColMin).Text = Robot.Axis(oJointID).UserDefineMin.ToString
             End If
 
             'Max
-            If Elem.SubItems(3).Text <> Robot.Axis(oJointID).UserDefineMax.ToString Then
-                Elem.SubItems(3).ForeColor = Color.Red
-                Elem.SubItems(3).Text = Robot.Axis(oJointID).UserDefineMax.ToString
+            If Elem.SubItems(ConstColMax).Text <> Robot.Axis(oJointID).UserDefineMax.ToString Then
+                Elem.SubItems(ConstColMax).ForeColor = Color.Red
+                Elem.SubItems(ConstColMax).Text = Robot.Axis(oJointID).UserDefineMax.ToString
             End If
         Next
 
@@ -507,11 +506,11 @@ Partial Friend Class frmCellConfigurator
     Private Sub ButLoadAsHome_Click(sender As Object, e As EventArgs) Handles ButLoadAsHome.Click
         For Each Elem As ListViewItem In ListAxes.Items
             Dim sAddress As String
-            sAddress = Elem.SubItems(1).Text
+            sAddress = Elem.SubItems(ConstColAddress).Text
 
-            If Elem.SubItems(5).Text <> GetCurrentAxisValue(sAddress).ToString Then
-                Elem.SubItems(5).ForeColor = Color.Red
-                Elem.SubItems(5).Text = GetCurrentAxisValue(sAddress).ToString
+            If Elem.SubItems(ConstColHome).Text <> GetCurrentAxisValue(sAddress).ToString Then
+                Elem.SubItems(ConstColHome).ForeColor = Color.Red
+                Elem.SubItems(ConstColHome).Text = GetCurrentAxisValue(sAddress).ToString
             End If
 
         Next
@@ -602,11 +601,11 @@ Partial Friend Class frmCellConfigurator
             selCol = Contatore
             selItem = oHitTest.Item
 
-            ' Columns 0 and 1 are not editable. Column 1 holds the address that axes are matched
+            ' Columns ConstColAxis and ConstColAddress are not editable. The address is what axes are matched
             ' by when saving.
-            If selCol = 0 Or selCol = 1 Then
+            If selCol = ConstColAxis Or selCol = ConstColAddress Then
                 'NON FARE NULLA
-            ElseIf selCol = 4 Then 'PRIORITY
+            ElseIf selCol = ConstColPriority Then 'PRIORITY
                 ' The overlay is placed in ListAxes's parent coordinates, so it must share that
                 ' parent. The 3 pixel offset lines it up with the cell text.
                 CboOverlay.Left = ListAxes.Left + oHitTest.SubItem.Bounds.Left + 3
@@ -624,7 +623,7 @@ Partial Friend Class frmCellConfigurator
                 TxtOverlay.Text = oHitTest.SubItem.Text
                 TxtOverlay.Visible = True
 
-                If selCol = 0 Then
+                If selCol = ConstColAxis Then
                     TxtOverlay.IsNumericalOnly = False
                 Else
                     TxtOverlay.IsNumericalOnly = True
