@@ -213,10 +213,10 @@ Partial Friend Class frmCellConfigurator
                                         Dim Item As System.Windows.Forms.ListViewItem = Nothing
                                         For Each oLVI As System.Windows.Forms.ListViewItem In ListAxes.Items
                                             ' Setup axes are matched to grid rows by address,
-                                            ' which is column 1. If no row has this address, Item
+                                            ' which is column ConstColAddress. If no row has this address, Item
                                             ' stays Nothing and the first write throws into the
                                             ' catch below, so that axis is silently ignored.
-                                            If oLVI.SubItems(1).Text = sAddress Then
+                                            If oLVI.SubItems(ConstColAddress).Text = sAddress Then
                                                 Item = oLVI
                                                 Exit For
                                             End If
@@ -227,7 +227,7 @@ Partial Friend Class frmCellConfigurator
                                         Try
                                             sHome = oSetupNode.Attributes("HOME").InnerText
                                             If sHome.Trim <> "" Then
-                                                Item.SubItems(5).Text = sHome
+                                                Item.SubItems(ConstColHome).Text = sHome
                                             End If
                                         Catch ex As Exception
                                         End Try
@@ -237,7 +237,7 @@ Partial Friend Class frmCellConfigurator
                                         Try
                                             sMin = oSetupNode.Attributes("MIN").InnerText
                                             If sMin.Trim <> "" Then
-                                                Item.SubItems(2).Text = sMin
+                                                Item.SubItems(ConstColMin).Text = sMin
                                             End If
                                         Catch ex As Exception
                                         End Try
@@ -247,7 +247,7 @@ Partial Friend Class frmCellConfigurator
                                         Try
                                             sMax = oSetupNode.Attributes("MAX").InnerText
                                             If sMax.Trim <> "" Then
-                                                Item.SubItems(3).Text = sMax
+                                                Item.SubItems(ConstColMax).Text = sMax
                                             End If
                                         Catch ex As Exception
                                         End Try
@@ -260,7 +260,7 @@ Partial Friend Class frmCellConfigurator
                                                 ' The stored priority text is shown as written,
                                                 ' without the conversion LoadGrid applies through
                                                 ' GetStringFromPriority.
-                                                Item.SubItems(4).Text = sPriority
+                                                Item.SubItems(ConstColPriority).Text = sPriority
                                             End If
                                         Catch ex As Exception
                                         End Try
