@@ -1,7 +1,7 @@
 ' Stand-in for the host CAM system's plug-in services (not the real host): what the host hands a
 ' plug-in in Initialise. Every command call is logged (stdout and the log file the host names) and
 ' run by a small macro interpreter on the in-memory Project; queries are answered from the project
-' file. Workplane.vb holds the workplane commands and RobotProgram.vb the plug-in information
+' file. Workplane.vb holds the workplane commands and PluginInformation.vb the plug-in information
 ' (partial files of PluginServices).
 Imports System.Reflection
 Imports System.Runtime.InteropServices
