@@ -56,7 +56,6 @@ Public Class CalculatorTests
                         r.Type(f.TxtX, "900")
                         r.Type(f.TxtY, "100")
                         r.Type(f.TxtZ, "1000")
-                        Dim n As Integer = r.Services.CommandLog.Count
                         r.Click(f.ButGoToPosition)
                         Assert.Equal("SIMULATE JOG TOOLTIP X900 Y100 Z1000", r.Services.CommandLog.Last())
                         ' The host's tool tip (1075, 0, 1250) loaded in a fixture turned a quarter turn about Z, then sent back.
