@@ -204,7 +204,6 @@ Public Class SimulationAnalysisJobTests
                             r.Pump()
                             Dim f As Form = Application.OpenForms.Cast(Of Form)().First(Function(x) x.GetType().Name = "frmOptions")
                             Dim rotary As TextBox = r.Find(Of TextBox)("TxtAxisLimitTolRotary", f)
-                            Dim old As String = rotary.Text
                             Try
                                 rotary.Text = "7,5"
                                 r.Find(Of Button)("ButOK", f).PerformClick()
