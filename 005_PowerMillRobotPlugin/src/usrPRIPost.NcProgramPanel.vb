@@ -756,7 +756,7 @@ Partial Friend Class usrPRIPost
         ' The drop point arrives in screen coordinates and is converted to panel client
         ' coordinates. Dropping on empty panel space finds no child, so nothing moves and -1 is
         ' passed on.
-        Dim targetControl As Control = CType(FlowLayoutPanelNC.GetChildAtPoint(FlowLayoutPanelNC.PointToClient(New Point(e.X, e.Y))), Control)
+        Dim targetControl As Control = FlowLayoutPanelNC.GetChildAtPoint(FlowLayoutPanelNC.PointToClient(New Point(e.X, e.Y)))
         Dim targetIndex As Integer = -1
         If Not targetControl Is Nothing Then
             targetIndex = FlowLayoutPanelNC.Controls.GetChildIndex(targetControl)
