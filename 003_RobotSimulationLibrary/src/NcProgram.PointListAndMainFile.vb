@@ -153,8 +153,8 @@ Partial Public Class NcProgram
                 'This line should be a PowerMILL Simulated point
                 Dim _point As New PowerMILLSimuPoint(sLine, TransformMatrix, oPreviousSimuPoint, FastMode)
 
-                '---------------------- Issue 1944: SIMU_media : Point index is incorrectly stored in *.RobSim file ----------------------------------
-                _point.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPoint 'Issue 1944: 'ToolpathPoint' by default => add rapid and other toolpaths points will following
+                '---------------------- SIMU_media : Point index is incorrectly stored in *.RobSim file ----------------------------------
+                _point.PointType = PowerMILLSimuPoint.enumPointType.ToolpathPoint ' 'ToolpathPoint' by default => add rapid and other toolpaths points will following
                 '-------------------------------------------------------------------------------------------------------------------------------------
 
                 'It is possible that no matter the CNC controller units, the toolpath is exported in mm. Conversion if needed
