@@ -601,7 +601,7 @@ Partial Friend Class frmCellConfigurator
             selCol = Contatore
             selItem = oHitTest.Item
 
-            ' Columns ConstColAxis and ConstColAddress are not editable. The address is what axes are matched
+            ' The axis and address columns are not editable. The address is what axes are matched
             ' by when saving.
             If selCol = ConstColAxis Or selCol = ConstColAddress Then
                 'NON FARE NULLA

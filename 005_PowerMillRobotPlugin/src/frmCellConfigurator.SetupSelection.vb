@@ -213,7 +213,7 @@ Partial Friend Class frmCellConfigurator
                                         Dim Item As System.Windows.Forms.ListViewItem = Nothing
                                         For Each oLVI As System.Windows.Forms.ListViewItem In ListAxes.Items
                                             ' Setup axes are matched to grid rows by address,
-                                            ' which is column ConstColAddress. If no row has this address, Item
+                                            ' which is the address column. If no row has this address, Item
                                             ' stays Nothing and the first write throws into the
                                             ' catch below, so that axis is silently ignored.
                                             If oLVI.SubItems(ConstColAddress).Text = sAddress Then

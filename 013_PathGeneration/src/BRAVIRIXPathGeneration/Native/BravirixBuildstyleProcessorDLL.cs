@@ -32,9 +32,8 @@ namespace PathGeneration.BRAVIRIXPathGeneration.Native
             {
                 // The Win32 error code is appended as a number so the load failure can be
                 // diagnosed from the message.
-                string loadError = Marshal.GetLastWin32Error().ToString();
                 GC.SuppressFinalize(this);
-                throw new System.ApplicationException(string.Format(_Services.Translate("Unable to load library {0} error: {1}"), _pathDll, loadError));
+                throw new System.ApplicationException(string.Format(_Services.Translate("Unable to load library {0} error: {1}"), _pathDll, Marshal.GetLastWin32Error().ToString()));
             }
 
             // Only a return of 0 counts as success. Any other value throws, and the two header
