@@ -55,9 +55,9 @@ Public Class AxisLimitsChecking
         For i As Integer = 1 To 18
             Dim J As Enumerators.Joint = PublicFunctions.GetJointFromIndex(i)
             If oRobot.Axis(J).Exists Then
-                ' The first existing axis with no limits set ends the whole scan, so later axes
-                ' are never checked and the result is False.
-                If Not oRobot.Axis(J).IsAxisLimitSet Then Exit For
+                ' An existing axis with no limits set is skipped, and later axes
+                ' are still checked.
+                If Not oRobot.Axis(J).IsAxisLimitSet Then Continue For
 
                 'If it's a static joint, skip the check
                 If i > 6 AndAlso oRobot.Axis(J).UserDefinedPriority = MachineToolDefinition.enumRobotAxisPriority.IsSTATIC Then Continue For
