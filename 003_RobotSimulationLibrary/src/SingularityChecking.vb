@@ -478,7 +478,7 @@ Public Class SingularityChecking
                 Dim VectorBC As New Vector(oPoint02, New Point(0, 0, 0))
 
                 'Scalar product - BA.BC = [BA][BC]cos(x)
-                Dim oScalarProduct As Double = MathTools.ScalarProduct(MathTools.NormalizeVector(VectorBA), MathTools.NormalizeVector(VectorBC))
+                Dim oScalarProduct As Double = Math.Max(-1.0, Math.Min(1.0, MathTools.ScalarProduct(MathTools.NormalizeVector(VectorBA), MathTools.NormalizeVector(VectorBC))))
                 Dim oAngle As Double = (Math.Acos(oScalarProduct) / Math.PI * 180)
 
                 If SignedAngle Then
