@@ -14,6 +14,7 @@ Friend Class FunctionEvaluator
 
         Public Shared Function EvaluateFunction(ByVal MacroCode As String, ByRef Succeed As Boolean) As String
             'When debug is active the string on input should be a valid boolean or integer macro expression
+            Dim OriginalMacroCode As String = MacroCode
 
             'Create a output table in PowerMill (only an output made on PowerMill console from the macro code can be read)
             If IsMacroDebugActive Then
@@ -49,8 +50,8 @@ Friend Class FunctionEvaluator
             Else
                 'Return the macro code as it has not been evaluated
                 Succeed = False
-                ' With debug active, the returned code includes the appended check line.
-                Return MacroCode
+                ' The returned code is the input, without the appended check line.
+                Return OriginalMacroCode
             End If
         End Function
     End Class
