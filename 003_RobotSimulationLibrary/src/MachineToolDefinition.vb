@@ -477,6 +477,7 @@ Public Class MachineToolDefinition
                 Exit For
               Case Else
                 oRet = GetCurrentMachinePartType(node)
+                If oRet <> Enumerators.MachinePart.None Then Exit For
             End Select
           End If
         End If
@@ -548,9 +549,14 @@ Public Class MachineToolDefinition
                   ' Every axis of this nested part gets the same parent. The parent's ChildAxis
                   ' ends up pointing at the last axis listed.
                   iAxis.ParentAxis = oPrevAxis
-                  oPrevAxis.ChildAxis = iAxis
-                  ' The part type is inherited from the parent axis, not read from this node.
-                  iAxis.MachinePart = oPrevAxis.MachinePart
+                  If oPrevAxis IsNot Nothing Then
+                    oPrevAxis.ChildAxis = iAxis
+                    ' The part type is inherited from the parent axis, not read from this node.
+                    iAxis.MachinePart = oPrevAxis.MachinePart
+                  Else
+                    ' Without a parent axis the part type is found as for an axis of a top-level part.
+                    iAxis.MachinePart = GetCurrentMachinePartType(oParentNode)
+                  End If
                   oMachine.MachinePart.Add(iAxis)
                   If iAxis.Priority <> enumRobotAxisPriority.IsHIDDEN Then
                     oMachine.Axes.Add(iAxis)
