@@ -201,12 +201,9 @@ Partial Public Class NcProgram
                         Next
                     End If
 
-                    ' The First variants are tied to list index 0, not to the first toolpath
-                    ' entry. If the list starts with a user action, the first toolpath gets
-                    ' ToolChange, FixtureOffsetChange and SubProgramCall instead, and CurrentTool
-                    ' and CurrentFixtureOffset are still Nothing when they are copied into the
-                    ' Previous values.
-                    If iIndex = 0 Then
+                    ' The First variants are tied to the first toolpath entry, the one with no
+                    ' earlier toolpath entry, even when user actions come before it.
+                    If oPreviousSubToolpathResultObj Is Nothing Then
                         GlobalVariables.oRobot.PostProcessor.GlobalProperties.CurrentTool = GlobalVariables.oRobot.PostProcessor.GlobalProperties.CurrentToolpath.Tool
 
                         oPrintMainFilesArguments.HardCodedActionText = ""
@@ -241,7 +238,7 @@ Partial Public Class NcProgram
                         End If
                     End If
 
-                    If iIndex = 0 Then
+                    If oPreviousSubToolpathResultObj Is Nothing Then
                         GlobalVariables.oRobot.PostProcessor.GlobalProperties.CurrentFixtureOffset = GlobalVariables.oRobot.PostProcessor.GlobalProperties.CurrentToolpath.FixtureOffset
 
                         oPrintMainFilesArguments.HardCodedActionText = ""
@@ -272,7 +269,7 @@ Partial Public Class NcProgram
 
                     End If
 
-                    If iIndex = 0 Then
+                    If oPreviousSubToolpathResultObj Is Nothing Then
 
                         oPrintMainFilesArguments.HardCodedActionText = ""
                         WriteMainFile(MainFileType, Directory, GlobalVariables.oRobot.PostProcessor.GlobalProperties.CurrentToolpath, GlobalVariables.oRobot.PostProcessor.GlobalProperties.PreviousToolpath, GlobalVariables.oRobot.PostProcessor.GlobalProperties.NextToolpath, PRIPostProcessor.File.enumCommand.SubProgramCallFirst, oPrintMainFilesArguments)
@@ -343,7 +340,7 @@ Partial Public Class NcProgram
 
         For i = iStart To iEnd
             If i > ListOfPoints.Count - 1 Then Exit For
-            oListOfPoints.Points.Add(ListOfPoints.Points(i))
+            oListOfPoints.Points.Add(New PowerMILLSimuPoint(ListOfPoints.Points(i)))
         Next
 
         For iIndex = 0 To oListOfPoints.Count - 1
