@@ -66,7 +66,9 @@ Partial Public Class NcProgram
             iNCProgramTotalPointNumber += 1
         End If
 
+        Dim ePPCommandIn As File.enumCommand = PPCommand
         For Each oFile As File In oRobot.PostProcessor.Files
+            PPCommand = ePPCommandIn
             ' A Home file receives joint and linear moves as axis moves, so it gets axis
             ' definitions instead of point definitions.
             If oFile.Type = File.enumFileType.Home Then
