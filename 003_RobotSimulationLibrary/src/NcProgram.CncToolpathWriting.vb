@@ -24,11 +24,12 @@ Partial Public Class NcProgram
     Friend Shared Function CreateCNCSubProgramToolpathWithArcs(ByRef TPSettings As ToolpathFileSettings,
                                                                ByRef oPreviousPoint As PowerMILLSimuPoint) As List(Of SubToolpathResultObj)
 
-        ' The handlers are attached for this run and removed just before returning, so listeners
-        ' hear only this call's events.
+        ' The handlers are attached for this run and removed when the call ends, also on an
+        ' exception, so listeners hear only this call's events.
         AddHandler PostProcessingStarted, AddressOf Events.PostProcessingStartedHandler
         AddHandler PostProcessingInProgress, AddressOf Events.PostProcessingInProgressHandler
         AddHandler PostProcessingFinished, AddressOf Events.PostProcessingFinishedHandler
+        Try
 
         If TPSettings IsNot Nothing Then
             RaiseEvent PostProcessingStarted(New Object,
@@ -486,11 +487,12 @@ Partial Public Class NcProgram
         Properties.PreviousPowerMILLSimuPointLocal = Nothing
         RaiseEvent PostProcessingFinished(New Object, New PostprocessingFinished(""))
 
-        RemoveHandler PostProcessingStarted, AddressOf Events.PostProcessingStartedHandler
-        RemoveHandler PostProcessingInProgress, AddressOf Events.PostProcessingInProgressHandler
-        RemoveHandler PostProcessingFinished, AddressOf Events.PostProcessingFinishedHandler
-
         Return SubProgramResultList
+        Finally
+            RemoveHandler PostProcessingStarted, AddressOf Events.PostProcessingStartedHandler
+            RemoveHandler PostProcessingInProgress, AddressOf Events.PostProcessingInProgressHandler
+            RemoveHandler PostProcessingFinished, AddressOf Events.PostProcessingFinishedHandler
+        End Try
 
     End Function
 
