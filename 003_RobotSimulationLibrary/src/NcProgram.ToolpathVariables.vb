@@ -240,10 +240,10 @@ Partial Public Class NcProgram
                     ' An invalid arc raises an error only while the current point is on an arc.
                     ' For any other geometry, the invalid result is still written into the tokens
                     ' without error.
-                    If PMPoint.PointGeometry = PowerMILLSimuPoint.enumPointGeometry.ArcStart Or
+                    If Not PMPoint Is Nothing AndAlso (PMPoint.PointGeometry = PowerMILLSimuPoint.enumPointGeometry.ArcStart Or
                         PMPoint.PointGeometry = PowerMILLSimuPoint.enumPointGeometry.ArcMid Or
                         PMPoint.PointGeometry = PowerMILLSimuPoint.enumPointGeometry.ArcEnd Or
-                        PMPoint.PointGeometry = PowerMILLSimuPoint.enumPointGeometry.ArcStartArcEnd Then
+                        PMPoint.PointGeometry = PowerMILLSimuPoint.enumPointGeometry.ArcStartArcEnd) Then
                         If ArcInfo.Valid = False Then
                             Throw New Exception("Invalid arc")
                         End If
@@ -290,9 +290,9 @@ Partial Public Class NcProgram
             sString = sString.Replace("!Arc.Start.X!", GetFormatedVariable("Arc.Start.X", PRIPointStart.X))
             sString = sString.Replace("!Arc.Start.Y!", GetFormatedVariable("Arc.Start.Y", PRIPointStart.Y))
             sString = sString.Replace("!Arc.Start.Z!", GetFormatedVariable("Arc.Start.Z", PRIPointStart.Z))
-            ' The rotary convention is taken from the current point, not from the arc point, so
-            ' all four points use the same Q or R token set.
-            If PRIPoint.RotaryConvention = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
+            ' The rotary convention is taken from the current point when it converts, otherwise
+            ' from the arc point, so all four points use the same Q or R token set.
+            If If(PRIPoint, PRIPointStart).RotaryConvention = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
                 sString = sString.Replace("!Arc.Start.Q1!", GetFormatedVariable("Arc.Start.Q1", PRIPointStart.Q1))
                 sString = sString.Replace("!Arc.Start.Q2!", GetFormatedVariable("Arc.Start.Q2", PRIPointStart.Q2))
                 sString = sString.Replace("!Arc.Start.Q3!", GetFormatedVariable("Arc.Start.Q3", PRIPointStart.Q3))
@@ -321,7 +321,7 @@ Partial Public Class NcProgram
             sString = sString.Replace("!Arc.Mid.X!", GetFormatedVariable("Arc.Mid.X", PRIPointMid.X))
             sString = sString.Replace("!Arc.Mid.Y!", GetFormatedVariable("Arc.Mid.Y", PRIPointMid.Y))
             sString = sString.Replace("!Arc.Mid.Z!", GetFormatedVariable("Arc.Mid.Z", PRIPointMid.Z))
-            If PRIPoint.RotaryConvention = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
+            If If(PRIPoint, PRIPointMid).RotaryConvention = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
                 sString = sString.Replace("!Arc.Mid.Q1!", GetFormatedVariable("Arc.Mid.Q1", PRIPointMid.Q1))
                 sString = sString.Replace("!Arc.Mid.Q2!", GetFormatedVariable("Arc.Mid.Q2", PRIPointMid.Q2))
                 sString = sString.Replace("!Arc.Mid.Q3!", GetFormatedVariable("Arc.Mid.Q3", PRIPointMid.Q3))
@@ -350,7 +350,7 @@ Partial Public Class NcProgram
             sString = sString.Replace("!Arc.End.X!", GetFormatedVariable("Arc.End.X", PRIPointEnd.X))
             sString = sString.Replace("!Arc.End.Y!", GetFormatedVariable("Arc.End.Y", PRIPointEnd.Y))
             sString = sString.Replace("!Arc.End.Z!", GetFormatedVariable("Arc.End.Z", PRIPointEnd.Z))
-            If PRIPoint.RotaryConvention = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
+            If If(PRIPoint, PRIPointEnd).RotaryConvention = RobotSimulationLibrary.Enumerators.RotaryConventionType.Quaternion Then
                 sString = sString.Replace("!Arc.End.Q1!", GetFormatedVariable("Arc.End.Q1", PRIPointEnd.Q1))
                 sString = sString.Replace("!Arc.End.Q2!", GetFormatedVariable("Arc.End.Q2", PRIPointEnd.Q2))
                 sString = sString.Replace("!Arc.End.Q3!", GetFormatedVariable("Arc.End.Q3", PRIPointEnd.Q3))
@@ -405,15 +405,15 @@ Partial Public Class NcProgram
             End If
 
             'Catch when the point is not linked to a toolpath
-            If (oNCToolpath Is Nothing OrElse oNCToolpath.FileType = NcProgram.NcObjects.NCToolpath.enumFileType.Transition) Then
+            If (oNCToolpath Is Nothing OrElse oNCToolpath.FileType = NcProgram.NcObjects.NCToolpath.enumFileType.Transition OrElse oNCToolpath.Points Is Nothing) Then
                 ' ToString follows the current culture, so a comma decimal separator is turned
                 ' into a period. For example, "12,5" becomes "12.5". Values passed through
                 ' GetFormatedVariable do not get this step.
                 sString = sString.Replace("!Feedrate!", ConvertPowerMILLFeedrateToRobotFeedrate(PMPoint.Feedrate).ToString.Replace(",", "."))
             Else
 
-                ' This block reads oNCToolpath.Points without a null check, so it needs Points to
-                ' be set for every non-transition toolpath reaching here. Rapid, join and cycle
+                ' This block reads oNCToolpath.Points, which the check above ensures is set for
+                ' every non-transition toolpath reaching here. Rapid, join and cycle
                 ' link/output moves use Feedrate_Rapid. Link_Move_Type uses Feedrate_Cut. Bad_Move
                 ' and unlisted move types fall back to the point's own feedrate.
                 Select Case PMPoint.MoveType
