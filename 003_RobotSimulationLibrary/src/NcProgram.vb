@@ -126,18 +126,13 @@ Partial Public Class NcProgram
         ' ActualNameWithoutExtension have both been assigned above.
         oFile.ActualFilePath = Path.Combine(FilesDirectory, oSubFolder, oFile.ActualNameWithExtension)
 
-        ' If creating the folder throws, the loop waits 100 ms and tries again. It leaves only
-        ' once CreateDirectory has succeeded.
+        ' If creating the folder throws, an exception naming the folder is raised to the caller.
         If Not Directory.Exists(Path.GetDirectoryName(oFile.ActualFilePath)) Then
-            Do
-                Try
-                    Directory.CreateDirectory(Path.GetDirectoryName(oFile.ActualFilePath))
-                Catch ex As Exception
-                    Threading.Thread.Sleep(100)
-                    Continue Do
-                End Try
-                Exit Do
-            Loop
+            Try
+                Directory.CreateDirectory(Path.GetDirectoryName(oFile.ActualFilePath))
+            Catch ex As Exception
+                Throw New Exception("SetFileNamesAndPath -> The directory cannot be created: " & Path.GetDirectoryName(oFile.ActualFilePath), ex)
+            End Try
         End If
 
     End Sub
