@@ -1743,7 +1743,7 @@ Public Class PRIPostProcessor
                 ElseIf FileType = NcProgram.NcObjects.NCToolpath.enumFileType.Transition Then
                     sFileType = "TRANSITION"
                 Else
-                    sFileType = sFileType.ToString.ToUpper(GlobalVariables._InvariantCulture)
+                    sFileType = FileType.ToString.ToUpper(GlobalVariables._InvariantCulture)
                 End If
 
                 Dim bTypeFound As Boolean = False
