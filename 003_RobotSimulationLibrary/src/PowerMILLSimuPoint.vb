@@ -1034,9 +1034,9 @@ Public Class PowerMILLSimuPoint
             szTCPText_Z = oPoint.Z.ToString("0.########").Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
         Else
             ' A Nothing argument keeps the current untransformed values for that group.
-            szTCPText_X = X(False).ToString()
-            szTCPText_Y = Y(False).ToString()
-            szTCPText_Z = Z(False).ToString()
+            szTCPText_X = X(False).ToString().Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
+            szTCPText_Y = Y(False).ToString().Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
+            szTCPText_Z = Z(False).ToString().Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
         End If
 
         If oToolAxis IsNot Nothing Then
@@ -1044,9 +1044,9 @@ Public Class PowerMILLSimuPoint
             szTCPText_J = oToolAxis.Y.ToString("0.############").Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
             szTCPText_K = oToolAxis.Z.ToString("0.############").Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
         Else
-            szTCPText_I = I(False).ToString()
-            szTCPText_J = J(False).ToString()
-            szTCPText_K = K(False).ToString()
+            szTCPText_I = I(False).ToString().Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
+            szTCPText_J = J(False).ToString().Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
+            szTCPText_K = K(False).ToString().Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
         End If
 
         If oOrientationvector IsNot Nothing Then
@@ -1054,9 +1054,9 @@ Public Class PowerMILLSimuPoint
             szTCPText_V = oOrientationvector.Y.ToString("0.############").Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
             szTCPText_W = oOrientationvector.Z.ToString("0.############").Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
         Else
-            szTCPText_U = U(False).ToString()
-            szTCPText_V = V(False).ToString()
-            szTCPText_W = W(False).ToString()
+            szTCPText_U = U(False).ToString().Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
+            szTCPText_V = V(False).ToString().Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
+            szTCPText_W = W(False).ToString().Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
         End If
 
         ' The order must stay X,Y,Z,I,J,K,U,V,W, matching the positions in enumPointProperty.
@@ -1067,6 +1067,7 @@ Public Class PowerMILLSimuPoint
         ' Passing True keeps this point's Index. CreateInstance re-parses every field from the
         ' rebuilt text and resets oIsTransformPowerMILLPointUsingPRIPostSettings to False, so the
         ' flag can only be set after this call, never before it.
+        oPointParameterList = New List(Of PointParameterObj)
         CreateInstance(szTransformedTextLine, oWorkplaneMatrix, oPrevPoint, True)
         oIsTransformPowerMILLPointUsingPRIPostSettings = True
     End Sub
@@ -1612,9 +1613,9 @@ Public Class PowerMILLSimuPoint
                                  "COMPTYPE=" & CInt(Me.CompType).ToString.Replace(GlobalVariables.oCurrentDecimalSeparator, ".") & " " & _
                                  "TOOL=" & Me.Tool.ToString.Replace(GlobalVariables.oCurrentDecimalSeparator, ".") & " " & _
                                  "SPINDLESPEED=" & Me.SpindleSpeed.ToString.Replace(GlobalVariables.oCurrentDecimalSeparator, ".") & " " & _
-                                 "GEOMETRY=" & CInt(Me.PointGeometry).ToString.Replace(GlobalVariables.oCurrentDecimalSeparator, ".") & " " & _
+                                 "GEOMETRY=" & Me.Geometry.ToString.Replace(GlobalVariables.oCurrentDecimalSeparator, ".") & " " & _
                                  "COLLISION_STATE=" & Me.CollisionState.ToString & " " & _
-                                 "CONTACT_NORMAL_VECTOR=(" & Me.ContactNormalVector.X.ToString("0.#########") & "," & Me.ContactNormalVector.Y.ToString("0.#########") & "," & Me.ContactNormalVector.Z.ToString("0.#########") & ") " & _
+                                 "CONTACT_NORMAL_VECTOR=(" & Me.ContactNormalVector.X.ToString("0.#########").Replace(GlobalVariables.oCurrentDecimalSeparator, ".") & "," & Me.ContactNormalVector.Y.ToString("0.#########").Replace(GlobalVariables.oCurrentDecimalSeparator, ".") & "," & Me.ContactNormalVector.Z.ToString("0.#########").Replace(GlobalVariables.oCurrentDecimalSeparator, ".") & ") " & _
                                  "PRI:ROBOTMOVETYPE=" & CInt(Me.RobotMoveType).ToString.Replace(GlobalVariables.oCurrentDecimalSeparator, ".")
 
         'Extra point parameters
