@@ -52,9 +52,9 @@ Public Class XmlDOM
         oXmlPath = XmlFile
         If File.Exists(oXmlPath) Then
             oXml.Load(oXmlPath)
-            ' The root is taken from the document's last child because the XML declaration and any
-            ' leading comments come before the root element.
-            oXmlRootNodeName = oXml.LastChild.LocalName
+            ' The root is taken from the document element because the XML declaration and any
+            ' comments may come before or after the root element.
+            oXmlRootNodeName = oXml.DocumentElement.LocalName
         Else
             'add root node to xml
             oXml.LoadXml("<?xml version='1.0' encoding='utf-8' ?><" & oXmlRootNodeName & "></" & oXmlRootNodeName & ">")
@@ -71,7 +71,7 @@ Public Class XmlDOM
         Try
             If File.Exists(oXmlPath) Then
                 oXml.Load(oXmlPath)
-                oXmlRootNodeName = oXml.LastChild.LocalName
+                oXmlRootNodeName = oXml.DocumentElement.LocalName
             Else
                 oXmlRootNodeName = XmlRootNodeName
                 oXml.LoadXml("<?xml version='1.0' encoding='utf-8' ?><" & oXmlRootNodeName & "></" & oXmlRootNodeName & ">")
@@ -112,7 +112,7 @@ Public Class XmlDOM
     ''' </summary>
     Public Function Save() As Boolean
         Try
-            If Not Directory.Exists(Path.GetDirectoryName(oXmlPath)) Then
+            If Not String.IsNullOrEmpty(Path.GetDirectoryName(oXmlPath)) AndAlso Not Directory.Exists(Path.GetDirectoryName(oXmlPath)) Then
                 Directory.CreateDirectory(Path.GetDirectoryName(oXmlPath))
             End If
             If Not File.Exists(oXmlPath) Then
@@ -220,11 +220,10 @@ Public Class XmlDOM
         Key = Key.Replace(" ", "")
         Dim oNode As XmlNode
         oNode = oXml.DocumentElement.SelectSingleNode("/" & oXmlRootNodeName & "/" & Key)
-        ' XmlElement.RemoveAll also removes the node's attributes, but it is only called when the
-        ' node has children, so a node without children keeps its attributes.
-        If oNode.HasChildNodes Then
-            oNode.RemoveAll()
-        End If
+        ' Children are removed one by one, so the node keeps its attributes.
+        While oNode.HasChildNodes
+            oNode.RemoveChild(oNode.FirstChild)
+        End While
         ' Saves even when nothing was removed; the key must exist, or the HasChildNodes check
         ' above throws.
         SaveMe()
@@ -345,7 +344,6 @@ Public Class XmlDOM
     ''' <returns>The xml branch node.</returns>
     Public Function Write(ByVal Key As String, ByVal Value As String) As XmlNode
         Key = Key.Replace(" ", "")
-        Value = ParseXMLString(Value)
         Dim XmlNode As XmlNode = oXml.DocumentElement.SelectSingleNode("/" & oXmlRootNodeName & "/" & Key)
         ' Missing branches are created, so Write never returns Nothing for a valid path.
         If XmlNode Is Nothing Then XmlNode = CreateXmlPath(Key)
@@ -413,18 +411,6 @@ Public Class XmlDOM
     End Function
 #End Region
 
-#Region "Parse string"
-    Private Function ParseXMLString(ByVal StringToParse As String) As String
-        ' The ampersand must be replaced first; otherwise the "&" of the entities added below
-        ' would be escaped again, turning "&lt;" into "&amp;lt;".
-        StringToParse = StringToParse.Replace("&", "&amp;")
-        StringToParse = StringToParse.Replace(">", "&gt;")
-        StringToParse = StringToParse.Replace("<", "&lt;")
-        StringToParse = StringToParse.Replace("""", "&quot;")
-        Return StringToParse
-    End Function
-#End Region
-
 #End Region
 
 #Region "Methods - Read"
@@ -464,7 +450,7 @@ Public Class XmlDOM
         ' This overload never saves; the caller must call Save, or rely on a later autosaving
         ' write.
         Dim oXmlAttribute As XmlAttribute = oXml.CreateAttribute(Attribute)
-        oXmlAttribute.Value = ParseXMLString(Value)
+        oXmlAttribute.Value = Value
         oNode.Attributes.Append(oXmlAttribute)
         Return oXmlAttribute
     End Function
