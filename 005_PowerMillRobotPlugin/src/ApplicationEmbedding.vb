@@ -116,6 +116,7 @@ Friend Class ApplicationEmbedding
             If bReleaseProcessToDesktop Then
                 oProcAq.ReleaseProcessToDesktop()
                 ShowApplicationFrame(oProcAq.ApplicationProcess)
+                oProcAq = Nothing
             End If
             oProcAquisition = Nothing
         End If
