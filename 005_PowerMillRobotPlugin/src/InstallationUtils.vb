@@ -111,7 +111,7 @@ Public Class InstallationUtils
     ' Work around to get registration through PSExec running with the /reg flag.
     path = path.Replace("\\", "\")
 
-    Dim proc = New System.Diagnostics.Process()
+    Using proc = New System.Diagnostics.Process()
     Dim proc_info = New System.Diagnostics.ProcessStartInfo()
     proc_info.CreateNoWindow = True
     ' CreateNoWindow only takes effect when UseShellExecute is False.
@@ -125,5 +125,6 @@ Public Class InstallationUtils
     proc.WaitForExit()
 
     Return proc.ExitCode
+    End Using
   End Function
 End Class
