@@ -606,11 +606,11 @@ Friend Class PowerMILLAutomation
     End Sub
 
     Public Sub EditMachineAxisParameter(ByVal AxisAddress As String, ByVal Parameter As String, ByVal Value As Double)
-        EditMachineAxisParameter(AxisAddress, Parameter, Value.ToString)
+        EditMachineAxisParameter(AxisAddress, Parameter, Value.ToString(GlobalVariables._InvariantCulture))
     End Sub
 
     Public Sub EditMachineAxisParentParameter(ByVal AxisAddress As String, ByVal Parameter As String, ByVal Value As Double)
-        EditMachineAxisParentParameter(AxisAddress, Parameter, Value.ToString)
+        EditMachineAxisParentParameter(AxisAddress, Parameter, Value.ToString(GlobalVariables._InvariantCulture))
     End Sub
 
     ''' <summary>
