@@ -478,7 +478,8 @@ Class PowerMILLEventsHandling
                         GlobalVariables.oRemote.LabWarning.Visible = True
                     End If
                 Else 'the last machine tool have been deactivated
-                    EntityDeactivated(Arguments)
+                    PowerMILLProject.ActiveMachineToolName = ""
+                    MachineToolDeactivated()
                     GlobalVariables.oDEBUG.AddMessage("Robot deactivated!", frmDEBUG.EnumDebugType.IsEvent, Nothing)
                 End If
                 GlobalVariables.IsRobotLoading = False
@@ -1167,7 +1168,8 @@ Class PowerMILLEventsHandling
                     ' on the calling thread. Later calls of CheckState don't try to start the
                     ' worker while the flag stays True.
                     MovementInProgress = True
-                    BackgroundWorkerSpaceBallPositionCheck.RunWorkerAsync()
+                    ' A worker still running from the previous movement goes on watching this one.
+                    If Not BackgroundWorkerSpaceBallPositionCheck.IsBusy Then BackgroundWorkerSpaceBallPositionCheck.RunWorkerAsync()
                 End If
             End Sub
 
