@@ -26,17 +26,16 @@ Partial Friend Class PowerMILLFun
             '**  1. We want 64 bit machine to use the 64 bit entries from PowerMILL Exec regisrty hive , not the 32 bit entries
             '**  2. If PowerMILL regisry Exec entries for 64 bit RobotPlugin are not available, use the 32 bit one (accprding to Autodesk, 22-June 2013)
             Try
-                Dim baseKey As Microsoft.Win32.RegistryKey
                 '       ****    64 BIT , RegistryView used for 64 bit machine testing even if not running on 32 bit system   ***
-                baseKey = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry64)
+                Using baseKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry64)
                 ' OpenSubKey returns Nothing for a missing key, and the chained GetValue then
                 ' throws. The empty Catch swallows that and moves on to the next registry view.
-                CurrentVersion = baseKey.OpenSubKey("SOFTWARE\Autodesk\Exec\PowerMill", False).GetValue("CurrentVersion").ToString
-                CurrentVersionName = baseKey.OpenSubKey("SOFTWARE\Autodesk\PowerMill\" & CurrentVersion, False).GetValue("Version Name").ToString()
+                CurrentVersion = ReadRegistryString(baseKey, "SOFTWARE\Autodesk\Exec\PowerMill", "CurrentVersion")
+                CurrentVersionName = ReadRegistryString(baseKey, "SOFTWARE\Autodesk\PowerMill\" & CurrentVersion, "Version Name")
                 ' Doubled separators are collapsed before the existence check. For example,
                 ' C:\\Prog\\pm.exe becomes C:\Prog\pm.exe, and a pair of forward slashes becomes
                 ' one backslash.
-                Dim s As String = baseKey.OpenSubKey("SOFTWARE\Autodesk\PowerMill\" & CurrentVersion, False).GetValue("ExecutablePath").ToString.Replace("\\", "\").Replace("//", "\")
+                Dim s As String = ReadRegistryString(baseKey, "SOFTWARE\Autodesk\PowerMill\" & CurrentVersion, "ExecutablePath").Replace("\\", "\").Replace("//", "\")
                 If File.Exists(s) Then
                     Return s
                 Else
@@ -44,22 +43,23 @@ Partial Friend Class PowerMILLFun
                     ' not on disk falls through to the next view.
                     Throw New Exception("GetPowerMILLExecutablePath -> Registry library path not found on hard disc")
                 End If
+                End Using
             Catch ex As Exception
             End Try
             '       ****    32 BIT , RegistryView used for  dual use if running on 32 or 64 bit system      ***
             Try
                 ' On a 64-bit OS the 32-bit view is tried only after the 64-bit view failed or
                 ' returned a path that does not exist.
-                Dim baseKey As Microsoft.Win32.RegistryKey
-                baseKey = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry32)
-                CurrentVersion = baseKey.OpenSubKey("SOFTWARE\Autodesk\Exec\PowerMill", False).GetValue("CurrentVersion").ToString
-                CurrentVersionName = baseKey.OpenSubKey("SOFTWARE\Autodesk\PowerMill\" & CurrentVersion, False).GetValue("Version Name").ToString()
-                Dim s As String = baseKey.OpenSubKey("SOFTWARE\Autodesk\PowerMill\" & CurrentVersion, False).GetValue("ExecutablePath").ToString.Replace("\\", "\").Replace("//", "\")
+                Using baseKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry32)
+                CurrentVersion = ReadRegistryString(baseKey, "SOFTWARE\Autodesk\Exec\PowerMill", "CurrentVersion")
+                CurrentVersionName = ReadRegistryString(baseKey, "SOFTWARE\Autodesk\PowerMill\" & CurrentVersion, "Version Name")
+                Dim s As String = ReadRegistryString(baseKey, "SOFTWARE\Autodesk\PowerMill\" & CurrentVersion, "ExecutablePath").Replace("\\", "\").Replace("//", "\")
                 If File.Exists(s) Then
                     Return s
                 Else
                     Throw New Exception("GetPowerMILLExecutablePath -> Registry library path not found on hard disc")
                 End If
+                End Using
             Catch exIn As Exception
             End Try
             '****************** 64 bit machine ends here **************************** 
@@ -67,16 +67,16 @@ Partial Friend Class PowerMILLFun
             '****************** 32 bit machine starts here **************************** 
             '****    If 32 bit operating system then use 32 bit path anyway
             Try
-                Dim baseKey As Microsoft.Win32.RegistryKey
-                baseKey = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry32)
-                CurrentVersion = baseKey.OpenSubKey("SOFTWARE\Autodesk\Exec\PowerMill", False).GetValue("CurrentVersion").ToString
-                CurrentVersionName = baseKey.OpenSubKey("SOFTWARE\Autodesk\PowerMill\" & CurrentVersion, False).GetValue("Version Name").ToString()
-                Dim s As String = baseKey.OpenSubKey("SOFTWARE\Autodesk\PowerMill\" & CurrentVersion, False).GetValue("ExecutablePath").ToString.Replace("\\", "\").Replace("//", "\")
+                Using baseKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry32)
+                CurrentVersion = ReadRegistryString(baseKey, "SOFTWARE\Autodesk\Exec\PowerMill", "CurrentVersion")
+                CurrentVersionName = ReadRegistryString(baseKey, "SOFTWARE\Autodesk\PowerMill\" & CurrentVersion, "Version Name")
+                Dim s As String = ReadRegistryString(baseKey, "SOFTWARE\Autodesk\PowerMill\" & CurrentVersion, "ExecutablePath").Replace("\\", "\").Replace("//", "\")
                 If File.Exists(s) Then
                     Return s
                 Else
                     Throw New Exception("GetPowerMILLExecutablePath -> Registry library path not found on hard disc")
                 End If
+                End Using
             Catch exIn As Exception
             End Try
         End If
@@ -85,6 +85,12 @@ Partial Friend Class PowerMILLFun
         ' CurrentVersionName keeps whatever was last assigned, or the caller's value if no lookup
         ' reached it.
         Return ""
+    End Function
+
+    Private Shared Function ReadRegistryString(ByVal baseKey As Microsoft.Win32.RegistryKey, ByVal subKeyName As String, ByVal valueName As String) As String
+        Using subKey As Microsoft.Win32.RegistryKey = baseKey.OpenSubKey(subKeyName, False)
+            Return subKey.GetValue(valueName).ToString
+        End Using
     End Function
 
     ''' <summary>
