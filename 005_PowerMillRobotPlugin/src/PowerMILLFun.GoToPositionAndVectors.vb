@@ -280,7 +280,7 @@ Partial Friend Class PowerMILLFun
         ' The NC program takes the file name without folder or extension, for example
         ' "C:\out\part1.tap" gives "part1".
         Dim NcProgramName As String = IO.Path.GetFileNameWithoutExtension(TapFilePath)
-        Pmill.Execute("CREATE NCPROGRAM " & NcProgramName & " EDIT NCPROGRAM " & NcProgramName & " QUIT")
+        Pmill.Execute("CREATE NCPROGRAM '" & NcProgramName & "' EDIT NCPROGRAM '" & NcProgramName & "' QUIT")
         Pmill.Execute("ACTIVATE NCProgram '" & NcProgramName & "'")
         Pmill.Execute("EDIT NCPROGRAM ; APPEND TOOLPATH '" & ToolpathName & "'")
         Pmill.Execute("EDIT NCPROGRAM ; FILENAME '" & TapFilePath & "'")
@@ -302,7 +302,7 @@ Partial Friend Class PowerMILLFun
     End Sub
 
     Public Shared Sub ApplyOrientationVectorAlongContactNormals(ByVal Angle As Double)
-        Pmill.Execute("edit toolpath ; ORIENT_CONTACT_NORM " & Angle)
+        Pmill.Execute("edit toolpath ; ORIENT_CONTACT_NORM " & Angle.ToString("0.############").Replace(",", "."))
         Pmill.Execute("PROCESS TPLEADS")
     End Sub
 
@@ -414,7 +414,7 @@ Partial Friend Class PowerMILLFun
 
         Pmill.Execute("EDIT TOOLPATH EDITTOOLAXIS NEWAXISDEF")
         Pmill.Execute("EDIT TOOLPATH EDITTOOLAXIS FILTER_OFF")
-        Pmill.Execute("EDIT TOOLPATH EDITTOOLAXIS BLENDDISTANCE '" & BendDistance & "'")
+        Pmill.Execute("EDIT TOOLPATH EDITTOOLAXIS BLENDDISTANCE '" & BendDistance.ToString("0.############").Replace(",", ".") & "'")
 
         ' The tool axis is set to vertical here, and Angle is applied as the orientation offset
         ' angle.
