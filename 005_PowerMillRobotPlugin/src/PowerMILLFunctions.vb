@@ -426,10 +426,10 @@ Partial Class PowerMILLFun
             ' Avoidance is held off while the angle and step values are written, and is switched
             ' on only after the last of them.
             GlobalVariables.Pmill.EditParameter("SimulationState.Singularity.Avoidance.On", "0")
-            GlobalVariables.Pmill.EditParameter("SimulationState.Singularity.Angle", Angle.ToString)
-            GlobalVariables.Pmill.EditParameter("SimulationState.Singularity.Avoidance.Step", dStep.ToString)
-            GlobalVariables.Pmill.EditParameter("SimulationState.Singularity.Avoidance.MaxStep", MaxStep.ToString)
-            GlobalVariables.Pmill.EditParameter("SimulationState.Singularity.Avoidance.DistPerDegree", DistPerDegree.ToString)
+            GlobalVariables.Pmill.EditParameter("SimulationState.Singularity.Angle", Angle.ToString(GlobalVariables._InvariantCulture))
+            GlobalVariables.Pmill.EditParameter("SimulationState.Singularity.Avoidance.Step", dStep.ToString(GlobalVariables._InvariantCulture))
+            GlobalVariables.Pmill.EditParameter("SimulationState.Singularity.Avoidance.MaxStep", MaxStep.ToString(GlobalVariables._InvariantCulture))
+            GlobalVariables.Pmill.EditParameter("SimulationState.Singularity.Avoidance.DistPerDegree", DistPerDegree.ToString(GlobalVariables._InvariantCulture))
             GlobalVariables.Pmill.EditParameter("SimulationState.Singularity.Avoidance.On", "1")
         End If
     End Sub
