@@ -70,6 +70,7 @@ Public Class PowerMILLPlugIn
             If iEntityActivationEventID <> -1 Then
                 opServices.UnsubscribeFromEvent(oToken, iEntityActivationEventID)
                 GlobalVariables.oDEBUG.AddMessage("UnsubscribeFromEvent: EntityActivated" & ":" & CStr(iEntityActivationEventID), frmDEBUG.EnumDebugType.IsEvent)
+                iEntityActivationEventID = -1
             End If
         End If
     End Sub
@@ -88,6 +89,7 @@ Public Class PowerMILLPlugIn
             If iMachineToolMovementEventID <> -1 Then
                 opServices.UnsubscribeFromEvent(oToken, iMachineToolMovementEventID)
                 GlobalVariables.oDEBUG.AddMessage("UnsubscribeFromEvent: MachineToolMovement" & ":" & CStr(iMachineToolMovementEventID), frmDEBUG.EnumDebugType.IsEvent)
+                iMachineToolMovementEventID = -1
             End If
         End If
     End Sub
