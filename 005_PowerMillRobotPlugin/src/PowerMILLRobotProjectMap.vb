@@ -164,6 +164,9 @@ Friend Class PowerMILLRobotProjectMap
         Dim ToolpathID As String = PowerMILLFun.GetToolpathID(ToolpathName)
         'GET SIMULATION NODE
         Dim oSimulationNode As Xml.XmlNode = GetToolpathSimulationNode(ToolpathID, SimulationName)
+        If oSimulationNode Is Nothing Then
+            Return False
+        End If
 
         'Get Tool State Node.
         For Each oNode As Xml.XmlNode In oSimulationNode.ChildNodes
