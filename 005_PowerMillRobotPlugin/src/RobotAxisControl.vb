@@ -415,7 +415,10 @@ Friend Class RobotAxisControl
         TrackAxis.BackColor = Me.BackColor
 
         TranslateMe()
-        Dim sglDpi As Single = Me.CreateGraphics().DpiX
+        Dim sglDpi As Single
+        Using g As Graphics = Me.CreateGraphics()
+            sglDpi = g.DpiX
+        End Using
         If sglDpi > 96 Then
             ' Example: panel width 300 at 120 dpi gives 300 / 96 * 120 - 25 = 350.
             Me.Width = CInt(GlobalVariables.oRemote.PnlSimulation.Width / 96 * sglDpi - 0.20833333333333333333333333333333 * sglDpi)
@@ -582,7 +585,11 @@ Friend Class RobotAxisControl
         ' Runs the Value setter with its defaults (DoMove = True), so every change of the limits
         ' text jogs the axis to the box's value again and rechecks the warning colour against the
         ' new limits.
-        Value() = TxtValue.Value
+        If Not GlobalVariables.Robot Is Nothing AndAlso Address = GlobalVariables.Robot.A3.Address AndAlso GlobalVariables.Robot.Configuration.LinkedMotionA2A3 Then
+            Value() = TxtValue.Value - PowerMILLProject.CurrentRobotPosition.A2 * RobotSimulationLibrary.PublicFunctions.GetRobotLinkedMotionDirection(GlobalVariables.Robot) * -1
+        Else
+            Value() = TxtValue.Value
+        End If
     End Sub
 
     Private Sub TSMinAngleValueUseCurrent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSMinAngleValueUseCurrent.Click
