@@ -260,7 +260,10 @@ Friend Class RobotAxisControl2014
         Me.LabLimits.Visible = True
         Me.TrackAxis.BackColor = Me.BackColor
 
-        Dim nfacX As Single = Me.CreateGraphics.DpiX
+        Dim nfacX As Single
+        Using g As Graphics = Me.CreateGraphics()
+            nfacX = g.DpiX
+        End Using
         If nfacX > 96 Then
             ' Rescales the width for screens above 96 DPI. With a panel width of 300 at 120 DPI,
             ' the width is 300/96*120 - 2.5/12*120 = 375 - 25 = 350.
