@@ -91,10 +91,13 @@ Friend Class SimulationReplayToolBarTP
         AddHandler RobotSimulationLibrary.Events.LoadingSimulationFinished, AddressOf EventsActions.LoadingProgressFinishedHandler
         LabInformation.Text = Translations.Translate("Loading") & "..."
         LabInformation.Refresh()
-        oToolpathSimulationPointList = RobotSimulationLibrary.NcProgram.LoadPowerMILLPointList(oFileToSimulate, Nothing, True)
-        RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationStarted, AddressOf EventsActions.LoadingProgressStartedHandler
-        RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationInProgress, AddressOf EventsActions.LoadingProgressInProgressHandler
-        RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationFinished, AddressOf EventsActions.LoadingProgressFinishedHandler
+        Try
+            oToolpathSimulationPointList = RobotSimulationLibrary.NcProgram.LoadPowerMILLPointList(oFileToSimulate, Nothing, True)
+        Finally
+            RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationStarted, AddressOf EventsActions.LoadingProgressStartedHandler
+            RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationInProgress, AddressOf EventsActions.LoadingProgressInProgressHandler
+            RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationFinished, AddressOf EventsActions.LoadingProgressFinishedHandler
+        End Try
         ' Value is reset before Maximum changes so that it stays inside the new range.
         TrackSimulation.Value = 0
         ' About 20 ticks across the bar; for example, 1000 points gives a tick every 50 points.
@@ -109,10 +112,13 @@ Friend Class SimulationReplayToolBarTP
         AddHandler RobotSimulationLibrary.Events.LoadingSimulationInProgress, AddressOf EventsActions.LoadingProgressInProgressHandler
         AddHandler RobotSimulationLibrary.Events.LoadingSimulationFinished, AddressOf EventsActions.LoadingProgressFinishedHandler
 
-        DisplayAllSingularitiesLimitsAndCollisions()
-        RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationStarted, AddressOf EventsActions.LoadingProgressStartedHandler
-        RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationInProgress, AddressOf EventsActions.LoadingProgressInProgressHandler
-        RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationFinished, AddressOf EventsActions.LoadingProgressFinishedHandler
+        Try
+            DisplayAllSingularitiesLimitsAndCollisions()
+        Finally
+            RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationStarted, AddressOf EventsActions.LoadingProgressStartedHandler
+            RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationInProgress, AddressOf EventsActions.LoadingProgressInProgressHandler
+            RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationFinished, AddressOf EventsActions.LoadingProgressFinishedHandler
+        End Try
         ' Requires at least one loaded point.
         If GlobalVariables.oTeachPendant IsNot Nothing Then GlobalVariables.oTeachPendant.DisplayCurrentPointParameters(oToolpathSimulationPointList.Points(0).PointParameters)
 
@@ -273,7 +279,7 @@ Friend Class SimulationReplayToolBarTP
                 If ChkLoop.Checked = True Then
                     ' When looping, the bar returns to 0, which raises ValueChanged for point 0,
                     ' and is then stepped to 1 in the same pass.
-                    IsPlaying = False
+                    IsPlaying = True
                     TrackSimulation.Value = 0
                 Else
                     TSSimulationPlay.Enabled = True
@@ -488,6 +494,11 @@ Friend Class SimulationReplayToolBarTP
                     overall_colision = RobotSimulationLibrary.Enumerators.CollisionState.Collision
                 End If
 
+                If i = colision_section_end AndAlso new_status <> current_section_status AndAlso new_status = RobotSimulationLibrary.Enumerators.CollisionState.Collision Then
+                    DisplayNewCollisionLine(i, i, Translations.Translate("Collision"))
+                    overall_colision = RobotSimulationLibrary.Enumerators.CollisionState.Collision
+                End If
+
                 current_section_status = new_status
                 current_section_start = i
 
@@ -512,6 +523,7 @@ Friend Class SimulationReplayToolBarTP
         AddHandler AnalysisProgressInProgress, AddressOf EventsActions.AnalysisProgressInProgressHandler
         AddHandler AnalysisProgressFinished, AddressOf EventsActions.AnalysisProgressFinishedHandler
 
+        Try
         RaiseEvent AnalysisProgressStarted(New Object, New EventsObjects.AnalysisStarted(""))
         WasWristSingularity = False
         WasElbowSingularity = False
@@ -559,7 +571,7 @@ Friend Class SimulationReplayToolBarTP
                 If GlobalVariables.Robot.IsARobot = True Then
                     ' DisplaySingularity and DisplayAxisLimits return False instead of throwing.
                     ' This turns that into an exception that aborts the whole pass, leaving the
-                    ' progress handlers attached and the icons showing the refresh image.
+                    ' icons showing the refresh image.
                     If Not DisplaySingularity(i) Then Throw New Exception
                 End If
             End If
@@ -649,9 +661,11 @@ Friend Class SimulationReplayToolBarTP
 
         RaiseEvent AnalysisProgressFinished(New Object, New EventsObjects.AnalysisFinished("", ""))
 
+        Finally
         RemoveHandler AnalysisProgressStarted, AddressOf EventsActions.AnalysisProgressStartedHandler
         RemoveHandler AnalysisProgressInProgress, AddressOf EventsActions.AnalysisProgressInProgressHandler
         RemoveHandler AnalysisProgressFinished, AddressOf EventsActions.AnalysisProgressFinishedHandler
+        End Try
 
         Dim oCollisionState As RobotSimulationLibrary.Enumerators.CollisionState
         If oToolpathSimulationPointList.IsCollisionChecked = False Then
@@ -712,7 +726,7 @@ Friend Class SimulationReplayToolBarTP
         Dim oPoint As RobotSimulationLibrary.PowerMILLSimuPoint
         If Not oToolpathSimulationPointList Is Nothing Then
             ' Number is a 0-based index.
-            If Number <= oToolpathSimulationPointList.Points.Count Then
+            If Number < oToolpathSimulationPointList.Points.Count Then
                 oPoint = oToolpathSimulationPointList.Points(Number)
                 DisplayPositionInfo(Number, oPoint)
             End If
