@@ -177,9 +177,9 @@ Friend Class APTCommand
         If tLineCommandData.Length > 1 Then
             Select Case oCommand
                 Case CommandCode._CIRC
-                    ' A CIRC with data after the slash fails parsing, which makes the
-                    ' constructor throw.
-                    Return False
+                    ' A CIRC with data after the slash keeps its defaults, and the converter
+                    ' reports it as not supported.
+                    Return True
                 Case CommandCode._COOLNT
                     Extract_COOLNT(tLineCommandData(1))
                 Case CommandCode._CSYS
@@ -242,18 +242,18 @@ Friend Class APTCommand
         tLineData = Split(APTLineData.Trim.Replace(" ", ""), ",")
 
         If tLineData.Length > 0 Then
-            X = Convert.ToDouble(tLineData(0))
+            X = Convert.ToDouble(tLineData(0), PublicFunctions._InvariantCulture)
         End If
         If tLineData.Length > 1 Then
-            Y = Convert.ToDouble(tLineData(1))
+            Y = Convert.ToDouble(tLineData(1), PublicFunctions._InvariantCulture)
         End If
         If tLineData.Length > 2 Then
-            Z = Convert.ToDouble(tLineData(2))
+            Z = Convert.ToDouble(tLineData(2), PublicFunctions._InvariantCulture)
         End If
         ' The axis is read only when I, J and K are all present. Otherwise it stays 0,0,1 and
         ' is not taken from the previous GOTO.
         If tLineData.Length > 5 Then
-            Dim tVector As New Vector(Convert.ToDouble(tLineData(3)), Convert.ToDouble(tLineData(4)), Convert.ToDouble(tLineData(5)))
+            Dim tVector As New Vector(Convert.ToDouble(tLineData(3), PublicFunctions._InvariantCulture), Convert.ToDouble(tLineData(4), PublicFunctions._InvariantCulture), Convert.ToDouble(tLineData(5), PublicFunctions._InvariantCulture))
             ' Normalized so the written axis is a unit vector, e.g. 0,0,2 becomes 0,0,1.
             tVector = NormalizeVector(tVector)
             I = tVector.X
@@ -351,7 +351,7 @@ End Class
 
 Friend Class APTConverter
     ''' <summary>
-    ''' Shared, and set only by UNITS lines. It starts as metric.
+    ''' Shared, reset to metric at the start of each conversion and then set only by UNITS lines.
     ''' </summary>
     Private Shared APTFileUnit As RobotSimulationLibrary.Enumerators.Units = RobotSimulationLibrary.Enumerators.Units.Metric
 
@@ -360,6 +360,7 @@ Friend Class APTConverter
     ''' passed back through sStandardFilePath.
     ''' </summary>
     Friend Shared Function ConvertAPTFiletoStandardInputFile(ByVal sAPTFilePath As String, ByRef sStandardFilePath As String) As Boolean
+        APTFileUnit = RobotSimulationLibrary.Enumerators.Units.Metric
         sStandardFilePath = sAPTFilePath & ".nc"
 
         ' Never overwrites an existing file. For "part.apt" it tries "part.apt.nc", then
@@ -384,14 +385,17 @@ Friend Class APTConverter
         Dim tLine As String
         Dim tCommand As APTCommand
 
-        While tFile.Peek <> -1
-            tLine = tFile.ReadLine
-            If tLine.Trim <> "" Then
-                tCommand = New APTCommand(tLine)
-                tReadCommands.Add(tCommand)
-            End If
-        End While
-        tFile.Close()
+        Try
+            While tFile.Peek <> -1
+                tLine = tFile.ReadLine
+                If tLine.Trim <> "" Then
+                    tCommand = New APTCommand(tLine)
+                    tReadCommands.Add(tCommand)
+                End If
+            End While
+        Finally
+            tFile.Close()
+        End Try
 
         Dim tFileOut As New System.IO.StreamWriter(sStandardFilePath, False)
         Dim tFeedrate As Double = 0
