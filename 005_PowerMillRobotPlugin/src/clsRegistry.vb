@@ -23,10 +23,10 @@ Class clsRegistry
                 If System.Environment.Is64BitProcess = True Then
                     Try
                         LibVersion = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Autodesk\Exec\PowerMill Robot", "CurrentLibraryVersion", "")
-                        ' Doubled separators collapse in two passes: "C:\\Lib//Robots" becomes
+                        ' Doubled separators after any leading share prefix collapse in two passes: "C:\\Lib//Robots" becomes
                         ' "C:\Lib//Robots", then "C:\Lib\Robots". Remaining single forward slashes
                         ' are converted on return.
-                        oValue = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Autodesk\PowerMill Robot Library\" & LibVersion, "LibraryPath", "")).Replace("\\", "\").Replace("//", "\")
+                        oValue = CollapseSeparators(CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Autodesk\PowerMill Robot Library\" & LibVersion, "LibraryPath", "")))
                         If System.IO.Directory.Exists(oValue) = True Then
                             Return oValue.Replace("/", "\")
                         Else
@@ -40,7 +40,7 @@ Class clsRegistry
                 Else
                     Try
                         LibVersion = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Autodesk\Exec\PowerMill Robot", "CurrentLibraryVersion", "")
-                        oValue = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Wow6432Node\Autodesk\PowerMill Robot Library\" & LibVersion, "LibraryPath", "")).Replace("\\", "\").Replace("//", "\")
+                        oValue = CollapseSeparators(CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Wow6432Node\Autodesk\PowerMill Robot Library\" & LibVersion, "LibraryPath", "")))
                         If System.IO.Directory.Exists(oValue) = True Then
                             Return oValue.Replace("/", "\")
                         Else
@@ -53,7 +53,7 @@ Class clsRegistry
             Else
                 Try
                     LibVersion = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Autodesk\Exec\PowerMill Robot", "CurrentLibraryVersion", "")
-                    oValue = CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Autodesk\PowerMill Robot Library\" & LibVersion, "LibraryPath", "")).Replace("\\", "\").Replace("//", "\")
+                    oValue = CollapseSeparators(CStr(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Autodesk\PowerMill Robot Library\" & LibVersion, "LibraryPath", "")))
                     If System.IO.Directory.Exists(oValue) = True Then
                         Return oValue.Replace("/", "\")
                     Else
@@ -65,5 +65,14 @@ Class clsRegistry
             End If
         End Get
     End Property
+
+    Private Shared Function CollapseSeparators(ByVal sPath As String) As String
+        Dim sPrefix As String = ""
+        If sPath.StartsWith("\\") OrElse sPath.StartsWith("//") Then
+            sPrefix = "\\"
+            sPath = sPath.Substring(2)
+        End If
+        Return sPrefix & sPath.Replace("\\", "\").Replace("//", "\")
+    End Function
 
 End Class
