@@ -16,8 +16,11 @@ Friend Class frmAddRobot
                 ' Points Regedit's remembered LastKey at the robots key so Regedit opens there. If
                 ' this per-user Applets\Regedit key does not exist, OpenSubKey returns Nothing and
                 ' SetValue throws, which the outer Catch reports.
-                Dim regeditKey = Reg.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Applets\Regedit", True)
-                regeditKey.SetValue("LastKey", "HKEY_LOCAL_MACHINE\SOFTWARE\Autodesk\PowerMill Robot\Robots") 'KeyName
+                Using Reg
+                    Using regeditKey = Reg.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Applets\Regedit", True)
+                        regeditKey.SetValue("LastKey", "HKEY_LOCAL_MACHINE\SOFTWARE\Autodesk\PowerMill Robot\Robots") 'KeyName
+                    End Using
+                End Using
 
                 Try
                     Diagnostics.Process.Start("Regedit")
@@ -83,10 +86,14 @@ Friend Class frmAddRobot
                 ' Creating the key first means the OpenSubKey below never returns Nothing on a
                 ' first run. Writing under LocalMachine needs rights, and a failure lands in the
                 ' message box.
-                Reg.CreateSubKey("SOFTWARE\Autodesk\PowerMill Robot\Robots\", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree)
-                For Each RobotFolder As String In Reg.OpenSubKey("SOFTWARE\Autodesk\PowerMill Robot\Robots\").GetSubKeyNames()
-                    CboRobotFolder.Items.Add(RobotFolder)
-                Next
+                Using Reg
+                    Reg.CreateSubKey("SOFTWARE\Autodesk\PowerMill Robot\Robots\", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree).Close()
+                    Using RobotsKey As Microsoft.Win32.RegistryKey = Reg.OpenSubKey("SOFTWARE\Autodesk\PowerMill Robot\Robots\")
+                        For Each RobotFolder As String In RobotsKey.GetSubKeyNames()
+                            CboRobotFolder.Items.Add(RobotFolder)
+                        Next
+                    End Using
+                End Using
             Catch ex As Exception
                 System.Windows.Forms.MessageBox.Show(ex.Message, "PowerMill Robot")
             End Try
@@ -144,7 +151,9 @@ Friend Class frmAddRobot
 
                 ' Each folder becomes a subkey, and each robot a value whose data is its .mtd
                 ' directory.
-                Dim RegPowerMill As Microsoft.Win32.RegistryKey = Reg.CreateSubKey("SOFTWARE\Autodesk\PowerMill Robot\Robots\", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree).CreateSubKey(CboRobotFolder.Text, Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree)
+                Using Reg
+                Using RegRobots As Microsoft.Win32.RegistryKey = Reg.CreateSubKey("SOFTWARE\Autodesk\PowerMill Robot\Robots\", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree)
+                Using RegPowerMill As Microsoft.Win32.RegistryKey = RegRobots.CreateSubKey(CboRobotFolder.Text, Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree)
 
                 Dim RobotFolders As String() = RegPowerMill.GetValueNames()
                 Dim Trouve As Boolean = False
@@ -171,6 +180,9 @@ Friend Class frmAddRobot
                     ' still closes.
                     System.Windows.Forms.MessageBox.Show("Error while adding robot to the library: " & ex.Message, "PowerMill Robot", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
                 End Try
+                End Using
+                End Using
+                End Using
 
             Catch ex As Exception
                 FirstErrorDetected = True
