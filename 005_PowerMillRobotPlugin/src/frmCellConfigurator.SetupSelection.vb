@@ -195,7 +195,7 @@ Partial Friend Class frmCellConfigurator
 
                 Dim RootNode As System.Xml.XmlNode
                 RootNode = oSetup.Xml.DocumentElement.SelectSingleNode("/Config/Setups")
-                If RootNode Is Nothing Then Exit Sub 'No setups section found
+                If RootNode Is Nothing Then CboRobotSetup.Enabled = True : Exit Sub 'No setups section found
                 If RootNode.HasChildNodes Then
                     For Each oConNode As System.Xml.XmlNode In RootNode.ChildNodes
                         ' Each child of the Setups section must carry a Name attribute. A child
