@@ -60,7 +60,7 @@ Friend Class frmCheckNCLinks
         ' Runs after a finished, stopped or empty run, so the trace never stays on.
         SimulateTrace(enumONOFF.StatusOFF)
         IsTraceOn = False
-        ButStop.Enabled = False
+        ButPlay.Enabled = True
     End Sub
 
     Private Sub frmCheckNCLinks_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
