@@ -186,11 +186,13 @@ Friend Class frmDEBUG
                 Case EnumDebugType.IsMachineToolMovement
                     If ChkMachineToolMovement.Checked Then
                         TxtInfo.Text &= _Debug.oMessage & vbNewLine
-                        ' Rebuilding reads oParamDic directly, and it holds whatever AddMessage
+                        ' Rebuilding checks oParamDic first, as it holds whatever AddMessage
                         ' was given, including Nothing.
-                        For Each Key As String In _Debug.oParamDic.Keys
-                            TxtInfo.Text &= "    " & Key & " -> " & _Debug.oParamDic(Key) & vbNewLine
-                        Next
+                        If Not _Debug.oParamDic Is Nothing Then
+                            For Each Key As String In _Debug.oParamDic.Keys
+                                TxtInfo.Text &= "    " & Key & " -> " & _Debug.oParamDic(Key) & vbNewLine
+                            Next
+                        End If
                     End If
                 Case EnumDebugType.IsOther
                     If ChkOther.Checked Then TxtInfo.Text &= _Debug.oMessage & vbNewLine
