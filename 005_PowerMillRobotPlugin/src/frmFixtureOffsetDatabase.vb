@@ -56,6 +56,7 @@ Public Class frmFixtureOffsetDatabase
                     End If
                 End If
             Next
+            If i >= area.Item.SubItems.Count Then Exit Sub
 
             selCol_FixtureOffset = i
             selItem_FixtureOffset = area.Item
@@ -183,7 +184,7 @@ Public Class frmFixtureOffsetDatabase
         If ListFixtureOffset.SelectedItems.Count <> 1 Then Exit Sub
         ' An edited cell turns red and stays red until the table is reloaded. The text is stored
         ' as typed.
-        If (ListFixtureOffset.SelectedItems(0).SubItems(selCol_FixtureOffset).Text <> TxtOverlay.Text) Then
+        If (TxtOverlay.Text.Trim <> "" AndAlso ListFixtureOffset.SelectedItems(0).SubItems(selCol_FixtureOffset).Text <> TxtOverlay.Text) Then
             ListFixtureOffset.SelectedItems(0).SubItems(selCol_FixtureOffset).ForeColor = Color.Red
             ListFixtureOffset.SelectedItems(0).SubItems(selCol_FixtureOffset).Text = TxtOverlay.Text
         End If
@@ -384,6 +385,7 @@ Public Class frmFixtureOffsetDatabase
         ' number, workplane, type, X, Y, Z and R1 to R4.
         For i As Integer = 1 To GlobalVariables.oAppConfig.NumberOfFixtureOffsetsInDatabase
             Dim oListViewItem As New ListViewItem(i.ToString)
+            oListViewItem.UseItemStyleForSubItems = False
             oListViewItem.SubItems.Add("")
             oListViewItem.SubItems.Add("")
             oListViewItem.SubItems.Add("")
