@@ -103,7 +103,7 @@ Friend Class frmGetFileSave
         End If
 
         If IsValidFileName(TxtName.Text) Then
-            Dim SimuFile As String = Path.Combine(sDirectory, TxtName.Text & sExtension)
+            Dim SimuFile As String = Path.Combine(sDirectory, TxtName.Text.Trim & sExtension)
             If File.Exists(SimuFile) Then
                 IsOverwriting = True
                 PicState.Image = My.Resources.resIcon.Warning32_1
@@ -185,6 +185,7 @@ Suite:
                 File.Delete(FileName)
                 LoadNcProgramList()
                 ButSave.Enabled = False
+                TxtName_TextChanged(Nothing, Nothing)
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
             End Try
