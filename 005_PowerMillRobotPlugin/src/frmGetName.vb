@@ -55,6 +55,8 @@ Friend Class frmGetName
         If Me.TxtName.Text.Trim = "" Then
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
             Return
+        ElseIf IsValidFileName(Me.TxtName.Text) = False Then
+            Return
         Else
             Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
