@@ -887,12 +887,12 @@ Partial Class frmOptions
         '
         'TxtDirUserLib
         '
-        Me.TxtDirUserLib.AllowSpace = False
+        Me.TxtDirUserLib.AllowSpace = True
         Me.TxtDirUserLib.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.TxtDirUserLib.Enabled = False
         Me.TxtDirUserLib.EvaluateExpression = False
-        Me.TxtDirUserLib.IsNumericalOnly = True
+        Me.TxtDirUserLib.IsNumericalOnly = False
         Me.TxtDirUserLib.Location = New System.Drawing.Point(21, 65)
         Me.TxtDirUserLib.Name = "TxtDirUserLib"
         Me.TxtDirUserLib.Size = New System.Drawing.Size(358, 20)
