@@ -42,12 +42,16 @@ Partial Friend Class frmOptions
         myBitmap = New Bitmap(myImage.Size.Width, myImage.Size.Height)
         Dim oGC As Graphics
         oGC = Me.CreateGraphics
+        oGC.Dispose()
 
         ' Create the canvas (of type Graphics) for the destination bitmap
         Dim g As Graphics = Graphics.FromImage(myBitmap)
         ' Draw the background portion of the image
         g.DrawImage(myImage, 0, 0)
-        g.DrawString(sText, New Font("Microsoft Sans Serif", 12, FontStyle.Regular), Brushes.Black, 4, 6)
+        Using oFont As New Font("Microsoft Sans Serif", 12, FontStyle.Regular)
+            g.DrawString(sText, oFont, Brushes.Black, 4, 6)
+        End Using
+        g.Dispose()
         ' La passe à l'object présent dans le FORMS
         PicTitle.Image = myBitmap
     End Sub
