@@ -188,14 +188,16 @@ Friend Class frmPartPositioning
         ButCreateRobotWorkplane.Enabled = False : ButCreateRobotWorkplane.Refresh()
         ButClose.Enabled = False : ButClose.Refresh()
 
-        'Validation
-        Functions.ValidateAllEvaluatedFields(Me)
+        Try
+            'Validation
+            Functions.ValidateAllEvaluatedFields(Me)
 
-        'Create workplane
-        CreateWorkplanePRI2017()
-
-        ButCreateRobotWorkplane.Enabled = True
-        ButClose.Enabled = True
+            'Create workplane
+            CreateWorkplanePRI2017()
+        Finally
+            ButCreateRobotWorkplane.Enabled = True
+            ButClose.Enabled = True
+        End Try
     End Sub
 
 #End Region
