@@ -399,7 +399,7 @@ Partial Friend Class frmRobotConfiguration
 
             ' Column 0 (the tool number) is never opened for editing; only a hit in column 1 or
             ' beyond shows the overlay.
-            If X <> 0 Then
+            If X <> 0 AndAlso X < oListViewItem.Item.SubItems.Count Then
                 selCol = X
                 selItem = oListViewItem.Item
 
@@ -484,6 +484,7 @@ Partial Friend Class frmRobotConfiguration
     Private Sub ButToolAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButToolAdd.Click
         'Add a new tool
 
+        If ListToolDatabase.SelectedItems.Count = 0 Then Exit Sub
         Dim newTool = AddNewTool(Translations.Translate("New tool"), ListToolDatabase.SelectedItems.Item(0).Index + 1, 0, 0, 0, 0, 0, 0, 0, 0, 0)
         ' UseItemStyleForSubItems is off for this row, so the item's ForeColor colours only the
         ' first column (the tool number); the value columns stay as SetColor left them.
