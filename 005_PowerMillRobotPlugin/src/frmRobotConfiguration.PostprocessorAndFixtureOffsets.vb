@@ -82,9 +82,8 @@ Partial Friend Class frmRobotConfiguration
     End Function
 
     ''' <summary>
-    ''' This matches against the combo box text. Only the dictionary built for the robot's full
-    ''' external-axis count is searched, so an entry that came only from the controlled-axis list
-    ''' returns an empty string.
+    ''' This matches against the combo box text. The dictionary built for the robot's full
+    ''' external-axis count is searched first, then the one built for the controlled-axis count.
     ''' </summary>
     Private Function GetPostProcessorPathFromPostprocessorName(ByVal Name As String) As String
 
@@ -99,6 +98,8 @@ Partial Friend Class frmRobotConfiguration
                 Return PostProcessors(CurPostProcessor)
             End If
         Next
+        PostProcessors = PRIPostProcessorLibrary.GetPostProcessorDictionary(GlobalVariables.Robot.Configuration.RobotManufacturer, GlobalVariables.Robot.Configuration.PartPosition, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
+        If PostProcessors.ContainsKey(CboPostprocessor.Text) Then Return PostProcessors(CboPostprocessor.Text)
         ' An empty string means no match. Callers then report "File not found!" or reach the
         ' folder handler's catch.
         Return ""
@@ -316,6 +317,7 @@ Partial Friend Class frmRobotConfiguration
         End If
 
         If CurrentSelection < 0 Then CurrentSelection = 0
+        If CurrentSelection >= CboFixtureOffsetCoordinateSystem.Items.Count Then CurrentSelection = CboFixtureOffsetCoordinateSystem.Items.Count - 1
         CboFixtureOffsetCoordinateSystem.SelectedIndex = CurrentSelection
         CboFixtureOffsetCoordinateSystem2.SelectedIndex = CurrentSelection
 
