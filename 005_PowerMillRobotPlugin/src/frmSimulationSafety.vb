@@ -154,7 +154,7 @@ Public Class frmSimulationSafety
     Private Sub ButSetDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSetDefault.Click
         GlobalVariables.oAppConfig.SimulationSafety_StopOnIssue = ChkStopForSafetyReasons.Checked
         GlobalVariables.oAppConfig.SimulationSafety_StopOnSingularity = ChkStopOnSingularity.Checked
-        GlobalVariables.oAppConfig.SimulationSafety_StopOnSingularityAngle = TxtStopOnSingularityAngle.Value
+        GlobalVariables.oAppConfig.SimulationSafety_StopOnSingularityAngle = Math.Abs(TxtStopOnSingularityAngle.Value)
         GlobalVariables.oAppConfig.SimulationSafety_StopOnAxisLimit = ChkStopOnAxisLimit.Checked
         GlobalVariables.oAppConfig.SimulationSafety_StopOnAxisLimitRobot = ChkStopOnAxisLimitRobot.Checked
         GlobalVariables.oAppConfig.SimulationSafety_StopOnAxisLimitExternal = ChkStopOnAxisLimitExternal.Checked
@@ -171,7 +171,7 @@ Public Class frmSimulationSafety
         TxtStopOnSingularityAngle.Text = GlobalVariables.oAppConfig.SimulationSafety_StopOnSingularityAngle.ToString
         ChkStopOnAxisLimit.Checked = GlobalVariables.oAppConfig.SimulationSafety_StopOnAxisLimit
         ChkStopOnAxisLimitRobot.Checked = GlobalVariables.oAppConfig.SimulationSafety_StopOnAxisLimitRobot
-        ChkStopOnAxisLimitExternal.Checked = GlobalVariables.oAppConfig.SimulationSafety_StopOnAxisLimitExternal
+        ChkStopOnAxisLimitExternal.Checked = GlobalVariables.oAppConfig.SimulationSafety_StopOnAxisLimitExternal AndAlso GlobalVariables.Robot.HasExternalAxes
         ChkCheckReconfiguringMoves.Checked = GlobalVariables.oAppConfig.SimulationSafety_StopSimulationOnReconfiguringMoves
     End Sub
 
