@@ -137,10 +137,12 @@ Partial Friend Class frmSpindleCalibration
     End Sub
 
     Private Sub AddSpindleCalibrationToRobConfig(ByVal oSpindleCalib As RobotConfiguration.SpindleCalibrationObj, ByVal UseByDefault As Boolean)
-        ' Only a checked box changes the default. Unchecking it does not clear a default that
-        ' already names this calibration.
+        ' A checked box makes this calibration the default. Unchecking it while editing clears a
+        ' default that named the calibration being edited.
         If UseByDefault Then
             SetDefaultSpindleCalibrationName(oSpindleCalib.Name)
+        ElseIf EditMode AndAlso GetDefaultSpindleCalibrationName() = sInitialName Then
+            SetDefaultSpindleCalibrationName("")
         End If
 
         ' Precondition: a SpindleCalibration node with this name must already exist. Each child
