@@ -399,11 +399,11 @@ Friend Class frmTableCalibration
     End Function
 
     ''' <summary>
-    ''' Intersects the in-plane perpendicular bisectors of P1P2 and P1P3. Beta is solved from the X
-    ''' and Y components only and divides by nVector2.X, so that component must be non-zero. The
+    ''' Intersects the in-plane perpendicular bisectors of P1P2 and P1P3. Beta is solved in 3D so
+    ''' that the centre is equidistant from P1 and P3 along v13. The
     ''' three points must not be collinear, or there is no plane normal. Example: P1=(100,0,0),
     ''' P2=(0,100,0), P3=(0,-100,0) give P12=(50,50,0), nVector1≈(0.707,0.707,0),
-    ''' nVector2≈(-0.707,0.707,0), Beta≈-70.71 and centre (0,0,0).
+    ''' Beta≈-70.71 and centre (0,0,0).
     ''' </summary>
     Private Function GetCircleCenterPointFrom3Points(ByVal P1 As Point, ByVal P2 As Point, ByVal P3 As Point) As Point
         Dim v12 As Vector = NormalizeVector(New Vector(P1, P2))
@@ -414,10 +414,9 @@ Friend Class frmTableCalibration
         Dim P13 As Point = GetMiddleOfTwoPoints(P1, P3)
 
         Dim nVector1 As Vector = NormalizeVector(VectorProduct(v12, Px))
-        Dim nVector2 As Vector = NormalizeVector(VectorProduct(v13, Px))
 
-        Dim Num As Double = (nVector1.X * nVector2.Y / nVector2.X - nVector1.Y)
-        Dim Num1 As Double = (P12.X - P13.X) * nVector2.Y / nVector2.X - (P12.Y - P13.Y)
+        Dim Num As Double = nVector1.X * v13.X + nVector1.Y * v13.Y + nVector1.Z * v13.Z
+        Dim Num1 As Double = (P12.X - P13.X) * v13.X + (P12.Y - P13.Y) * v13.Y + (P12.Z - P13.Z) * v13.Z
 
         Dim Beta As Double = -Num1 / Num
 
