@@ -108,6 +108,7 @@ Friend Class frmTeachAndLearn
         If GlobalVariables.oAppConfig.SimulationTraceEnabled Then PowerMILLFun.SimulateTrace(PowerMILLFun.enumONOFF.StatusON)
 
         For iCounter = start To ListPoints.Items.Count - 1
+            If iCounter >= ListPoints.Items.Count Then Exit For
             ' Setting SelectedIndex raises SelectedIndexChanged, which sends the robot to that
             ' point, so this line is what actually moves the robot during playback.
             ListPoints.SelectedIndex = iCounter
@@ -257,7 +258,7 @@ Friend Class frmTeachAndLearn
             ' non uso interpolazioni in questa funzione ' non deve accadere, è un Ptp per definizione 
             PowerMillRobot.GlobalProperties.RTCP = False
 
-            Dim oStream As New IO.StreamReader(sFileName)
+            Using oStream As New IO.StreamReader(sFileName)
             Dim sTextLine As String = ""
             Do While oStream.Peek() <> -1
                 sTextLine = oStream.ReadLine
@@ -268,6 +269,7 @@ Friend Class frmTeachAndLearn
                 End If
             Loop
             oStream.Close()
+            End Using
         End If
         UpdateButtonStatus()
     End Sub
