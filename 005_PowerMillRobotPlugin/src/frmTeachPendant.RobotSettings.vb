@@ -207,6 +207,7 @@ Partial Friend Class frmTeachPendant
         If Robot.HasExternalAxes Then
             'MenuStrip
             TSJOGTypeRobot.Enabled = False
+            TSJOGTypeTable.Enabled = True
             'TeachPendant Ribbon
             TSJOGTypeExternalAxisE1E6.Enabled = True
             ' This uses the same more-than-six threshold as the display selector, so the E7-E12
