@@ -62,6 +62,7 @@ Partial Friend Class frmTeachPendant
                 ButTLClose.Enabled = True
             Case enumScreen.PointParameters
                 PnlPointParameters.Visible = True
+                oCurrentScreen = Screen
                 DisplayCurrentPointParameters()
         End Select
 
@@ -128,9 +129,11 @@ Partial Friend Class frmTeachPendant
 
     Private Sub frmTeachPendant_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Any display other than 96 DPI drops the background image.
-        If CreateGraphics.DpiX <> 96 Then
-            BackgroundImage = Nothing
-        End If
+        Using oGraphics As Graphics = CreateGraphics()
+            If oGraphics.DpiX <> 96 Then
+                BackgroundImage = Nothing
+            End If
+        End Using
 
         ScreenSplitterDistance = PnlCoordTCP.Width
         oRobotCell.ButTeachPendant.Enabled = False
@@ -571,6 +574,7 @@ Partial Friend Class frmTeachPendant
             End Select
 
         Catch ex As Exception
+            DisplayInformation(ex.Message, True)
         End Try
     End Sub
 #End Region
