@@ -19,8 +19,7 @@ Partial Friend Class frmTeachPendant
     ''' head, PosY otherwise. Every other frame moves along X negative.
     ''' </summary>
     Private Sub ButJogDown_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButXNeg.MouseDown
-        ' Any exception from the jog call is caught and dropped, so a failed jog ends with no
-        ' message.
+        ' Any exception from the jog call is caught and its message is shown as a warning.
         Try
             Select Case JogCoordinateSystem
                 Case Jog.TCPTool
@@ -60,6 +59,7 @@ Partial Friend Class frmTeachPendant
             End Select
 
         Catch ex As Exception
+            DisplayInformation(ex.Message, True)
 
         End Try
     End Sub
@@ -99,6 +99,7 @@ Partial Friend Class frmTeachPendant
             End Select
 
         Catch ex As Exception
+            DisplayInformation(ex.Message, True)
 
         End Try
 
@@ -139,6 +140,7 @@ Partial Friend Class frmTeachPendant
             End Select
 
         Catch ex As Exception
+            DisplayInformation(ex.Message, True)
 
         End Try
     End Sub
@@ -178,6 +180,7 @@ Partial Friend Class frmTeachPendant
             End Select
 
         Catch ex As Exception
+            DisplayInformation(ex.Message, True)
 
         End Try
     End Sub
@@ -217,6 +220,7 @@ Partial Friend Class frmTeachPendant
             End Select
 
         Catch ex As Exception
+            DisplayInformation(ex.Message, True)
 
         End Try
 
