@@ -47,6 +47,7 @@ Partial Friend Class frmTeachPendant
 
     Dim FileR As StreamReader = New StreamReader(FilePath)
     Dim Line As String = ""
+    Try
     While Not FileR.Peek = -1
       Line = FileR.ReadLine
       ' Lines starting with "(" are comments, such as the header and "(End)" lines written by
@@ -77,6 +78,14 @@ Partial Friend Class frmTeachPendant
 
       End If
     End While
+    Catch
+      FileR.Close()
+      If CollisionCheckingState Then GlobalProperties.CollisionChecking = True
+      Me.IsLoadingProgram = False
+      oRobotCell.CboRobotSetup.Enabled = True
+      oRobotCell.ButOpenRobotCellConfig.Enabled = True
+      Throw
+    End Try
     FileR.Close()
     If Me.oTLMemory.Points.Count > 0 Then
       ' The robot returns to the first point so that its position matches the selected item.
@@ -281,7 +290,7 @@ Partial Friend Class frmTeachPendant
       ' As in ButTLUp_Click, selecting index 0 with IsMovingUpDown set blocks the move that a
       ' selection change would otherwise start.
       Me.ListPoints.SelectedIndex = 0
-      If i = Me.ListPoints.Items.Count - 1 Then Me.IsMovingUpDown = False : Exit Sub
+      If i = Me.ListPoints.Items.Count - 1 Then Me.ListPoints.SelectedIndex = i : Me.IsMovingUpDown = False : Exit Sub
 
       Dim X As PowerMILLSimuPoint = Me.oTLMemory.Points(i + 1)
       Dim Y As PowerMILLSimuPoint = Me.oTLMemory.Points(i)
