@@ -173,7 +173,7 @@ Friend Class frmToolLengthDatabase
                 End If
             Next
 
-            If CurrentSubItem <> 0 Then
+            If CurrentSubItem <> 0 AndAlso CurrentSubItem < Cursorlocation.Item.SubItems.Count Then
                 selCol = CurrentSubItem
                 selItem = Cursorlocation.Item
 
@@ -274,7 +274,7 @@ Friend Class frmToolLengthDatabase
 
         ' A row counts as defined when it has a name or a positive length. Only then does the user
         ' confirm the overwrite.
-        If ListTool.SelectedItems(0).SubItems(1).Text.Trim <> "" OrElse Convert.ToDouble(ListTool.SelectedItems(0).SubItems(2).Text) > 0 Then
+        If ListTool.SelectedItems(0).SubItems(1).Text.Trim <> "" OrElse (IsNumeric(ListTool.SelectedItems(0).SubItems(2).Text) AndAlso Convert.ToDouble(ListTool.SelectedItems(0).SubItems(2).Text) > 0) Then
             ToolDefined = True
         End If
 
