@@ -427,7 +427,8 @@ Friend Class ncToolpath
                 oRobSimFile = FileDialog.FileName
                 FileDialog.Dispose()
             Else
-                b = False
+                FileDialog.Dispose()
+                Return False
             End If
         Else
             oRobSimFile = RobSimFilePath
@@ -481,6 +482,8 @@ Friend Class ncToolpath
                     GlobalVariables.oPRIPost.UpdateNCProgram(True, True)
                 End If
             End If
+        Else
+            b = False
         End If
         RefreshRobSimFileName()
         Return b
