@@ -119,20 +119,23 @@ Friend Class usrPRILibrary
                 End If
             Case "REGISTRYLIST"
                 Try
-                    Dim localKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry32)
-                    ' Doubled separators in the registry value are collapsed. The 32-bit registry
-                    ' view is read, and any failure leaves both paths empty.
-                    sFileMTD = Path.Combine(localKey.OpenSubKey("SOFTWARE\Autodesk\PowerMill Robot\Robots\" & sManu, False).GetValue(sRobot).ToString.Replace("\\", "\").Replace("//", "\"), TreeUser.Text & ".mtd")
-                    sFileRobConfig = Path.Combine(localKey.OpenSubKey("SOFTWARE\Autodesk\PowerMill Robot\Robots\" & sManu, False).GetValue(sRobot).ToString.Replace("\\", "\").Replace("//", "\"), TreeUser.Text & ".RobConfig")
+                    Using localKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry32)
+                        ' Doubled separators in the registry value are collapsed. The 32-bit registry
+                        ' view is read, and any failure leaves both paths empty.
+                        Using robotsKey As Microsoft.Win32.RegistryKey = localKey.OpenSubKey("SOFTWARE\Autodesk\PowerMill Robot\Robots\" & sManu, False)
+                            sFileMTD = Path.Combine(robotsKey.GetValue(sRobot).ToString.Replace("\\", "\").Replace("//", "\"), TreeUser.Text & ".mtd")
+                            sFileRobConfig = Path.Combine(robotsKey.GetValue(sRobot).ToString.Replace("\\", "\").Replace("//", "\"), TreeUser.Text & ".RobConfig")
+                        End Using
+                    End Using
                 Catch ex As Exception
                 End Try
         End Select
         Dim ErrorInfo As String = ""
+        Dim oCollisionWasOn As Boolean = PowerMillRobot.GlobalProperties.CollisionChecking
         Try
-            ' Collision checking is switched off during the import. Afterwards Collision_ON always
-            ' runs a check, Collision_AsCurrent turns it back on only if it was on before, and any
-            ' other setting leaves it off.
-            Dim oCollisionWasOn As Boolean = PowerMillRobot.GlobalProperties.CollisionChecking
+            ' Collision checking is switched off during the import. After a successful import
+            ' Collision_ON always runs a check, Collision_AsCurrent turns it back on only if it was
+            ' on before, and any other setting leaves it off. A failure restores the previous state.
             If oCollisionWasOn Then
                 PowerMillRobot.GlobalProperties.CollisionChecking = False
             End If
@@ -156,6 +159,9 @@ Friend Class usrPRILibrary
             oCurrentRobotNode.ImageIndex = 8
             oCurrentRobotNode.SelectedImageIndex = oCurrentRobotNode.ImageIndex
         Catch ex As Exception
+            If oCollisionWasOn Then
+                PowerMillRobot.GlobalProperties.CollisionChecking = True
+            End If
             ' Icon 16 marks a robot that failed to load.
             oCurrentRobotNode.ImageIndex = 16
             oCurrentRobotNode.SelectedImageIndex = oCurrentRobotNode.ImageIndex
@@ -458,6 +464,9 @@ Friend Class usrPRILibrary
     End Sub
 
     Private Sub MenuOpenCurrentRobotDirectory_Click(sender As Object, e As EventArgs) Handles MenuOpenCurrentRobotDirectory.Click
+        If GlobalVariables.Robot Is Nothing Then
+            Exit Sub
+        End If
         Dim MTDFilePath As String = GlobalVariables.Robot.MTDFile.MTDFilePath
         If Not File.Exists(MTDFilePath) Then
             Exit Sub
