@@ -568,6 +568,7 @@ Partial Friend Class usrPRIPost
         ' Toolpath, Transition or Home entry. Example: tools 1, 1, 2, 2, 1 put icons on the first,
         ' third and fifth entries. An AFTERToolChange transition already carries the new tool, so
         ' the icon lands on that transition rather than on the following toolpath.
+        If idxnext < 0 Then Exit Sub
         toolLastUsed = PRI_ActiveNCProgramToolPathList.Item(idxnext).ToolNumber
 
         For i = idxnext + 1 To PRI_ActiveNCProgramToolPathList.Count - 1
@@ -711,9 +712,11 @@ Partial Friend Class usrPRIPost
         Dim draggedControl As Control = (CType(sender, Control)).Parent.Parent
 
         'Gets the cursor
+        Dim hDragIcon As IntPtr
         Using DragImage As New Bitmap(draggedControl.Width, draggedControl.Height)
             draggedControl.DrawToBitmap(DragImage, New Rectangle(Point.Empty, draggedControl.Size))
-            dragcursor = New Cursor(DragImage.GetHicon)
+            hDragIcon = DragImage.GetHicon
+            dragcursor = New Cursor(hDragIcon)
         End Using
 
         ' The exact runtime type is stored so DragEnter and DragDrop accept only data of that
@@ -723,8 +726,11 @@ Partial Friend Class usrPRIPost
         ' GiveFeedback has stopped using it.
         FlowLayoutPanelNC.DoDragDrop(draggedControl, DragDropEffects.Move)
         dragcursor.Dispose()
+        DestroyIcon(hDragIcon)
 
     End Sub
+
+    Private Declare Function DestroyIcon Lib "user32" (ByVal hIcon As IntPtr) As Boolean
 
     Private Sub FlowLayoutPanelNC_GiveFeedback(ByVal sender As Object, ByVal e As System.Windows.Forms.GiveFeedbackEventArgs) Handles FlowLayoutPanelNC.GiveFeedback
         ' get cursor.
@@ -774,6 +780,7 @@ Partial Friend Class usrPRIPost
 
         ' Refresh and turn on the refresh
         PowerMillRobot.AutoRefreshNCProgram = True
+        UpdateNCProgram(True, True)
 
     End Sub
 
