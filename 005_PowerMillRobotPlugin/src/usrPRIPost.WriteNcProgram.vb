@@ -137,12 +137,16 @@ Partial Friend Class usrPRIPost
             LabProgress.Text = Translate("Deleting existing data") & "..."
             LabProgress.Refresh()
             If Directory.Exists(OutputLibrary) Then
-                ' Loops until the delete succeeds, with no retry limit. Any exception waits 100 ms
-                ' and tries again.
+                ' Loops until the delete succeeds or the user cancels. Any exception asks whether to
+                ' retry; Retry waits 100 ms and tries again, Cancel stops writing.
                 Do
                     Try
                         My.Computer.FileSystem.DeleteDirectory(OutputLibrary, FileIO.DeleteDirectoryOption.DeleteAllContents)
                     Catch ex As Exception
+                        If MessageBox.Show(ex.Message, "PowerMill Robot", MessageBoxButtons.RetryCancel, MessageBoxIcon.Warning) = DialogResult.Cancel Then
+                            WritingPossible = False
+                            Exit Do
+                        End If
                         Sleep(100)
                         Continue Do
                     End Try
@@ -228,7 +232,14 @@ Partial Friend Class usrPRIPost
                 Else
                     ' GlobalVariables.oPRIProject.FixtureOffsets.Type = Enums.FixtureOffsetType.MultipleFixtureOffset 
                     'don't know how to select 3 part coordinate systems
-                    Throw New Exception("PRIPost2.ButNCProgramWrite_Click -> MultipleFixtureOffset not implemented")
+                    MessageBox.Show("PRIPost2.ButNCProgramWrite_Click -> MultipleFixtureOffset not implemented", "PowerMill Robot", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    PowerMILLFun.LockGraphics(False)
+                    RemoveHandler RobotSimulationLibrary.Events.PostProcessingInitialisationStarted, AddressOf EventsActions.DisplayPostprocessingInitialisationStarted
+                    RemoveHandler RobotSimulationLibrary.Events.PostProcessingInitialisationInProgress, AddressOf EventsActions.DisplayPostprocessingInitialisationInProgress
+                    RemoveHandler RobotSimulationLibrary.Events.PostProcessingInitialisationFinished, AddressOf EventsActions.DisplayPostprocessingInitialisationFinished
+                    LabProgress.Text = "..."
+                    ButNCProgramWrite.Enabled = True
+                    Exit Sub
                 End If
             End If
 
