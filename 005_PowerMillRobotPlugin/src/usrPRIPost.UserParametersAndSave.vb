@@ -166,7 +166,9 @@ Partial Friend Class usrPRIPost
                             CboOverlay.Items.Add(value)
                         End If
                     Next
+                    RemoveHandler CboOverlay.SelectedIndexChanged, AddressOf CboOverlay_SelectedIndexChanged
                     CboOverlay.Text = lvHitTestInfo.SubItem.Text
+                    AddHandler CboOverlay.SelectedIndexChanged, AddressOf CboOverlay_SelectedIndexChanged
 
                     CboOverlay.DroppedDown = True
                     CboOverlay.Visible = True
@@ -325,6 +327,7 @@ Partial Friend Class usrPRIPost
                 ' that shrinks. Remove does not dispose the controls.
                 Dim oControl As System.Windows.Forms.Control = FlowLayoutPanelNC.Controls(0)
                 FlowLayoutPanelNC.Controls.Remove(oControl)
+                oControl.Dispose()
             End While
 
             IsCleaningFlowLayoutNC = False
@@ -338,7 +341,7 @@ Partial Friend Class usrPRIPost
     End Sub
 
     ''' <summary>
-    ''' Returns False only when the user cancels the save prompt. Otherwise the NC panel is emptied
+    ''' Returns False only when the user cancels the save prompt or the save dialog. Otherwise the NC panel is emptied
     ''' and parameters are reset to defaults.
     ''' </summary>
     Private Function CleanNCProgram(Optional ByVal AskForSaving As Boolean = True) As Boolean
@@ -348,9 +351,10 @@ Partial Friend Class usrPRIPost
             dlg = MessageBox.Show(Translate("NC program has been edited") & vbCrLf _
                                   & Translate("Do you want to save the changes?"), "PowerMill Robot", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
-            ' If the user answers Yes and then cancels the file dialog, clearing still goes ahead.
+            ' If the user answers Yes and then cancels the file dialog, nothing is cleared.
             If dlg = Windows.Forms.DialogResult.Yes Then
                 SaveCurrentNcProgram()
+                If PowerMILLProject.NcProgramHasChanged Then Return False
 
             ElseIf dlg = Windows.Forms.DialogResult.Cancel Then
                 ' Cancel leaves the program and its changed flag untouched. The caller must not
@@ -564,11 +568,9 @@ Partial Friend Class usrPRIPost
 
 
             oXmlDOM.Save()
+            PowerMILLProject.NcProgramHasChanged = False
         End If
 
-        ' Runs even when the dialog was cancelled, so a cancelled save still clears the changed
-        ' flag.
-        PowerMILLProject.NcProgramHasChanged = False
         oDEBUG.AddMessage("=====> SaveCurrentNcProgram finished!", frmDEBUG.EnumDebugType.IsOther, Nothing)
     End Sub
 
