@@ -13,7 +13,10 @@ Partial Friend Class usrPRIPost
 #Region "NC program"
 	Public Sub LoadNCProgram(ByVal sPath As String)
 		' If CleanNCProgram returns False, the load stops before anything on screen has changed.
-		If GlobalVariables.oPRIPost.CleanNCProgram(True) = False Then Return
+		If GlobalVariables.oPRIPost.CleanNCProgram(True) = False Then
+			Call PowerMILLFun.LockGraphics(False)
+			Return
+		End If
 		' Auto refresh stays off while controls are added one by one, and it is switched back on
 		' near the end.
 		PowerMillRobot.AutoRefreshNCProgram = False
@@ -84,6 +87,7 @@ Partial Friend Class usrPRIPost
 		Catch ex As Exception
 			GlobalVariables.oPRIPost.CboOrigin.SelectedIndex = 0
 		End Try
+		Try
 		Dim EntitiesNode As XmlNode = rdom.Xml.DocumentElement.SelectSingleNode("/NCProgram/Entities")
 		' Entities are added to the panel in file order, and that order becomes the program order.
 		For Each NExtChild As XmlNode In EntitiesNode.ChildNodes
@@ -217,6 +221,9 @@ Partial Friend Class usrPRIPost
 				End Select
 			End If
 		Next
+		Catch ex As Exception
+			MessageBox.Show(ex.Message, "PowerMill Robot", MessageBoxButtons.OK, MessageBoxIcon.Error)
+		End Try
 		Try
 			With rdom.Xml.DocumentElement.SelectSingleNode("/NCProgram/Parameters")
 				For Each NExtChild As XmlNode In .ChildNodes
@@ -277,6 +284,8 @@ Partial Friend Class usrPRIPost
 		If frmOpen.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 			Dim SelectedPath As String = frmOpen.FileName
 			Call LoadNCProgram(SelectedPath)
+		Else
+			Call PowerMILLFun.LockGraphics(False)
 		End If
 	End Sub
 
