@@ -134,7 +134,7 @@ Partial Friend Class usrPRIRemote
             Next
             PowerMILLFun.GoToArticularPosition(oCurrentMachinePosition)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Translations.Translate("Simulation"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
