@@ -688,7 +688,12 @@ Partial Friend Class usrPRIRemote
             End If
 
             If bSaveFile Then
-                sRobSimFilePath = SaveTempRobSimFiletoFile(FileName)
+                Try
+                    sRobSimFilePath = SaveTempRobSimFiletoFile(FileName)
+                Catch ex As Exception
+                    GlobalVariables.oDEBUG.AddMessage(ex.Message, frmDEBUG.EnumDebugType.IsOther, Nothing)
+                    sRobSimFilePath = ""
+                End Try
                 If sRobSimFilePath <> "" Then
                     PatchRobSimFileWithPMParameters(sRobSimFilePath)
 
@@ -821,13 +826,17 @@ Partial Friend Class usrPRIRemote
             Dim sr As New StreamReader(sFileToPatch)
             ' CChar keeps only the first character of vbCrLf, so the text is split on CR
             ' alone. Every piece after the first keeps its leading LF, which Trim() removes
-            ' for the tests below. The pieces are written back with no separator added.
+            ' for the tests below. The pieces are written back with CR restored between them.
             Dim slSourceLines() As String = sr.ReadToEnd().Split(CChar(vbCrLf))
             sr.Close()
             Dim sw As New StreamWriter(sFileToPatch, False)
 
             Dim bInsertParameters As Boolean = True
+            Dim bFirstPiece As Boolean = True
             For Each sSourceLine As String In slSourceLines
+
+                If Not bFirstPiece Then sw.Write(vbCr)
+                bFirstPiece = False
 
                 ' Blank lines and lines starting with "(" pass through unchanged. The
                 ' parameters are appended to the first other line only, for example "A=1 B=2".
