@@ -324,6 +324,9 @@ Partial Friend Class usrPRIRemote
                 RadZX.Checked = True
             Case Else
                 RadOther.Checked = True
+                TxtToolAxisAxisI.Text = Vector.X.ToString
+                TxtToolAxisAxisJ.Text = Vector.Y.ToString
+                TxtToolAxisAxisK.Text = Vector.Z.ToString
         End Select
         SetToolAxisConstraint(Constraint)
     End Sub
