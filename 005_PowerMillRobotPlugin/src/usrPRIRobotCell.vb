@@ -15,7 +15,10 @@ Friend Class usrPRIRobotCell
         Me.LabWarning.Dock = DockStyle.Fill
 
         ' Only the vertical DPI is read, even though the variable name suggests X.
-        Dim fXDPI As Single = Me.CreateGraphics.DpiY
+        Dim fXDPI As Single
+        Using oGraphics As Graphics = Me.CreateGraphics
+            fXDPI = oGraphics.DpiY
+        End Using
         ' The pane height is rescaled only above 96 DPI; at 96 or below it is left unchanged.
         ' Example: the designed height of 334 at 144 DPI gives 334 / 96 * 144 = 501.
         If fXDPI > 96.0 Then
@@ -138,9 +141,10 @@ Friend Class usrPRIRobotCell
 #End Region
 
     Private Sub ButOpenRobotCellConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOpenRobotCellConfig.Click
-        Dim oEditor As New frmCellConfigurator
-        ' Modal, owned by oRemote, so the remote panel is blocked until the editor closes.
-        oEditor.ShowDialog(GlobalVariables.oRemote)
+        Using oEditor As New frmCellConfigurator
+            ' Modal, owned by oRemote, so the remote panel is blocked until the editor closes.
+            oEditor.ShowDialog(GlobalVariables.oRemote)
+        End Using
     End Sub
     Private Sub CboRobotOrigin_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CboRobotOrigin.MouseDown
     End Sub
