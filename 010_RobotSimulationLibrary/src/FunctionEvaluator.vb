@@ -29,8 +29,8 @@ Friend Class FunctionEvaluator
             Dim oCompilerResults As CompilerResults = oVBProvider.CompileAssemblyFromSource( _
                                                             oCompilerParameters, New String() {oAssemblyCode})
 
-            ' Errors also holds warnings, so any warning raises this exception as well.
-            If (oCompilerResults.Errors.Count > 0) Then
+            ' Errors also holds warnings; only actual errors raise this exception.
+            If (oCompilerResults.Errors.HasErrors) Then
                 Dim oErrorMessage As String = ""
                 For Each Err As CompilerError In oCompilerResults.Errors
                     oErrorMessage &= Err.ErrorText & Environment.NewLine
