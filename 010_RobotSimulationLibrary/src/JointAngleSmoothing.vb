@@ -121,6 +121,9 @@ Public Class JointAngleSmoothing
             Else
                 NumberOfPointsToInsert = CInt(dMaxAngularDifference / MaxAngularValue)
             End If
+            ' Each axis is also measured against the limit of its own type, so a larger change on
+            ' an axis of one type cannot leave a step over the limit on an axis of the other type.
+            NumberOfPointsToInsert = Math.Max(NumberOfPointsToInsert, CInt(GetMaxJointStepRatio(oPoint1, oPoint2, MaxLinearValue, MaxAngularValue)))
 
             Dim oSmoothPointList As PowerMILLSimuPointList = GetLinearizedPowerMILLPointList(oPoint1, oPoint2, NumberOfPointsToInsert + 1, oPointType)
             For Each oPoint As PowerMILLSimuPoint In oSmoothPointList.Points
@@ -297,6 +300,27 @@ Public Class JointAngleSmoothing
 
         Return MaxDifference
 
+    End Function
+
+    ''' <summary>
+    ''' Returns the largest ratio of absolute change to the limit of the axis type, over the same
+    ''' axes as GetMaxJointAngleDifference.
+    ''' </summary>
+    Private Shared Function GetMaxJointStepRatio(ByVal oPoint1 As PowerMILLSimuPoint, ByVal oPoint2 As PowerMILLSimuPoint, ByVal MaxLinearValue As Double, ByVal MaxAngularValue As Double) As Double
+        If oRobot.A1.Exists = False Then Return 0
+        If oPoint1 Is Nothing Or oPoint2 Is Nothing Then Return 0
+
+        Dim MaxRatio As Double = Math.Abs(oPoint1.A1 - oPoint2.A1) / If(oRobot.A1.AxisType = AxisType.Linear, MaxLinearValue, MaxAngularValue)
+
+        For i As Integer = 2 To 18
+            Dim oJoint As Joint = PublicFunctions.GetJointFromIndex(i)
+            If oRobot.Axis(oJoint).Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(oJoint) Then
+                Dim CurrentRatio As Double = Math.Abs(oPoint1.Axis(oJoint) - oPoint2.Axis(oJoint)) / If(oRobot.Axis(oJoint).AxisType = AxisType.Linear, MaxLinearValue, MaxAngularValue)
+                If CurrentRatio > MaxRatio Then MaxRatio = CurrentRatio
+            End If
+        Next
+
+        Return MaxRatio
     End Function
 
     ''' <summary>
