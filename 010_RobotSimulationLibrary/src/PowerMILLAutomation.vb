@@ -50,12 +50,14 @@ Friend Class PowerMILLAutomation
         Dim oReturn As Object = New Object
         ' The macro text is written to a temporary .mac file, run with MACRO, then deleted. The
         ' output captured by DoCommandEx is returned as text.
-        Dim oTemporaryMacroPath As String = IO.Path.Combine(IO.Path.GetTempPath, IO.Path.GetTempFileName.Replace(".tmp", ".mac"))
+        Dim oTemporaryFilePath As String = IO.Path.GetTempFileName
+        Dim oTemporaryMacroPath As String = IO.Path.Combine(IO.Path.GetTempPath, oTemporaryFilePath.Replace(".tmp", ".mac"))
         Dim oWriter As IO.StreamWriter = New IO.StreamWriter(oTemporaryMacroPath, False)
         oWriter.WriteLine(Command)
         oWriter.Close()
         PowerMILLPluginServices.DoCommandEx(PowerMILLPluginToken, "MACRO '" & oTemporaryMacroPath & "'", oReturn)
         If (IO.File.Exists(oTemporaryMacroPath) = True) Then IO.File.Delete(oTemporaryMacroPath)
+        If (IO.File.Exists(oTemporaryFilePath) = True) Then IO.File.Delete(oTemporaryFilePath)
         Return oReturn.ToString
     End Function
 
