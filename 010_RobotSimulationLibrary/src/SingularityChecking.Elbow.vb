@@ -58,7 +58,7 @@ Partial Public Class SingularityChecking
                 Dim DotProduct As Double = MathTools.ScalarProduct(MathTools.NormalizeVector(Arm5), MathTools.NormalizeVector(Arm3))
 
                 Dim Angle As Double
-                Angle = Math.Acos(DotProduct) / Math.PI * 180
+                Angle = Math.Acos(Math.Max(-1.0, Math.Min(1.0, DotProduct))) / Math.PI * 180
 
                 If SignedAngle Then
                     Dim AngleSide As Double = 0
