@@ -260,8 +260,8 @@ Public Class MachineToolDefinition
 
     ''' <summary>
     ''' This recurses depth-first, so Machine.Axis ends up in document pre-order and Axis(Integer)
-    ''' follows that order. oPrevAxis must not be Nothing when a nested part holds an axis, because
-    ''' its ChildAxis is set.
+    ''' follows that order. oPrevAxis is Nothing when the enclosing part has no axis, and then no
+    ''' ChildAxis is set.
     ''' </summary>
     Private Sub LoadMachinePartList(ByVal oParentNode As Xml.XmlNode, ByVal oPrevAxis As MachineAxis)
         Dim oAxis As MachineAxis
@@ -277,7 +277,7 @@ Public Class MachineToolDefinition
                             ' When there are sibling nested parts, each one overwrites ChildAxis,
                             ' so the parent keeps only the last sibling. Every sibling still
                             ' points back through ParentAxis.
-                            oPrevAxis.ChildAxis = oAxis
+                            If oPrevAxis IsNot Nothing Then oPrevAxis.ChildAxis = oAxis
                             Machine.Axis.Add(oAxis)
                         End If
                     Next
