@@ -518,31 +518,30 @@ Public Class PowerMILLSimuPoint
         Dim Norme As Double = 0
 
         ' Each vector is divided by its length unless that length is exactly 1, so (3,4,0)
-        ' becomes (0.6,0.8,0). An all-zero vector divides 0 by 0, and its three components
-        ' become NaN.
+        ' becomes (0.6,0.8,0). An all-zero vector is left as it is.
         Norme = Math.Sqrt(oI ^ 2 + oJ ^ 2 + oK ^ 2)
-        If Norme <> 1 Then
+        If Norme <> 1 AndAlso Norme <> 0 Then
             oI /= Norme
             oJ /= Norme
             oK /= Norme
         End If
 
         Norme = Math.Sqrt(oITransform ^ 2 + oJTransform ^ 2 + oKTransform ^ 2)
-        If Norme <> 1 Then
+        If Norme <> 1 AndAlso Norme <> 0 Then
             oITransform /= Norme
             oJTransform /= Norme
             oKTransform /= Norme
         End If
 
         Norme = Math.Sqrt(oU ^ 2 + oV ^ 2 + oW ^ 2)
-        If Norme <> 1 Then
+        If Norme <> 1 AndAlso Norme <> 0 Then
             oU /= Norme
             oV /= Norme
             oW /= Norme
         End If
 
         Norme = Math.Sqrt(oUTransform ^ 2 + oVTransform ^ 2 + oWTransform ^ 2)
-        If Norme <> 1 Then
+        If Norme <> 1 AndAlso Norme <> 0 Then
             oUTransform /= Norme
             oVTransform /= Norme
             oWTransform /= Norme
@@ -694,7 +693,7 @@ Public Class PowerMILLSimuPoint
                     ' enter PointParameters.
                     Case "FEED", "TIME", "MOVETYPE", "TOOL"
                     Case Else
-                        Dim oPointParameter As New PointParameter(values(0), values(1))
+                        Dim oPointParameter As New PointParameter(values(0), If(values.Length > 1, values(1), ""))
                         PointParameters.Add(oPointParameter)
                 End Select
             End If
