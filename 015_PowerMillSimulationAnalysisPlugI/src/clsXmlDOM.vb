@@ -168,8 +168,10 @@ Public Class clsXmlDOM
     Public Sub Delete(ByVal Key As String)
         ' Removes the element with all its children, then auto-saves.
         Key = Key.Replace(" ", "")
-        Dim nParent As XmlNode = oXml.DocumentElement.SelectSingleNode("/" & oXmlRootNodeName & "/" & Key).ParentNode
-        Dim nDelete As XmlNode = nParent.SelectSingleNode(oXml.DocumentElement.SelectSingleNode("/" & oXmlRootNodeName & "/" & Key).Name)
+        Dim nKey As XmlNode = oXml.DocumentElement.SelectSingleNode("/" & oXmlRootNodeName & "/" & Key)
+        If nKey Is Nothing Then Exit Sub
+        Dim nParent As XmlNode = nKey.ParentNode
+        Dim nDelete As XmlNode = nParent.SelectSingleNode(nKey.Name)
         If Not nDelete Is Nothing Then
             nParent.RemoveChild(nDelete)
             SaveMe()
@@ -248,7 +250,6 @@ Public Class clsXmlDOM
 
     Public Function Write(ByVal Key As String, ByVal Value As String) As XmlNode
         Key = Key.Replace(" ", "")
-        Value = ParseXMLString(Value)
         Dim xmlNode As XmlNode
         xmlNode = oXml.DocumentElement.SelectSingleNode("/" & oXmlRootNodeName & "/" & Key)
         If xmlNode Is Nothing Then
@@ -299,16 +300,6 @@ Public Class clsXmlDOM
             xParentResult = xResult
         Next
         Return nParent
-    End Function
-
-    Private Function ParseXMLString(ByVal StringToParse As String) As String
-        ' "&" has to be replaced first. Otherwise the "&" of the entities added on the next lines
-        ' would be escaped again.
-        StringToParse = StringToParse.Replace("&", "&amp;")
-        StringToParse = StringToParse.Replace(">", "&gt;")
-        StringToParse = StringToParse.Replace("<", "&lt;")
-        StringToParse = StringToParse.Replace("""", "&quot;")
-        Return StringToParse
     End Function
 
     ''' <summary>
