@@ -107,9 +107,11 @@ Public Class frmGraph
             GraphPane.TrackSimulation.Value = GraphPane.TrackSimulation.Minimum
 
             ' 96 DPI is 100% scaling. For example, 125% gives 120 and raises the warning.
-            If CreateGraphics().DpiX > 96 Then
-                MessageBox.Show("The screen DPI is not set to 100%. This will result in display errors on the graph form...", Translations.Translate("Simulation Analysis"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            End If
+            Using g As System.Drawing.Graphics = CreateGraphics()
+                If g.DpiX > 96 Then
+                    MessageBox.Show("The screen DPI is not set to 100%. This will result in display errors on the graph form...", Translations.Translate("Simulation Analysis"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
+            End Using
         End If
 
     End Sub
