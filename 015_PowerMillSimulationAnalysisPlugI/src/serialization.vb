@@ -10,7 +10,10 @@ Public Class clsApplication
         ' The bundled default is copied only on first use, so edits to the shared file are
         ' never overwritten.
         If Not File.Exists(ApplicationConfigFilePath) Then
-            File.Copy(ApplicationConfigFilePathLOCAL, ApplicationConfigFilePath)
+            Try
+                File.Copy(ApplicationConfigFilePathLOCAL, ApplicationConfigFilePath)
+            Catch eX As Exception
+            End Try
         End If
         ' If the shared file is still absent, the bundled copy under the plug-in folder is
         ' read instead.
@@ -52,16 +55,18 @@ Public Class clsApplication
                             ' deleted only after the copy succeeds, so its data always stays
                             ' in one of the two places.
                             My.Computer.FileSystem.CopyDirectory(WorkingDirectory2013, WorkingDirectory2014, True)
-                            My.Computer.FileSystem.DeleteDirectory(WorkingDirectory2013, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
                             ret = WorkingDirectory2014
+                            My.Computer.FileSystem.DeleteDirectory(WorkingDirectory2013, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
                         Catch e As Exception
                             MessageBox.Show("Error updating plugin_data structure: " + vbNewLine + e.Message, Translate("Error"), MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            ' The delete may have removed the old folder partway, so it is
-                            ' recreated before the code falls back to it.
-                            If Not Directory.Exists(WorkingDirectory2013) Then
-                                Directory.CreateDirectory(WorkingDirectory2013)
+                            ' If the copy failed, the code falls back to the old folder and
+                            ' recreates it when it is missing.
+                            If ret Is Nothing Then
+                                If Not Directory.Exists(WorkingDirectory2013) Then
+                                    Directory.CreateDirectory(WorkingDirectory2013)
+                                End If
+                                ret = WorkingDirectory2013
                             End If
-                            ret = WorkingDirectory2013
                         End Try
                     Else
                         If Not Directory.Exists(WorkingDirectory2014) Then
