@@ -1458,7 +1458,7 @@ Public Class usrChartWithZoom
 
         ' A miss clears the text and makes both lines transparent instead of removing them, so the
         ' strip indexes stay fixed.
-        If result.PointIndex <= 0 Then
+        If result.PointIndex < 0 Then
             oXLinePosition.Text = ""
             oYLinePosition.Text = ""
             labPointInfo.Text = "..."
@@ -1550,7 +1550,7 @@ Public Class usrChartWithZoom
 
         Dim result As HitTestResult = GraphExtra.HitTest(e.X, e.Y)
 
-        If result.PointIndex <= 0 Then
+        If result.PointIndex < 0 Then
             oXLineExtraPosition.Text = ""
             oYLineExtraPosition.Text = ""
             labPointInfo.Text = "..."
