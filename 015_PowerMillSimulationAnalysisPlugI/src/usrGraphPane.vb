@@ -555,7 +555,9 @@ Public Class usrGraphPane
         oToolTip.SetToolTip(ButSimulationPlay, Translate("Start"))
         oToolTip.SetToolTip(ButSimulationStop, Translate("Pause"))
 
-        Dim DpiX As Double = CreateGraphics.DpiX
+        Using oGraphics As System.Drawing.Graphics = CreateGraphics()
+            Dim DpiX As Double = oGraphics.DpiX
+        End Using
 
     End Sub
 #Region " Toolbar Simulation Function"
