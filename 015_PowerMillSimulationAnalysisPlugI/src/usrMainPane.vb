@@ -66,6 +66,7 @@ Public Class usrMainPane
         If oOpenFile.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             VarPublic.CurrentRobSimFileRecorded = oOpenFile.FileName
             LoadRobSimFile(VarPublic.CurrentRobSimFileRecorded, True)
+            GraphPreview.Enabled = True
         End If
         ButOpenExistingRobSim.Enabled = True
     End Sub
@@ -187,19 +188,19 @@ Public Class usrMainPane
         VarPublic.oMemory.Points.Clear()
 
         ' Encoding.Default reads the file in the system ANSI code page.
-        Dim sr As New System.IO.StreamReader(sFileToSimulate, System.Text.Encoding.Default)
-        Do While sr.Peek <> -1
-            Dim CurrentLine As String = sr.ReadLine
-            ' Lines starting with "(" after trimming, and blank lines, are skipped and never
-            ' become points.
-            If Not CurrentLine.Trim.StartsWith("(") AndAlso CurrentLine.Trim <> "" Then
-                ' Each point gets the previous accepted point, or Nothing for the first one.
-                Dim iNewPoint As PowerMILLSimuPoint = New PowerMILLSimuPoint(CurrentLine, TransformMatrix, _Point)
-                VarPublic.oMemory.Points.Add(iNewPoint)
-                _Point = iNewPoint
-            End If
-        Loop
-        sr.Close()
+        Using sr As New System.IO.StreamReader(sFileToSimulate, System.Text.Encoding.Default)
+            Do While sr.Peek <> -1
+                Dim CurrentLine As String = sr.ReadLine
+                ' Lines starting with "(" after trimming, and blank lines, are skipped and never
+                ' become points.
+                If Not CurrentLine.Trim.StartsWith("(") AndAlso CurrentLine.Trim <> "" Then
+                    ' Each point gets the previous accepted point, or Nothing for the first one.
+                    Dim iNewPoint As PowerMILLSimuPoint = New PowerMILLSimuPoint(CurrentLine, TransformMatrix, _Point)
+                    VarPublic.oMemory.Points.Add(iNewPoint)
+                    _Point = iNewPoint
+                End If
+            Loop
+        End Using
 
     End Sub
 
