@@ -139,8 +139,8 @@ Public Class JointAngleSmoothing
 
             Dim MaxJointAngleDifference As Double
             Dim AxisType As Enumerators.AxisType
-            ' Only the axis with the largest raw change decides which limit applies, and all other
-            ' axes are split into the same number of steps. On an early 0 return AxisType keeps
+            ' The axis with the largest raw change picks the limit here, and every axis is also
+            ' measured against the limit of its own type below. On an early 0 return AxisType keeps
             ' its default, but a zero difference gives one step under either limit.
             MaxJointAngleDifference = GetMaxJointAngleDifference(oPoint1, oPoint2, AxisType)
             Dim NumberOfIntermediatePoints As Integer = 0
@@ -153,6 +153,7 @@ Public Class JointAngleSmoothing
             Else
                 NumberOfIntermediatePoints = CInt(MaxJointAngleDifference / MaxAngularValue)
             End If
+            NumberOfIntermediatePoints = Math.Max(NumberOfIntermediatePoints, CInt(GetMaxJointStepRatio(oPoint1, oPoint2, MaxLinearValue, MaxAngularValue)))
 
             ' Here the number of joint-based points is established and required for iterating jointangles in newly formated Points:
 
@@ -449,6 +450,25 @@ Public Class JointAngleSmoothing
         Next
 
         Return dMaxDifference
+    End Function
+
+    ''' <summary>
+    ''' Returns the largest ratio of absolute change to the limit of the axis type, over the same
+    ''' axes as GetMaxJointAngleDifference.
+    ''' </summary>
+    Private Shared Function GetMaxJointStepRatio(ByVal oPoint1 As PowerMILLSimuPoint, ByVal oPoint2 As PowerMILLSimuPoint, ByVal MaxLinearValue As Double, ByVal MaxAngularValue As Double) As Double
+        If GlobalVariables.oRobot.A1.Exists = False Then Return 0
+        If oPoint1 Is Nothing Or oPoint2 Is Nothing Then Return 0
+
+        Dim dMaxRatio As Double = Math.Abs(oPoint1.A1 - oPoint2.A1) / If(GlobalVariables.oRobot.A1.AxisType = Enumerators.AxisType.Linear, MaxLinearValue, MaxAngularValue)
+        For iAxis As Integer = 2 To 18
+            Dim oJoint As Enumerators.Joint = PublicFunctions.GetJointFromIndex(iAxis)
+            If GlobalVariables.oRobot.Axis(oJoint).Exists AndAlso GlobalVariables.oRobot.Configuration.IsExternalAxisControlled(oJoint) Then
+                dMaxRatio = Math.Max(dMaxRatio, Math.Abs(oPoint1.Axis(oJoint) - oPoint2.Axis(oJoint)) / If(GlobalVariables.oRobot.Axis(oJoint).AxisType = Enumerators.AxisType.Linear, MaxLinearValue, MaxAngularValue))
+            End If
+        Next
+
+        Return dMaxRatio
     End Function
 
     ''' <summary>
