@@ -78,7 +78,7 @@ Friend Class FunctionEvaluator
                        & "End Namespace"
             ' Every call compiles and loads a new in-memory assembly.
             Dim results As System.CodeDom.Compiler.CompilerResults = CodeProvider.CompileAssemblyFromSource(CodeParameters, VBCode)
-            If results.Errors.Count > 0 Then
+            If results.Errors.HasErrors Then
                 Dim ErrorMsg As String = ""
                 Dim errors As System.CodeDom.Compiler.CompilerError
                 For Each errors In results.Errors
