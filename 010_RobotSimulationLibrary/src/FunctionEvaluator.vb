@@ -61,6 +61,7 @@ Friend Class FunctionEvaluator
         Private Shared IsMacroDebugActive As Boolean = True
 
         Public Shared Function EvaluateFunction(ByVal MacroCode As String, ByRef Succeed As Boolean) As String
+            Dim OriginalMacroCode As String = MacroCode
 
             If (IsMacroDebugActive = True) Then
                 ' The variable is reset to 0 and a final line setting it to 1 is appended. If the
@@ -88,9 +89,9 @@ Friend Class FunctionEvaluator
                 Return oResult
             Else
                 Succeed = False
-                ' On failure, the macro code is returned, including the appended check line,
-                ' instead of the output.
-                Return MacroCode
+                ' On failure, the macro code is returned as given, without the appended check
+                ' line, instead of the output.
+                Return OriginalMacroCode
             End If
 
         End Function
