@@ -13,11 +13,13 @@ Partial Public Class NcProgram
     ''' Points(0) and Points(Count - 1) are read outside the loop.
     ''' </summary>
     Friend Shared Function CreateRobotSubProgramToolpathWithArcs(ByRef TPSettings As ToolpathFileSettings, ByRef oPreviousPoint As PowerMILLSimuPoint) As List(Of SubToolpathResultObj)
-        ' Handlers are attached for this call and removed at the end. Attaching them again without
-        ' the matching RemoveHandler would make each event reach the same handler more than once.
+        ' Handlers are attached for this call and removed at its end, also on an exception.
+        ' Attaching them again without the matching RemoveHandler would make each event reach the
+        ' same handler more than once.
         AddHandler PostProcessingStarted, AddressOf Events.PostProcessingStartedHandler
         AddHandler PostProcessingInProgress, AddressOf Events.PostProcessingInProgressHandler
         AddHandler PostProcessingFinished, AddressOf Events.PostProcessingFinishedHandler
+        Try
         RaiseEvent PostProcessingStarted(New Object(), New PostprocessingStarted(TPSettings.NCToolPath.Name))
 
         Dim oSubToolpathResultList As List(Of SubToolpathResultObj)
@@ -444,11 +446,12 @@ Partial Public Class NcProgram
 
         RaiseEvent PostProcessingFinished(New Object, New PostprocessingFinished(""))
 
-        RemoveHandler PostProcessingStarted, AddressOf Events.PostProcessingStartedHandler
-        RemoveHandler PostProcessingInProgress, AddressOf Events.PostProcessingInProgressHandler
-        RemoveHandler PostProcessingFinished, AddressOf Events.PostProcessingFinishedHandler
-
         Return oSubToolpathResultList
+        Finally
+            RemoveHandler PostProcessingStarted, AddressOf Events.PostProcessingStartedHandler
+            RemoveHandler PostProcessingInProgress, AddressOf Events.PostProcessingInProgressHandler
+            RemoveHandler PostProcessingFinished, AddressOf Events.PostProcessingFinishedHandler
+        End Try
     End Function
 
     ''' <summary>
