@@ -99,6 +99,23 @@ Public Class PostProcessingTests
     End Sub
 
     <Fact>
+    Public Sub WriteProgram_AfterAFailedToolpathEachEventIsHeardOnce()
+        For Each sOutput As String In {"Robot", "CNC"}
+            Dim sCell As String = RobotCellTests.MakeCell("KUKA", EditPost:=Function(post) post.Replace("<Output Type=""Robot""", "<Output Type=""" & sOutput & """"))
+            ' A point recorded as a circular robot move is written by neither output: the toolpath throws.
+            File.WriteAllText(Path.Combine(sCell, "circular.robsim"), File.ReadAllText(Path.Combine(sCell, "toolpath.robsim")).Replace("MOVETYPE=0", "MOVETYPE=0 PRI:ROBOTMOVETYPE=9"))
+            Dim oRobot As RobotSimulation = RobotCellTests.LoadCell(sCell)
+            Assert.ThrowsAny(Of Exception)(Function() WriteProgram(oRobot, Path.Combine(sCell, "circular.robsim")))
+            Dim iStarted As Integer = 0
+            Dim oCount As Events.PostProcessingStartedEventHandler = Sub(o, e) iStarted += 1
+            AddHandler Events.PostProcessingStarted, oCount
+            WriteProgram(oRobot, Path.Combine(sCell, "toolpath.robsim"))
+            RemoveHandler Events.PostProcessingStarted, oCount
+            Assert.Equal(1, iStarted)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub WriteProgram_WithTheHostsServicesSendsItsMacroSetUp()
         Dim oServices As New PowerMILL.PluginServices(Nothing)
         WriteProgram(RobotCellTests.LoadCell(), Path.Combine(RobotCellTests.DataFolder, "toolpath.robsim"), oServices)
