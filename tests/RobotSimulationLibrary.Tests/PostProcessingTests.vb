@@ -57,6 +57,20 @@ Public Class PostProcessingTests
     End Sub
 
     <Fact>
+    Public Sub WriteProgram_FirstToolpathAfterAUserActionGetsTheFirstCommands()
+        Dim sCell As String = RobotCellTests.MakeCell("KUKA", EditPost:=Function(post) post.Replace("Type=""Main""", "Type=""Main"" IncludeUserDefinedAction=""True""").Replace("</SubProgramCallSingle>", "</SubProgramCallSingle>" &
+            "<ToolChangeFirst Enabled=""True"">TOOL FIRST</ToolChangeFirst><ToolChange Enabled=""True"">TOOL CHANGE</ToolChange>" &
+            "<SubProgramCallFirst FileType=""Toolpath"" Enabled=""True"">FIRST !Program.Name!()</SubProgramCallFirst><SubProgramCallLast FileType=""Toolpath"" Enabled=""True"">LAST !Program.Name!()</SubProgramCallLast>"))
+        Dim oRobot As RobotSimulation = RobotCellTests.LoadCell(sCell)
+        Dim oToolpath As New NcProgram.NcObjects.NCToolpath("Pocket", Path.Combine(sCell, "toolpath.robsim"), New MathObjects.WorkplaneMatrix, New NcProgram.NcObjects.NCTool("EndMill", 3, 0, 0, 150, 0, 0, 0, 0, 10, 150), NcProgram.NcObjects.NCToolpath.enumFileType.Toolpath) With {
+            .FixtureOffset = New NcProgram.NcObjects.NCFixtureOffset("Base", 1, 0, 0, 0, 0, 0, 0, 0)}
+        Dim sOut As String = Path.Combine(sCell, "out")
+        Assert.True(oRobot.PostProcessor.WriteProgram(New PRIPostProcessor.Settings("Part1") With {.Directory = sOut,
+            .NcObjectList = New List(Of Object) From {New NcProgram.NcObjects.NCUserAction("Clamp", "$OUT[1]=TRUE"), oToolpath}}))
+        Assert.Equal({"DEF Part1() ; 0:00:03", "$OUT[1]=TRUE", "TOOL FIRST", "FIRST Pocket()", "END"}, File.ReadAllLines(Path.Combine(sOut, "Part1.src")).Where(Function(l) l <> "").ToArray)
+    End Sub
+
+    <Fact>
     Public Sub WriteProgram_AbbWritesQuaternionTargets()
         Dim sCell As String = RobotCellTests.MakeCell("ABB", EditPost:=Function(post) post _
             .Replace("<JointMove>N#1 PTP {X !X!,Y !Y!,Z !Z!,A !R1!,B !R2!,C !R3!,S !Configuration.Setting1!,T !Configuration.Setting3!}</JointMove>",
