@@ -55,6 +55,13 @@ Public Class RobotCellTests
     End Sub
 
     <Fact>
+    Public Sub LoadCell_TableAxisInANestedPartOfAPartWithoutAxis()
+        Dim oRobot As RobotSimulation = LoadCell(MakeCell("KUKA", Function(mtd) mtd.Replace("<machine_part NAME=""table"" />", "<machine_part NAME=""table""><machine_part NAME=""turn""><axis><control_info ADDRESS=""T"" MIN=""-360"" MAX=""360"" HOME=""0"" PRIORITY=""AUTO"" /><simple_rotary X=""0"" Y=""0"" Z=""0"" I=""0"" J=""0"" K=""1"" /></axis><machine_part NAME=""TABLE"" /></machine_part></machine_part>")))
+        Assert.True(oRobot.E1.Exists)
+        Assert.Equal(Enumerators.MachinePart.Table, oRobot.E1.MachinePart)
+    End Sub
+
+    <Fact>
     Public Sub LoadCell_WithoutPostProcessorStillLoadsTheSimulation()
         Dim oRobot As RobotSimulation = LoadCell(MakeCell("KUKA", WithPost:=False))
         Assert.Null(oRobot.PostProcessor)
