@@ -59,6 +59,20 @@ Public Class CheckingTests
         Assert.Equal(-90.0 + 4.0 / 11, oResult.Points(1).A2, 5)
     End Sub
 
+    <Fact>
+    Public Sub JointSmoothing_EachAxisStaysUnderTheLimitOfItsType()
+        ' A linear track (T) moves 10 mm at 2 mm a step, A1 turns 5 degrees at 0.5: A1 needs more steps.
+        RobotCellTests.LoadCell(RobotCellTests.MakeCell("KUKA", Function(mtd) mtd.Replace("<machine_part NAME=""table"" />", "<machine_part NAME=""table""><axis><control_info ADDRESS=""T"" MIN=""-5000"" MAX=""5000"" HOME=""0"" PRIORITY=""AUTO"" /><simple_linear I=""1"" J=""0"" K=""0"" /></axis></machine_part>")))
+        Dim oList As New PowerMILLSimuPointList
+        oList.Points.Add(Point("A0 B-90 C90 D0 E30 F0 T0 (1000,0,500,0,0,-1,1,0,0)"))
+        oList.Points.Add(Point("A5 B-90 C90 D0 E30 F0 T10 (1000,0,500,0,0,-1,1,0,0)"))
+        Dim oResult As PowerMILLSimuPointList = JointAngleSmoothing.GetLinearizedPointList(oList, Enumerators.JogType.JOINT, 2.0, 0.5, False, PowerMILLSimuPoint.enumPointType.ToolpathPoint)
+        Assert.Equal(10.0, oResult.LastPoint.E1)
+        For i As Integer = 1 To oResult.Count - 1
+            Assert.InRange(oResult.Points(i).A1 - oResult.Points(i - 1).A1, 0.0, 0.5)
+        Next
+    End Sub
+
     ''' <summary>The sample cell with a rotary table axis (along +Z through AxisXY) on the table
     ''' attach point at X 2000 (its X axis along AttachUVW), and the post-processor's automatic
     ''' transform about it.</summary>
