@@ -49,7 +49,7 @@ Public Class clsXmlDOM
         If File.Exists(oXmlPath) = True Then
             oXml.Load(oXmlPath)
             'Detect Root Node Name
-            oXmlRootNodeName = oXml.LastChild.LocalName
+            oXmlRootNodeName = oXml.DocumentElement.LocalName
         Else
             ' A new document holds only the empty root. Nothing is written to disk until the first
             ' save.
@@ -69,7 +69,7 @@ Public Class clsXmlDOM
         If File.Exists(oXmlPath) = True Then
             oXml.Load(oXmlPath)
             'Detect Root Node Name
-            oXmlRootNodeName = oXml.LastChild.LocalName
+            oXmlRootNodeName = oXml.DocumentElement.LocalName
             Exit Sub
         Else
             oXmlRootNodeName = XmlRootNodeName
