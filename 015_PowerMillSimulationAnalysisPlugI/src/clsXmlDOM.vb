@@ -93,7 +93,7 @@ Public Class clsXmlDOM
     Public Sub Save()
         ' The folder is created first so the first save into a fresh location does not fail for a
         ' missing directory.
-        If Not Directory.Exists(Path.GetDirectoryName(oXmlPath)) Then
+        If Not String.IsNullOrEmpty(Path.GetDirectoryName(oXmlPath)) AndAlso Not Directory.Exists(Path.GetDirectoryName(oXmlPath)) Then
             Directory.CreateDirectory(Path.GetDirectoryName(oXmlPath))
         End If
         If Not File.Exists(oXmlPath) Then
