@@ -201,10 +201,11 @@ Public Class XmlDOM
         Key = Key.Replace(" ", "")
         Dim oParentNode As XmlNode
         Dim oNode As XmlNode
-        ' The key must exist; a missing branch gives Nothing here, and reading ParentNode then
-        ' throws.
-        oParentNode = oXml.DocumentElement.SelectSingleNode("/" & oXmlRootNodeName & "/" & Key).ParentNode
-        oNode = oParentNode.SelectSingleNode(oXml.DocumentElement.SelectSingleNode("/" & oXmlRootNodeName & "/" & Key).Name)
+        ' A missing key leaves the file as it is.
+        Dim oKeyNode As XmlNode = oXml.DocumentElement.SelectSingleNode("/" & oXmlRootNodeName & "/" & Key)
+        If oKeyNode Is Nothing Then Exit Sub
+        oParentNode = oKeyNode.ParentNode
+        oNode = oParentNode.SelectSingleNode(oKeyNode.Name)
         If Not (oNode Is Nothing) Then
             oParentNode.RemoveChild(oNode)
             SaveMe()
