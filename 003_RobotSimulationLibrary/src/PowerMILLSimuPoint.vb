@@ -1129,30 +1129,29 @@ Public Class PowerMILLSimuPoint
         'Normalize IJK, UVW, contact normal vector
         Dim dbNorm As Double = 0
         dbNorm = Math.Sqrt((oI ^ 2) + (oJ ^ 2) + (oK ^ 2))
-        ' An all-zero vector has norm 0, and dividing by it gives NaN components under Double
-        ' arithmetic.
-        If dbNorm <> 1 Then
+        ' An all-zero vector is left as it is.
+        If dbNorm <> 1 AndAlso dbNorm <> 0 Then
             oI = oI / dbNorm
             oJ = oJ / dbNorm
             oK = oK / dbNorm
         End If
 
         dbNorm = Math.Sqrt((oITransform ^ 2) + (oJTransform ^ 2) + (oKTransform ^ 2))
-        If dbNorm <> 1 Then
+        If dbNorm <> 1 AndAlso dbNorm <> 0 Then
             oITransform = oITransform / dbNorm
             oJTransform = oJTransform / dbNorm
             oKTransform = oKTransform / dbNorm
         End If
 
         dbNorm = Math.Sqrt((oU ^ 2) + (oV ^ 2) + (oW ^ 2))
-        If dbNorm <> 1 Then
+        If dbNorm <> 1 AndAlso dbNorm <> 0 Then
             oU = oU / dbNorm
             oV = oV / dbNorm
             oW = oW / dbNorm
         End If
 
         dbNorm = Math.Sqrt((oUTransform ^ 2) + (oVTransform ^ 2) + (oWTransform ^ 2))
-        If dbNorm <> 1 Then
+        If dbNorm <> 1 AndAlso dbNorm <> 0 Then
             oUTransform = oUTransform / dbNorm
             oVTransform = oVTransform / dbNorm
             oWTransform = oWTransform / dbNorm
