@@ -110,6 +110,15 @@ Public Class CheckingTests
     End Sub
 
     <Fact>
+    Public Sub PRIPostTransform_KeepsThePointParametersOnceAndItsGeometryCode()
+        Dim oRobot As RobotSimulation = TableCell("X=""2000"" Y=""0""", "U=""1"" V=""0"" W=""0""")
+        Dim oTurned As PowerMILLSimuPoint = PowerMILLSimuPointTransform.TransformPowerMILLPointUsingPRIPostSettings(oRobot, Point("A0 B-90 C90 D0 E30 F0 T90 (100,0,0,0,0,-1,1,0,0) GEOMETRY=2 NOZZLE=3"), False)
+        Assert.Equal({"NOZZLE=3"}, oTurned.PointParameters.Select(Function(p) p.Name & "=" & p.Value).ToArray)
+        ' The line written back reads as the recorded geometry code (2: arc mid).
+        Assert.Equal(2, Point(oTurned.TextLine(False)).Geometry)
+    End Sub
+
+    <Fact>
     Public Sub Licence_TheStandInRefusesEveryRobotLanguage()
         Dim oResult As Dictionary(Of String, Integer) = New PRILicensingCheckResult().GetLicenseCheckResult()
         Assert.Equal([Enum].GetValues(GetType(RobotSimulation.emunRobotManufacturer)).Length, oResult.Count)
