@@ -146,6 +146,17 @@ Public Class SimulationAnalysisJobTests
     End Sub
 
     <Fact>
+    Public Sub MachineWhoseBasePartHasNoAxisOpensWithItsAxes()
+        HostRun.Run(20, Sub(r)
+                            Dim mtd As String = Path.Combine(r.Folder, "robot.mtd")
+                            File.WriteAllText(mtd, File.ReadAllText(mtd).Replace("""SIMPOST"">", """SIMPOST""><machine_part>").Replace("</machine>", "</machine_part></machine>"))
+                            Dim f As Form = r.OpenGraph()
+                            Assert.True(r.Find(Of CheckBox)("ChkA6", f).Checked)
+                            Assert.False(r.Find(Of CheckBox)("ChkA7", f).Visible)
+                        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PointsWithoutTimeShowOnlyThePointBase()
         HostRun.Run(20, Sub(r)
                             File.WriteAllLines(Path.Combine(r.Folder, "notime.pmsim"), Enumerable.Range(0, 20).Select(Function(k) HostRun.PointLine(k).Replace("TIME=", "T=")))
