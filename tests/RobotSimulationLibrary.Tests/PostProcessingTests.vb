@@ -3,8 +3,8 @@ Imports RobotSimulationLibrary
 ''' <summary>Loading a simulation and writing the robot program through the post-processor.</summary>
 Public Class PostProcessingTests
 
-    Friend Shared Function WriteProgram(ByVal oRobot As RobotSimulation, ByVal RobSimPath As String, Optional ByVal Services As PowerMILL.PluginServices = Nothing) As String
-        Dim sOut As String = Path.Combine(Path.GetTempPath(), "robotlib-" & Guid.NewGuid.ToString("N"))
+    Friend Shared Function WriteProgram(ByVal oRobot As RobotSimulation, ByVal RobSimPath As String, Optional ByVal Services As PowerMILL.PluginServices = Nothing, Optional ByVal OutputFolder As String = Nothing) As String
+        Dim sOut As String = If(OutputFolder, Path.Combine(Path.GetTempPath(), "robotlib-" & Guid.NewGuid.ToString("N")))
         Dim oToolpath As New NcProgram.NcObjects.NCToolpath("Pocket", RobSimPath, New MathObjects.WorkplaneMatrix, New NcProgram.NcObjects.NCTool("EndMill", 3, 0, 0, 150, 0, 0, 0, 0, 10, 150), NcProgram.NcObjects.NCToolpath.enumFileType.Toolpath) With {
             .FixtureOffset = New NcProgram.NcObjects.NCFixtureOffset("Base", 1, 0, 0, 0, 0, 0, 0, 0)}
         Dim oSettings As New PRIPostProcessor.Settings("Part1") With {.Directory = sOut, .NcObjectList = New List(Of Object) From {oToolpath},
@@ -127,6 +127,16 @@ Public Class PostProcessingTests
             RemoveHandler Events.PostProcessingStarted, oCount
             Assert.Equal(1, iStarted)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub WriteProgram_FolderThatCannotBeMadeIsReported()
+        ' The toolpath programs go to the output's folder Programs, where a file of that name stands.
+        Dim sCell As String = RobotCellTests.MakeCell("KUKA", EditPost:=Function(post) post.Replace("PrintInMain=""True""", "PrintInMain=""True"" CreateInSubFolder=""True"" Folder=""Programs"""))
+        File.WriteAllText(Path.Combine(sCell, "Programs"), "")
+        Dim oRobot As RobotSimulation = RobotCellTests.LoadCell(sCell)
+        Dim oWrite As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() WriteProgram(oRobot, Path.Combine(sCell, "toolpath.robsim"), OutputFolder:=sCell))
+        Assert.Contains("The directory cannot be created", Assert.Throws(Of AggregateException)(Function() oWrite.Wait(10000)).InnerException.Message)
     End Sub
 
     <Fact>
