@@ -71,6 +71,16 @@ Public Class RobotCellTests
     End Sub
 
     <Fact>
+    Public Sub XmlDom_ReadsBackSpecialCharactersOfAFileWithACommentAfterItsRoot()
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), "robotlib-" & Guid.NewGuid.ToString("N") & ".xml")
+        Dim oXml As New XmlDOM(sFile, "Config")
+        oXml.Write("Toolpath/Name", "Roughing & <Finishing>")
+        oXml.Xml.AppendChild(oXml.Xml.CreateComment("saved"))
+        oXml.Save()
+        Assert.Equal("Roughing & <Finishing>", New XmlDOM(sFile).Read("Toolpath/Name"))
+    End Sub
+
+    <Fact>
     Public Sub XmlDom_WritesAndReadsBack()
         Dim sFile As String = Path.Combine(Path.GetTempPath(), "robotlib-" & Guid.NewGuid.ToString("N") & ".xml")
         Dim oXml As New XmlDOM(sFile, "Config")
