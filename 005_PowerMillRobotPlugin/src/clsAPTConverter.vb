@@ -271,7 +271,7 @@ Friend Class APTCommand
             ' numeric, the feed stays 0.
             For Each tData As String In tLineData
                 If IsNumeric(tData) Then
-                    Feedrate = Convert.ToDouble(tData)
+                    Feedrate = Convert.ToDouble(tData, PublicFunctions._InvariantCulture)
                     Return
                 End If
             Next
@@ -285,7 +285,7 @@ Friend Class APTCommand
         If tLineData.Length > 0 Then
             For Each tData As String In tLineData
                 If IsNumeric(tData) Then
-                    SpindleSpeed = Convert.ToDouble(tData)
+                    SpindleSpeed = Convert.ToDouble(tData, PublicFunctions._InvariantCulture)
                     Return
                 End If
             Next
@@ -456,7 +456,7 @@ Friend Class APTConverter
                 Case APTCommand.CommandCode._GOTO
                     Dim tTempfeedrate As String = ""
                     If tFeedrate > 0 Then
-                        tTempfeedrate = "F" & ParstUnits(tFeedrate)
+                        tTempfeedrate = "F" & ParstUnits(tFeedrate).ToString(PublicFunctions._InvariantCulture)
                     End If
                     Dim tx As Double, ty As Double, tz As Double
                     ' Lengths and feed are converted to project units. The I, J, K unit vector
@@ -465,7 +465,7 @@ Friend Class APTConverter
                     ty = ParstUnits(tCommandData.Y)
                     tz = ParstUnits(tCommandData.Z)
 
-                    tstringtoWrite = "G" & tMove.ToString & " X" & tx & " Y" & ty & " Z" & tz & " I" & Format(tCommandData.I, "0.000000000") & " J" & Format(tCommandData.J, "0.000000000") & " K" & Format(tCommandData.K, "0.000000000") & " " & tTempfeedrate
+                    tstringtoWrite = "G" & tMove.ToString & " X" & tx.ToString(PublicFunctions._InvariantCulture) & " Y" & ty.ToString(PublicFunctions._InvariantCulture) & " Z" & tz.ToString(PublicFunctions._InvariantCulture) & " I" & tCommandData.I.ToString("0.000000000", PublicFunctions._InvariantCulture) & " J" & tCommandData.J.ToString("0.000000000", PublicFunctions._InvariantCulture) & " K" & tCommandData.K.ToString("0.000000000", PublicFunctions._InvariantCulture) & " " & tTempfeedrate
                     ' RAPID sets G0 for the next GOTO only, and the move after that returns to
                     ' G1.
                     tMove = 1
@@ -476,7 +476,7 @@ Friend Class APTConverter
                 Case APTCommand.CommandCode._RAPID
                     tMove = 0
                 Case APTCommand.CommandCode._SPINDL
-                    tstringtoWrite = "S" & tCommandData.SpindleSpeed & " M3"
+                    tstringtoWrite = "S" & tCommandData.SpindleSpeed.ToString(PublicFunctions._InvariantCulture) & " M3"
                 Case Else
                     ' Unrecognised lines are kept in the output as comments.
                     tstringtoWrite = "(" & tCommandData.APTString & ")"
