@@ -63,68 +63,68 @@ Partial Class PowerMILLFun
                 If PowerMILLProject.Units = enumUnit.Imperial Then
                     DistanceOrAngle = MmToInch(DistanceOrAngle)
                 End If
-                GlobalVariables.Pmill.Execute("SIMULATE JOG RIGHT " & DistanceOrAngle)
+                GlobalVariables.Pmill.Execute("SIMULATE JOG RIGHT " & DistanceOrAngle.ToString(GlobalVariables._InvariantCulture))
 
             Case Enumerators.JogDirection.JogLeft
 
                 If PowerMILLProject.Units = enumUnit.Imperial Then
                     DistanceOrAngle = MmToInch(DistanceOrAngle)
                 End If
-                GlobalVariables.Pmill.Execute("SIMULATE JOG LEFT " & DistanceOrAngle)
+                GlobalVariables.Pmill.Execute("SIMULATE JOG LEFT " & DistanceOrAngle.ToString(GlobalVariables._InvariantCulture))
 
             Case Enumerators.JogDirection.JogUp
 
                 If PowerMILLProject.Units = enumUnit.Imperial Then
                     DistanceOrAngle = MmToInch(DistanceOrAngle)
                 End If
-                GlobalVariables.Pmill.Execute("SIMULATE JOG UP " & DistanceOrAngle)
+                GlobalVariables.Pmill.Execute("SIMULATE JOG UP " & DistanceOrAngle.ToString(GlobalVariables._InvariantCulture))
 
             Case Enumerators.JogDirection.JogDown
 
                 If PowerMILLProject.Units = enumUnit.Imperial Then
                     DistanceOrAngle = MmToInch(DistanceOrAngle)
                 End If
-                GlobalVariables.Pmill.Execute("SIMULATE JOG DOWN " & DistanceOrAngle)
+                GlobalVariables.Pmill.Execute("SIMULATE JOG DOWN " & DistanceOrAngle.ToString(GlobalVariables._InvariantCulture))
 
             Case Enumerators.JogDirection.JogOut
 
                 If PowerMILLProject.Units = enumUnit.Imperial Then
                     DistanceOrAngle = MmToInch(DistanceOrAngle)
                 End If
-                GlobalVariables.Pmill.Execute("SIMULATE JOG OUT " & DistanceOrAngle)
+                GlobalVariables.Pmill.Execute("SIMULATE JOG OUT " & DistanceOrAngle.ToString(GlobalVariables._InvariantCulture))
 
             Case Enumerators.JogDirection.JogIn
 
                 If PowerMILLProject.Units = enumUnit.Imperial Then
                     DistanceOrAngle = MmToInch(DistanceOrAngle)
                 End If
-                GlobalVariables.Pmill.Execute("SIMULATE JOG IN " & DistanceOrAngle)
+                GlobalVariables.Pmill.Execute("SIMULATE JOG IN " & DistanceOrAngle.ToString(GlobalVariables._InvariantCulture))
 
             Case Enumerators.JogDirection.JogRollPos
 
-                GlobalVariables.Pmill.Execute("SIMULATE JOG ROLL " & DistanceOrAngle)
+                GlobalVariables.Pmill.Execute("SIMULATE JOG ROLL " & DistanceOrAngle.ToString(GlobalVariables._InvariantCulture))
 
             Case Enumerators.JogDirection.JogRollNeg
 
                 ' JogRollNeg sends a roll of the negated angle. JogPitchNeg and JogYawNeg do the
                 ' same for pitch and yaw.
-                GlobalVariables.Pmill.Execute("SIMULATE JOG ROLL " & -DistanceOrAngle)
+                GlobalVariables.Pmill.Execute("SIMULATE JOG ROLL " & (-DistanceOrAngle).ToString(GlobalVariables._InvariantCulture))
 
             Case Enumerators.JogDirection.JogPitchPos
 
-                GlobalVariables.Pmill.Execute("SIMULATE JOG PITCH " & DistanceOrAngle)
+                GlobalVariables.Pmill.Execute("SIMULATE JOG PITCH " & DistanceOrAngle.ToString(GlobalVariables._InvariantCulture))
 
             Case Enumerators.JogDirection.JogPitchNeg
 
-                GlobalVariables.Pmill.Execute("SIMULATE JOG PITCH " & -DistanceOrAngle)
+                GlobalVariables.Pmill.Execute("SIMULATE JOG PITCH " & (-DistanceOrAngle).ToString(GlobalVariables._InvariantCulture))
 
             Case Enumerators.JogDirection.JogYawPos
 
-                GlobalVariables.Pmill.Execute("SIMULATE JOG YAW " & DistanceOrAngle)
+                GlobalVariables.Pmill.Execute("SIMULATE JOG YAW " & DistanceOrAngle.ToString(GlobalVariables._InvariantCulture))
 
             Case Enumerators.JogDirection.JogYawNeg
 
-                GlobalVariables.Pmill.Execute("SIMULATE JOG YAW " & -DistanceOrAngle)
+                GlobalVariables.Pmill.Execute("SIMULATE JOG YAW " & (-DistanceOrAngle).ToString(GlobalVariables._InvariantCulture))
 
         End Select
 
@@ -138,15 +138,15 @@ Partial Class PowerMILLFun
 
         Dim NeedToReset As Boolean = False
         If Plunge > 0 Then
-            GlobalVariables.Pmill.Execute("EDIT PRATE '" & Plunge.ToString & "'")
+            GlobalVariables.Pmill.Execute("EDIT PRATE '" & Plunge.ToString(GlobalVariables._InvariantCulture) & "'")
             NeedToReset = True
         End If
         If Cut > 0 Then
-            GlobalVariables.Pmill.Execute("EDIT FRATE '" & Cut.ToString & "'")
+            GlobalVariables.Pmill.Execute("EDIT FRATE '" & Cut.ToString(GlobalVariables._InvariantCulture) & "'")
             NeedToReset = True
         End If
         If Skim > 0 Then
-            GlobalVariables.Pmill.Execute("EDIT RSPEED '" & Skim.ToString & "'")
+            GlobalVariables.Pmill.Execute("EDIT RSPEED '" & Skim.ToString(GlobalVariables._InvariantCulture) & "'")
             NeedToReset = True
         End If
 
@@ -161,7 +161,7 @@ Partial Class PowerMILLFun
         ' A speed of zero or below does nothing. A valid speed is followed by a toolpath feedrate
         ' reset.
         If SpindleSpeed > 0 Then
-            GlobalVariables.Pmill.Execute("EDIT RPM '" & SpindleSpeed.ToString & "'")
+            GlobalVariables.Pmill.Execute("EDIT RPM '" & SpindleSpeed.ToString(GlobalVariables._InvariantCulture) & "'")
             GlobalVariables.Pmill.Execute("RESET TOOLPATH FEEDRATE")
         End If
 
