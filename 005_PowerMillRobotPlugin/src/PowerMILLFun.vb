@@ -212,16 +212,16 @@ Partial Friend Class PowerMILLFun
 
                 ' Change orientation vector
                 GlobalVariables.Pmill.EditParameter("OrientationVector.FixedDirectionI",
-                Math.Round(I, 8).ToString("0.########"))
+                Math.Round(I, 8).ToString("0.########").Replace(",", "."))
 
                 ' Values are rounded to 8 decimals and written with the "0.########" pattern,
                 ' so there is no exponent form and trailing zeros are dropped. For example,
                 ' 0.70710678118 becomes "0.70710678" and 1E-09 becomes "0".
                 GlobalVariables.Pmill.EditParameter("OrientationVector.FixedDirectionj",
-                Math.Round(J, 8).ToString("0.########"))
+                Math.Round(J, 8).ToString("0.########").Replace(",", "."))
 
                 GlobalVariables.Pmill.EditParameter("OrientationVector.FixedDirectionk",
-                Math.Round(K, 8).ToString("0.########"))
+                Math.Round(K, 8).ToString("0.########").Replace(",", "."))
 
             Catch ex As Exception
                 ' Any failure while reading the position or writing a parameter is shown as a
