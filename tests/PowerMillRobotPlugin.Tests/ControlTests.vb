@@ -45,6 +45,30 @@ Public Class ControlTests
     End Sub
 
     <Fact>
+    Public Sub AptFilesAreConvertedAsWritten_AnArc_NoUnitsAfterAnInchFile_ACommaLocale()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim inch As String = Path.Combine(r.Folder, "inch.apt")
+                        File.WriteAllLines(inch, {"UNITS/INCH", "GOTO/1,0,2,0,0,1"})
+                        Dim converted As String = ""
+                        APTConverter.ConvertAPTFiletoStandardInputFile(inch, converted)
+                        Assert.Equal("G1 X25.4 Y0 Z50.8 I0.000000000 J0.000000000 K1.000000000", File.ReadAllLines(converted).Last())
+                        ' A file without UNITS is in millimetres; an arc is kept as a warning.
+                        Dim plain As String = Path.Combine(r.Folder, "plain.apt")
+                        File.WriteAllLines(plain, {"GOTO/100.5,0,50,0,0,1", "CIRC/100,0,50,0,0,1,10", "END"})
+                        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                        Try
+                            APTConverter.ConvertAPTFiletoStandardInputFile(plain, converted)
+                        Finally
+                            Threading.Thread.CurrentThread.CurrentCulture = culture
+                        End Try
+                        Assert.Equal({"G1 X100.5 Y0 Z50 I0.000000000 J0.000000000 K1.000000000", "(==> WARNING: 'CIRC' NOT SUPPORTED: 'CIRC/100,0,50,0,0,1,10')", "M9 M30"},
+                                     File.ReadAllLines(converted))
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OrientationVectorTypedInMachineSpaceConstrainsTheTool()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
