@@ -99,6 +99,22 @@ Public Class RobotTests
     End Sub
 
     <Fact>
+    Public Sub CollisionAtTheLastPointOfAReplayedSimulationIsASafetyIssue()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        Dim sim As String = Path.Combine(r.Folder, "tp1.RobSim")
+                        File.WriteAllLines(sim, {"A0 B0 C0 D0 E30 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0 COLLISION_STATE=NONE",
+                                                 "A5 B10 C-10 D0 E35 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0.5 COLLISION_STATE=NONE",
+                                                 "A10 B20 C-20 D0 E40 F0 (900,100,1100,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=1 COLLISION_STATE=COLLISION"})
+                        r.Services.Execute("ACTIVATE TOOLPATH ""tp1""")
+                        r.Pump()
+                        GlobalVariables.oReplayToolBarTP.RefreshToolPathSimulation(False, sim)
+                        r.Pump()
+                        Assert.True(GlobalVariables.oReplayToolBarTP.IsSafetyIssueFound)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
     Public Sub ProgramOfASimulationIsWrittenThroughThePostProcessor()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
