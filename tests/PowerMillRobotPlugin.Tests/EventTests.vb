@@ -35,6 +35,18 @@ Public Class EventTests
     End Sub
 
     <Fact>
+    Public Sub LastMachineToolDeleted_TheHostActivatesNoMachineTool_TheRobotIsUnloaded()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        ' With its last machine tool deleted, the host activates one with a blank name.
+                        r.Services.RaiseHostEvent("EntityActivated", "EntityType", "Machinetool", "Name", "")
+                        r.Pump()
+                        Assert.Null(GlobalVariables.Robot)
+                        Assert.False(GlobalVariables.oRemote.Enabled)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
     Public Sub SavedAsProjectCarriesTheRobotData_ClosingUnloadsTheRobot_OpeningReadsThemBack()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
