@@ -598,6 +598,7 @@ Partial Friend Class frmCellConfigurator
                     End If
                 End If
             Next
+            If Contatore >= oHitTest.Item.SubItems.Count Then Exit Sub
             selCol = Contatore
             selItem = oHitTest.Item
 
