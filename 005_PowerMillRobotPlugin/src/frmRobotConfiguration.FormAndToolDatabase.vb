@@ -330,7 +330,7 @@ Partial Friend Class frmRobotConfiguration
             ' old one instead of adding to it.
             Me.ListToolChangeSequence.Items.Clear()
             Dim strProjectsFullPath As String = frmdlg.FileName
-            Dim objFileReader As New System.IO.StreamReader(strProjectsFullPath)
+            Using objFileReader As New System.IO.StreamReader(strProjectsFullPath)
             Dim strReadLine As String = ""
             Do While objFileReader.Peek() <> -1
                 strReadLine = objFileReader.ReadLine
@@ -344,6 +344,7 @@ Partial Friend Class frmRobotConfiguration
                 End If
             Loop
             objFileReader.Close()
+            End Using
         End If
 
     End Sub
