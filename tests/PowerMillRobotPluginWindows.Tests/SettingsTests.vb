@@ -54,7 +54,7 @@ Public Class SettingsTests
                         Assert.Equal(12.0, PowerMillRobot.SimulationSafety.StopSimulationOnSingularityAngle)
                         ' Set as default: kept in the user's settings for the next robot.
                         Assert.True(GlobalVariables.oAppConfig.SimulationSafety_StopOnSingularity)
-                        Assert.Equal(-12.0, GlobalVariables.oAppConfig.SimulationSafety_StopOnSingularityAngle)
+                        Assert.Equal(12.0, GlobalVariables.oAppConfig.SimulationSafety_StopOnSingularityAngle)
                     End Sub, WithRobot:=True, ProjectLines:=
                         "parameter SimulationState.Issues.Collisions.Clearance = 1" & vbLf &
                         "parameter SimulationState.Issues.Collisions.CheckToolAndHolder = 1" & vbLf &
