@@ -44,4 +44,23 @@ Public Class TableCalibrationTests
                     End Sub, WithRobot:=True)
     End Sub
 
+    <Fact>
+    Public Sub TableCentreFromThreePointsWithTheFirstAndThirdAlongWorldX()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.Click(GlobalVariables.oRobotCell.ButRotaryTableCalibration)
+                        Dim f As frmTableCalibration = GlobalVariables.oRotaryTableCalibration
+                        r.Click(f.ButAdd)
+                        ' The same circle and direction, its first and third points 200 mm apart along the world's X.
+                        Dim values As String() = {"600", "200", "50", "500", "300", "50", "400", "200", "50", "600", "300", "75"}
+                        Dim boxes As TextBoxEx() = {f.TxtPt1X, f.TxtPt1Y, f.TxtPt1Z, f.TxtPt2X, f.TxtPt2Y, f.TxtPt2Z, f.TxtPt3X, f.TxtPt3Y, f.TxtPt3Z, f.TxtPt4X, f.TxtPt4Y, f.TxtPt4Z}
+                        For i As Integer = 0 To 11
+                            r.Type(boxes(i), values(i))
+                        Next
+                        Dim result As String = String.Join(" ", {f.TxtTableX, f.TxtTableY, f.TxtTableZ, f.TxtTableXi, f.TxtTableXj, f.TxtTableXk, f.TxtTableYi, f.TxtTableYj, f.TxtTableYk, f.TxtTableZi, f.TxtTableZj, f.TxtTableZk}.Select(Function(t) t.Text))
+                        Assert.Equal("500 200 50 0.707 0.707 0 -0.707 0.707 0 0 0 1", result)
+                        Assert.Empty(r.Errors)
+                    End Sub, WithRobot:=True)
+    End Sub
+
 End Class
