@@ -37,4 +37,20 @@ Public Class DatabaseTests
                     End Sub, WithRobot:=True)
     End Sub
 
+    <Fact>
+    Public Sub FixtureOffsetCellClearedKeepsItsValue_TheTableIsSaved()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.Click(GlobalVariables.oPRIPost.ButDisplayFixtureOffsetDatabase)
+                        Dim f As frmFixtureOffsetDatabase = GlobalVariables.oFixtureOffsetDatabase
+                        DoubleClickCell(r, f.ListFixtureOffset, 1, 3)
+                        f.TxtOverlay.Text = ""
+                        r.Raise(f.TxtOverlay, "KeyDown", New KeyEventArgs(Keys.Enter))
+                        Assert.Equal("0", f.ListFixtureOffset.Items(1).SubItems(3).Text)
+                        r.Click(f.ButSave)
+                        Assert.False(f.Visible)
+                        Assert.Empty(r.Errors)
+                    End Sub, WithRobot:=True)
+    End Sub
+
 End Class
