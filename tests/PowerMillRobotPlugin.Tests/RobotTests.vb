@@ -259,6 +259,25 @@ Public Class RobotTests
     End Sub
 
     <Fact>
+    Public Sub FixtureOffsetWorkplaneChosenLastStaysChosenWhenAUserWorkplaneNameIsCleared()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.Click(GlobalVariables.oRobotCell.ButRobotConfiguration)
+                        Dim config As frmRobotConfiguration = GlobalVariables.oRobotConfiguration
+                        ' Three user workplanes named, the third chosen, then the third's name cleared.
+                        Dim boxes As TextBox() = {config.TxtWorkplaneNameUser1, config.TxtWorkplaneNameUser2, config.TxtWorkplaneNameUser3}
+                        For i As Integer = 0 To 2
+                            boxes(i).Text = "User" & (i + 1)
+                            r.Raise(boxes(i), "LostFocus", EventArgs.Empty)
+                        Next
+                        config.CboFixtureOffsetCoordinateSystem.SelectedIndex = 4
+                        config.TxtWorkplaneNameUser3.Text = ""
+                        r.Raise(config.TxtWorkplaneNameUser3, "LostFocus", EventArgs.Empty)
+                        Assert.Equal("User2", config.CboFixtureOffsetCoordinateSystem.Text)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
     Public Sub MachineToolThatIsNoRobotIsRefused_UntilLoadAnyMachineToolIsOn()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
