@@ -66,6 +66,17 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
+    Public Sub RobotThatFailsToLoad_CollisionCheckingIsBackOn()
+        HostRun.Run(Sub(r)
+                        Dim mtdNode As TreeNode = AddAndLoadRobot(r, "R3")
+                        IO.File.Delete(Path.Combine(r.Folder, "MyRobots", "R3", "R3.mtd"))
+                        r.Raise(GlobalVariables.oLibrary.TreeRobot, "NodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(mtdNode, MouseButtons.Left, 2, 0, 0))
+                        ' Checking was on in the host: turned off for the load, it is turned on again after the failure.
+                        Assert.EndsWith("CheckCollisions' 1", r.Services.CommandLog.Last(Function(l) l.Contains("CheckCollisions")))
+                    End Sub, ProjectLines:="information CollisionDetectionOn = 1" & vbLf & HostRun.RobotPositionLines())
+    End Sub
+
+    <Fact>
     Public Sub RobotLoadedForTheFirstTime_ItsConfigurationWindowShowsTheSolver_TheChosenOneGoesToTheHost()
         HostRun.Run(Sub(r)
                         AddAndLoadRobot(r, "R2")
