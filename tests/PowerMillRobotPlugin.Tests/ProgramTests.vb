@@ -145,6 +145,20 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub SaveOfTheChangedProgramCancelled_NewKeepsTheProgram()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        SaveToolpathSimulation(r)
+                        Dim post As usrPRIPost = GlobalVariables.oPRIPost
+                        AddFromMenu(r, post.MenuActiveToolpathSimulation)
+                        ' New: "Do you want to save the changes?" Yes, then the save window closed without saving.
+                        r.DialogAnswer = Sub(f) f.DialogResult = DialogResult.Yes
+                        r.Click(post.ButNcProgramNew)
+                        Assert.Equal(1, post.FlowLayoutPanelNC.Controls.Count)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
     Public Sub ProgramIsWrittenInTheChosenOutputWorkplane()
         ' The workplane wp1, 100 mm along X.
         Dim workplane As String = "workplane wp1" & vbLf
@@ -167,6 +181,24 @@ Public Class ProgramTests
                         Assert.StartsWith("N010 PTP {X 975.00,Y 0.00,Z 1250.00", toolpath(1))
                         Assert.StartsWith("N030 LIN {X 800.00,Y 100.00,Z 1100.00", toolpath(3))
                     End Sub, WithRobot:=True, ProjectLines:=workplane)
+    End Sub
+
+    <Fact>
+    Public Sub WritingWithMultipleFixtureOffsetsIsRefused_ThePaneStaysUsable()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        SaveToolpathSimulation(r)
+                        Dim post As usrPRIPost = GlobalVariables.oPRIPost
+                        AddFromMenu(r, post.MenuActiveToolpathSimulation)
+                        GlobalVariables.oPRIProject.FixtureOffsets.Type = Enums.FixtureOffsetType.MultipleFixtureOffset
+                        r.Raise(post.TxtName, "GotFocus", EventArgs.Empty)
+                        post.TxtName.Text = "Part1"
+                        r.Click(post.ButNCProgramWrite)
+                        ' The user is told; graphics are unlocked and the button can be used again.
+                        Assert.Contains(r.Messages, Function(m) m.Contains("MultipleFixtureOffset not implemented"))
+                        Assert.Equal("Graphics unlock", r.Services.CommandLog.Last(Function(l) l.StartsWith("Graphics")))
+                        Assert.True(post.ButNCProgramWrite.Enabled)
+                    End Sub, WithRobot:=True)
     End Sub
 
 End Class
