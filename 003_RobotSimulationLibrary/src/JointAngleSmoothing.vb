@@ -92,10 +92,10 @@ Public Class JointAngleSmoothing
 
                 ' The second pass limits the angle between consecutive I,J,K vectors with
                 ' MaxAngularValue, working on the list already split by position.
-                Dim dAngularShiafpt As Double =
+                Dim dAngularDistance As Double =
                         MathTools.GetAngleBetweenTwoVectors(oPoint1.I, oPoint1.J, oPoint1.K, oPoint2.I, oPoint2.J, oPoint2.K)
                 Dim oResultPointList As PowerMILLSimuPointList =
-                        GetLinearizedPowerMILLPointList(oPoint1, oPoint2, CInt(dAngularShiafpt / MaxAngularValue) + 1, oPointType)
+                        GetLinearizedPowerMILLPointList(oPoint1, oPoint2, CInt(dAngularDistance / MaxAngularValue) + 1, oPointType)
                 For Each oPoint As PowerMILLSimuPoint In oResultPointList.Points
                     TempPointListWithoutDuplicateConsecutivePoints.Points.Add(oPoint)
                 Next
@@ -111,10 +111,10 @@ Public Class JointAngleSmoothing
 
                 ' The third pass does the same for the U,V,W vectors on the output of the I,J,K
                 ' pass.
-                Dim dAngularShiafpt As Double =
+                Dim dAngularDistance As Double =
                         MathTools.GetAngleBetweenTwoVectors(oPoint1.U, oPoint1.V, oPoint1.W, oPoint2.U, oPoint2.V, oPoint2.W)
                 Dim oResultPointList As PowerMILLSimuPointList =
-                        GetLinearizedPowerMILLPointList(oPoint1, oPoint2, CInt(dAngularShiafpt / MaxAngularValue) + 1, oPointType)
+                        GetLinearizedPowerMILLPointList(oPoint1, oPoint2, CInt(dAngularDistance / MaxAngularValue) + 1, oPointType)
                 For Each oPoint As PowerMILLSimuPoint In oResultPointList.Points
                     Temp2PointListWithoutDuplicateConsecutivePoints.Points.Add(oPoint)
                 Next
