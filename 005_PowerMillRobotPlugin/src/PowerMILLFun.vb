@@ -28,11 +28,10 @@ Partial Friend Class PowerMILLFun
         Dim dMysticRed As Double = 0.00
         Dim dMysticGreen As Double = 0.00
         Dim dMysticBlue As Double = 0.00
-        Dim ttColor As enumPowerMILLColour = Colour
 
         ' Any value not listed below keeps the zero start values, so it maps to black rather
         ' than raising an error.
-        Select Case ttColor
+        Select Case Colour
             Case enumPowerMILLColour.Black
                 dMysticRed = 0.0
                 dMysticGreen = 0.0
@@ -128,11 +127,9 @@ Partial Friend Class PowerMILLFun
     ''' Execute Undo Command.
     ''' </summary>
     Public Shared Sub Undo()
-        Dim ttCmd As String
 
         ' Execute
-        ttCmd = "UNDO"
-        GlobalVariables.Pmill.Execute(ttCmd)
+        GlobalVariables.Pmill.Execute("UNDO")
     End Sub
 
     ''' <summary>
@@ -141,8 +138,7 @@ Partial Friend Class PowerMILLFun
     Public Shared Sub SaveProject()
 
         ' Execute
-        Dim ttCmd As String = "PROJECT SAVE"
-        GlobalVariables.Pmill.Execute(ttCmd)
+        GlobalVariables.Pmill.Execute("PROJECT SAVE")
     End Sub
 
     ''' <summary>
