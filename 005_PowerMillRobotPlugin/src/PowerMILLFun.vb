@@ -12,10 +12,10 @@ Partial Friend Class PowerMILLFun
     Public Shared Sub RotateTransformView(View As enumPowerMILLView)
 
         ' Get the correct command attribute
-        Dim ttCmd As String = View.ToString.Replace("_", " ")
+        Dim sCommand As String = View.ToString.Replace("_", " ")
 
         ' Execute the command in order to activate the selected PowerMILL View
-        GlobalVariables.Pmill.Execute(ttCmd)
+        GlobalVariables.Pmill.Execute(sCommand)
 
     End Sub
 
@@ -25,101 +25,101 @@ Partial Friend Class PowerMILLFun
     Public Shared Function GetPowerMILLColor(Colour As enumPowerMILLColour) As Color
 
         ' Initialise
-        Dim dMysticRed As Double = 0.00
-        Dim dMysticGreen As Double = 0.00
-        Dim dMysticBlue As Double = 0.00
+        Dim dRed As Double = 0.00
+        Dim dGreen As Double = 0.00
+        Dim dBlue As Double = 0.00
 
         ' Any value not listed below keeps the zero start values, so it maps to black rather
         ' than raising an error.
         Select Case Colour
             Case enumPowerMILLColour.Black
-                dMysticRed = 0.0
-                dMysticGreen = 0.0
-                dMysticBlue = 0.0
+                dRed = 0.0
+                dGreen = 0.0
+                dBlue = 0.0
 
             Case enumPowerMILLColour.White
-                dMysticRed = 1.0
-                dMysticGreen = 1.0
-                dMysticBlue = 1.0
+                dRed = 1.0
+                dGreen = 1.0
+                dBlue = 1.0
 
             Case enumPowerMILLColour.Red
-                dMysticRed = 1.0
-                dMysticGreen = 0.0
-                dMysticBlue = 0.0
+                dRed = 1.0
+                dGreen = 0.0
+                dBlue = 0.0
 
             Case enumPowerMILLColour.Green
-                dMysticRed = 0.0
-                dMysticGreen = 1.0
-                dMysticBlue = 0.0
+                dRed = 0.0
+                dGreen = 1.0
+                dBlue = 0.0
 
             Case enumPowerMILLColour.Blue
-                dMysticRed = 0.0
-                dMysticGreen = 0.0
-                dMysticBlue = 1.0
+                dRed = 0.0
+                dGreen = 0.0
+                dBlue = 1.0
 
             Case enumPowerMILLColour.Cyan
-                dMysticRed = 0.0
-                dMysticGreen = 1.0
-                dMysticBlue = 1.0
+                dRed = 0.0
+                dGreen = 1.0
+                dBlue = 1.0
 
             Case enumPowerMILLColour.Magenta
-                dMysticRed = 1.0
-                dMysticGreen = 0.0
-                dMysticBlue = 1.0
+                dRed = 1.0
+                dGreen = 0.0
+                dBlue = 1.0
 
             Case enumPowerMILLColour.Yellow
-                dMysticRed = 1.0
-                dMysticGreen = 1.0
-                dMysticBlue = 0.0
+                dRed = 1.0
+                dGreen = 1.0
+                dBlue = 0.0
 
             Case enumPowerMILLColour.RedYellow
-                dMysticRed = 1.0
-                dMysticGreen = 0.5
-                dMysticBlue = 0.0
+                dRed = 1.0
+                dGreen = 0.5
+                dBlue = 0.0
 
             Case enumPowerMILLColour.GreenYellow
-                dMysticRed = 0.6
-                dMysticGreen = 0.83
-                dMysticBlue = 0.0
+                dRed = 0.6
+                dGreen = 0.83
+                dBlue = 0.0
 
             Case enumPowerMILLColour.GreenCyan
-                dMysticRed = 0.0
-                dMysticGreen = 1.0
-                dMysticBlue = 0.6
+                dRed = 0.0
+                dGreen = 1.0
+                dBlue = 0.6
 
             Case enumPowerMILLColour.BlueCyan
-                dMysticRed = 0.0
-                dMysticGreen = 0.5
-                dMysticBlue = 1.0
+                dRed = 0.0
+                dGreen = 0.5
+                dBlue = 1.0
 
             Case enumPowerMILLColour.BlueMagenta
-                dMysticRed = 0.55
-                dMysticGreen = 0.0
-                dMysticBlue = 0.83
+                dRed = 0.55
+                dGreen = 0.0
+                dBlue = 0.83
 
             Case enumPowerMILLColour.RedMagenta
-                dMysticRed = 1.0
-                dMysticGreen = 0.0
-                dMysticBlue = 0.55
+                dRed = 1.0
+                dGreen = 0.0
+                dBlue = 0.55
 
             Case enumPowerMILLColour.DarkGrey
-                dMysticRed = 0.33
-                dMysticGreen = 0.33
-                dMysticBlue = 0.33
+                dRed = 0.33
+                dGreen = 0.33
+                dBlue = 0.33
 
             Case enumPowerMILLColour.LightGrey
-                dMysticRed = 0.67
-                dMysticGreen = 0.67
-                dMysticBlue = 0.67
+                dRed = 0.67
+                dGreen = 0.67
+                dBlue = 0.67
         End Select
 
         ' Each channel is scaled from 0..1 to 0..255 and rounded by CInt, which rounds halves
         ' to even. For example, 0.5 gives 127.5 and becomes 128, 0.83 gives 211.65 and becomes
         ' 212, and 0.33 gives 84.15 and becomes 84. The three-argument overload always yields
         ' a fully opaque colour.
-        Return Color.FromArgb(CInt(dMysticRed * 255),
-                              CInt(dMysticGreen * 255),
-                              CInt(dMysticBlue * 255))
+        Return Color.FromArgb(CInt(dRed * 255),
+                              CInt(dGreen * 255),
+                              CInt(dBlue * 255))
 
     End Function
 
