@@ -137,7 +137,7 @@ namespace MachineDna
         }
 
         /// <summary>
-        /// Expects "CIRCLE plane cycles radius time enable disable", which is seven tokens with the
+        /// Expects "CIRCLE plane cycles radius feedrate enable disable", which is seven tokens with the
         /// keyword included.
         /// </summary>
         private static void ProcessLineCircle(int line_count, string[] tokens, Experiment2Results results)
@@ -149,19 +149,19 @@ namespace MachineDna
                     var plane = (ExperimentPlane)System.Convert.ToInt32(tokens[1], s_invariant_format);
                     var cycles = System.Convert.ToInt32(tokens[2], s_invariant_format);
                     var rad = System.Convert.ToDouble(tokens[3], s_invariant_format);
-                    var time_sec = System.Convert.ToDouble(tokens[4], s_invariant_format);
+                    var programmed_feedrate = System.Convert.ToDouble(tokens[4], s_invariant_format);
                     var ena = System.Convert.ToDouble(tokens[5], s_invariant_format);
                     var dis = System.Convert.ToDouble(tokens[6], s_invariant_format);
 
                     // The time for one circle is the enable-to-disable span divided by cycles. For
                     // example, (12.0 - 2.0) / 5 = 2.0 s. If cycles is 0, the integer is promoted
                     // to double and the result is infinity rather than an exception.
-                    var meas_rad = (dis - ena) / cycles;
+                    var time_per_circle = (dis - ena) / cycles;
                     // The feedrate is circumference over time per circle, multiplied by 60 to give
                     // units per minute. For example, 2π·10·60 / 2.0 ≈ 1885.
-                    var feedrate = System.Math.PI * 2.0 * rad * 60.0 / meas_rad;
+                    var measured_feedrate = System.Math.PI * 2.0 * rad * 60.0 / time_per_circle;
 
-                    results.AddCircleResult(plane, time_sec, feedrate, rad, meas_rad);
+                    results.AddCircleResult(plane, programmed_feedrate, measured_feedrate, rad, time_per_circle);
                 }
                 catch (System.FormatException)
                 {
