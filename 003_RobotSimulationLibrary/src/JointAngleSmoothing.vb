@@ -438,7 +438,7 @@ Public Class JointAngleSmoothing
 
         dMaxDifference = Math.Abs(oPoint1.A1 - oPoint2.A1)
         AxisType = GlobalVariables.oRobot.A1.AxisType
-        For iAxis As Integer = 2 To 18 ' We don't need to validate A1.
+        For iAxis As Integer = 2 To GlobalVariables._TotalNumberOfAxis ' We don't need to validate A1.
             If GlobalVariables.oRobot.Axis(PublicFunctions.GetJointFromIndex(iAxis)).Exists AndAlso GlobalVariables.oRobot.Configuration.IsExternalAxisControlled(PublicFunctions.GetJointFromIndex(iAxis)) Then
                 dDifference = Math.Abs(oPoint1.Axis(PublicFunctions.GetJointFromIndex(iAxis)) - oPoint2.Axis(PublicFunctions.GetJointFromIndex(iAxis)))
                 If dDifference > dMaxDifference Then

@@ -158,8 +158,8 @@ Public Class PowerMILLSimuPointList
     End Structure
 
     Public Function GetPointsRange() As structPointRange
-        Dim dMin(18), dMax(18) As Double
-        For iJoint As Integer = 1 To 18
+        Dim dMin(GlobalVariables._TotalNumberOfAxis), dMax(GlobalVariables._TotalNumberOfAxis) As Double
+        For iJoint As Integer = 1 To GlobalVariables._TotalNumberOfAxis
             Dim oJoint As Enumerators.Joint = CType(iJoint, Enumerators.Joint)
             If Points.Count > 0 Then
                 dMin(iJoint) = Points.Min(Function(p) p.Axis(oJoint))

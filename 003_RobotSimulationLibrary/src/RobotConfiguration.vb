@@ -827,12 +827,12 @@ Public Class RobotConfiguration
             ' 18 indexes cover A1 to A6 and E1 to E12, the axes the reader expects. They go
             ' through GetJointFromIndex. "Auto" on every axis is read back as AUTO,
             ' case-insensitively.
-            For i As Integer = 1 To 18
+            For i As Integer = 1 To GlobalVariables._TotalNumberOfAxis
                 Dim oCal As Enumerators.Joint = PublicFunctions.GetJointFromIndex(i)
                 oXml.WriteAttribute("Workplanes", oCal.ToString, "Auto")
             Next
         Else
-            For i As Integer = 1 To 18
+            For i As Integer = 1 To GlobalVariables._TotalNumberOfAxis
                 Dim oCal As Enumerators.Joint = PublicFunctions.GetJointFromIndex(i)
                 oXml.WriteAttribute("Workplanes", oCal.ToString, oCalibration.Axis(oCal))
             Next

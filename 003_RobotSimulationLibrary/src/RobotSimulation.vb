@@ -1395,7 +1395,7 @@ Public Class RobotSimulation
             ' axes receive a value, and every other joint keeps the AxisSet default.
             Dim o As New AxisSet
 
-            For i As Integer = 1 To 18
+            For i As Integer = 1 To GlobalVariables._TotalNumberOfAxis
 
                 Dim oJoint As Enumerators.Joint = PublicFunctions.GetJointFromIndex(i)
 
@@ -2210,7 +2210,7 @@ Public Class RobotSimulation
         End If
 
         'load home
-        For i As Integer = 1 To 18 Step +1
+        For i As Integer = 1 To GlobalVariables._TotalNumberOfAxis Step +1
 
             ' The indices 1 to 18 cover the six robot joints and the twelve external joints
             ' that Axis accepts.

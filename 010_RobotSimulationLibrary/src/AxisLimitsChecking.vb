@@ -59,7 +59,7 @@ Public Class AxisLimitsChecking
         AxisLimitsStatus = New structAxisLimitsStatus
         AxisLimitsStatus.AxisLimitReached = enumAxisLimit.None
 
-        For i As Integer = 1 To 18
+        For i As Integer = 1 To GlobalVariables._TotalNumberOfAxis
 
             Dim ActualAxis As Enumerators.Joint = PublicFunctions.GetJointFromIndex(i)
 
