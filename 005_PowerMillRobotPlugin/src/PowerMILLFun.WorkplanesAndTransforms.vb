@@ -177,7 +177,7 @@ Partial Friend Class PowerMILLFun
             NewCalibrationPosition = New RobotSimulationLibrary.AxisSet(Robot.CalibrationPosition)
             ' Joint indices 1 to 18 are scanned; joints whose axis does not exist are left
             ' untouched.
-            For I As Integer = 1 To 18
+            For I As Integer = 1 To GlobalVariables._TotalNumberOfAxis
                 Dim X As Enumerators.Joint = RobotSimulationLibrary.PublicFunctions.GetJointFromIndex(I)
                 If Robot.Axis(X).Exists Then
                     Repeat = Robot.Configuration.XmlDOM.ReadAttribute("Workplanes", X.ToString)

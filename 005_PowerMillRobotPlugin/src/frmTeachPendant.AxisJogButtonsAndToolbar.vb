@@ -545,7 +545,7 @@ Partial Friend Class frmTeachPendant
         Dim oHomeAxisSet As New AxisSet(GlobalVariables.Robot.HomePosition)
 
         ''update the home position to match the current position
-        For iJoint As Integer = 1 To 18
+        For iJoint As Integer = 1 To GlobalVariables._TotalNumberOfAxis
             ' Indexes 1 to 18 cover A1-A6 and E1-E12 (6 + 12 = 18). Each existing joint not
             ' controlled by the external axis configuration takes its current value. Those joints
             ' stay in place, and only the rest go to HomePosition.

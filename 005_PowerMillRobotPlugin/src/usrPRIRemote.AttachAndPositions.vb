@@ -436,7 +436,7 @@ Partial Friend Class usrPRIRemote
 
                     ' Indexes 1 to 18 cover the six robot axes and the twelve external axes. Only
                     ' joints that exist are changed, and each gets no limit and Free priority.
-                    For AxisIndex As Integer = 1 To 18
+                    For AxisIndex As Integer = 1 To GlobalVariables._TotalNumberOfAxis
                         Dim TheJoint As RobotSimulationLibrary.Enumerators.Joint = RobotSimulationLibrary.PublicFunctions.GetJointFromIndex(AxisIndex)
                         If GlobalVariables.Robot.Axis(TheJoint).Exists Then
                             PowerMILLFun.SetRobotAxisLimit(TheJoint, RobotSimulationLibrary.Enumerators.RobotAxisLimit.UnSet, 0.0)
