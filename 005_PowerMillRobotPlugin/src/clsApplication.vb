@@ -302,7 +302,7 @@ Friend Class clsApplication
 
     Public Property OutputProgramDirectory() As String
         Get
-            Return CStr(ReadSetting("OutputProgram", "Path", ""))
+            Return ReadSetting("OutputProgram", "Path", "")
         End Get
         Set(ByVal value As String)
             WriteSetting("OutputProgram", "Path", value)
@@ -713,13 +713,13 @@ Friend Class clsApplication
 
     Public ReadOnly Property CurrentLibraryWorkingDirectory() As String
         Get
-            Return CStr(ReadSetting("Directories", "WorkingDirectory", "User"))
+            Return ReadSetting("Directories", "WorkingDirectory", "User")
         End Get
     End Property
 
     Public ReadOnly Property LibraryUserPath() As String
         Get
-            Return CStr(ReadSetting("Directories", "Path", ""))
+            Return ReadSetting("Directories", "Path", "")
         End Get
     End Property
 
