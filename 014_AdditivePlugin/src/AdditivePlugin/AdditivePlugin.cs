@@ -525,8 +525,8 @@ namespace AdditivePlugin
         /// </summary>
         public override void shutdown_framework()
         {
-            ((IDisposable)_powerMILLFactory).Dispose();
-            ((IDisposable)_pathGenerationFactory).Dispose();
+            _powerMILLFactory.Dispose();
+            _pathGenerationFactory.Dispose();
             base.shutdown_framework();
         }
 
