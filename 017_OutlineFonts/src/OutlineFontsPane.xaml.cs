@@ -286,17 +286,17 @@ namespace OutlineFonts
             mouseDragStartPoint = e.GetPosition(this);
             scrollStartOffset.X = ThePreviewScrollViewer.HorizontalOffset;
             scrollStartOffset.Y = ThePreviewScrollViewer.VerticalOffset;
-            ThePreviewy.CaptureMouse();
+            ThePreview.CaptureMouse();
         }
 
         private void ThePreview_PreviewMouseLeftButtonUp(object sender, MouseButtonEventArgs e)
         {
-            ThePreviewy.ReleaseMouseCapture();
+            ThePreview.ReleaseMouseCapture();
         }
 
         private void ThePreview_PreviewMouseMove(object sender, MouseEventArgs e)
         {
-            if (ThePreviewy.IsMouseCaptured)
+            if (ThePreview.IsMouseCaptured)
             {
                 Point currentPoint = e.GetPosition(this);
                 // The offset moves opposite to the drag. Dragging 30 px right gives newpoint.X =
@@ -512,7 +512,7 @@ namespace OutlineFonts
         {
             get
             {
-                return this.ThePreviewy;
+                return this.ThePreview;
             }
         }
 
