@@ -437,15 +437,18 @@ Friend Class ncToolpath
         LabTitle.Text = Translate("Loading") & "..."
         Me.LabTitle.Refresh()
 
-        ' These handlers are attached only for this load and removed right after, so repeated
-        ' loads do not stack duplicate progress handlers.
+        ' These handlers are attached only for this load and removed right after, also when it
+        ' throws, so repeated loads do not stack duplicate progress handlers.
         AddHandler RobotSimulationLibrary.Events.LoadingSimulationStarted, AddressOf EventsActions.LoadingProgressStartedHandler
         AddHandler RobotSimulationLibrary.Events.LoadingSimulationInProgress, AddressOf EventsActions.LoadingProgressInProgressHandler
         AddHandler RobotSimulationLibrary.Events.LoadingSimulationFinished, AddressOf EventsActions.LoadingProgressFinishedHandler
-        Me.oPoints = NcProgram.LoadPowerMILLPointList(Me.oRobSimFile, Nothing, False)
-        RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationStarted, AddressOf EventsActions.LoadingProgressStartedHandler
-        RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationInProgress, AddressOf EventsActions.LoadingProgressInProgressHandler
-        RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationFinished, AddressOf EventsActions.LoadingProgressFinishedHandler
+        Try
+            Me.oPoints = NcProgram.LoadPowerMILLPointList(Me.oRobSimFile, Nothing, False)
+        Finally
+            RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationStarted, AddressOf EventsActions.LoadingProgressStartedHandler
+            RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationInProgress, AddressOf EventsActions.LoadingProgressInProgressHandler
+            RemoveHandler RobotSimulationLibrary.Events.LoadingSimulationFinished, AddressOf EventsActions.LoadingProgressFinishedHandler
+        End Try
 
         If Not Me.oPoints Is Nothing Then
             If Me.ToolpathType = enumNcEntityType.Transition Then
