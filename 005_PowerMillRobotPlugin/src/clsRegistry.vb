@@ -66,7 +66,7 @@ Class clsRegistry
         End Get
     End Property
 
-    Private Shared Function CollapseSeparators(ByVal sPath As String) As String
+    Friend Shared Function CollapseSeparators(ByVal sPath As String) As String
         Dim sPrefix As String = ""
         If sPath.StartsWith("\\") OrElse sPath.StartsWith("//") Then
             sPrefix = "\\"

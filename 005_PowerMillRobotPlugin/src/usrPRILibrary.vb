@@ -123,8 +123,8 @@ Friend Class usrPRILibrary
                         ' Doubled separators in the registry value are collapsed. The 32-bit registry
                         ' view is read, and any failure leaves both paths empty.
                         Using robotsKey As Microsoft.Win32.RegistryKey = localKey.OpenSubKey("SOFTWARE\Autodesk\PowerMill Robot\Robots\" & sManu, False)
-                            sFileMTD = Path.Combine(robotsKey.GetValue(sRobot).ToString.Replace("\\", "\").Replace("//", "\"), TreeUser.Text & ".mtd")
-                            sFileRobConfig = Path.Combine(robotsKey.GetValue(sRobot).ToString.Replace("\\", "\").Replace("//", "\"), TreeUser.Text & ".RobConfig")
+                            sFileMTD = Path.Combine(clsRegistry.CollapseSeparators(robotsKey.GetValue(sRobot).ToString), TreeUser.Text & ".mtd")
+                            sFileRobConfig = Path.Combine(clsRegistry.CollapseSeparators(robotsKey.GetValue(sRobot).ToString), TreeUser.Text & ".RobConfig")
                         End Using
                     End Using
                 Catch ex As Exception
