@@ -375,22 +375,22 @@ Public Class SingularityChecking
             ' These hold the sine and cosine, not angles. RotationSide (-1 or 1) flips the
             ' sign of the relative angle; e.g. oAngle 120, start 90 and Clockwise give
             ' sin(-30°) = -0.5.
-            Dim OAngleRadians As Double = Math.Sin(((oAngle - oAxisStartAngle) / 180 * Math.PI) * oRotationSide)
-            Dim OAngleRadiansBis As Double = Math.Cos(((oAngle - oAxisStartAngle) / 180 * Math.PI) * oRotationSide)
+            Dim Sin As Double = Math.Sin(((oAngle - oAxisStartAngle) / 180 * Math.PI) * oRotationSide)
+            Dim Cos As Double = Math.Cos(((oAngle - oAxisStartAngle) / 180 * Math.PI) * oRotationSide)
             Select Case oAxis
                 Case Axis.X
                     oMatrix.L1 = New Coord4(1, 0, 0, oTranslation.X)
-                    oMatrix.L2 = New Coord4(0, OAngleRadiansBis, -OAngleRadians, oTranslation.Y)
-                    oMatrix.L3 = New Coord4(0, OAngleRadians, OAngleRadiansBis, oTranslation.Z)
+                    oMatrix.L2 = New Coord4(0, Cos, -Sin, oTranslation.Y)
+                    oMatrix.L3 = New Coord4(0, Sin, Cos, oTranslation.Z)
                     oMatrix.L4 = New Coord4(0, 0, 0, 1)
                 Case Axis.Y
-                    oMatrix.L1 = New Coord4(OAngleRadiansBis, 0, OAngleRadians, oTranslation.X)
+                    oMatrix.L1 = New Coord4(Cos, 0, Sin, oTranslation.X)
                     oMatrix.L2 = New Coord4(0, 1, 0, oTranslation.Y)
-                    oMatrix.L3 = New Coord4(-OAngleRadians, 0, OAngleRadiansBis, oTranslation.Z)
+                    oMatrix.L3 = New Coord4(-Sin, 0, Cos, oTranslation.Z)
                     oMatrix.L4 = New Coord4(0, 0, 0, 1)
                 Case Axis.Z
-                    oMatrix.L1 = New Coord4(OAngleRadiansBis, -OAngleRadians, 0, oTranslation.X)
-                    oMatrix.L2 = New Coord4(OAngleRadians, OAngleRadiansBis, 0, oTranslation.Y)
+                    oMatrix.L1 = New Coord4(Cos, -Sin, 0, oTranslation.X)
+                    oMatrix.L2 = New Coord4(Sin, Cos, 0, oTranslation.Y)
                     oMatrix.L3 = New Coord4(0, 0, 1, oTranslation.Z)
                     oMatrix.L4 = New Coord4(0, 0, 0, 1)
             End Select
@@ -407,22 +407,22 @@ Public Class SingularityChecking
         Friend Function GetForwardMatrix4x4(ByVal oAngle As Double) As Matrix4x4
             Dim oMatrix As New Matrix4x4
 
-            Dim OAngleRadians As Double = Math.Sin(((oAngle - oAxisStartAngle) / 180 * Math.PI) * oRotationSide)
-            Dim OAngleRadiansBis As Double = Math.Cos(((oAngle - oAxisStartAngle) / 180 * Math.PI) * oRotationSide)
+            Dim Sin As Double = Math.Sin(((oAngle - oAxisStartAngle) / 180 * Math.PI) * oRotationSide)
+            Dim Cos As Double = Math.Cos(((oAngle - oAxisStartAngle) / 180 * Math.PI) * oRotationSide)
             Select Case oAxis
                 Case Axis.X
                     oMatrix.L1 = New Coord4(1, 0, 0, -oTranslation.X)
-                    oMatrix.L2 = New Coord4(0, OAngleRadiansBis, OAngleRadians, -((oTranslation.Y * OAngleRadiansBis) + (oTranslation.Z * OAngleRadians)))
-                    oMatrix.L3 = New Coord4(0, -OAngleRadians, OAngleRadiansBis, -(-(oTranslation.Y * OAngleRadians) + (oTranslation.Z * OAngleRadiansBis)))
+                    oMatrix.L2 = New Coord4(0, Cos, Sin, -((oTranslation.Y * Cos) + (oTranslation.Z * Sin)))
+                    oMatrix.L3 = New Coord4(0, -Sin, Cos, -(-(oTranslation.Y * Sin) + (oTranslation.Z * Cos)))
                     oMatrix.L4 = New Coord4(0, 0, 0, 1)
                 Case Axis.Y
-                    oMatrix.L1 = New Coord4(OAngleRadiansBis, 0, -OAngleRadians, -((oTranslation.X * OAngleRadiansBis) - (oTranslation.Z * OAngleRadians)))
+                    oMatrix.L1 = New Coord4(Cos, 0, -Sin, -((oTranslation.X * Cos) - (oTranslation.Z * Sin)))
                     oMatrix.L2 = New Coord4(0, 1, 0, -oTranslation.Y)
-                    oMatrix.L3 = New Coord4(OAngleRadians, 0, OAngleRadiansBis, -((oTranslation.X * OAngleRadians) + (oTranslation.Z * OAngleRadiansBis)))
+                    oMatrix.L3 = New Coord4(Sin, 0, Cos, -((oTranslation.X * Sin) + (oTranslation.Z * Cos)))
                     oMatrix.L4 = New Coord4(0, 0, 0, 1)
                 Case Axis.Z
-                    oMatrix.L1 = New Coord4(OAngleRadiansBis, OAngleRadians, 0, -((oTranslation.X * OAngleRadiansBis) + (oTranslation.Y * OAngleRadians)))
-                    oMatrix.L2 = New Coord4(-OAngleRadians, OAngleRadiansBis, 0, -(-(oTranslation.X * OAngleRadians) + (oTranslation.Y * OAngleRadiansBis)))
+                    oMatrix.L1 = New Coord4(Cos, Sin, 0, -((oTranslation.X * Cos) + (oTranslation.Y * Sin)))
+                    oMatrix.L2 = New Coord4(-Sin, Cos, 0, -(-(oTranslation.X * Sin) + (oTranslation.Y * Cos)))
                     oMatrix.L3 = New Coord4(0, 0, 1, -oTranslation.Z)
                     oMatrix.L4 = New Coord4(0, 0, 0, 1)
             End Select
