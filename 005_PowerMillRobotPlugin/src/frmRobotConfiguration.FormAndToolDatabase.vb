@@ -215,10 +215,10 @@ Partial Friend Class frmRobotConfiguration
             ' A change that needs the robot reloaded re-imports the machine tool from its MTD
             ' file; otherwise only the NC program is updated. The solver is set after either path.
             If GlobalVariables.RobotConfigurationChangeNeedsRobotReloading Then
-                Dim strName As String = GlobalVariables.Robot.MTDFile.MTDFilePath
+                Dim sMTDFilePath As String = GlobalVariables.Robot.MTDFile.MTDFilePath
                 'Reimport machine tool
                 Dim sMachineToolName = "" 'Import without specifiying the machine tool
-                PowerMILLFun.ImportMachineTool(strName, sMachineToolName)
+                PowerMILLFun.ImportMachineTool(sMTDFilePath, sMachineToolName)
             Else
                 GlobalVariables.oPRIPost.UpdateNCProgram(True, True)
             End If
