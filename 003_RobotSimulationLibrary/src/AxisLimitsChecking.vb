@@ -52,7 +52,7 @@ Public Class AxisLimitsChecking
         AxisLimitsStatus.AxisLimitReached = enumAxisLimit.None
 
         ' The first axis, in index order, that reaches a limit is the one reported.
-        For i As Integer = 1 To 18
+        For i As Integer = 1 To GlobalVariables._TotalNumberOfAxis
             Dim J As Enumerators.Joint = PublicFunctions.GetJointFromIndex(i)
             If oRobot.Axis(J).Exists Then
                 ' An existing axis with no limits set is skipped, and later axes

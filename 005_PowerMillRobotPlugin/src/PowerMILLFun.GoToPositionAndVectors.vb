@@ -122,7 +122,7 @@ Partial Friend Class PowerMILLFun
         Dim _data As String = ""
         ' Joint indexes 1 to 18 are mapped to joints. Only joints that exist on the robot and are
         ' set in oAxisSet are written. If none qualify, the command is sent with no axis words.
-        For m As Integer = 1 To 18
+        For m As Integer = 1 To GlobalVariables._TotalNumberOfAxis
             Dim oJoint As RobotSimulationLibrary.Enumerators.Joint = GetJointFromIndex(m)
             If Robot.Axis(oJoint).Exists AndAlso oAxisSet.IsAxisSet(oJoint) Then
                 ' Only linear axes are converted to inches and sent with 9 decimals. Rotary values
@@ -143,7 +143,7 @@ Partial Friend Class PowerMILLFun
     Public Shared Sub GoToArticularPosition(ByVal oPoint As RobotSimulationLibrary.PowerMILLSimuPoint)
         If oPoint Is Nothing Then Exit Sub
         Dim _data As String = ""
-        For m As Integer = 1 To 18
+        For m As Integer = 1 To GlobalVariables._TotalNumberOfAxis
             Dim oJoint As RobotSimulationLibrary.Enumerators.Joint = GetJointFromIndex(m)
             If Robot.Axis(oJoint).Exists Then
                 If PowerMILLProject.Units = PowerMILLAutomation.enumUnit.Imperial And Robot.Axis(oJoint).AxisType = RobotSimulationLibrary.Enumerators.AxisType.Linear Then
@@ -211,7 +211,7 @@ Partial Friend Class PowerMILLFun
         If ForcePositionReread Then
             Dim _Txt As String = ""
 
-            For m As Integer = 1 To 18
+            For m As Integer = 1 To GlobalVariables._TotalNumberOfAxis
                 Dim oJoint As RobotSimulationLibrary.Enumerators.Joint = GetJointFromIndex(m)
                 If Robot.Axis(oJoint).Exists Then
                     Dim sAddress As String = Robot.Axis(oJoint).Address

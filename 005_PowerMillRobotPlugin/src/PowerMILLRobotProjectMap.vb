@@ -282,7 +282,7 @@ Friend Class PowerMILLRobotProjectMap
         oNode.Attributes.Append(oAttribute)
 
         'Save Axis constraints
-        For i As Integer = 1 To 18
+        For i As Integer = 1 To GlobalVariables._TotalNumberOfAxis
             ' Indexes 1 to 18 are turned into joints by GetJointFromIndex. Only enabled
             ' constraints are written, and the reader marks every Axis element it finds as
             ' enabled.

@@ -18,7 +18,7 @@ Partial Friend Class frmCellConfigurator
 
         ' Fill Axis data
         ListAxes.Items.Clear()
-        For i As Integer = 1 To 18
+        For i As Integer = 1 To GlobalVariables._TotalNumberOfAxis
             Dim CurrentJoint As Joint
             CurrentJoint = GetJointFromIndex(i)
             If GlobalVariables.Robot.Axis(CurrentJoint).Exists Then

@@ -126,7 +126,7 @@ Partial Friend Class usrPRIRemote
         Try
             Dim oCurrentMachinePosition As New AxisSet
             'update and goto the machine position with axis values from textboxes
-            For iLoop As Integer = 1 To 18
+            For iLoop As Integer = 1 To GlobalVariables._TotalNumberOfAxis
                 Dim oJoint As Enumerators.Joint = RobotSimulationLibrary.PublicFunctions.GetJointFromIndex(iLoop)
                 If RobotAxis(oJoint).IsActiv Then
                     oCurrentMachinePosition.Axis(oJoint) = RobotAxis(oJoint).Value(True)
@@ -489,7 +489,7 @@ Partial Friend Class usrPRIRemote
         Dim HomePosition As New AxisSet(GlobalVariables.Robot.HomePosition)
 
         'Currently we only set external axis for goto homeposition with smooth motion.
-        For iLoop As Integer = 1 To 18
+        For iLoop As Integer = 1 To GlobalVariables._TotalNumberOfAxis
             Dim oJoint As Enumerators.Joint = RobotSimulationLibrary.PublicFunctions.GetJointFromIndex(iLoop)
             If GlobalVariables.Robot.Axis(oJoint).Exists AndAlso GlobalVariables.Robot.Configuration.IsExternalAxisControlled(oJoint) = False Then
                 HomePosition.Axis(oJoint) = PowerMILLProject.CurrentRobotPosition(False).Axis(oJoint)
@@ -585,7 +585,7 @@ Partial Friend Class usrPRIRemote
     ''' </summary>
     Private Sub InitializeAxesControl()
         Dim oPoint As PowerMILLSimuPoint = PowerMILLProject.CurrentRobotPosition(True)
-        For iLoop As Integer = 1 To 18
+        For iLoop As Integer = 1 To GlobalVariables._TotalNumberOfAxis
             Dim Joint As RobotSimulationLibrary.Enumerators.Joint = RobotSimulationLibrary.PublicFunctions.GetJointFromIndex(iLoop)
             If GlobalVariables.Robot.Axis(Joint).Address <> "" Then
                 If oPoint IsNot Nothing Then RobotAxis(Joint).Value(False) = oPoint.Axis(Joint)
@@ -596,7 +596,7 @@ Partial Friend Class usrPRIRemote
 
     Public Sub LoadRemoteControlConfiguration()
         GlobalVariables.oAppConfig.IsTraceLimitOn = False
-        For iLoop As Integer = 1 To 18
+        For iLoop As Integer = 1 To GlobalVariables._TotalNumberOfAxis
             Dim Joint As RobotSimulationLibrary.Enumerators.Joint = RobotSimulationLibrary.PublicFunctions.GetJointFromIndex(iLoop)
             Dim oRobotAxisControl = RobotAxis(Joint)
             ' An empty address marks a joint the robot lacks, and its control is deactivated.

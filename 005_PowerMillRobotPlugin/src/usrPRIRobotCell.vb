@@ -224,7 +224,7 @@ Friend Class usrPRIRobotCell
         ' Dialogs are suppressed around the axis reset only while a robot is loading.
         If GlobalVariables.IsRobotLoading = True Then Pmill.DialogsAndMessagesOFF(True, False)
         ' Reset Axis Limits
-        For IndexAxis As Integer = 1 To 18
+        For IndexAxis As Integer = 1 To GlobalVariables._TotalNumberOfAxis
             ' Indices 1 to 18 cover every joint the library can map. Existing joints are reset to
             ' a zero limit switch and no priority, so limits from a previous setup never carry
             ' over to axes the new setup omits.

@@ -287,7 +287,7 @@ Public Class JointAngleSmoothing
         MaxDifference = Math.Abs(oPoint1.A1 - oPoint2.A1)
         AxisType = oRobot.A1.AxisType
 
-        For i As Integer = 2 To 18 'not joint 1
+        For i As Integer = 2 To GlobalVariables._TotalNumberOfAxis 'not joint 1
             Dim oJoint As Joint = PublicFunctions.GetJointFromIndex(i)
             If oRobot.Axis(oJoint).Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(oJoint) Then
                 CurrentDifference = Math.Abs(oPoint1.Axis(oJoint) - oPoint2.Axis(oJoint))
@@ -312,7 +312,7 @@ Public Class JointAngleSmoothing
 
         Dim MaxRatio As Double = Math.Abs(oPoint1.A1 - oPoint2.A1) / If(oRobot.A1.AxisType = AxisType.Linear, MaxLinearValue, MaxAngularValue)
 
-        For i As Integer = 2 To 18
+        For i As Integer = 2 To GlobalVariables._TotalNumberOfAxis
             Dim oJoint As Joint = PublicFunctions.GetJointFromIndex(i)
             If oRobot.Axis(oJoint).Exists AndAlso oRobot.Configuration.IsExternalAxisControlled(oJoint) Then
                 Dim CurrentRatio As Double = Math.Abs(oPoint1.Axis(oJoint) - oPoint2.Axis(oJoint)) / If(oRobot.Axis(oJoint).AxisType = AxisType.Linear, MaxLinearValue, MaxAngularValue)
