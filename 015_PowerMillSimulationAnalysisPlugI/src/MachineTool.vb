@@ -147,7 +147,7 @@ Public Class MachineToolDefinition
                     Try
                         ' A missing PART attribute throws a NullReferenceException on Value, and
                         ' the catch turns it into "Unknown".
-                        Machine.HeadAttachPoint.PART = CStr(node.Attributes("PART").Value)
+                        Machine.HeadAttachPoint.PART = node.Attributes("PART").Value
                     Catch ex As Exception
                         Machine.HeadAttachPoint.PART = "Unknown"
                     End Try
@@ -203,7 +203,7 @@ Public Class MachineToolDefinition
 
                 If node.Name = "table_attach_point" Then
                     Try
-                        Machine.TableAttachPoint.PART = CStr(node.Attributes("PART").Value)
+                        Machine.TableAttachPoint.PART = node.Attributes("PART").Value
                     Catch ex As Exception
                         Machine.TableAttachPoint.PART = "Unknown"
                     End Try
@@ -298,7 +298,7 @@ Public Class MachineToolDefinition
                     Try
                         ' A missing ADDRESS leaves the address as "", so Exists is False and
                         ' Axis(String) never matches this axis.
-                        oAxis.Address = CStr(node.Attributes("ADDRESS").Value)
+                        oAxis.Address = node.Attributes("ADDRESS").Value
                     Catch ex As Exception
                         oAxis.Address = ""
                     End Try
@@ -307,7 +307,7 @@ Public Class MachineToolDefinition
                     ' Nothing sets it back to True, so one missing limit also drops the other
                     ' limit for a rotary axis. Both then read as ±360.
                     Try
-                        Dim CheckEmpty As String = CStr(node.Attributes("MIN").Value.ToString.Replace(",", "."))
+                        Dim CheckEmpty As String = node.Attributes("MIN").Value.Replace(",", ".")
                         If CheckEmpty.Trim = "" Then
                             oAxis.IsAxisLimitSet = False
                         Else
@@ -322,7 +322,7 @@ Public Class MachineToolDefinition
                     End Try
 
                     Try
-                        Dim CheckEmpty As String = CStr(node.Attributes("MAX").Value.ToString.Replace(",", "."))
+                        Dim CheckEmpty As String = node.Attributes("MAX").Value.Replace(",", ".")
                         If CheckEmpty.Trim = "" Then
                             oAxis.IsAxisLimitSet = False
                         Else
@@ -337,7 +337,7 @@ Public Class MachineToolDefinition
                     ' unrecognised value such as "NONE" gives NotDefine instead. The comparison is
                     ' case-insensitive.
                     Try
-                        Dim AxisWarnType As String = CStr(node.Attributes("PRIORITY").Value.ToString)
+                        Dim AxisWarnType As String = node.Attributes("PRIORITY").Value
                         If AxisWarnType.ToUpper = "AUTO" Then
                             oAxis.Priority = enumRobotAxisPriority.IsAUTO
                         ElseIf AxisWarnType.ToUpper = "LOW" Then
@@ -355,12 +355,12 @@ Public Class MachineToolDefinition
                     End Try
 
                     Try
-                        oAxis.Home = Convert.ToDouble(CStr(node.Attributes("HOME").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.Home = Convert.ToDouble(node.Attributes("HOME").Value.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        oAxis.Value = Convert.ToDouble(CStr(node.Attributes("VALUE").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.Value = Convert.ToDouble(node.Attributes("VALUE").Value.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
@@ -371,28 +371,28 @@ Public Class MachineToolDefinition
                 If node.Name = "simple_rotary" Then
                     oAxis.AxisType = enumAxisType.Rotary
                     Try
-                        oAxis.AxisOrigin.X = Convert.ToDouble(CStr(node.Attributes("X").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisOrigin.X = Convert.ToDouble(node.Attributes("X").Value.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                     Try
-                        oAxis.AxisOrigin.Y = Convert.ToDouble(CStr(node.Attributes("Y").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisOrigin.Y = Convert.ToDouble(node.Attributes("Y").Value.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                     Try
-                        oAxis.AxisOrigin.Z = Convert.ToDouble(CStr(node.Attributes("Z").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisOrigin.Z = Convert.ToDouble(node.Attributes("Z").Value.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
 
                     Try
-                        oAxis.AxisVector.X = Convert.ToDouble(CStr(node.Attributes("I").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisVector.X = Convert.ToDouble(node.Attributes("I").Value.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                     Try
-                        oAxis.AxisVector.Y = Convert.ToDouble(CStr(node.Attributes("J").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisVector.Y = Convert.ToDouble(node.Attributes("J").Value.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                     Try
-                        oAxis.AxisVector.Z = Convert.ToDouble(CStr(node.Attributes("K").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisVector.Z = Convert.ToDouble(node.Attributes("K").Value.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                 End If
@@ -401,28 +401,28 @@ Public Class MachineToolDefinition
                 If node.Name = "simple_linear" Then
                     oAxis.AxisType = enumAxisType.Linear
                     Try
-                        oAxis.AxisVector.X = Convert.ToDouble(CStr(node.Attributes("I").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisVector.X = Convert.ToDouble(node.Attributes("I").Value.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                     Try
-                        oAxis.AxisVector.Y = Convert.ToDouble(CStr(node.Attributes("J").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisVector.Y = Convert.ToDouble(node.Attributes("J").Value.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                     Try
-                        oAxis.AxisVector.Z = Convert.ToDouble(CStr(node.Attributes("K").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AxisVector.Z = Convert.ToDouble(node.Attributes("K").Value.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                 End If
 
                 If node.Name = "additional_control" Then
                     Try
-                        oAxis.AdditionalControlAddress = CStr(node.Attributes("ADDRESS").Value)
+                        oAxis.AdditionalControlAddress = node.Attributes("ADDRESS").Value
                     Catch ex As Exception
                         oAxis.AdditionalControlAddress = ""
                     End Try
                     Try
                         ' If MULTIPLIER is missing or does not parse, the multiplier stays 1.
-                        oAxis.AdditionalControlMultiplier = Convert.ToDouble(CStr(node.Attributes("MULTIPLIER").Value.ToString.Replace(",", ".")), VarPublic._nfi)
+                        oAxis.AdditionalControlMultiplier = Convert.ToDouble(node.Attributes("MULTIPLIER").Value.Replace(",", "."), VarPublic._nfi)
                     Catch ex As Exception
                     End Try
                 End If
