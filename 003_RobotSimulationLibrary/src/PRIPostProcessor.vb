@@ -1140,7 +1140,7 @@ Public Class PRIPostProcessor
             ' Append is False, so an existing file is overwritten. This StreamWriter constructor
             ' writes UTF-8 without a byte order mark.
             Dim sw As New System.IO.StreamWriter(sActualFilePath, False)
-            sw.Write(CObj(sTextFileBuffer))
+            sw.Write(sTextFileBuffer)
             sw.Close()
 
             ' The buffers are reset after writing, so the same File object can collect the next
