@@ -14,6 +14,7 @@ Friend Class FunctionEvaluator
 
         Public Shared Function EvaluateFunction(ByVal MacroCode As String, ByRef Succeed As Boolean) As String
             'When debug is active the string on input should be a valid boolean or integer macro expression
+            Dim OriginalMacroCode As String = MacroCode
 
             'Create a output table in PowerMill (only an output made on PowerMill console from the macro code can be read)
             If IsMacroDebugActive Then
@@ -49,8 +50,8 @@ Friend Class FunctionEvaluator
             Else
                 'Return the macro code as it has not been evaluated
                 Succeed = False
-                ' With debug active, the returned code includes the appended check line.
-                Return MacroCode
+                ' The returned code is the input, without the appended check line.
+                Return OriginalMacroCode
             End If
         End Function
     End Class
@@ -77,7 +78,7 @@ Friend Class FunctionEvaluator
                        & "End Namespace"
             ' Every call compiles and loads a new in-memory assembly.
             Dim results As System.CodeDom.Compiler.CompilerResults = CodeProvider.CompileAssemblyFromSource(CodeParameters, VBCode)
-            If results.Errors.Count > 0 Then
+            If results.Errors.HasErrors Then
                 Dim ErrorMsg As String = ""
                 Dim errors As System.CodeDom.Compiler.CompilerError
                 For Each errors In results.Errors

@@ -92,10 +92,10 @@ Public Class JointAngleSmoothing
 
                 ' The second pass limits the angle between consecutive I,J,K vectors with
                 ' MaxAngularValue, working on the list already split by position.
-                Dim dAngularShiafpt As Double =
+                Dim dAngularDistance As Double =
                         MathTools.GetAngleBetweenTwoVectors(oPoint1.I, oPoint1.J, oPoint1.K, oPoint2.I, oPoint2.J, oPoint2.K)
                 Dim oResultPointList As PowerMILLSimuPointList =
-                        GetLinearizedPowerMILLPointList(oPoint1, oPoint2, CInt(dAngularShiafpt / MaxAngularValue) + 1, oPointType)
+                        GetLinearizedPowerMILLPointList(oPoint1, oPoint2, CInt(dAngularDistance / MaxAngularValue) + 1, oPointType)
                 For Each oPoint As PowerMILLSimuPoint In oResultPointList.Points
                     TempPointListWithoutDuplicateConsecutivePoints.Points.Add(oPoint)
                 Next
@@ -111,10 +111,10 @@ Public Class JointAngleSmoothing
 
                 ' The third pass does the same for the U,V,W vectors on the output of the I,J,K
                 ' pass.
-                Dim dAngularShiafpt As Double =
+                Dim dAngularDistance As Double =
                         MathTools.GetAngleBetweenTwoVectors(oPoint1.U, oPoint1.V, oPoint1.W, oPoint2.U, oPoint2.V, oPoint2.W)
                 Dim oResultPointList As PowerMILLSimuPointList =
-                        GetLinearizedPowerMILLPointList(oPoint1, oPoint2, CInt(dAngularShiafpt / MaxAngularValue) + 1, oPointType)
+                        GetLinearizedPowerMILLPointList(oPoint1, oPoint2, CInt(dAngularDistance / MaxAngularValue) + 1, oPointType)
                 For Each oPoint As PowerMILLSimuPoint In oResultPointList.Points
                     Temp2PointListWithoutDuplicateConsecutivePoints.Points.Add(oPoint)
                 Next
@@ -139,8 +139,8 @@ Public Class JointAngleSmoothing
 
             Dim MaxJointAngleDifference As Double
             Dim AxisType As Enumerators.AxisType
-            ' Only the axis with the largest raw change decides which limit applies, and all other
-            ' axes are split into the same number of steps. On an early 0 return AxisType keeps
+            ' The axis with the largest raw change picks the limit here, and every axis is also
+            ' measured against the limit of its own type below. On an early 0 return AxisType keeps
             ' its default, but a zero difference gives one step under either limit.
             MaxJointAngleDifference = GetMaxJointAngleDifference(oPoint1, oPoint2, AxisType)
             Dim NumberOfIntermediatePoints As Integer = 0
@@ -153,6 +153,7 @@ Public Class JointAngleSmoothing
             Else
                 NumberOfIntermediatePoints = CInt(MaxJointAngleDifference / MaxAngularValue)
             End If
+            NumberOfIntermediatePoints = Math.Max(NumberOfIntermediatePoints, CInt(GetMaxJointStepRatio(oPoint1, oPoint2, MaxLinearValue, MaxAngularValue)))
 
             ' Here the number of joint-based points is established and required for iterating jointangles in newly formated Points:
 
@@ -437,7 +438,7 @@ Public Class JointAngleSmoothing
 
         dMaxDifference = Math.Abs(oPoint1.A1 - oPoint2.A1)
         AxisType = GlobalVariables.oRobot.A1.AxisType
-        For iAxis As Integer = 2 To 18 ' We don't need to validate A1.
+        For iAxis As Integer = 2 To GlobalVariables._TotalNumberOfAxis ' We don't need to validate A1.
             If GlobalVariables.oRobot.Axis(PublicFunctions.GetJointFromIndex(iAxis)).Exists AndAlso GlobalVariables.oRobot.Configuration.IsExternalAxisControlled(PublicFunctions.GetJointFromIndex(iAxis)) Then
                 dDifference = Math.Abs(oPoint1.Axis(PublicFunctions.GetJointFromIndex(iAxis)) - oPoint2.Axis(PublicFunctions.GetJointFromIndex(iAxis)))
                 If dDifference > dMaxDifference Then
@@ -449,6 +450,25 @@ Public Class JointAngleSmoothing
         Next
 
         Return dMaxDifference
+    End Function
+
+    ''' <summary>
+    ''' Returns the largest ratio of absolute change to the limit of the axis type, over the same
+    ''' axes as GetMaxJointAngleDifference.
+    ''' </summary>
+    Private Shared Function GetMaxJointStepRatio(ByVal oPoint1 As PowerMILLSimuPoint, ByVal oPoint2 As PowerMILLSimuPoint, ByVal MaxLinearValue As Double, ByVal MaxAngularValue As Double) As Double
+        If GlobalVariables.oRobot.A1.Exists = False Then Return 0
+        If oPoint1 Is Nothing Or oPoint2 Is Nothing Then Return 0
+
+        Dim dMaxRatio As Double = Math.Abs(oPoint1.A1 - oPoint2.A1) / If(GlobalVariables.oRobot.A1.AxisType = Enumerators.AxisType.Linear, MaxLinearValue, MaxAngularValue)
+        For iAxis As Integer = 2 To 18
+            Dim oJoint As Enumerators.Joint = PublicFunctions.GetJointFromIndex(iAxis)
+            If GlobalVariables.oRobot.Axis(oJoint).Exists AndAlso GlobalVariables.oRobot.Configuration.IsExternalAxisControlled(oJoint) Then
+                dMaxRatio = Math.Max(dMaxRatio, Math.Abs(oPoint1.Axis(oJoint) - oPoint2.Axis(oJoint)) / If(GlobalVariables.oRobot.Axis(oJoint).AxisType = Enumerators.AxisType.Linear, MaxLinearValue, MaxAngularValue))
+            End If
+        Next
+
+        Return dMaxRatio
     End Function
 
     ''' <summary>

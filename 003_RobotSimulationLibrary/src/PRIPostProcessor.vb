@@ -1140,7 +1140,7 @@ Public Class PRIPostProcessor
             ' Append is False, so an existing file is overwritten. This StreamWriter constructor
             ' writes UTF-8 without a byte order mark.
             Dim sw As New System.IO.StreamWriter(sActualFilePath, False)
-            sw.Write(CObj(sTextFileBuffer))
+            sw.Write(sTextFileBuffer)
             sw.Close()
 
             ' The buffers are reset after writing, so the same File object can collect the next
@@ -1743,7 +1743,7 @@ Public Class PRIPostProcessor
                 ElseIf FileType = NcProgram.NcObjects.NCToolpath.enumFileType.Transition Then
                     sFileType = "TRANSITION"
                 Else
-                    sFileType = sFileType.ToString.ToUpper(GlobalVariables._InvariantCulture)
+                    sFileType = FileType.ToString.ToUpper(GlobalVariables._InvariantCulture)
                 End If
 
                 Dim bTypeFound As Boolean = False

@@ -177,9 +177,9 @@ Friend Class APTCommand
         If tLineCommandData.Length > 1 Then
             Select Case oCommand
                 Case CommandCode._CIRC
-                    ' A CIRC with data after the slash fails parsing, which makes the
-                    ' constructor throw.
-                    Return False
+                    ' A CIRC with data after the slash keeps its defaults, and the converter
+                    ' reports it as not supported.
+                    Return True
                 Case CommandCode._COOLNT
                     Extract_COOLNT(tLineCommandData(1))
                 Case CommandCode._CSYS
@@ -242,18 +242,18 @@ Friend Class APTCommand
         tLineData = Split(APTLineData.Trim.Replace(" ", ""), ",")
 
         If tLineData.Length > 0 Then
-            X = Convert.ToDouble(tLineData(0))
+            X = Convert.ToDouble(tLineData(0), PublicFunctions._InvariantCulture)
         End If
         If tLineData.Length > 1 Then
-            Y = Convert.ToDouble(tLineData(1))
+            Y = Convert.ToDouble(tLineData(1), PublicFunctions._InvariantCulture)
         End If
         If tLineData.Length > 2 Then
-            Z = Convert.ToDouble(tLineData(2))
+            Z = Convert.ToDouble(tLineData(2), PublicFunctions._InvariantCulture)
         End If
         ' The axis is read only when I, J and K are all present. Otherwise it stays 0,0,1 and
         ' is not taken from the previous GOTO.
         If tLineData.Length > 5 Then
-            Dim tVector As New Vector(Convert.ToDouble(tLineData(3)), Convert.ToDouble(tLineData(4)), Convert.ToDouble(tLineData(5)))
+            Dim tVector As New Vector(Convert.ToDouble(tLineData(3), PublicFunctions._InvariantCulture), Convert.ToDouble(tLineData(4), PublicFunctions._InvariantCulture), Convert.ToDouble(tLineData(5), PublicFunctions._InvariantCulture))
             ' Normalized so the written axis is a unit vector, e.g. 0,0,2 becomes 0,0,1.
             tVector = NormalizeVector(tVector)
             I = tVector.X
@@ -271,7 +271,7 @@ Friend Class APTCommand
             ' numeric, the feed stays 0.
             For Each tData As String In tLineData
                 If IsNumeric(tData) Then
-                    Feedrate = Convert.ToDouble(tData)
+                    Feedrate = Convert.ToDouble(tData, PublicFunctions._InvariantCulture)
                     Return
                 End If
             Next
@@ -285,7 +285,7 @@ Friend Class APTCommand
         If tLineData.Length > 0 Then
             For Each tData As String In tLineData
                 If IsNumeric(tData) Then
-                    SpindleSpeed = Convert.ToDouble(tData)
+                    SpindleSpeed = Convert.ToDouble(tData, PublicFunctions._InvariantCulture)
                     Return
                 End If
             Next
@@ -351,7 +351,7 @@ End Class
 
 Friend Class APTConverter
     ''' <summary>
-    ''' Shared, and set only by UNITS lines. It starts as metric.
+    ''' Shared, reset to metric at the start of each conversion and then set only by UNITS lines.
     ''' </summary>
     Private Shared APTFileUnit As RobotSimulationLibrary.Enumerators.Units = RobotSimulationLibrary.Enumerators.Units.Metric
 
@@ -360,6 +360,7 @@ Friend Class APTConverter
     ''' passed back through sStandardFilePath.
     ''' </summary>
     Friend Shared Function ConvertAPTFiletoStandardInputFile(ByVal sAPTFilePath As String, ByRef sStandardFilePath As String) As Boolean
+        APTFileUnit = RobotSimulationLibrary.Enumerators.Units.Metric
         sStandardFilePath = sAPTFilePath & ".nc"
 
         ' Never overwrites an existing file. For "part.apt" it tries "part.apt.nc", then
@@ -384,14 +385,17 @@ Friend Class APTConverter
         Dim tLine As String
         Dim tCommand As APTCommand
 
-        While tFile.Peek <> -1
-            tLine = tFile.ReadLine
-            If tLine.Trim <> "" Then
-                tCommand = New APTCommand(tLine)
-                tReadCommands.Add(tCommand)
-            End If
-        End While
-        tFile.Close()
+        Try
+            While tFile.Peek <> -1
+                tLine = tFile.ReadLine
+                If tLine.Trim <> "" Then
+                    tCommand = New APTCommand(tLine)
+                    tReadCommands.Add(tCommand)
+                End If
+            End While
+        Finally
+            tFile.Close()
+        End Try
 
         Dim tFileOut As New System.IO.StreamWriter(sStandardFilePath, False)
         Dim tFeedrate As Double = 0
@@ -452,7 +456,7 @@ Friend Class APTConverter
                 Case APTCommand.CommandCode._GOTO
                     Dim tTempfeedrate As String = ""
                     If tFeedrate > 0 Then
-                        tTempfeedrate = "F" & ParstUnits(tFeedrate)
+                        tTempfeedrate = "F" & ParstUnits(tFeedrate).ToString(PublicFunctions._InvariantCulture)
                     End If
                     Dim tx As Double, ty As Double, tz As Double
                     ' Lengths and feed are converted to project units. The I, J, K unit vector
@@ -461,7 +465,7 @@ Friend Class APTConverter
                     ty = ParstUnits(tCommandData.Y)
                     tz = ParstUnits(tCommandData.Z)
 
-                    tstringtoWrite = "G" & tMove.ToString & " X" & tx & " Y" & ty & " Z" & tz & " I" & Format(tCommandData.I, "0.000000000") & " J" & Format(tCommandData.J, "0.000000000") & " K" & Format(tCommandData.K, "0.000000000") & " " & tTempfeedrate
+                    tstringtoWrite = "G" & tMove.ToString & " X" & tx.ToString(PublicFunctions._InvariantCulture) & " Y" & ty.ToString(PublicFunctions._InvariantCulture) & " Z" & tz.ToString(PublicFunctions._InvariantCulture) & " I" & tCommandData.I.ToString("0.000000000", PublicFunctions._InvariantCulture) & " J" & tCommandData.J.ToString("0.000000000", PublicFunctions._InvariantCulture) & " K" & tCommandData.K.ToString("0.000000000", PublicFunctions._InvariantCulture) & " " & tTempfeedrate
                     ' RAPID sets G0 for the next GOTO only, and the move after that returns to
                     ' G1.
                     tMove = 1
@@ -472,7 +476,7 @@ Friend Class APTConverter
                 Case APTCommand.CommandCode._RAPID
                     tMove = 0
                 Case APTCommand.CommandCode._SPINDL
-                    tstringtoWrite = "S" & tCommandData.SpindleSpeed & " M3"
+                    tstringtoWrite = "S" & tCommandData.SpindleSpeed.ToString(PublicFunctions._InvariantCulture) & " M3"
                 Case Else
                     ' Unrecognised lines are kept in the output as comments.
                     tstringtoWrite = "(" & tCommandData.APTString & ")"

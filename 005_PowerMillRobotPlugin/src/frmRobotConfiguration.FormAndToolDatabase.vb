@@ -215,10 +215,10 @@ Partial Friend Class frmRobotConfiguration
             ' A change that needs the robot reloaded re-imports the machine tool from its MTD
             ' file; otherwise only the NC program is updated. The solver is set after either path.
             If GlobalVariables.RobotConfigurationChangeNeedsRobotReloading Then
-                Dim strName As String = GlobalVariables.Robot.MTDFile.MTDFilePath
+                Dim sMTDFilePath As String = GlobalVariables.Robot.MTDFile.MTDFilePath
                 'Reimport machine tool
                 Dim sMachineToolName = "" 'Import without specifiying the machine tool
-                PowerMILLFun.ImportMachineTool(strName, sMachineToolName)
+                PowerMILLFun.ImportMachineTool(sMTDFilePath, sMachineToolName)
             Else
                 GlobalVariables.oPRIPost.UpdateNCProgram(True, True)
             End If
@@ -330,7 +330,7 @@ Partial Friend Class frmRobotConfiguration
             ' old one instead of adding to it.
             Me.ListToolChangeSequence.Items.Clear()
             Dim strProjectsFullPath As String = frmdlg.FileName
-            Dim objFileReader As New System.IO.StreamReader(strProjectsFullPath)
+            Using objFileReader As New System.IO.StreamReader(strProjectsFullPath)
             Dim strReadLine As String = ""
             Do While objFileReader.Peek() <> -1
                 strReadLine = objFileReader.ReadLine
@@ -344,6 +344,7 @@ Partial Friend Class frmRobotConfiguration
                 End If
             Loop
             objFileReader.Close()
+            End Using
         End If
 
     End Sub
@@ -399,7 +400,7 @@ Partial Friend Class frmRobotConfiguration
 
             ' Column 0 (the tool number) is never opened for editing; only a hit in column 1 or
             ' beyond shows the overlay.
-            If X <> 0 Then
+            If X <> 0 AndAlso X < oListViewItem.Item.SubItems.Count Then
                 selCol = X
                 selItem = oListViewItem.Item
 
@@ -484,6 +485,7 @@ Partial Friend Class frmRobotConfiguration
     Private Sub ButToolAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButToolAdd.Click
         'Add a new tool
 
+        If ListToolDatabase.SelectedItems.Count = 0 Then Exit Sub
         Dim newTool = AddNewTool(Translations.Translate("New tool"), ListToolDatabase.SelectedItems.Item(0).Index + 1, 0, 0, 0, 0, 0, 0, 0, 0, 0)
         ' UseItemStyleForSubItems is off for this row, so the item's ForeColor colours only the
         ' first column (the tool number); the value columns stay as SetColor left them.

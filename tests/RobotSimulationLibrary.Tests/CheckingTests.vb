@@ -59,6 +59,20 @@ Public Class CheckingTests
         Assert.Equal(-90.0 + 4.0 / 11, oResult.Points(1).A2, 5)
     End Sub
 
+    <Fact>
+    Public Sub JointSmoothing_EachAxisStaysUnderTheLimitOfItsType()
+        ' A linear track (T) moves 10 mm at 2 mm a step, A1 turns 5 degrees at 0.5: A1 needs more steps.
+        RobotCellTests.LoadCell(RobotCellTests.MakeCell("KUKA", Function(mtd) mtd.Replace("<machine_part NAME=""table"" />", "<machine_part NAME=""table""><axis><control_info ADDRESS=""T"" MIN=""-5000"" MAX=""5000"" HOME=""0"" PRIORITY=""AUTO"" /><simple_linear I=""1"" J=""0"" K=""0"" /></axis></machine_part>")))
+        Dim oList As New PowerMILLSimuPointList
+        oList.Points.Add(Point("A0 B-90 C90 D0 E30 F0 T0 (1000,0,500,0,0,-1,1,0,0)"))
+        oList.Points.Add(Point("A5 B-90 C90 D0 E30 F0 T10 (1000,0,500,0,0,-1,1,0,0)"))
+        Dim oResult As PowerMILLSimuPointList = JointAngleSmoothing.GetLinearizedPointList(oList, Enumerators.JogType.JOINT, 2.0, 0.5, False, PowerMILLSimuPoint.enumPointType.ToolpathPoint)
+        Assert.Equal(10.0, oResult.LastPoint.E1)
+        For i As Integer = 1 To oResult.Count - 1
+            Assert.InRange(oResult.Points(i).A1 - oResult.Points(i - 1).A1, 0.0, 0.5)
+        Next
+    End Sub
+
     ''' <summary>The sample cell with a rotary table axis (along +Z through AxisXY) on the table
     ''' attach point at X 2000 (its X axis along AttachUVW), and the post-processor's automatic
     ''' transform about it.</summary>
@@ -93,6 +107,15 @@ Public Class CheckingTests
         ' directions lies 200, -500 mm from it in its own.
         Dim oTransform As PRIPostProcessor.CoordinateTransform = TableCell("X=""2500"" Y=""200""", "U=""0"" V=""1"" W=""0""").PostProcessor.MultiaxisCoordinateTransform
         Assert.Equal("200 -500 0 0 0 1", String.Join(" ", {oTransform.E1Origin.X, oTransform.E1Origin.Y, oTransform.E1Origin.Z, oTransform.E1Vector.X, oTransform.E1Vector.Y, oTransform.E1Vector.Z}.Select(Function(v) Math.Round(v, 6) + 0.0)))
+    End Sub
+
+    <Fact>
+    Public Sub PRIPostTransform_KeepsThePointParametersOnceAndItsGeometryCode()
+        Dim oRobot As RobotSimulation = TableCell("X=""2000"" Y=""0""", "U=""1"" V=""0"" W=""0""")
+        Dim oTurned As PowerMILLSimuPoint = PowerMILLSimuPointTransform.TransformPowerMILLPointUsingPRIPostSettings(oRobot, Point("A0 B-90 C90 D0 E30 F0 T90 (100,0,0,0,0,-1,1,0,0) GEOMETRY=2 NOZZLE=3"), False)
+        Assert.Equal({"NOZZLE=3"}, oTurned.PointParameters.Select(Function(p) p.Name & "=" & p.Value).ToArray)
+        ' The line written back reads as the recorded geometry code (2: arc mid).
+        Assert.Equal(2, Point(oTurned.TextLine(False)).Geometry)
     End Sub
 
     <Fact>

@@ -3,8 +3,8 @@ Imports RobotSimulationLibrary
 ''' <summary>Loading a simulation and writing the robot program through the post-processor.</summary>
 Public Class PostProcessingTests
 
-    Friend Shared Function WriteProgram(ByVal oRobot As RobotSimulation, ByVal RobSimPath As String, Optional ByVal Services As PowerMILL.PluginServices = Nothing) As String
-        Dim sOut As String = Path.Combine(Path.GetTempPath(), "robotlib-" & Guid.NewGuid.ToString("N"))
+    Friend Shared Function WriteProgram(ByVal oRobot As RobotSimulation, ByVal RobSimPath As String, Optional ByVal Services As PowerMILL.PluginServices = Nothing, Optional ByVal OutputFolder As String = Nothing) As String
+        Dim sOut As String = If(OutputFolder, Path.Combine(Path.GetTempPath(), "robotlib-" & Guid.NewGuid.ToString("N")))
         Dim oToolpath As New NcProgram.NcObjects.NCToolpath("Pocket", RobSimPath, New MathObjects.WorkplaneMatrix, New NcProgram.NcObjects.NCTool("EndMill", 3, 0, 0, 150, 0, 0, 0, 0, 10, 150), NcProgram.NcObjects.NCToolpath.enumFileType.Toolpath) With {
             .FixtureOffset = New NcProgram.NcObjects.NCFixtureOffset("Base", 1, 0, 0, 0, 0, 0, 0, 0)}
         Dim oSettings As New PRIPostProcessor.Settings("Part1") With {.Directory = sOut, .NcObjectList = New List(Of Object) From {oToolpath},
@@ -57,6 +57,20 @@ Public Class PostProcessingTests
     End Sub
 
     <Fact>
+    Public Sub WriteProgram_FirstToolpathAfterAUserActionGetsTheFirstCommands()
+        Dim sCell As String = RobotCellTests.MakeCell("KUKA", EditPost:=Function(post) post.Replace("Type=""Main""", "Type=""Main"" IncludeUserDefinedAction=""True""").Replace("</SubProgramCallSingle>", "</SubProgramCallSingle>" &
+            "<ToolChangeFirst Enabled=""True"">TOOL FIRST</ToolChangeFirst><ToolChange Enabled=""True"">TOOL CHANGE</ToolChange>" &
+            "<SubProgramCallFirst FileType=""Toolpath"" Enabled=""True"">FIRST !Program.Name!()</SubProgramCallFirst><SubProgramCallLast FileType=""Toolpath"" Enabled=""True"">LAST !Program.Name!()</SubProgramCallLast>"))
+        Dim oRobot As RobotSimulation = RobotCellTests.LoadCell(sCell)
+        Dim oToolpath As New NcProgram.NcObjects.NCToolpath("Pocket", Path.Combine(sCell, "toolpath.robsim"), New MathObjects.WorkplaneMatrix, New NcProgram.NcObjects.NCTool("EndMill", 3, 0, 0, 150, 0, 0, 0, 0, 10, 150), NcProgram.NcObjects.NCToolpath.enumFileType.Toolpath) With {
+            .FixtureOffset = New NcProgram.NcObjects.NCFixtureOffset("Base", 1, 0, 0, 0, 0, 0, 0, 0)}
+        Dim sOut As String = Path.Combine(sCell, "out")
+        Assert.True(oRobot.PostProcessor.WriteProgram(New PRIPostProcessor.Settings("Part1") With {.Directory = sOut,
+            .NcObjectList = New List(Of Object) From {New NcProgram.NcObjects.NCUserAction("Clamp", "$OUT[1]=TRUE"), oToolpath}}))
+        Assert.Equal({"DEF Part1() ; 0:00:03", "$OUT[1]=TRUE", "TOOL FIRST", "FIRST Pocket()", "END"}, File.ReadAllLines(Path.Combine(sOut, "Part1.src")).Where(Function(l) l <> "").ToArray)
+    End Sub
+
+    <Fact>
     Public Sub WriteProgram_AbbWritesQuaternionTargets()
         Dim sCell As String = RobotCellTests.MakeCell("ABB", EditPost:=Function(post) post _
             .Replace("<JointMove>N#1 PTP {X !X!,Y !Y!,Z !Z!,A !R1!,B !R2!,C !R3!,S !Configuration.Setting1!,T !Configuration.Setting3!}</JointMove>",
@@ -96,6 +110,33 @@ Public Class PostProcessingTests
         Dim sLines() As String = File.ReadAllLines(Path.Combine(sOut, "Pocket.src"))
         ' The macro text is written as it was and no later point follows.
         Assert.Equal({"$PRIUnknown = 1", "PRINT PAR TERSE ""'LIN'""", "END"}, sLines.Skip(2).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub WriteProgram_AfterAFailedToolpathEachEventIsHeardOnce()
+        For Each sOutput As String In {"Robot", "CNC"}
+            Dim sCell As String = RobotCellTests.MakeCell("KUKA", EditPost:=Function(post) post.Replace("<Output Type=""Robot""", "<Output Type=""" & sOutput & """"))
+            ' A point recorded as a circular robot move is written by neither output: the toolpath throws.
+            File.WriteAllText(Path.Combine(sCell, "circular.robsim"), File.ReadAllText(Path.Combine(sCell, "toolpath.robsim")).Replace("MOVETYPE=0", "MOVETYPE=0 PRI:ROBOTMOVETYPE=9"))
+            Dim oRobot As RobotSimulation = RobotCellTests.LoadCell(sCell)
+            Assert.ThrowsAny(Of Exception)(Function() WriteProgram(oRobot, Path.Combine(sCell, "circular.robsim")))
+            Dim iStarted As Integer = 0
+            Dim oCount As Events.PostProcessingStartedEventHandler = Sub(o, e) iStarted += 1
+            AddHandler Events.PostProcessingStarted, oCount
+            WriteProgram(oRobot, Path.Combine(sCell, "toolpath.robsim"))
+            RemoveHandler Events.PostProcessingStarted, oCount
+            Assert.Equal(1, iStarted)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub WriteProgram_FolderThatCannotBeMadeIsReported()
+        ' The toolpath programs go to the output's folder Programs, where a file of that name stands.
+        Dim sCell As String = RobotCellTests.MakeCell("KUKA", EditPost:=Function(post) post.Replace("PrintInMain=""True""", "PrintInMain=""True"" CreateInSubFolder=""True"" Folder=""Programs"""))
+        File.WriteAllText(Path.Combine(sCell, "Programs"), "")
+        Dim oRobot As RobotSimulation = RobotCellTests.LoadCell(sCell)
+        Dim oWrite As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() WriteProgram(oRobot, Path.Combine(sCell, "toolpath.robsim"), OutputFolder:=sCell))
+        Assert.Contains("The directory cannot be created", Assert.Throws(Of AggregateException)(Function() oWrite.Wait(10000)).InnerException.Message)
     End Sub
 
     <Fact>

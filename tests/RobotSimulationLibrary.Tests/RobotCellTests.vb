@@ -55,12 +55,29 @@ Public Class RobotCellTests
     End Sub
 
     <Fact>
+    Public Sub LoadCell_TableAxisInANestedPartOfAPartWithoutAxis()
+        Dim oRobot As RobotSimulation = LoadCell(MakeCell("KUKA", Function(mtd) mtd.Replace("<machine_part NAME=""table"" />", "<machine_part NAME=""table""><machine_part NAME=""turn""><axis><control_info ADDRESS=""T"" MIN=""-360"" MAX=""360"" HOME=""0"" PRIORITY=""AUTO"" /><simple_rotary X=""0"" Y=""0"" Z=""0"" I=""0"" J=""0"" K=""1"" /></axis><machine_part NAME=""TABLE"" /></machine_part></machine_part>")))
+        Assert.True(oRobot.E1.Exists)
+        Assert.Equal(Enumerators.MachinePart.Table, oRobot.E1.MachinePart)
+    End Sub
+
+    <Fact>
     Public Sub LoadCell_WithoutPostProcessorStillLoadsTheSimulation()
         Dim oRobot As RobotSimulation = LoadCell(MakeCell("KUKA", WithPost:=False))
         Assert.Null(oRobot.PostProcessor)
         Assert.Equal("", oRobot.PostProcessorFilePath)
         Dim oPoints As PowerMILLSimuPointList = NcProgram.LoadPowerMILLPointList(Path.Combine(DataFolder, "toolpath.robsim"), Nothing, False)
         Assert.Equal(3, oPoints.Count)
+    End Sub
+
+    <Fact>
+    Public Sub XmlDom_ReadsBackSpecialCharactersOfAFileWithACommentAfterItsRoot()
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), "robotlib-" & Guid.NewGuid.ToString("N") & ".xml")
+        Dim oXml As New XmlDOM(sFile, "Config")
+        oXml.Write("Toolpath/Name", "Roughing & <Finishing>")
+        oXml.Xml.AppendChild(oXml.Xml.CreateComment("saved"))
+        oXml.Save()
+        Assert.Equal("Roughing & <Finishing>", New XmlDOM(sFile).Read("Toolpath/Name"))
     End Sub
 
     <Fact>
