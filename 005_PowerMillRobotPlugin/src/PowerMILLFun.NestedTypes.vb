@@ -94,10 +94,10 @@ Partial Friend Class PowerMILLFun
             If GlobalVariables.Pmill.EntityExists(PowerMILLAutomation.enumEntityType.Toolpath, ToolpathName) Then
                 Try
                     ' Segment and Distance come from two separate queries on the same coordinates.
-                    value.Segment = CInt(GlobalVariables.Pmill.GetParameterValueTerse("closest_point_on_toolpath({" & X.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & Y.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & Z.ToString(System.Globalization.CultureInfo.InvariantCulture) & "}).Segment"))
+                    value.Segment = CInt(GlobalVariables.Pmill.GetParameterValueTerse("closest_point_on_toolpath({" & X.ToString(GlobalVariables._InvariantCulture) & "," & Y.ToString(GlobalVariables._InvariantCulture) & "," & Z.ToString(GlobalVariables._InvariantCulture) & "}).Segment"))
                     ' The reply may use a comma as decimal separator. It is normalised to a dot
                     ' before being parsed with GlobalVariables._nfi.
-                    value.Distance = System.Convert.ToDouble(GlobalVariables.Pmill.GetParameterValueTerse("closest_point_on_toolpath({" & X.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & Y.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & Z.ToString(System.Globalization.CultureInfo.InvariantCulture) & "}).Distance").Replace(",", "."), GlobalVariables._nfi)
+                    value.Distance = System.Convert.ToDouble(GlobalVariables.Pmill.GetParameterValueTerse("closest_point_on_toolpath({" & X.ToString(GlobalVariables._InvariantCulture) & "," & Y.ToString(GlobalVariables._InvariantCulture) & "," & Z.ToString(GlobalVariables._InvariantCulture) & "}).Distance").Replace(",", "."), GlobalVariables._nfi)
                     value.IsValid = True
                 Catch ex As Exception
                     ' Any query or conversion failure is reported through IsValid instead of being
