@@ -461,7 +461,7 @@ Public Class JointAngleSmoothing
         If oPoint1 Is Nothing Or oPoint2 Is Nothing Then Return 0
 
         Dim dMaxRatio As Double = Math.Abs(oPoint1.A1 - oPoint2.A1) / If(GlobalVariables.oRobot.A1.AxisType = Enumerators.AxisType.Linear, MaxLinearValue, MaxAngularValue)
-        For iAxis As Integer = 2 To 18
+        For iAxis As Integer = 2 To GlobalVariables._TotalNumberOfAxis
             Dim oJoint As Enumerators.Joint = PublicFunctions.GetJointFromIndex(iAxis)
             If GlobalVariables.oRobot.Axis(oJoint).Exists AndAlso GlobalVariables.oRobot.Configuration.IsExternalAxisControlled(oJoint) Then
                 dMaxRatio = Math.Max(dMaxRatio, Math.Abs(oPoint1.Axis(oJoint) - oPoint2.Axis(oJoint)) / If(GlobalVariables.oRobot.Axis(oJoint).AxisType = Enumerators.AxisType.Linear, MaxLinearValue, MaxAngularValue))
