@@ -204,6 +204,29 @@ namespace AdditivePlugin.Tests
         }
 
         [Fact]
+        public void AToolpathCompatibleWithTwoBuildStylesIsListedOnceAndReselected()
+        {
+            // A build style library holding the style twice, under two names: "1" fits both.
+            string library = Path.Combine(_Folder, "BuildStyles");
+            Directory.CreateDirectory(library);
+            string buildStyle = Path.Combine(Path.GetDirectoryName(typeof(AdditivePlugin).Assembly.Location), "BuildStyles", "Ti64_DED_1mm.ebpa");
+            File.Copy(buildStyle, Path.Combine(library, "Ti64_DED_1mm.ebpa"));
+            File.Copy(buildStyle, Path.Combine(library, "Ti64_DED_1mm_copy.ebpa"));
+            ((PathGeneration.IPathGenerationModel)typeof(AdditiveStrategyWindowViewModel).GetField("_PathGenerationModel", BindingFlags.NonPublic | BindingFlags.Instance)
+                .GetValue(Strategy)).BuildStyleLibrary.LibraryPath = library;
+
+            CalculateOnACube("2.5", "0.5", "1");
+
+            Assert.Equal(new[] { "1" }, Strategy.BuildStyleCompatibleToolpaths.Select(t => t.Name));
+            Assert.Same(Strategy.BuildStyleCompatibleToolpaths[0], Strategy.SelectedBuildStyleCompatibleToolpath);
+            Assert.False(Strategy.IsCalculating);
+            foreach (string import in _Services.CommandLog.Where(c => c.StartsWith("IMPORT TOOLPATH FILE")))
+            {
+                Directory.Delete(Path.GetDirectoryName(Regex.Match(import, "FILE \"(.+?)\"").Groups[1].Value), true);
+            }
+        }
+
+        [Fact]
         public void ACommandThePluginCannotTakeIsAnsweredWithAMessage()
         {
             Assert.Throws<IndexOutOfRangeException>(() => _Plugin.ProcessCommand(" "));

@@ -742,11 +742,10 @@ namespace AdditivePlugin.ViewModel
 				foreach (IBuildStyle buildstyle in _PathGenerationModel.BuildStyleLibrary.BuildstyleList)
 				{
 
-					// A toolpath that matches several build styles is added once per style, and
-					// its CompatibleBuildStyle ends up as the last matching style's name because
-					// the filter overwrites it on each match.
+					// A toolpath already listed is not filtered again, so a toolpath that matches
+					// several build styles is listed once, with the first matching style's name.
 					currentBuildStyleCompatibleToolpaths = currentBuildStyleCompatibleToolpaths.
-						Concat(FilterCompatibleToolpathsWithBuildStyle(filteredFeatureConstructionImportedToolpaths, buildstyle)).
+						Concat(FilterCompatibleToolpathsWithBuildStyle(filteredFeatureConstructionImportedToolpaths.Except(currentBuildStyleCompatibleToolpaths).ToList(), buildstyle)).
 						ToList();
 				}
 
@@ -974,8 +973,8 @@ namespace AdditivePlugin.ViewModel
 
 			if (!string.IsNullOrEmpty(_LastCalculatedBuildStyleName))
 			{
-				// SingleOrDefault throws if the name appears more than once, which the per-style
-				// concatenation of CalculateCompatibleToolpathsWithBuildStyle allows.
+				// CalculateCompatibleToolpathsWithBuildStyle lists each toolpath once, so the name
+				// appears at most once.
 				Toolpath selectedCalculatedToolpath =
 					BuildStyleCompatibleToolpaths.SingleOrDefault((Toolpath toolpath) => { return toolpath.Name == _LastCalculatedBuildStyleName; });
 
