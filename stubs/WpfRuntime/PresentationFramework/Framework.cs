@@ -1,8 +1,8 @@
 // Run-time stand-in for WPF's PresentationFramework under Mono, which has no WPF: the members the
 // additive and electrode plug-ins' code calls, so that their classes load and their window logic
 // runs without a screen. A window does not load its XAML and draws nothing; Show and Close only
-// change IsVisible and raise Closing. MessageBox writes the message to the console, as in a run
-// without a user.
+// change IsVisible and raise Closing. MessageBox writes the message to the console, and an
+// OpenFileDialog is cancelled, as in a run without a user.
 using System.ComponentModel;
 
 [assembly: System.Windows.ThemeInfo(System.Windows.ResourceDictionaryLocation.None, System.Windows.ResourceDictionaryLocation.SourceAssembly)]
@@ -106,5 +106,32 @@ namespace System.Windows.Interop
         }
 
         public IntPtr Owner { get; set; }
+    }
+}
+
+namespace Microsoft.Win32
+{
+    public abstract class CommonDialog
+    {
+        /// <summary>No user picks a file here: the dialog is cancelled.</summary>
+        public bool? ShowDialog()
+        {
+            return false;
+        }
+    }
+
+    public abstract class FileDialog : CommonDialog
+    {
+        public string DefaultExt { get; set; }
+
+        public string FileName { get; set; } = "";
+
+        public string Filter { get; set; }
+
+        public string InitialDirectory { get; set; }
+    }
+
+    public sealed class OpenFileDialog : FileDialog
+    {
     }
 }
