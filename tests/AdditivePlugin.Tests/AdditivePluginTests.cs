@@ -259,6 +259,21 @@ namespace AdditivePlugin.Tests
         }
 
         [Fact]
+        public void ACancelledTemplateBrowseKeepsTheChosenTemplates()
+        {
+            var options = (AdditiveOptionsWindowViewModel)typeof(AdditivePlugin)
+                .GetField("_additiveOptionsWindowViewModel", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(_Plugin);
+            string[] templates = { options.SurfaceCoatingTemplateFile, options.FeatureConstructionTemplateFile };
+
+            // No user picks a file here: each browse dialog is cancelled.
+            options.BrowseSurfaceCoatingTemplateFileCommand.Execute(null);
+            options.BrowseFeatureConstructionTemplateFileCommand.Execute(null);
+
+            Assert.Equal(templates, new[] { options.SurfaceCoatingTemplateFile, options.FeatureConstructionTemplateFile });
+            Assert.Equal(templates, File.ReadAllLines(Path.Combine(_Folder, "PowerMillAdditive", "config.txt")));
+        }
+
+        [Fact]
         public void ClosingTheSimulationWindowLeavesTheAdditiveSimulation()
         {
             Command("RaiseAdditiveSimWindow");

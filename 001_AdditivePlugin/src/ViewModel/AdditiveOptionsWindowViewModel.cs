@@ -279,9 +279,8 @@ namespace AdditivePlugin.ViewModel
             {
                 return fileDialog.FileName;
             }
-            // A cancelled dialog returns an empty string. Once saved, it fails the File.Exists
-            // check on the next load, and the default search fills that slot.
-            return "";
+            // A cancelled dialog returns the current file, so the chosen template is kept.
+            return initialFile;
         }
 
         private void Close(object obj)
