@@ -25,7 +25,7 @@ Partial Public Class NcProgram
 		InputString = InputString.Replace("!Space!", " ")
 		' vbNewLine gives a carriage return and line feed pair.
 		InputString = InputString.Replace("!Enter!", vbNewLine)
-		InputString = InputString.Replace("!Tab9!", vbTab)
+		InputString = InputString.Replace("!Tab!", vbTab)
 		InputString = InputString.Replace("!XML.CDATAStart!", "<![CDATA[")
 		InputString = InputString.Replace("!XML.CDATAEnd!", "]]>")
 

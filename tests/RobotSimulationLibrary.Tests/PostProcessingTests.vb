@@ -57,6 +57,13 @@ Public Class PostProcessingTests
     End Sub
 
     <Fact>
+    Public Sub WriteProgram_TabPlaceholderWritesATab()
+        Dim sCell As String = RobotCellTests.MakeCell("KUKA", EditPost:=Function(post) post.Replace("C !R3!} ; F=!Feedrate!</LinearMove>", "C !R3!}!Tab!; F=!Feedrate!</LinearMove>"))
+        Dim sLines() As String = File.ReadAllLines(Path.Combine(WriteProgram(RobotCellTests.LoadCell(sCell), Path.Combine(sCell, "toolpath.robsim")), "Pocket.src"))
+        Assert.Equal("N020 LIN {X 1000.00,Y 100.00,Z 500.00,A 0.00,B 0.00,C 180.00}" & vbTab & "; F=33.3", sLines(2))
+    End Sub
+
+    <Fact>
     Public Sub WriteProgram_FirstToolpathAfterAUserActionGetsTheFirstCommands()
         Dim sCell As String = RobotCellTests.MakeCell("KUKA", EditPost:=Function(post) post.Replace("Type=""Main""", "Type=""Main"" IncludeUserDefinedAction=""True""").Replace("</SubProgramCallSingle>", "</SubProgramCallSingle>" &
             "<ToolChangeFirst Enabled=""True"">TOOL FIRST</ToolChangeFirst><ToolChange Enabled=""True"">TOOL CHANGE</ToolChange>" &
