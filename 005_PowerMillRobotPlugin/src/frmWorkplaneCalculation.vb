@@ -403,6 +403,8 @@ Friend Class frmWorkplaneCalculation
                 ' Uses the base angle routine, while the Q boxes below still choose their format
                 ' from the tool data convention.
                 oEuler = GlobalVariables.Robot.GetBaseWorkplaneAngles(oRot, oQuat, oAxisAngle)
+                ' The base frame's points on its X and Y axes (3-point notation), copied as OX and OY.
+                GetWorkplaneBy3Points(oWP.Origin, oRot, GlobalVariables.oAppConfig.WorkplaneBy3PointsOffset, oPX, oPY)
 
                 TxtBaseR1.Text = Math.Round(oEuler.R1, 3).ToString
                 TxtBaseR2.Text = Math.Round(oEuler.R2, 3).ToString

@@ -46,6 +46,28 @@ Public Class CalculatorTests
     End Sub
 
     <Fact>
+    Public Sub BaseFrameIsCopiedToThePostProcessorsParametersWithItsPointOnX()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        ' The robot's own post-processor asks for the base frame's point on its X axis.
+                        Dim sample As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "PostProcessors", "Sample.PRIPost"))
+                        File.WriteAllText(Path.Combine(r.Folder, "robot", "SixAxis.PRIPost"), sample.Replace("</Config>", "<UserParameters><Parameter Name=""Base OX.X"" Group=""Base"" Visible=""True"" Variable=""BaseOXX"" Value=""0"" Unit="""" Tag=""WkpBaseOX.X"" /></UserParameters></Config>"))
+                        GlobalVariables.Robot.Configuration.PostProcessorName = "SixAxis"
+                        Dim message As String = ""
+                        Assert.True(GlobalVariables.oPRIPost.LoadPostProcessor(message), message)
+                        r.Click(GlobalVariables.oRobotCell.ButWorkplaneSetting)
+                        Dim f As frmWorkplaneCalculation = GlobalVariables.oWorkplaneCalculator
+                        f.CboOriginWkp.SelectedItem = "Fixture"
+                        r.Pump()
+                        f.ChkTransferBase.Checked = True
+                        r.Click(f.ButSendToUserParametersList)
+                        Assert.Empty(r.Errors)
+                        ' The point on X at the default offset (0): the frame's origin.
+                        Assert.Equal("1400", GlobalVariables.oPRIPost.ListParameters.Items(0).SubItems(1).Text)
+                    End Sub, WithRobot:=True, ProjectLines:="parameter error(project.UserParameters.WkpToolNumber) = 0" & vbLf & "workplane Fixture" & vbLf & Frame("Fixture", {1400, 250, 300}, {0, 1, 0}, {-1, 0, 0}, {0, 0, 1}))
+    End Sub
+
+    <Fact>
     Public Sub CartesianPositionerSendsTheToolToTheTypedPosition()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
