@@ -83,14 +83,17 @@ Partial Friend Class frmRobotConfiguration
 
     ''' <summary>
     ''' This matches against the combo box text. The dictionary built for the robot's full
-    ''' external-axis count is searched first, then the one built for the controlled-axis count.
+    ''' external-axis count is searched first, then the one built for the controlled-axis count,
+    ''' both for the maker and kinematic chosen in the form, as the list itself is built.
     ''' </summary>
     Private Function GetPostProcessorPathFromPostprocessorName(ByVal Name As String) As String
 
         Dim PostProcessors As Dictionary(Of String, String)
         PostProcessors = New Dictionary(Of String, String)
 
-        PostProcessors = PRIPostProcessorLibrary.GetPostProcessorDictionary(GlobalVariables.Robot.Configuration.RobotManufacturer, GlobalVariables.Robot.Configuration.PartPosition, GlobalVariables.Robot.NumberOfExternalAxes)
+        Dim RobotManufacturer = RobotSimulationLibrary.RobotSimulation.GetRobotManufacturerFromName(CboManufacturer.Text)
+        Dim PartPosition = If(CboKinematic.SelectedIndex = 0, Enumerators.PartPosition.Table, Enumerators.PartPosition.Head)
+        PostProcessors = PRIPostProcessorLibrary.GetPostProcessorDictionary(RobotManufacturer, PartPosition, GlobalVariables.Robot.NumberOfExternalAxes)
 
         Dim CurPostProcessor As String
         For Each CurPostProcessor In PostProcessors.Keys
@@ -98,7 +101,7 @@ Partial Friend Class frmRobotConfiguration
                 Return PostProcessors(CurPostProcessor)
             End If
         Next
-        PostProcessors = PRIPostProcessorLibrary.GetPostProcessorDictionary(GlobalVariables.Robot.Configuration.RobotManufacturer, GlobalVariables.Robot.Configuration.PartPosition, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
+        PostProcessors = PRIPostProcessorLibrary.GetPostProcessorDictionary(RobotManufacturer, PartPosition, GlobalVariables.Robot.Configuration.NumberOfExternalAxesControlled)
         If PostProcessors.ContainsKey(CboPostprocessor.Text) Then Return PostProcessors(CboPostprocessor.Text)
         ' An empty string means no match. Callers then report "File not found!" or reach the
         ' folder handler's catch.

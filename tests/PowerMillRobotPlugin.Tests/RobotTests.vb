@@ -259,6 +259,24 @@ Public Class RobotTests
     End Sub
 
     <Fact>
+    Public Sub PostProcessorListedForTheKinematicChosenInTheFormIsFound()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        ' A post-processor beside the robot for a part on the robot.
+                        Dim sample As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "PostProcessors", "Sample.PRIPost"))
+                        Dim headPost As String = Path.Combine(r.Folder, "robot", "HeadPost.PRIPost")
+                        File.WriteAllText(headPost, sample.Replace("Part=""TABLE""", "Part=""HEAD"""))
+                        r.Click(GlobalVariables.oRobotCell.ButRobotConfiguration)
+                        Dim config As frmRobotConfiguration = GlobalVariables.oRobotConfiguration
+                        ' The robot holds the end effector | the part is on the robot, not saved yet.
+                        config.CboKinematic.SelectedIndex = 1
+                        config.CboPostprocessor.SelectedItem = "HeadPost"
+                        r.Pump()
+                        Assert.Equal(headPost, config.TxtPPPath.Text)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
     Public Sub FixtureOffsetWorkplaneChosenLastStaysChosenWhenAUserWorkplaneNameIsCleared()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
