@@ -229,8 +229,8 @@ Friend Class SimulationReplayToolBarTP
             GoToPoint(TrackSimulation.Value)
         End If
 
-        If GlobalVariables.oTeachPendant IsNot Nothing Then
-            ' Needs a loaded list whose size covers the bar's value. The parameters come from a
+        If GlobalVariables.oTeachPendant IsNot Nothing AndAlso oToolpathSimulationPointList IsNot Nothing AndAlso TrackSimulation.Value < oToolpathSimulationPointList.Points.Count Then
+            ' Only with a loaded list whose size covers the bar's value. The parameters come from a
             ' point rebuilt from the stored text line, not from the stored point itself.
             Dim oPoint As RobotSimulationLibrary.PowerMILLSimuPoint = New RobotSimulationLibrary.PowerMILLSimuPoint(oToolpathSimulationPointList.Points(TrackSimulation.Value).TextLine, Nothing, Nothing)
 

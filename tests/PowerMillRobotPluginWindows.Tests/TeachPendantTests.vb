@@ -76,4 +76,25 @@ Public Class TeachPendantTests
                     End Sub, WithRobot:=True)
     End Sub
 
+    <Fact>
+    Public Sub ReplayBarMovedAfterItsFileIsClearedLeavesThePendantAsItIs()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.Click(GlobalVariables.oRobotCell.ButTeachPendant)
+                        Dim sim As String = Path.Combine(r.Folder, "tp1.RobSim")
+                        File.WriteAllLines(sim, {"A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                                 "A5 B10 C-10 D0 E20 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0.5"})
+                        r.Services.Execute("ACTIVATE TOOLPATH " & Chr(34) & "tp1" & Chr(34))
+                        r.Pump()
+                        GlobalVariables.oReplayToolBarTP.RefreshToolPathSimulation(False, sim)
+                        r.Pump()
+                        Assert.Equal(sim, GlobalVariables.oReplayToolBarTP.FileToSimulate)
+                        ' The file cleared leaves no points and a 0..1 bar: moved to 1, nothing is shown for it.
+                        GlobalVariables.oReplayToolBarTP.FileToSimulate = ""
+                        GlobalVariables.oReplayToolBarTP.TrackSimulation.Value = 1
+                        r.Pump()
+                        Assert.Empty(r.Errors)
+                    End Sub, WithRobot:=True)
+    End Sub
+
 End Class
