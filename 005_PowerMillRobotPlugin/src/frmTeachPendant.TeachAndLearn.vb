@@ -426,9 +426,9 @@ Partial Friend Class frmTeachPendant
       End If
 
       If RDestination.RobotMoveType = RobotMoveType.Joint Then
-        Success = GoToPowerMILLPoint(RDestination, CurrentRobotPosition, JogType.Joint, Me.PointLinearString, Me.PointJointString)
+        Success = GoToPowerMILLPoint(RDestination, CurrentRobotPosition, JogType.Joint, JogSpeedSmoothing(RobotMoveType.Linear), JogSpeedSmoothing(RobotMoveType.Joint))
       Else
-        Success = GoToPowerMILLPoint(RDestination, CurrentRobotPosition, JogType.TCP, Me.PointLinearString, Me.PointJointString)
+        Success = GoToPowerMILLPoint(RDestination, CurrentRobotPosition, JogType.TCP, JogSpeedSmoothing(RobotMoveType.Linear), JogSpeedSmoothing(RobotMoveType.Joint))
       End If
 
       Pmill.DialogsAndMessagesON(True)
