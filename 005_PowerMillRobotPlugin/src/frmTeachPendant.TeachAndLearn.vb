@@ -82,6 +82,7 @@ Partial Friend Class frmTeachPendant
       FileR.Close()
       If CollisionCheckingState Then GlobalProperties.CollisionChecking = True
       Me.IsLoadingProgram = False
+      Me.TeachMode = enumTeachMode.Edit
       oRobotCell.CboRobotSetup.Enabled = True
       oRobotCell.ButOpenRobotCellConfig.Enabled = True
       Throw

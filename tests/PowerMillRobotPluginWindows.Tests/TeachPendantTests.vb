@@ -112,4 +112,26 @@ Public Class TeachPendantTests
                     End Sub, WithRobot:=True)
     End Sub
 
+    <Fact>
+    Public Sub ProgramWithAProfiNetMoveIsRefusedAndThePendantStaysUsable()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.Click(GlobalVariables.oRobotCell.ButTeachPendant)
+                        Dim f As frmTeachPendant = GlobalVariables.oTeachPendant
+                        File.WriteAllLines(Path.Combine(GlobalVariables.oAppConfig.LibraryOfTransitions, "profinet.RobSim"),
+                                           {"A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0 PRI:ROBOTMOVETYPE=10"})
+                        r.FileAnswer = "profinet"
+                        ' Its move type is not supported: the open fails.
+                        Assert.Throws(Of Exception)(Sub() r.Click(f.ButTLOpen))
+                        Assert.True(GlobalVariables.oRobotCell.CboRobotSetup.Enabled)
+                        ' A new program: the point added is selected, the robot goes there and the pendant's toolbar is back on.
+                        r.Click(f.ButTLNew)
+                        f.TSTeachAddEnd.PerformClick()
+                        r.Pump()
+                        Assert.Equal(1, f.ListPoints.Items.Count)
+                        Assert.True(f.ToolStripMain.Enabled)
+                        Assert.Empty(r.Errors)
+                    End Sub, WithRobot:=True)
+    End Sub
+
 End Class
