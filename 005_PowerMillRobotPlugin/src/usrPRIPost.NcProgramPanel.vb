@@ -769,6 +769,7 @@ Partial Friend Class usrPRIPost
             ' SetChildIndex moves the source into the target's slot and shifts the others. It
             ' reorders without raising ControlAdded or ControlRemoved.
             FlowLayoutPanelNC.Controls.SetChildIndex(sourceControl, targetIndex)
+            PowerMILLProject.NcProgramHasChanged = True
         End If
 
         ' Turn off the refresh

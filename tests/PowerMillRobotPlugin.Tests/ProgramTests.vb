@@ -145,6 +145,31 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub EntryDraggedToAnotherPlace_TheListFollowsAndNewAsksToSave()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        SaveToolpathSimulation(r)
+                        Dim post As usrPRIPost = GlobalVariables.oPRIPost
+                        AddFromMenu(r, post.MenuAddNCHome)
+                        AddFromMenu(r, post.MenuActiveToolpathSimulation)
+                        r.Raise(post.TxtName, "GotFocus", EventArgs.Empty)
+                        post.TxtName.Text = "Part1"
+                        r.FileAnswer = "Part1"
+                        r.Click(post.ButNcProgramSave)
+                        ' The toolpath's entry dragged onto the home move's, as its title's drag starts it.
+                        GetType(usrPRIPost).GetField("dragtype", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(post, GetType(ncToolpath))
+                        Dim target As Drawing.Point = post.FlowLayoutPanelNC.PointToScreen(New Drawing.Point(post.FlowLayoutPanelNC.Controls(0).Left + 5, post.FlowLayoutPanelNC.Controls(0).Top + 5))
+                        r.Raise(post.FlowLayoutPanelNC, "DragDrop", New DragEventArgs(New DataObject(post.FlowLayoutPanelNC.Controls(1)), 0, target.X, target.Y, DragDropEffects.Move, DragDropEffects.Move))
+                        Assert.Equal(ncEntityContainer.enumNcEntityType.Home, PowerMILLProject.PRI_ActiveNCProgramToolPathList(1).ToolpathType)
+                        ' New: "Do you want to save the changes?", closed: the program stays.
+                        Dim told As Integer = r.Messages.Count
+                        r.Click(post.ButNcProgramNew)
+                        Assert.True(r.Messages.Count > told, "not asked")
+                        Assert.Equal(2, post.FlowLayoutPanelNC.Controls.Count)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
     Public Sub SaveOfTheChangedProgramCancelled_NewKeepsTheProgram()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
