@@ -46,6 +46,15 @@ public class TrodeFileTests : IDisposable
     }
 
     [Fact]
+    public void Trode_ThatIsRefused_IsNoLongerHeldOpen()
+    {
+        string noContents = files.Trode("nocontents.trode", "version.txt", "1");
+        Assert.Throws<InvalidTrodeFileException>(() => new TrodeFile(noContents));
+
+        using (new FileStream(noContents, FileMode.Open, FileAccess.ReadWrite, FileShare.None)) { }
+    }
+
+    [Fact]
     public void ElectrodeXml_ReadsBlankBurnRegionsUndersizesAndColours()
     {
         var doc = new ElectrodeXMLDocument(new MemoryStream(Encoding.UTF8.GetBytes(TrodeFiles.ElectrodeXml)));

@@ -869,7 +869,16 @@ namespace Veltelio.Electrode
 			// in contents.txt must match under that encoding.
 			Encoding e = Encoding.Default;
 			m_zip = new Ionic.Zip.ZipFile(filepath, e);
-			validate();
+			try
+			{
+				validate();
+			}
+			catch
+			{
+				// A file that fails validation is released, as no TrodeFile is returned to read it.
+				m_zip.Dispose();
+				throw;
+			}
 		}
 
 		private void validate()
