@@ -46,8 +46,9 @@ namespace Veltelio.ElectrodeWizardPlugin
             if (outline > 1 && outline <= 6)
             {
                 System.Drawing.Image over = Overlays[outline];
-                // Draws onto the Images entry itself, so the overlay stays on that shared image
-                // for later buttons.
+                // Draws onto a copy of the Images entry, so the shared image stays plain for later
+                // buttons.
+                image = new Bitmap(image);
                 Graphics g = Graphics.FromImage(image);
                 g.DrawImage(over, new Point(0, 0));
             }
