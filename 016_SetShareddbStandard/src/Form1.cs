@@ -170,9 +170,10 @@ namespace SetShareddbStandard
 				FileInfo fsrcsh = new FileInfo(targetsh);
 				FileInfo fsrcpf = new FileInfo(pf);
 
-				// The .db is copied before the .sh, so a failure on the .sh copy leaves the new
-				// .db in place.
-				fsrcdb.CopyTo(db, true);
+				// The .sh is opened for reading before the .db is copied, so a missing or locked
+				// .sh fails before the .db is replaced.
+				using (fsrcsh.OpenRead())
+					fsrcdb.CopyTo(db, true);
 				fsrcsh.CopyTo(sh, true);
 				// Runs only after both copies succeed; Delete does not throw when the file is
 				// absent.

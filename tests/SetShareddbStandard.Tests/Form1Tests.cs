@@ -96,7 +96,7 @@ public class Form1Tests : IDisposable
             Field<Button>(form, "SetStandard").PerformClick();
         });
         Assert.Contains("An error occured", messages);
-        Assert.True(File.Exists("standards.db"));
+        Assert.False(File.Exists("standards.db"));
         Assert.True(File.Exists("standards.pf"));
     }
 
