@@ -76,4 +76,62 @@ Public Class TeachPendantTests
                     End Sub, WithRobot:=True)
     End Sub
 
+    <Fact>
+    Public Sub ReplayBarMovedAfterItsFileIsClearedLeavesThePendantAsItIs()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.Click(GlobalVariables.oRobotCell.ButTeachPendant)
+                        Dim sim As String = Path.Combine(r.Folder, "tp1.RobSim")
+                        File.WriteAllLines(sim, {"A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0",
+                                                 "A5 B10 C-10 D0 E20 F0 (1000,50,1200,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0.5"})
+                        r.Services.Execute("ACTIVATE TOOLPATH " & Chr(34) & "tp1" & Chr(34))
+                        r.Pump()
+                        GlobalVariables.oReplayToolBarTP.RefreshToolPathSimulation(False, sim)
+                        r.Pump()
+                        Assert.Equal(sim, GlobalVariables.oReplayToolBarTP.FileToSimulate)
+                        ' The file cleared leaves no points and a 0..1 bar: moved to 1, nothing is shown for it.
+                        GlobalVariables.oReplayToolBarTP.FileToSimulate = ""
+                        GlobalVariables.oReplayToolBarTP.TrackSimulation.Value = 1
+                        r.Pump()
+                        Assert.Empty(r.Errors)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub PointAddedToANewProgramIsSelectedAndTheRobotGoesThere()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.Click(GlobalVariables.oRobotCell.ButTeachPendant)
+                        Dim f As frmTeachPendant = GlobalVariables.oTeachPendant
+                        r.Click(f.ButTLNew)
+                        f.TSTeachAddEnd.PerformClick()
+                        r.Pump()
+                        Assert.Equal(0, f.ListPoints.SelectedIndex)
+                        Assert.Equal("Position reached", f.LabInformations.Text)
+                        Assert.Empty(r.Errors)
+                    End Sub, WithRobot:=True)
+    End Sub
+
+    <Fact>
+    Public Sub ProgramWithAProfiNetMoveIsRefusedAndThePendantStaysUsable()
+        HostRun.Run(Sub(r)
+                        r.Pump(1500)
+                        r.Click(GlobalVariables.oRobotCell.ButTeachPendant)
+                        Dim f As frmTeachPendant = GlobalVariables.oTeachPendant
+                        File.WriteAllLines(Path.Combine(GlobalVariables.oAppConfig.LibraryOfTransitions, "profinet.RobSim"),
+                                           {"A0 B0 C0 D0 E0 F0 (1075,0,1250,1,0,0,0,0,-1) MOVETYPE=1 FEED=1000 TIME=0 PRI:ROBOTMOVETYPE=10"})
+                        r.FileAnswer = "profinet"
+                        ' Its move type is not supported: the open fails.
+                        Assert.Throws(Of Exception)(Sub() r.Click(f.ButTLOpen))
+                        Assert.True(GlobalVariables.oRobotCell.CboRobotSetup.Enabled)
+                        ' A new program: the point added is selected, the robot goes there and the pendant's toolbar is back on.
+                        r.Click(f.ButTLNew)
+                        f.TSTeachAddEnd.PerformClick()
+                        r.Pump()
+                        Assert.Equal(1, f.ListPoints.Items.Count)
+                        Assert.True(f.ToolStripMain.Enabled)
+                        Assert.Empty(r.Errors)
+                    End Sub, WithRobot:=True)
+    End Sub
+
 End Class
