@@ -98,21 +98,6 @@ Public Class TeachPendantTests
     End Sub
 
     <Fact>
-    Public Sub PointAddedToANewProgramIsSelectedAndTheRobotGoesThere()
-        HostRun.Run(Sub(r)
-                        r.Pump(1500)
-                        r.Click(GlobalVariables.oRobotCell.ButTeachPendant)
-                        Dim f As frmTeachPendant = GlobalVariables.oTeachPendant
-                        r.Click(f.ButTLNew)
-                        f.TSTeachAddEnd.PerformClick()
-                        r.Pump()
-                        Assert.Equal(0, f.ListPoints.SelectedIndex)
-                        Assert.Equal("Position reached", f.LabInformations.Text)
-                        Assert.Empty(r.Errors)
-                    End Sub, WithRobot:=True)
-    End Sub
-
-    <Fact>
     Public Sub ProgramWithAProfiNetMoveIsRefusedAndThePendantStaysUsable()
         HostRun.Run(Sub(r)
                         r.Pump(1500)
@@ -129,6 +114,8 @@ Public Class TeachPendantTests
                         f.TSTeachAddEnd.PerformClick()
                         r.Pump()
                         Assert.Equal(1, f.ListPoints.Items.Count)
+                        Assert.Equal(0, f.ListPoints.SelectedIndex)
+                        Assert.Equal("Position reached", f.LabInformations.Text)
                         Assert.True(f.ToolStripMain.Enabled)
                         Assert.Empty(r.Errors)
                     End Sub, WithRobot:=True)
